@@ -1,0 +1,61 @@
+Partial Class AnagraficaClienti
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabPage13 As System.Windows.Forms.TabPage
+    Friend WithEvents Button40 As System.Windows.Forms.Button
+    Friend WithEvents Button39 As System.Windows.Forms.Button
+    Friend WithEvents Button38 As System.Windows.Forms.Button
+    Friend WithEvents PictureBoxCAATavolozza As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBoxCAAColore As System.Windows.Forms.PictureBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxCAADescriz As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxCAAID As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxCAANome As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewCAA As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents LabelMandatiCAA As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage14 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage15 As System.Windows.Forms.TabPage
+    Friend WithEvents Button42 As System.Windows.Forms.Button
+    Friend WithEvents TextBox11 As System.Windows.Forms.TextBox
+    Friend WithEvents Button41 As System.Windows.Forms.Button
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxCAA As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBoxCAAID As System.Windows.Forms.ComboBox
+    Friend WithEvents ProgressBarCAA As System.Windows.Forms.ProgressBar
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxCAACli As System.Windows.Forms.TextBox
+    Friend WithEvents Button43 As System.Windows.Forms.Button
+    Friend WithEvents TextBoxCAACliID As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents Button44 As System.Windows.Forms.Button
+    Friend WithEvents TextBoxMandatiNome As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxMandatiCAA As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxMandatiID As System.Windows.Forms.TextBox
+    Friend WithEvents TabPage16 As System.Windows.Forms.TabPage
+    Friend WithEvents CheckBoxFCAA As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboBoxFCAA As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBoxFIDCAA As System.Windows.Forms.ComboBox
+    Friend WithEvents CheckBox6 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox7 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox23 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox24 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox25 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox26 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox27 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox28 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox29 As System.Windows.Forms.CheckBox
+
+End Class

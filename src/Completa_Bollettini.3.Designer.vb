@@ -1,0 +1,65 @@
+Partial Class Completa_Bollettini
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents Label37 As Label
+    Friend WithEvents Button26 As Button
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents RadioButton7 As RadioButton
+    Friend WithEvents RadioButton6 As RadioButton
+    Friend WithEvents RadioButton5 As RadioButton
+    Friend WithEvents CheckBox5 As CheckBox
+    Friend WithEvents Label45 As Label
+    Friend WithEvents DateTimePicker10 As DateTimePicker
+    Friend WithEvents Panel5 As Panel
+    Friend WithEvents Panel13 As Panel
+    Friend WithEvents Label67 As Label
+    Friend WithEvents Button32 As Button
+    Friend WithEvents TextBox54 As TextBox
+    Friend WithEvents Label68 As Label
+    Friend WithEvents NumericUpDown12 As NumericUpDown
+    Friend WithEvents Button30 As Button
+    Friend WithEvents Label27 As Label
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents Panel10 As Panel
+    Friend WithEvents RadioButton12 As RadioButton
+    Friend WithEvents RadioButton11 As RadioButton
+    Friend WithEvents Button29 As Button
+    Friend WithEvents RadioButton10 As RadioButton
+    Friend WithEvents RadioButton8 As RadioButton
+    Friend WithEvents RadioButton9 As RadioButton
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents Button28 As Button
+    Friend WithEvents Label59 As Label
+    Friend WithEvents Label58 As Label
+    Friend WithEvents Label57 As Label
+    Friend WithEvents TextBox53 As TextBox
+    Friend WithEvents TextBox52 As TextBox
+    Friend WithEvents NumericUpDown4 As NumericUpDown
+    Friend WithEvents Label9 As Label
+    Friend WithEvents TextBox51 As TextBox
+    Friend WithEvents TextBox1 As TextBox
+    Friend WithEvents Label55 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents TextBox50 As TextBox
+    Friend WithEvents TextBox2 As TextBox
+    Friend WithEvents Label54 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents CheckBox8 As CheckBox
+    Friend WithEvents TextBox3 As TextBox
+    Friend WithEvents Button27 As Button
+    Friend WithEvents Label4 As Label
+    Friend WithEvents TextBox49 As TextBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label53 As Label
+    Friend WithEvents TextBox5 As TextBox
+    Friend WithEvents Label51 As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents TextBox48 As TextBox
+    Friend WithEvents TextBox6 As TextBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents TextBox9 As TextBox
+    Friend WithEvents TextBox47 As TextBox
+    Friend WithEvents Label41 As Label
+    Friend WithEvents Label49 As Label
+End Class

@@ -1,0 +1,54 @@
+Partial Class ModFatturaR
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label24 As Label
+    Friend WithEvents ComboBox4 As ComboBox
+    Friend WithEvents Button3 As Button
+    Friend WithEvents PictureBox6 As PictureBox
+    Friend WithEvents PictureBox5 As PictureBox
+    Friend WithEvents PictureBox4 As PictureBox
+    Friend WithEvents Button2 As Button
+    Friend WithEvents Button4 As Button
+    Friend WithEvents Label22 As Label
+    Friend WithEvents ComboBox2 As ComboBox
+    Friend WithEvents Label18 As Label
+    Friend WithEvents TextBox13 As TextBox
+    Friend WithEvents Label17 As Label
+    Friend WithEvents ComboBox6 As ComboBox
+    Friend WithEvents ComboBox5 As ComboBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents DataGridView3 As DataGridView
+    Friend WithEvents Column13 As DataGridViewTextBoxColumn
+    Friend WithEvents Column14 As DataGridViewTextBoxColumn
+    Friend WithEvents Button6 As Button
+    Friend WithEvents Button5 As Button
+    Friend WithEvents ComboBox3 As ComboBox
+    Friend WithEvents Label16 As Label
+    Friend WithEvents TextBox14 As TextBox
+    Friend WithEvents Label15 As Label
+    Friend WithEvents Label14 As Label
+    Friend WithEvents TextBox12 As TextBox
+    Friend WithEvents Label13 As Label
+    Friend WithEvents TextBox11 As TextBox
+    Friend WithEvents Label12 As Label
+    Friend WithEvents TextBox10 As TextBox
+    Friend WithEvents Label25 As Label
+    Friend WithEvents PictureBox2 As PictureBox
+    Friend WithEvents DateTimePicker1 As DateTimePicker
+    Friend WithEvents PrintDialog1 As PrintDialog
+    Friend WithEvents PrintPreviewDialog1 As PrintPreviewDialog
+    Friend WithEvents PrintDocument2 As Printing.PrintDocument
+    Friend WithEvents PrintDocument1 As Printing.PrintDocument
+    Friend WithEvents TextBox24 As TextBox
+    Friend WithEvents Label34 As Label
+    Friend WithEvents Column1 As DataGridViewTextBoxColumn
+    Friend WithEvents Column2 As DataGridViewTextBoxColumn
+    Friend WithEvents Column15 As DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As DataGridViewTextBoxColumn
+    Friend WithEvents Column4 As DataGridViewTextBoxColumn
+    Friend WithEvents Column5 As DataGridViewTextBoxColumn
+    Friend WithEvents Column6 As DataGridViewTextBoxColumn
+    Friend WithEvents Column7 As DataGridViewTextBoxColumn
+    Friend WithEvents Column8 As DataGridViewTextBoxColumn
+    Friend WithEvents Column16 As DataGridViewTextBoxColumn
+End Class

@@ -1,0 +1,157 @@
+Imports System.Data.OleDb
+Imports System.Media
+Imports Excel = Microsoft.Office.Interop.Excel
+
+Partial Public Class Principale
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents PrefBoll As System.Windows.Forms.TextBox
+    Public WithEvents TextBoxBolInt As System.Windows.Forms.TextBox
+    Public WithEvents TextBoxBollCC As System.Windows.Forms.TextBox
+    Public WithEvents TextBoxBollIBAN As System.Windows.Forms.TextBox
+
+    Private Sub Principale_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        GestBollettini.sbloccaB()
+
+    End Sub
+
+    Private Sub Principale_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+
+
+        ControlloMySql()
+        ControlloSfondo()
+
+        ' ToString on a Nothing string throws, so numcell and numtel must already hold a value
+        ' when the load reaches this point.
+        TextBox2.Text = numcell.ToString
+        TextBox3.Text = numtel.ToString
+        ' CaricaOpzioni builds its connection string from TextBox5, so the database path has to be
+        ' set here, before any options are read.
+        TextBox5.Text = Application.StartupPath & "\Database.mdb"
+
+        AggiornaDB()
+        controlloCLIENT()
+        AggiornaDB()
+
+        NumeroVagg = VaggDB()
+
+        controlloRicevutaFiscale()
+        controlloMODULI()
+
+        ' Without the database file, only the import menu stays usable and the checks below are
+        ' skipped. CaricaOpzioni still runs and its error is swallowed.
+        If IO.File.Exists(Application.StartupPath & "\Database.mdb") = False Then
+            MsgBox("Nessun Database rilevato! Per procedere importare un Database adeguato.", MsgBoxStyle.Information)
+            DatiInterniToolStripMenuItem.Enabled = True
+            DatiInterniToolStripMenuItem1.Enabled = False
+            EsportaToolStripMenuItem.Enabled = False
+            IMPORT1 = 1
+
+        Else
+
+            ControlloDB()
+
+            assegnaDatiHardware()
+
+            controlloSecutityDEMO()
+            controllaSECliente()
+
+
+            ' When Rinnovo is False the load stops here. The user check, the PC date check, the
+            ' options and the birthday reminder are all skipped.
+            If Rinnovo = False Then
+                Exit Sub
+            End If
+
+            ControlloUtenti()
+            ' The PC date is checked only when PRIMO is 0.
+            If PRIMO = 0 Then controllodataPC()
+
+        End If
+
+
+        CaricaOpzioni()
+
+            ' The match is exact and case-sensitive: only "SI" turns the reminder on.
+            ' TextCompleanni set to "1" records that the reminder was shown.
+            If ClientiToolStripMenuItem.Enabled = True And TextOpzioneCompleanni.Text = "SI" Then
+                compleanni()
+                TextCompleanni.Text = "1"
+            End If
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Returns 0 on any failure. That covers a closed or unset objConnection, a missing table, no
+    ''' row with ID=1, and a value that does not convert to Integer.
+    ''' </summary>
+    Public Function VaggDB() As Integer
+        Dim strvagg
+        Try
+            'APRO CONNESSIONE
+            If objConnection.State = ConnectionState.Closed Then
+                objConnection.Open()
+            End If
+
+            strvagg = "SELECT Numero FROM AggiornamentiV WHERE ID=1"
+            Dim objCommand As New OleDbCommand(strvagg, objConnection)
+            Dim objReader As OleDbDataReader = objCommand.ExecuteReader()
+            ' If Read finds no row, objReader(0) throws and the Catch returns 0.
+            objReader.Read()
+            Dim Prima As String
+            Prima = objReader(0)
+            objReader.Close()
+            ' The String is converted implicitly, so "12" becomes 12.
+            VaggDB = Prima
+
+
+        Catch ex As Exception
+            VaggDB = 0
+
+        End Try
+
+    End Function
+
+    Private Sub CaricaOpzioni()
+        ' This local connection hides the objConnection field and always opens the Jet file named
+        ' in TextBox5.
+        Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Try
+            Dim SSQL As String
+            Dim Prima As String
+            'APRO CONNESSIONE
+
+            If objConnection.State = ConnectionState.Closed Then
+                objConnection.Open()
+            End If
+            ' Only the first row with this Descrizione is read. If the row is missing, reading it
+            ' throws and the method leaves.
+            SSQL = "SELECT Stato1 FROM TORVALIOOpzioni WHERE Descrizione='AvvisoCompleanni'"
+            Dim objCommand As New OleDbCommand(SSQL, objConnection)
+            Dim objReader As OleDbDataReader = objCommand.ExecuteReader()
+            objReader.Read()
+            Prima = objReader(0)
+            objReader.Close()
+
+            TextOpzioneCompleanni.Text = Prima
+
+
+            ' AutoSaveDB is read only if AvvisoCompleanni was read without error. One failure
+            ' leaves both text boxes as they were.
+            SSQL = "SELECT Stato1 FROM TORVALIOOpzioni WHERE Descrizione='AutoSaveDB'"
+            Dim objCommand2 As New OleDbCommand(SSQL, objConnection)
+            Dim objReader2 As OleDbDataReader = objCommand2.ExecuteReader()
+            objReader2.Read()
+            Prima = objReader2(0)
+            objReader2.Close()
+
+            TextAutoSaveDB.Text = Prima
+
+        Catch ex As Exception
+        End Try
+    End Sub
+
+
+End Class

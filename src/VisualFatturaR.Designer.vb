@@ -1,0 +1,69 @@
+Imports System.Drawing.Printing
+
+Partial Class VisualFatturaR
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PrintDocument1 As PrintDocument
+    Friend WithEvents PrintDialog1 As PrintDialog
+    Friend WithEvents PrintDocument2 As PrintDocument
+    Friend WithEvents PrintPreviewDialog1 As PrintPreviewDialog
+    Friend WithEvents TextBox22 As TextBox
+    Friend WithEvents Label30 As Label
+    Friend WithEvents TextBox21 As TextBox
+    Friend WithEvents Label27 As Label
+    Friend WithEvents Label23 As Label
+    Friend WithEvents TextBox19 As TextBox
+    Friend WithEvents TextBox20 As TextBox
+    Friend WithEvents Label26 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents TextBox18 As TextBox
+    Friend WithEvents TextBox9 As TextBox
+    Friend WithEvents Label8 As Label
+    Friend WithEvents TextBox7 As TextBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents TextBox5 As TextBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents TextBox4 As TextBox
+    Friend WithEvents Label9 As Label
+    Friend WithEvents TextBox3 As TextBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents TextBox8 As TextBox
+    Friend WithEvents Label28 As Label
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents ComboBox9 As ComboBox
+    Friend WithEvents Label11 As Label
+    Friend WithEvents ComboBox8 As ComboBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents ComboBox7 As ComboBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents ComboBox1 As ComboBox
+    Friend WithEvents Button1 As Button
+    Friend WithEvents Button8 As Button
+    Friend WithEvents Button7 As Button
+    Friend WithEvents DataGridView1 As DataGridView
+    Friend WithEvents Column1 As DataGridViewTextBoxColumn
+    Friend WithEvents Column2 As DataGridViewTextBoxColumn
+    Friend WithEvents Column15 As DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As DataGridViewTextBoxColumn
+    Friend WithEvents Column4 As DataGridViewTextBoxColumn
+    Friend WithEvents Column5 As DataGridViewTextBoxColumn
+    Friend WithEvents Column6 As DataGridViewTextBoxColumn
+    Friend WithEvents Column7 As DataGridViewTextBoxColumn
+    Friend WithEvents Column8 As DataGridViewTextBoxColumn
+    Friend WithEvents PictureBox5 As PictureBox
+    Friend WithEvents PictureBox6 As PictureBox
+    Friend WithEvents TextBox13 As TextBox
+    Friend WithEvents Label18 As Label
+    Friend WithEvents Label17 As Label
+    Friend WithEvents Label33 As Label
+    Friend WithEvents ComboBox11 As ComboBox
+    Friend WithEvents Label32 As Label
+    Friend WithEvents ComboBox10 As ComboBox
+    Friend WithEvents TextBox23 As TextBox
+    Friend WithEvents Label31 As Label
+    Friend WithEvents DataGridView4 As DataGridView
+    Friend WithEvents Label22 As Label
+    Friend WithEvents ComboBox2 As ComboBox
+    Friend WithEvents TextBox17 As TextBox
+End Class
