@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+﻿Imports System.Data.OleDb
 Imports System.IO
 
 Partial Public Class DelFattura
@@ -223,4 +223,17 @@ CentroErrori:
         ' "9:5". Erl gives 0 here because the procedure has no numbered lines.
         File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
     End Sub
+    Dim NumPagParziale As Integer = 1
+    Dim NumPagine As Integer
+    Dim RigaI As Integer
+    Dim STARTC As Integer
+    Dim ENDC As Integer
+    Dim RigheAssegnatePerPagina As Integer
+    Dim RIGHEfatte As Integer
+    Dim NumeroRighe As Integer
+    Dim GIORNO As Integer
+    Dim FIVA1 As Integer
+    Dim FIVA2 As Integer
+    Dim FIVA3 As Integer
+    Dim FIVA4 As Integer
 End Class

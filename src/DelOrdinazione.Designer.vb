@@ -1,4 +1,4 @@
-Partial Class DelOrdinazione
+﻿Partial Class DelOrdinazione
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents PrintDialog1 As PrintDialog
@@ -58,4 +58,13 @@ Partial Class DelOrdinazione
     Friend WithEvents TextBox15 As TextBox
     Friend WithEvents Label19 As Label
     Friend WithEvents Button1 As Button
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox4 As System.Windows.Forms.ComboBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox8 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox9 As System.Windows.Forms.TextBox
 End Class

@@ -1,4 +1,4 @@
-Option Explicit On
+﻿Option Explicit On
 
 Imports System.Data
 Imports System.Data.OleDb
@@ -253,4 +253,6 @@ errore:
         FIVA4 = iva4
     End Sub
 
+    Dim NumPagParziale As Integer = 1
+    Dim GIORNO As Integer
 End Class

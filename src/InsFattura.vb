@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports MySql.Data.MySqlClient
 Imports System.Data.OleDb
 Imports Microsoft.Office.Interop
@@ -635,4 +635,12 @@ L2:
                                 " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
     End Sub
+    Dim NumPagParziale As Integer = 1
+    Dim NumPagine As Integer
+    Dim RigaI As Integer
+    Dim STARTC As Integer
+    Dim ENDC As Integer
+    Dim RigheAssegnatePerPagina As Integer
+    Dim RIGHEfatte As Integer
+    Dim NumeroRighe As Integer
 End Class

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+﻿Imports System.Data.OleDb
 Imports System.IO
 Imports System.Drawing.Printing
 Imports System.Security.Cryptography
@@ -644,4 +644,13 @@ L2:
 
 
 
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
+    Dim NumPagParziale As Integer = 1
+    Dim NumPagine As Integer
+    Dim RigaI As Integer
+    Dim STARTC As Integer
+    Dim ENDC As Integer
+    Dim RigheAssegnatePerPagina As Integer
+    Dim RIGHEfatte As Integer
+    Dim NumeroRighe As Integer
 End Class

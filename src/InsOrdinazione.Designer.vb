@@ -1,4 +1,4 @@
-Partial Class InsOrdinazione
+﻿Partial Class InsOrdinazione
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents CheckBox3 As CheckBox
@@ -59,4 +59,12 @@ Partial Class InsOrdinazione
     Friend WithEvents Label24 As Label
     Friend WithEvents ComboBox4 As ComboBox
     Friend WithEvents Button8 As Button
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox8 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox9 As System.Windows.Forms.TextBox
 End Class

@@ -1,4 +1,4 @@
-Imports Principale.Utility
+﻿
 Imports System.Data.OleDb
 Imports System.IO
 
@@ -559,4 +559,10 @@ ErrHandler:
 
     End Sub
 
+    Dim NumPagParziale As Integer = 1
+    Dim NumPagine As Integer
+    Dim STARTC As Integer
+    Dim ENDC As Integer
+    Dim RIGHEfatte As Integer
+    Dim NumeroRighe As Integer
 End Class

@@ -1,4 +1,3 @@
-Imports System.String
 Imports System.IO
 Imports System.Data.OleDb
 Imports Microsoft.Office.Interop

@@ -1,4 +1,4 @@
-Partial Class InsRicevutaFiscale
+﻿Partial Class InsRicevutaFiscale
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents Button10 As Button
@@ -59,4 +59,6 @@ Partial Class InsRicevutaFiscale
     Friend WithEvents Label13 As Label
     Friend WithEvents TextBox11 As TextBox
     Friend WithEvents Label12 As Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
 End Class

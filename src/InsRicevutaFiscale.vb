@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+﻿Imports System.Data.OleDb
 Partial Public Class InsRicevutaFiscale
     Inherits System.Windows.Forms.Form
 
@@ -214,4 +214,5 @@ err_riempidaticlienti:
         End If
     End Sub
 
+    Dim NumPagParziale As Integer = 1
 End Class

@@ -46,7 +46,7 @@ Partial Public Class ModDDT
         Dim myImage1 As System.Drawing.Image
         ' The background image fills 800 by 1200 units from the page origin before anything else
         ' is drawn over it.
-        e.Graphics.DrawImage(Principale.ArcImg.PictureBox1.Image, 0, 0, 800, 1200)
+        e.Graphics.DrawImage(ArcImg.PictureBox1.Image, 0, 0, 800, 1200)
 
         ' From here on any error jumps to L6, and HasMorePages then stays False, so the print job
         ' ends with the page drawn so far.

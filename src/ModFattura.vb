@@ -1,4 +1,4 @@
-Imports MySql.Data.MySqlClient
+﻿Imports MySql.Data.MySqlClient
 Imports System.Math
 Imports excel = Microsoft.Office.Interop.Excel
 Imports System.IO.Path
@@ -579,4 +579,14 @@ L2:
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
         End If
     End Sub
+    Dim NumPagParziale As Integer = 1
+    Dim RigaI As Integer
+    Dim STARTC As Integer
+    Dim ENDC As Integer
+    Dim RigheAssegnatePerPagina As Integer
+    Dim RIGHEfatte As Integer
+    Dim FIVA1 As Integer
+    Dim FIVA2 As Integer
+    Dim FIVA3 As Integer
+    Dim FIVA4 As Integer
 End Class

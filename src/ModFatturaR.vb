@@ -1,4 +1,4 @@
-Partial Public Class ModFatturaR
+﻿Partial Public Class ModFatturaR
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
@@ -65,4 +65,10 @@ Partial Public Class ModFatturaR
     Friend WithEvents Column11 As DataGridViewTextBoxColumn
     Friend WithEvents Column12 As DataGridViewTextBoxColumn
     Friend WithEvents DataGridView1 As DataGridView
+    Dim NumPagParziale As Integer = 1
+    Dim RigaI As Integer
+    Dim STARTC As Integer
+    Dim ENDC As Integer
+    Dim RigheAssegnatePerPagina As Integer
+    Dim RIGHEfatte As Integer
 End Class

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+﻿Imports System.Data.OleDb
 Imports System.IO
 
 
@@ -665,4 +665,10 @@ errorhandler:
     End Sub
 
 
+    Dim NumPagParziale As Integer = 1
+    Dim RigaI As Integer
+    Dim STARTC As Integer
+    Dim ENDC As Integer
+    Dim RigheAssegnatePerPagina As Integer
+    Dim RIGHEfatte As Integer
 End Class

@@ -120,7 +120,7 @@ Partial Class Principale
     Friend WithEvents TextBox8 As System.Windows.Forms.TextBox
     Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents FattureINS As System.Windows.Forms.Button
+    Friend WithEvents FattureINS As System.Windows.Forms.TextBox
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents TextBoxPassMySql As System.Windows.Forms.TextBox
     Friend WithEvents Label19 As System.Windows.Forms.Label

@@ -9,12 +9,6 @@ Imports Microsoft.Win32
 Partial Public Class Principale
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' The serial is a 32-bit unsigned value received into a signed Integer, so serials above
-    ''' 2147483647 arrive negative and their text starts with "-". This is why each encoding table
-    ''' also maps "-".
-    ''' </summary>
-    Friend Declare Function GetVolumeInformation Lib "kernel32.dll" Alias "GetVolumeInformation" (ByVal lpRootPathName As String, ByVal lpVolumeNameBuffer As String, ByVal nVolumeNameSize As Integer, ByRef lpVolumeSerialNumber As Integer, ByRef lpMaximumComponentLength As Integer, ByRef lpFileSystemFlags As Integer, ByVal lpFileSystemNameBuffer As String, ByVal nFileSystemNameSize As Integer) As Boolean
 
     ''' <summary>
     ''' Start-up check: hardware match, date consistency, trial days and the unlock code. Any

@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports System.Data.OleDb
 Imports System.Drawing.Printing
 Imports Microsoft.Office.Interop
@@ -646,4 +646,8 @@ Fine:
         End If
     End Sub
 
+    Dim NumPagParziale As Integer = 1
+    Dim STARTC As Integer
+    Dim ENDC As Integer
+    Dim RIGHEfatte As Integer
 End Class

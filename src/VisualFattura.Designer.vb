@@ -1,4 +1,4 @@
-Partial Class VisualFattura
+﻿Partial Class VisualFattura
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents Label29 As Label
@@ -64,4 +64,9 @@ Partial Class VisualFattura
     Friend WithEvents DataGridView1 As DataGridView
     Friend WithEvents Label24 As Label
     Friend WithEvents ComboBox4 As ComboBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboBox10 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox11 As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBox23 As System.Windows.Forms.TextBox
 End Class

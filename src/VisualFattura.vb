@@ -1,4 +1,4 @@
-Imports MySql.Data.MySqlClient
+﻿Imports MySql.Data.MySqlClient
 Imports System.Data.OleDb
 Imports System.IO
 Partial Public Class VisualFattura
@@ -667,4 +667,18 @@ L2:
 
     End Sub
 
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
+    Dim NumPagParziale As Integer = 1
+    Dim NumPagine As Integer
+    Dim RigaI As Integer
+    Dim STARTC As Integer
+    Dim ENDC As Integer
+    Dim RigheAssegnatePerPagina As Integer
+    Dim RIGHEfatte As Integer
+    Dim NumeroRighe As Integer
+    Dim GIORNO As Integer
+    Dim FIVA1 As Integer
+    Dim FIVA2 As Integer
+    Dim FIVA3 As Integer
+    Dim FIVA4 As Integer
 End Class

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+﻿Imports System.Data.OleDb
 Imports System.IO
 Imports System.Math
 Partial Public Class VisualFatturaR
@@ -174,4 +174,17 @@ gestioneerrori:
             Me.Text = "Lista Fatture Registrate"
         End If
     End Sub
+    Dim NumPagParziale As Integer = 1
+    Dim NumPagine As Integer
+    Dim RigaI As Integer
+    Dim STARTC As Integer
+    Dim ENDC As Integer
+    Dim RigheAssegnatePerPagina As Integer
+    Dim RIGHEfatte As Integer
+    Dim NumeroRighe As Integer
+    Dim GIORNO As Integer
+    Dim FIVA1 As Integer
+    Dim FIVA2 As Integer
+    Dim FIVA3 As Integer
+    Dim FIVA4 As Integer
 End Class

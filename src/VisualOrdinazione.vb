@@ -1,4 +1,4 @@
-Imports System.Drawing.Printing
+﻿Imports System.Drawing.Printing
 Imports Microsoft.Office.Interop
 Imports System.IO
 Imports MySql.Data.MySqlClient
@@ -485,4 +485,16 @@ L2:
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
     End Sub
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
+    Dim NumPagParziale As Integer = 1
+    Dim NumPagine As Integer
+    Dim STARTC As Integer
+    Dim ENDC As Integer
+    Dim RIGHEfatte As Integer
+    Dim NumeroRighe As Integer
+    Dim GIORNO As Integer
+    Dim FIVA1 As Integer
+    Dim FIVA2 As Integer
+    Dim FIVA3 As Integer
+    Dim FIVA4 As Integer
 End Class

@@ -1,0 +1,2 @@
+﻿Public Class About
+End Class

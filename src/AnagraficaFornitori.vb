@@ -1,0 +1,2 @@
+﻿Public Class AnagraficaFornitori
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class ArchivioSituazioni
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class CalcoloEcoschema
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class Calendario
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class CaricoMerce
+End Class

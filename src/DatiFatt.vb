@@ -1,0 +1,2 @@
+﻿Public Class DatiFatt
+End Class

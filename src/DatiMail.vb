@@ -1,0 +1,2 @@
+﻿Public Class DatiMail
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class DelMagazzino
+End Class

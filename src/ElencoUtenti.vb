@@ -1,0 +1,2 @@
+﻿Public Class ElencoUtenti
+End Class

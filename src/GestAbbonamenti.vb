@@ -1,0 +1,2 @@
+﻿Public Class GestAbbonamenti
+End Class

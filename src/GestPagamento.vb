@@ -1,0 +1,2 @@
+﻿Public Class GestPagamento
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class GestVersamenti
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class InsCliente
+End Class

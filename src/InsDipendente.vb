@@ -1,0 +1,2 @@
+﻿Public Class InsDipendente
+End Class

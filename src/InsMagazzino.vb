@@ -1,0 +1,2 @@
+﻿Public Class InsMagazzino
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class InsRappresentante
+End Class

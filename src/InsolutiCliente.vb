@@ -1,0 +1,2 @@
+﻿Public Class InsolutiCliente
+End Class

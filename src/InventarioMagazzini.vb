@@ -1,0 +1,2 @@
+﻿Public Class InventarioMagazzini
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class ModCliente
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class ModDipendente
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class ModFornitore
+End Class

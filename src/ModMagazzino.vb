@@ -1,0 +1,2 @@
+﻿Public Class ModMagazzino
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class ModMerce
+End Class

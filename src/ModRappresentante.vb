@@ -1,0 +1,2 @@
+﻿Public Class ModRappresentante
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class RicercaMerce
+End Class

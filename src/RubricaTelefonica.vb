@@ -1,0 +1,2 @@
+﻿Public Class RubricaTelefonica
+End Class

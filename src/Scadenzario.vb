@@ -1,0 +1,2 @@
+﻿Public Class Scadenzario
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class ScaricoMerce
+End Class

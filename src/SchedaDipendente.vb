@@ -1,0 +1,2 @@
+﻿Public Class SchedaDipendente
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class SchedaRappresentante
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class ScriviMail
+End Class

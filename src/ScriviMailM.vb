@@ -1,0 +1,2 @@
+﻿Public Class ScriviMailM
+End Class

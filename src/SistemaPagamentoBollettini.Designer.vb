@@ -1,0 +1,15 @@
+﻿<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class SistemaPagamentoBollettini
+    Inherits System.Windows.Forms.Form
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(640, 480)
+        Me.Name = "SistemaPagamentoBollettini"
+        Me.Text = "Sistema Pagamenti"
+        Me.ResumeLayout(False)
+    End Sub
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class SistemaPagamentoBollettini
+End Class

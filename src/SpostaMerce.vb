@@ -1,0 +1,2 @@
+﻿Public Class SpostaMerce
+End Class

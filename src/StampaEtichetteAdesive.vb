@@ -1,0 +1,2 @@
+﻿Public Class StampaEtichetteAdesive
+End Class

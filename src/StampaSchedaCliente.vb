@@ -1,0 +1,2 @@
+﻿Public Class StampaSchedaCliente
+End Class

@@ -1,0 +1,2 @@
+﻿Public Class StampaTessera
+End Class

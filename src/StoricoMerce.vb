@@ -1,0 +1,2 @@
+﻿Public Class StoricoMerce
+End Class

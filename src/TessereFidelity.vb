@@ -1,0 +1,2 @@
+﻿Public Class TessereFidelity
+End Class

@@ -1,0 +1,5 @@
+﻿Public Class VisualDDT
+
+    Public Sub riempiGRIGLIAfatture()
+    End Sub
+End Class
