@@ -140,4 +140,115 @@ Partial Public Class AnagraficaClienti
     Private NumPagine As Integer
 
 
+    Private Sub FixDatabaseAnagrafica()
+        Dim Query As String
+        Try
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "UPDATE Anagrafica Set CAA=0 WHERE IsNull(CAA)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+
+            Query = "UPDATE Anagrafica Set ValoreRifDU=0 WHERE IsNull(ValoreRifDU)"
+            Dim ColumnsNumber2 As OleDbDataAdapter
+            ColumnsNumber2 = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Public Function VerificaDifferenzaimportoAnno(IDfiltro As Integer) As Boolean
+        Dim ImportoAnno1 As Double = 0
+        Dim ImportoAnno2 As Double = 0
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim bollstring As String = "SELECT SUM(Prezzo) FROM ServiziCliente WHERE IDCliente=? and Anno=?"
+        Dim bollcommand As OleDb.OleDbCommand = New OleDb.OleDbCommand(bollstring, objConnection)
+        bollcommand.Parameters.AddWithValue("?", IDfiltro)
+        bollcommand.Parameters.AddWithValue("?", CInt(NumericUpDown6.Value))
+        Dim bollreader As OleDb.OleDbDataReader = bollcommand.ExecuteReader()
+        bollreader.Read()
+        If Not IsDBNull(bollreader(0)) Then ImportoAnno1 = bollreader(0)
+        bollreader.Close()
+
+        Dim bollcommand2 As OleDb.OleDbCommand = New OleDb.OleDbCommand(bollstring, objConnection)
+        bollcommand2.Parameters.AddWithValue("?", IDfiltro)
+        bollcommand2.Parameters.AddWithValue("?", CInt(NumericUpDown7.Value))
+        Dim bollreader2 As OleDb.OleDbDataReader = bollcommand2.ExecuteReader()
+        bollreader2.Read()
+        If Not IsDBNull(bollreader2(0)) Then ImportoAnno2 = bollreader2(0)
+        bollreader2.Close()
+
+        If Math.Round(ImportoAnno1, 2) <> Math.Round(ImportoAnno2, 2) Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+    Public Function CercaCFinElencoMDB(CodiceFiscale As Object) As Boolean
+        Dim objConnectionElenco As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox9.Text & ";Persist Security Info=False")
+        If objConnectionElenco.State = ConnectionState.Closed Then objConnectionElenco.Open()
+        Dim Stringa As String = "SELECT count(*) FROM Tabella WHERE CUAA=?"
+        Dim objCmd As New OleDbCommand(Stringa, objConnectionElenco)
+        objCmd.Parameters.AddWithValue("?", CodiceFiscale & "")
+        Dim objReader As OleDbDataReader = objCmd.ExecuteReader()
+        objReader.Read()
+        Dim Trovati As Integer = objReader(0)
+        objReader.Close()
+        objConnectionElenco.Close()
+        If Trovati > 0 Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+    Public Function NoServizi(IDfiltro As Integer) As Boolean
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim bollstring As String = "SELECT count(*) FROM ServiziCliente WHERE IDCliente=? and Anno=?"
+        Dim bollcommand As OleDb.OleDbCommand = New OleDb.OleDbCommand(bollstring, objConnection)
+        bollcommand.Parameters.AddWithValue("?", IDfiltro)
+        bollcommand.Parameters.AddWithValue("?", CInt(NumericUpDown12.Value))
+        Dim bollreader As OleDb.OleDbDataReader = bollcommand.ExecuteReader()
+        bollreader.Read()
+        Dim NumServizi As Integer = bollreader(0)
+        bollreader.Close()
+        If NumServizi = 0 Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+    Private Sub ModImpServ()
+        On Error GoTo errHandler
+        Dim CodiceServizio As String = Split(TextBox12.Text, " - ")(0)
+        Dim NuovoImporto As Double = TextBox13.Text
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim Stringa As String = "SELECT count(*) FROM ServiziCliente WHERE Codice=? AND Anno=? AND IDBollettino=0"
+        Dim objCmd As New OleDbCommand(Stringa, objConnection)
+        objCmd.Parameters.AddWithValue("?", CodiceServizio)
+        objCmd.Parameters.AddWithValue("?", CInt(NumericUpDown11.Value))
+        Dim objReader As OleDbDataReader = objCmd.ExecuteReader()
+        objReader.Read()
+        Dim NumRec As Integer = objReader(0)
+        objReader.Close()
+        ProgressBar6.Value = 0
+        If NumRec > 0 Then
+            ProgressBar6.Maximum = NumRec
+            Stringa = "UPDATE ServiziCliente SET Prezzo=? WHERE Codice=? AND Anno=? AND IDBollettino=0"
+            Dim objCmd2 As New OleDbCommand(Stringa, objConnection)
+            objCmd2.Parameters.AddWithValue("?", NuovoImporto)
+            objCmd2.Parameters.AddWithValue("?", CodiceServizio)
+            objCmd2.Parameters.AddWithValue("?", CInt(NumericUpDown11.Value))
+            Dim daF As OleDbDataAdapter
+            daF = objCmd2.ExecuteScalar
+            ProgressBar6.Value = NumRec
+        End If
+        MsgBox("Importi modificati: " & NumRec & " (" & TextBox12.Text & " - anno " & NumericUpDown11.Value & ")", MsgBoxStyle.Information)
+errHandler:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
 End Class

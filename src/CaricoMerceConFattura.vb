@@ -452,4 +452,92 @@ ErrorHandler:
         End If
     End Sub
 
+
+    Dim ARTIVA As Object
+    Dim CLIENTE() As Integer
+    Dim Immediata As Integer
+
+    Private Sub Provabottone6()
+        'TASTO RICAVA IVA
+        If TextBox29.Text <> "" And ComboBox6.Text <> "" And ComboBox6.Text <> "Esente" Then
+            Button6.Enabled = True
+        Else
+            Button6.Enabled = False
+        End If
+    End Sub
+
+    Private Sub Provabottone7()
+        'TASTO INSERISCI RIGA
+        On Error Resume Next
+        Dim sconto As Double = (TextBox28.Text * 1)
+        Dim costoriga As Double = (TextBox29.Text * 1) * TextBox31.Text
+        If TextBox31.Text <> "" And TextBox30.Text <> "" And TextBox29.Text <> "" And TextBox28.Text <> "" And ComboBox7.Text <> "" And ComboBox6.Text <> "" Then
+            If sconto <= costoriga Then
+                Button7.Enabled = True
+            Else
+                Button7.Enabled = False
+            End If
+        Else
+            Button7.Enabled = False
+        End If
+    End Sub
+
+    Private Sub Provabottone9()
+        'TASTO CALCOLA %
+        If TextBox28.Text <> "" And TextBox29.Text <> "" And TextBox31.Text <> "" Then
+            Button9.Enabled = True
+        Else
+            Button9.Enabled = False
+        End If
+    End Sub
+
+    Private Sub resetRiga()
+        TextBox31.Text = ""
+        TextBox30.Text = ""
+        TextBox29.Text = ""
+        TextBox28.Text = ""
+        ComboBox7.Text = ""
+        ComboBox6.Text = ""
+    End Sub
+
+    Private Sub riempicomboclienti()
+        On Error GoTo ErrorHandler
+        Dim mycmd As OleDb.OleDbCommand
+        Dim myreader As OleDb.OleDbDataReader
+        Dim comando As String
+        Dim NumFornitori As Integer
+        ComboBox4.Items.Clear()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+
+        comando = "SELECT count(*) FROM Fornitori"
+        mycmd = New OleDb.OleDbCommand(comando, objConnection)
+        myreader = mycmd.ExecuteReader
+        myreader.Read()
+        NumFornitori = myreader.Item(0)
+        myreader.Close()
+        ReDim CLIENTE(NumFornitori)
+        If NumFornitori > 0 Then
+            comando = "SELECT ID,RagioneSociale,Cognome,Nome FROM Fornitori ORDER BY RagioneSociale, Cognome, Nome"
+            mycmd = New OleDb.OleDbCommand(comando, objConnection)
+            myreader = mycmd.ExecuteReader
+            For i As Integer = 0 To NumFornitori - 1
+                myreader.Read()
+                If myreader.Item(1).ToString <> "" And myreader.Item(2).ToString <> "" Then
+                    ComboBox4.Items.Add(myreader.Item(1).ToString & " (" & myreader.Item(2).ToString & " " & myreader.Item(3).ToString & ")")
+                ElseIf myreader.Item(1).ToString = "" And myreader.Item(2).ToString <> "" Then
+                    ComboBox4.Items.Add(myreader.Item(2).ToString & " " & myreader.Item(3).ToString)
+                Else
+                    ComboBox4.Items.Add(myreader.Item(1).ToString)
+                End If
+                CLIENTE(i) = myreader.Item(0)
+            Next i
+            myreader.Close()
+        End If
+ErrorHandler:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
+
 End Class

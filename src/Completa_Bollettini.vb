@@ -102,4 +102,201 @@ Partial Public Class Completa_Bollettini
     Private TOTAssegniD As Double
     Private TOTCartaD As Double
 
+    Private Function StringaScadenzario(ByVal IDCliente As Integer) As String
+        Return "Cliente = " & IDCliente & ""
+    End Function
+
+    Private Sub cercaSituazioneGlob()
+        ' The totals are form fields, so they are reset here or a second search would add to the
+        ' previous one.
+        TOTcontanti = 0
+        TOTAssegni = 0
+        TOTCarta = 0
+        TOTcontantiD = 0
+        TOTAssegniD = 0
+        TOTCartaD = 0
+        Dim DUM1 As Date = DateTimePicker8.Value.Date
+        Dim DUM2 As Date = DateTimePicker7.Value.Date
+        Dim STRsql As String = ""
+        If objConnection.State = ConnectionState.Closed Then
+            objConnection.Open()
+        End If
+        ' Administrators see every row; other users only see rows with CH='S'.
+        If Principale.TextBox1.Text = "Amministratore" Then
+            STRsql = "SELECT count(*) FROM StatCli WHERE DATA>=? AND DATA<=? AND IDCliente=?"
+        Else
+            STRsql = "SELECT count(*) FROM StatCli WHERE DATA>=? AND DATA<=? AND CH='S' AND IDCliente=?"
+        End If
+        Dim objCmd As New OleDb.OleDbCommand(STRsql, objConnection)
+        objCmd.Parameters.Add("?", OleDbType.Date).Value = DUM1
+        objCmd.Parameters.Add("?", OleDbType.Date).Value = DUM2
+        objCmd.Parameters.AddWithValue("?", CInt(TextBox35.Text))
+        Dim objRead As OleDb.OleDbDataReader
+        objRead = objCmd.ExecuteReader
+        objRead.Read()
+        Dim Conto As Integer = objRead(0)
+        objRead.Close()
+        If Conto > 0 Then
+            ' Adds all Conto rows at once so the loop can fill them by index k; the grid must be
+            ' empty beforehand.
+            DataGridView3.Rows.Add(Conto)
+            If Principale.TextBox1.Text = "Amministratore" Then
+                STRsql = "SELECT * FROM StatCli WHERE DATA>=? AND DATA<=? AND IDCliente=?"
+            Else
+                STRsql = "SELECT * FROM StatCli WHERE DATA>=? AND DATA<=? AND CH='S' AND IDCliente=?"
+            End If
+            Dim objCmd2 As New OleDb.OleDbCommand(STRsql, objConnection)
+            objCmd2.Parameters.Add("?", OleDbType.Date).Value = DUM1
+            objCmd2.Parameters.Add("?", OleDbType.Date).Value = DUM2
+            objCmd2.Parameters.AddWithValue("?", CInt(TextBox35.Text))
+            Dim objRead2 As OleDb.OleDbDataReader
+            objRead2 = objCmd2.ExecuteReader
+            For k = 0 To Conto - 1
+                objRead2.Read()
+                ' Rows whose column 8 is "N" are shown in blue; the same column drives CheckBox3
+                ' when editing.
+                If objRead2(8).ToString = "N" Then DataGridView3.Rows(k).DefaultCellStyle.ForeColor = Color.Blue
+                DataGridView3.Item(0, k).Value = objRead2(0)
+                DataGridView3.Item(1, k).Value = objRead2(5) & " / " & objRead2(6)
+                DataGridView3.Item(2, k).Value = objRead2(7)
+                DataGridView3.Item(3, k).Value = objRead2(14)
+                DataGridView3.Item(4, k).Value = objRead2(3)
+                DataGridView3.Item(5, k).Value = objRead2(15)
+                DataGridView3.Item(6, k).Value = objRead2(16)
+                DataGridView3.Item(7, k).Value = objRead2(9) 'NATURA PAG
+                ' Column 5 is the amount paid and column 6 the amount due, each totalled by
+                ' payment type; types other than these three are left out of every total.
+                Select Case objRead2(9).ToString
+                    Case "Contanti"
+                        TOTcontanti += DataGridView3.Item(5, k).Value
+                    Case "Assegni"
+                        TOTAssegni += DataGridView3.Item(5, k).Value
+                    Case "Carta"
+                        TOTCarta += DataGridView3.Item(5, k).Value
+                End Select
+                Select Case objRead2(9).ToString
+                    Case "Contanti"
+                        TOTcontantiD += DataGridView3.Item(6, k).Value
+                    Case "Assegni"
+                        TOTAssegniD += DataGridView3.Item(6, k).Value
+                    Case "Carta"
+                        TOTCartaD += DataGridView3.Item(6, k).Value
+                End Select
+            Next
+            objRead2.Close()
+            TextBox13.Text = TOTcontanti
+            TextBox8.Text = TOTAssegni
+            TextBox7.Text = TOTCarta
+            TextBox17.Text = TOTcontanti + TOTAssegni + TOTCarta
+            'TOT DOVUTO
+            TextBox21.Text = TOTcontantiD
+            TextBox20.Text = TOTAssegniD
+            TextBox19.Text = TOTCartaD
+            TextBox22.Text = TOTcontantiD + TOTAssegniD + TOTCartaD
+            '------------------------------------------------
+            TextBox25.Text = TOTcontanti - TOTcontantiD
+            TextBox24.Text = TOTAssegni - TOTAssegniD
+            TextBox23.Text = TOTCarta - TOTCartaD
+            TextBox27.Text = TOTcontanti + TOTAssegni + TOTCarta - (TOTcontantiD + TOTAssegniD + TOTCartaD)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Fills DataGridView5 with the customer's services of the year in NumericUpDown1: columns 0 ID,
+    ''' 1 Descrizione, 2 Codice, 3 Prezzo, 4 Anno, 5 IDBollettino (0 = not yet on a slip).
+    ''' </summary>
+    Private Sub riempiserviziCliente()
+        On Error GoTo errore
+        DataGridView5.Rows.Clear()
+        If objConnection.State = ConnectionState.Closed Then
+            objConnection.Open()
+        End If
+        Dim strSQL As String = "SELECT count(*) FROM ServiziCliente WHERE IDCliente=? AND Anno=?"
+        Dim cmd0 As New OleDb.OleDbCommand(strSQL, objConnection)
+        cmd0.Parameters.AddWithValue("?", ID)
+        cmd0.Parameters.AddWithValue("?", CInt(NumericUpDown1.Value))
+        Dim reader0 As OleDb.OleDbDataReader = cmd0.ExecuteReader()
+        reader0.Read()
+        Dim NumServizi As Integer = reader0.Item(0)
+        reader0.Close()
+        If NumServizi > 0 Then
+            strSQL = "SELECT ID,Descrizione,Codice,Prezzo,Anno,IDBollettino FROM ServiziCliente WHERE IDCliente=? AND Anno=? ORDER BY ID"
+            Dim cmd1 As New OleDb.OleDbCommand(strSQL, objConnection)
+            cmd1.Parameters.AddWithValue("?", ID)
+            cmd1.Parameters.AddWithValue("?", CInt(NumericUpDown1.Value))
+            Dim reader1 As OleDb.OleDbDataReader = cmd1.ExecuteReader()
+            DataGridView5.Rows.Add(NumServizi)
+            For i As Integer = 0 To NumServizi - 1
+                reader1.Read()
+                DataGridView5.Item(0, i).Value = reader1.Item(0)
+                DataGridView5.Item(1, i).Value = reader1.Item(1).ToString
+                DataGridView5.Item(2, i).Value = reader1.Item(2).ToString
+                DataGridView5.Item(3, i).Value = reader1.Item(3).ToString
+                DataGridView5.Item(4, i).Value = reader1.Item(4).ToString
+                DataGridView5.Item(5, i).Value = reader1.Item(5).ToString
+            Next
+            reader1.Close()
+        End If
+errore:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & Chr(13) & "Contattare il Fornitore del Software per segnalare l'errore.")
+            System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Fills DataGridView6 with the customer's payment slips of the year in NumericUpDown1: columns
+    ''' 0 ID, 1 CODBAR, 2 Contenuto, 3 Importo (0 when empty), 4 Pagato, 5 Spedito.
+    ''' </summary>
+    Private Sub riempibollettini()
+        On Error GoTo errore
+        DataGridView6.Rows.Clear()
+        If objConnection.State = ConnectionState.Closed Then
+            objConnection.Open()
+        End If
+        Dim strSQL As String = "SELECT count(*) FROM Bollettini WHERE IDCliente=? AND Anno=?"
+        Dim cmd0 As New OleDb.OleDbCommand(strSQL, objConnection)
+        cmd0.Parameters.AddWithValue("?", ID)
+        cmd0.Parameters.AddWithValue("?", CInt(NumericUpDown1.Value))
+        Dim reader0 As OleDb.OleDbDataReader = cmd0.ExecuteReader()
+        reader0.Read()
+        Dim NumBollettini As Integer = reader0.Item(0)
+        reader0.Close()
+        If NumBollettini > 0 Then
+            strSQL = "SELECT ID,CODBAR,Contenuto,Importo,Pagato,Spedito FROM Bollettini WHERE IDCliente=? AND Anno=? ORDER BY ID"
+            Dim cmd1 As New OleDb.OleDbCommand(strSQL, objConnection)
+            cmd1.Parameters.AddWithValue("?", ID)
+            cmd1.Parameters.AddWithValue("?", CInt(NumericUpDown1.Value))
+            Dim reader1 As OleDb.OleDbDataReader = cmd1.ExecuteReader()
+            DataGridView6.Rows.Add(NumBollettini)
+            For i As Integer = 0 To NumBollettini - 1
+                reader1.Read()
+                DataGridView6.Item(0, i).Value = reader1.Item(0)
+                DataGridView6.Item(1, i).Value = reader1.Item(1).ToString
+                DataGridView6.Item(2, i).Value = reader1.Item(2).ToString
+                If IsDBNull(reader1.Item(3)) Then
+                    DataGridView6.Item(3, i).Value = 0
+                Else
+                    DataGridView6.Item(3, i).Value = reader1.Item(3)
+                End If
+                DataGridView6.Item(4, i).Value = reader1.Item(4).ToString
+                DataGridView6.Item(5, i).Value = reader1.Item(5).ToString
+            Next
+            reader1.Close()
+        End If
+errore:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & Chr(13) & "Contattare il Fornitore del Software per segnalare l'errore.")
+            System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
+
+    Private Sub ControlloModuloSMS()
+    End Sub
+
+    Private Sub BottoneGenera()
+    End Sub
+
+    Private Sub AGGGestioneBollettini()
+    End Sub
 End Class

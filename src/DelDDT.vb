@@ -560,4 +560,48 @@ L6:
 
 
 
+    ''' <summary>
+    ''' Shows the recipient stored in ClienteDDT for the note chosen by number (ComboBox7) and
+    ''' year (ComboBox1).
+    ''' </summary>
+    Private Sub riempidaticlienti()
+        On Error GoTo ErrorHandler
+        Dim mycmd As OleDbCommand
+        Dim myreader As OleDbDataReader
+        Dim comando As String
+        Dim IDDDT As Integer
+
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+
+        comando = "SELECT ID FROM DDT WHERE (Numero=? AND Anno=?)"
+        mycmd = New OleDbCommand(comando, objConnection)
+        mycmd.Parameters.AddWithValue("?", CInt(ComboBox7.Text))
+        mycmd.Parameters.AddWithValue("?", CInt(ComboBox1.Text))
+        myreader = mycmd.ExecuteReader
+        myreader.Read()
+        IDDDT = myreader.Item(0)
+        myreader.Close()
+
+        comando = "SELECT RagSociale,Cognome,Nome,Via,N,CAP,Città,Piva,CF,Stato,Provincia,Intestazione FROM ClienteDDT WHERE Fattura=?"
+        mycmd = New OleDbCommand(comando, objConnection)
+        mycmd.Parameters.AddWithValue("?", IDDDT)
+        myreader = mycmd.ExecuteReader
+        myreader.Read()
+        TextBox20.Text = myreader.Item(0).ToString
+        TextBox19.Text = myreader.Item(1).ToString
+        TextBox21.Text = myreader.Item(2).ToString
+        TextBox3.Text = myreader.Item(6).ToString
+        TextBox4.Text = myreader.Item(3).ToString
+        TextBox5.Text = myreader.Item(4).ToString
+        TextBox7.Text = myreader.Item(5).ToString
+        TextBox8.Text = myreader.Item(7).ToString
+        TextBox9.Text = myreader.Item(8).ToString
+        TextBox22.Text = myreader.Item(10).ToString
+        myreader.Close()
+ErrorHandler:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
 End Class

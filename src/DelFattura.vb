@@ -236,4 +236,234 @@ CentroErrori:
     Dim FIVA2 As Integer
     Dim FIVA3 As Integer
     Dim FIVA4 As Integer
+    Dim CLIENTE() As Integer
+
+    ''' <summary>
+    ''' Empties the three grids, so that riempirighefattura can add its rows from index 0, and
+    ''' clears the customer fields.
+    ''' </summary>
+    Private Sub cancellafattura()
+        DataGridView1.Rows.Clear()
+        DataGridView2.Rows.Clear()
+        DataGridView3.Rows.Clear()
+        TextBox20.Text = ""
+        TextBox19.Text = ""
+        TextBox21.Text = ""
+        TextBox3.Text = ""
+        TextBox4.Text = ""
+        TextBox5.Text = ""
+        TextBox7.Text = ""
+        TextBox18.Text = ""
+        TextBox8.Text = ""
+        TextBox9.Text = ""
+        TextBox22.Text = ""
+        TextBox23.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' Takes the four VAT rates stored for the invoice. When they cannot be read, the rates
+    ''' already in FIVA1 to FIVA4 are kept.
+    ''' </summary>
+    Private Sub RiempicomboIVA(ByVal IDF As Integer)
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Try
+            Dim sql As String = "SELECT iva1,iva2,iva3,iva4 FROM IvaFatture WHERE IDfattura=?"
+            Dim objcmd As New OleDbCommand(sql, objConnection)
+            objcmd.Parameters.AddWithValue("?", IDF)
+            Dim rs As OleDbDataReader = objcmd.ExecuteReader()
+            rs.Read()
+            riempiiva(rs.Item(0), rs.Item(1), rs.Item(2), rs.Item(3))
+            rs.Close()
+        Catch ex As Exception
+            riempiiva(FIVA1, FIVA2, FIVA3, FIVA4)
+        End Try
+    End Sub
+
+    Private Sub riempiiva(ByVal iva1, ByVal iva2, ByVal iva3, ByVal iva4)
+        ComboBox3.Items.Clear()
+        ComboBox3.Items.Add(iva1)
+        ComboBox3.Items.Add(iva2)
+        ComboBox3.Items.Add(iva3)
+        ComboBox3.Items.Add(iva4)
+        FIVA1 = iva1
+        FIVA2 = iva2
+        FIVA3 = iva3
+        FIVA4 = iva4
+    End Sub
+
+    Private Sub riempicomboclienti()
+        On Error GoTo Gestore
+        Dim objCommand As OleDbCommand
+        Dim objdatareader As OleDbDataReader
+        Dim sSQL As String
+        Dim NumClienti As Integer
+        ComboBox8.Items.Clear()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        sSQL = "SELECT count(*) FROM Anagrafica"
+        objCommand = New OleDbCommand(sSQL, objConnection)
+        objdatareader = objCommand.ExecuteReader
+        objdatareader.Read()
+        NumClienti = objdatareader(0)
+        objdatareader.Close()
+        ReDim CLIENTE(NumClienti)
+        If NumClienti > 0 Then
+            sSQL = "SELECT ID,RagioneSociale,Cognome,Nome FROM Anagrafica ORDER BY RagioneSociale, Cognome, Nome"
+            objCommand = New OleDbCommand(sSQL, objConnection)
+            objdatareader = objCommand.ExecuteReader
+            For I As Integer = 0 To NumClienti - 1
+                objdatareader.Read()
+                If objdatareader(1).ToString <> "" Then
+                    ComboBox8.Items.Add(objdatareader(1).ToString & " (" & objdatareader(2).ToString & " " & objdatareader(3).ToString & ")")
+                Else
+                    ComboBox8.Items.Add(objdatareader(2).ToString & " " & objdatareader(3).ToString)
+                End If
+                CLIENTE(I) = objdatareader(0)
+            Next
+            objdatareader.Close()
+        End If
+Gestore:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the data of the customer chosen in ComboBox8 and the heading (Intestazione) stored
+    ''' with the invoice chosen by number, year and numbering.
+    ''' </summary>
+    Private Sub riempidaticlienti()
+        On Error GoTo Gestore
+        Dim objCommand As OleDbCommand
+        Dim objdatareader As OleDbDataReader
+        Dim sSQL As String
+        Dim codice As Integer
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        sSQL = "SELECT * FROM Anagrafica WHERE ID=?"
+        objCommand = New OleDbCommand(sSQL, objConnection)
+        objCommand.Parameters.AddWithValue("?", CLIENTE(ComboBox8.SelectedIndex))
+        objdatareader = objCommand.ExecuteReader
+        objdatareader.Read()
+        TextBox20.Text = objdatareader(1).ToString
+        TextBox19.Text = objdatareader(2).ToString
+        TextBox21.Text = objdatareader(3).ToString
+        TextBox3.Text = objdatareader(7).ToString
+        TextBox4.Text = objdatareader(8).ToString
+        TextBox5.Text = objdatareader(9).ToString
+        TextBox7.Text = objdatareader(10).ToString
+        TextBox18.Text = objdatareader(11).ToString
+        TextBox8.Text = objdatareader(17).ToString
+        TextBox9.Text = objdatareader(4).ToString
+        TextBox6.Text = CLIENTE(ComboBox8.SelectedIndex)
+        TextBox22.Text = objdatareader(31).ToString
+        objdatareader.Close()
+
+        sSQL = "SELECT ID FROM Fatture WHERE (Numero=? AND Anno=? AND Numerazione=?)"
+        objCommand = New OleDbCommand(sSQL, objConnection)
+        objCommand.Parameters.AddWithValue("?", CInt(ComboBox7.Text))
+        objCommand.Parameters.AddWithValue("?", CInt(ComboBox1.Text))
+        objCommand.Parameters.AddWithValue("?", ComboBox10.Text)
+        objdatareader = objCommand.ExecuteReader
+        objdatareader.Read()
+        codice = objdatareader(0)
+        objdatareader.Close()
+
+        sSQL = "SELECT Intestazione FROM ClienteFattura WHERE Fattura=?"
+        objCommand = New OleDbCommand(sSQL, objConnection)
+        objCommand.Parameters.AddWithValue("?", codice)
+        objdatareader = objCommand.ExecuteReader
+        objdatareader.Read()
+        If objdatareader(0).ToString = "R" Then
+            RadioButton1.Checked = True
+        Else
+            RadioButton2.Checked = True
+        End If
+        objdatareader.Close()
+        controlloradiobutton()
+Gestore:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
+
+    Private Sub riempicodici()
+        riempilista(ComboBox5, "CodInterno", "Materiale")
+    End Sub
+
+    Private Sub riempiMisura()
+        riempilista(ComboBox2, "Nome", "Misura")
+    End Sub
+
+    Private Sub riempiPagamento()
+        riempilista(ComboBox4, "Nome", "Pagamento")
+    End Sub
+
+    ''' <summary>
+    ''' Fills a list with one column of a table: the rows are counted first and then exactly that
+    ''' many values are read. With an empty table the list stays empty.
+    ''' </summary>
+    Private Sub riempilista(ByVal lista As ComboBox, ByVal colonna As String, ByVal tabella As String)
+        On Error GoTo errorhandler
+        lista.Items.Clear()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim Cmd As New OleDbCommand("SELECT count(*) FROM " & tabella, objConnection)
+        Dim Rdr As OleDbDataReader = Cmd.ExecuteReader
+        Rdr.Read()
+        Dim conta As Integer = Rdr(0)
+        Rdr.Close()
+        If conta > 0 Then
+            Dim Cmd1 As New OleDbCommand("SELECT " & colonna & " FROM " & tabella, objConnection)
+            Dim Rdr1 As OleDbDataReader = Cmd1.ExecuteReader
+            For i As Integer = 0 To conta - 1
+                Rdr1.Read()
+                lista.Items.Add(Rdr1(0))
+            Next
+            Rdr1.Close()
+        End If
+        Exit Sub
+errorhandler:
+        MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+        File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the month list with the distinct months that have invoices for the chosen year and
+    ''' numbering.
+    ''' </summary>
+    Private Sub riempimesi()
+        On Error GoTo FINE
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim select_query As String = "SELECT count(*) FROM (SELECT DISTINCT Mese FROM Fatture WHERE Anno=? AND Numerazione=?)"
+        Dim ControllaNumeroFatture As New OleDbCommand(select_query, objConnection)
+        ControllaNumeroFatture.Parameters.AddWithValue("?", ComboBox1.Text)
+        ControllaNumeroFatture.Parameters.AddWithValue("?", ComboBox10.Text)
+        Dim ControlloNumeroFattureRD As OleDbDataReader = ControllaNumeroFatture.ExecuteReader
+        ControlloNumeroFattureRD.Read()
+        Dim NUM As Integer = ControlloNumeroFattureRD(0)
+        ControlloNumeroFattureRD.Close()
+        ComboBox9.Items.Clear()
+        If NUM <> 0 Then
+            select_query = "SELECT Mese FROM (SELECT DISTINCT Mese FROM Fatture WHERE Anno=? AND Numerazione=?)"
+            Dim mese As New OleDbCommand(select_query, objConnection)
+            mese.Parameters.AddWithValue("?", ComboBox1.Text)
+            mese.Parameters.AddWithValue("?", ComboBox10.Text)
+            Dim meseRD As OleDbDataReader = mese.ExecuteReader
+            For ii = 0 To NUM - 1
+                meseRD.Read()
+                ComboBox9.Items.Add(meseRD(0))
+            Next
+            meseRD.Close()
+            ComboBox9.Text = "Selezionare"
+            ComboBox9.Enabled = True
+        Else
+            ComboBox9.Text = "Nessuna fattura"
+            ComboBox9.Enabled = False
+        End If
+FINE:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" + Err.Number.ToString + " in Form " + Me.Name.ToString + Chr(13) + Chr(10) + "Contattare il Fornitore del Software per segnalare l'errore.")
+            File.AppendAllText(Application.StartupPath() + "\Error.log", DateTime.Now.Day.ToString + "/" + DateTime.Now.Month.ToString + "/" + DateTime.Now.Year.ToString + " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " + Me.Name.ToString + " - Descrizione Tecnica: " + Err.Description + vbNewLine)
+        End If
+    End Sub
 End Class

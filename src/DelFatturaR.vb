@@ -557,4 +557,65 @@ err_int:
     Dim FIVA2 As Integer
     Dim FIVA3 As Integer
     Dim FIVA4 As Integer
+    Private Sub controlloradiobutton()
+
+        If (TextBox20.Text <> "" And (TextBox19.Text <> "" And TextBox21.Text <> "")) Then
+            PictureBox3.Visible = True
+            Label28.Visible = True
+            RadioButton1.Visible = True
+            RadioButton2.Visible = True
+        Else
+            If TextBox20.Text <> "" And (TextBox19.Text = "" Or TextBox21.Text = "") Then
+                PictureBox3.Visible = False
+                Label28.Visible = False
+                RadioButton1.Visible = False
+                RadioButton2.Visible = False
+                RadioButton1.Checked = True
+            Else
+                PictureBox3.Visible = False
+                Label28.Visible = False
+                RadioButton1.Visible = False
+                RadioButton2.Visible = False
+                RadioButton2.Checked = True
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Fills the year list (ComboBox1) with the distinct years of the registered invoices.
+    ''' </summary>
+    Private Sub riempicombofatture()
+        On Error GoTo CentroErrori
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim comm = "SELECT count(*) FROM (SELECT DISTINCT Anno FROM FattureR WHERE Numerazione='')"
+        Dim myCommand1 As New System.Data.OleDb.OleDbCommand(comm, objConnection)
+        Dim myReader1 As System.Data.OleDb.OleDbDataReader = myCommand1.ExecuteReader
+        myReader1.Read()
+        Dim numreg As Integer = myReader1.Item(0)
+        myReader1.Close()
+        ComboBox1.Items.Clear()
+        If numreg <> 0 Then
+            Dim comm1 = "SELECT Anno FROM (SELECT DISTINCT Anno FROM FattureR WHERE Numerazione='')"
+            Dim myCommand As New System.Data.OleDb.OleDbCommand(comm1, objConnection)
+            Dim myReader As System.Data.OleDb.OleDbDataReader = myCommand.ExecuteReader()
+            For i As Integer = 0 To numreg - 1
+                myReader.Read()
+                ComboBox1.Items.Add(myReader(0))
+            Next
+            myReader.Close()
+            ComboBox1.Text = "Selezionare un Anno."
+            ComboBox1.Enabled = True
+            ComboBox9.Enabled = True
+            ComboBox7.Enabled = True
+        Else
+            ComboBox1.Text = "Nessuna fattura registrata"
+            ComboBox1.Enabled = False
+            ComboBox9.Enabled = False
+            ComboBox7.Enabled = False
+        End If
+        Exit Sub
+CentroErrori:
+        MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.", vbOKOnly)
+        IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+    End Sub
 End Class

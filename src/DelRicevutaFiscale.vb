@@ -255,4 +255,64 @@ errore:
 
     Dim NumPagParziale As Integer = 1
     Dim GIORNO As Integer
+
+    Private Sub riempiMisura()
+        On Error GoTo errhand
+        ComboBox2.Items.Clear()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim Stringa0 As String = "SELECT count(*) FROM Misura "
+        Dim mycmd0 As New OleDbCommand(Stringa0, objConnection)
+        Dim objrs0 As OleDbDataReader = mycmd0.ExecuteReader
+        objrs0.Read()
+        Dim CONTA = CInt(objrs0.Item(0))
+        objrs0.Close()
+
+        If CONTA > 0 Then
+            Dim Stringa As String = "SELECT Nome FROM Misura "
+            Dim mycmd As New OleDbCommand(Stringa, objConnection)
+            Dim objrs As OleDbDataReader = mycmd.ExecuteReader
+            For X1 As Integer = 0 To CInt(CONTA - 1)
+                objrs.Read()
+                ComboBox2.Items.Add(objrs.Item(0))
+            Next
+            objrs.Close()
+        End If
+
+
+errhand:
+        If Err.Number() <> 0 Then
+            MsgBox("Unexpected error" & Err.Number().ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
+    Private Sub riempiPagamento()
+        On Error GoTo errhand
+        ComboBox4.Items.Clear()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim Stringa0 As String = "SELECT count(*) FROM Pagamento "
+        Dim mycmd0 As New OleDbCommand(Stringa0, objConnection)
+        Dim objrs0 As OleDbDataReader = mycmd0.ExecuteReader
+        objrs0.Read()
+        Dim CONTA = CInt(objrs0.Item(0))
+        objrs0.Close()
+
+        If CONTA > 0 Then
+            Dim Stringa As String = "SELECT Nome FROM Pagamento "
+            Dim mycmd As New OleDbCommand(Stringa, objConnection)
+            Dim objrs As OleDbDataReader = mycmd.ExecuteReader
+            For X1 As Integer = 0 To CInt(CONTA - 1)
+                objrs.Read()
+                ComboBox4.Items.Add(objrs.Item(0))
+            Next
+            objrs.Close()
+        End If
+
+
+errhand:
+        If Err.Number() <> 0 Then
+            MsgBox("Unexpected error" & Err.Number().ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
+
 End Class

@@ -356,4 +356,33 @@ ChkErr:
         File.AppendAllText(Application.StartupPath + "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " + Err.Number.ToString + " Line:" + Err.Erl.ToString + " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description + vbNewLine)
     End Sub
 
+    Private Sub cancella()
+        TextBox1.Text = ""
+        TextBox3.Text = ""
+        TextBox23.Text = ""
+        TextBox4.Text = ""
+        TextBox2.Text = ""
+        TextBox5.Text = ""
+        TextBox24.Text = ""
+        TextBox6.Text = ""
+    End Sub
+
+    Private Function Verifica() As Boolean
+        If objConnection.State = ConnectionState.Closed Then
+            objConnection.Open()
+        End If
+        Dim sql As String = "SELECT count(*) FROM Servizi WHERE Codice=? AND ID<>?"
+        Dim mycmd As OleDbCommand = New OleDbCommand(sql, objConnection)
+        mycmd.Parameters.AddWithValue("?", TextBox2.Text)
+        mycmd.Parameters.AddWithValue("?", DataGridView1(0, DataGridView1.CurrentRow.Index).Value)
+        Dim rs As OleDbDataReader = mycmd.ExecuteReader
+        rs.Read()
+        Dim num As Integer = rs.Item(0)
+        rs.Close()
+        If num > 0 Then
+            Return False
+        Else
+            Return True
+        End If
+    End Function
 End Class

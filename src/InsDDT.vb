@@ -468,4 +468,61 @@ L6:     If Err.Number <> 0 Then
         riempidaticlienti()
     End Sub
 
+    Dim CLIENTE() As Integer
+
+    ''' <summary>
+    ''' Shows the data of the customer chosen in ComboBox1; CLIENTE(i) holds the Anagrafica ID of
+    ''' combo item i.
+    ''' </summary>
+    Private Sub riempidaticlienti()
+        On Error GoTo ErrorHandler
+        Dim mycmd As OleDbCommand
+        Dim myreader As OleDbDataReader
+        Dim comando As String
+
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+
+        comando = "SELECT * FROM Anagrafica WHERE ID=?"
+        mycmd = New OleDbCommand(comando, objConnection)
+        mycmd.Parameters.AddWithValue("?", CLIENTE(ComboBox1.SelectedIndex))
+        myreader = mycmd.ExecuteReader
+        myreader.Read()
+        TextBox20.Text = myreader.Item(1).ToString
+        TextBox19.Text = myreader.Item(2).ToString
+        TextBox21.Text = myreader.Item(3).ToString
+        TextBox3.Text = myreader.Item(7).ToString
+        TextBox4.Text = myreader.Item(8).ToString
+        TextBox5.Text = myreader.Item(9).ToString
+        TextBox7.Text = myreader.Item(10).ToString
+        TextBox18.Text = myreader.Item(11).ToString
+        TextBox8.Text = myreader.Item(17).ToString
+        TextBox9.Text = myreader.Item(4).ToString
+        TextBox6.Text = CLIENTE(ComboBox1.SelectedIndex)
+        TextBox22.Text = myreader.Item(31).ToString
+        myreader.Close()
+
+        If TextBox20.Text <> "" And TextBox19.Text <> "" And TextBox21.Text <> "" Then
+            PictureBox3.Visible = True
+            Label29.Visible = True
+            RadioButton1.Visible = True
+            RadioButton2.Visible = True
+        ElseIf TextBox20.Text <> "" And (TextBox19.Text = "" Or TextBox21.Text = "") Then
+            PictureBox3.Visible = False
+            Label29.Visible = False
+            RadioButton1.Visible = False
+            RadioButton2.Visible = False
+            RadioButton1.Checked = True
+        Else
+            PictureBox3.Visible = False
+            Label29.Visible = False
+            RadioButton1.Visible = False
+            RadioButton2.Visible = False
+            RadioButton2.Checked = True
+        End If
+ErrorHandler:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
 End Class

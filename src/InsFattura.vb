@@ -643,4 +643,164 @@ L2:
     Dim RigheAssegnatePerPagina As Integer
     Dim RIGHEfatte As Integer
     Dim NumeroRighe As Integer
+    Dim CLIENTE() As Integer
+
+    ''' <summary>
+    ''' Shows the data of the customer chosen in ComboBox1; CLIENTE(i) holds the Anagrafica ID of
+    ''' combo item i.
+    ''' </summary>
+    Private Sub riempidaticlienti()
+        On Error GoTo errorhandler
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+
+        Dim mysql As String = "SELECT * FROM Anagrafica WHERE ID=?"
+        Dim Cmd As New OleDbCommand(mysql, objConnection)
+        Cmd.Parameters.AddWithValue("?", CLIENTE(ComboBox1.SelectedIndex))
+        Dim Rdr As OleDbDataReader = Cmd.ExecuteReader
+        Rdr.Read()
+        TextBox20.Text = Rdr(1).ToString
+        TextBox19.Text = Rdr(2).ToString
+        TextBox21.Text = Rdr(3).ToString
+        TextBox3.Text = Rdr(7).ToString
+        TextBox4.Text = Rdr(8).ToString
+        TextBox5.Text = Rdr(9).ToString
+        TextBox7.Text = Rdr(10).ToString
+        TextBox18.Text = Rdr(11).ToString
+        TextBox8.Text = Rdr(17).ToString
+        TextBox9.Text = Rdr(4).ToString
+        TextBox6.Text = CLIENTE(ComboBox1.SelectedIndex)
+        TextBox22.Text = Rdr(31).ToString
+        Rdr.Close()
+
+        If TextBox20.Text <> "" And (TextBox19.Text <> "" And TextBox21.Text <> "") Then
+            PictureBox3.Visible = True
+            Label28.Visible = True
+            RadioButton1.Visible = True
+            RadioButton2.Visible = True
+        ElseIf TextBox20.Text <> "" And (TextBox19.Text = "" Or TextBox21.Text = "") Then
+            PictureBox3.Visible = False
+            Label28.Visible = False
+            RadioButton1.Visible = False
+            RadioButton2.Visible = False
+            RadioButton1.Checked = True
+        Else
+            PictureBox3.Visible = False
+            Label28.Visible = False
+            RadioButton1.Visible = False
+            RadioButton2.Visible = False
+            RadioButton2.Checked = True
+        End If
+
+        Exit Sub
+errorhandler:
+        MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & _
+               "Contattare il Fornitore del Software per segnalare l'errore.")
+        File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & _
+                           Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & _
+                           " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & _
+                           " - Error Number: " & Err.Number & " Line:" & Err.Erl & _
+                           " in Form " & Me.Name.ToString & _
+                           " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+    End Sub
+
+    ''' <summary>
+    ''' Puts in TextBox1 the next invoice number of the current year for the numbering chosen in
+    ''' ComboBox7: 1 when the year has no invoices yet, otherwise the highest number plus one.
+    ''' </summary>
+    Private Sub numerofattura()
+        On Error GoTo errorhandler
+        Dim Fattura As Integer
+        Dim Annoprec As Integer = DateTime.Now.Date.Year
+
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim mysql As String = "SELECT count(*) FROM Fatture WHERE Anno=? AND Numerazione=?"
+        Dim Cmd As New OleDbCommand(mysql, objConnection)
+        Cmd.Parameters.AddWithValue("?", Annoprec)
+        Cmd.Parameters.AddWithValue("?", ComboBox7.Text)
+        Dim Rdr As OleDbDataReader = Cmd.ExecuteReader
+        Rdr.Read()
+        Dim Numeroriga As Integer = Rdr(0)
+        Rdr.Close()
+
+        If Numeroriga = 0 Then
+            Fattura = Numeroriga
+        Else
+            Dim mysql1 As String = "SELECT max(Numero) FROM Fatture WHERE Anno=? AND Numerazione=?"
+            Dim Cmd1 As New OleDbCommand(mysql1, objConnection)
+            Cmd1.Parameters.AddWithValue("?", Annoprec)
+            Cmd1.Parameters.AddWithValue("?", ComboBox7.Text)
+            Dim Rdr1 As OleDbDataReader = Cmd1.ExecuteReader
+            Rdr1.Read()
+            Fattura = Rdr1(0)
+            Rdr1.Close()
+        End If
+        TextBox1.Text = Fattura + 1
+
+        Exit Sub
+errorhandler:
+        MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & _
+               "Contattare il Fornitore del Software per segnalare l'errore.")
+        File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & _
+                           Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & _
+                           " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & _
+                           " - Error Number: " & Err.Number & " Line:" & Err.Erl & _
+                           " in Form " & Me.Name.ToString & _
+                           " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+    End Sub
+
+    ''' <summary>
+    ''' Adds one line to DataGridView1 from the entry fields. Cell 4 holds the unit price with two
+    ''' decimals and cell 9 with three; rate "0" marks an exempt line.
+    ''' </summary>
+    Private Sub InserisciRiga()
+
+        On Error GoTo Errore1
+        DataGridView1.Rows.Add(1)
+        Dim a As Object
+        If (UBound(Split(TextBox12.Text, ","))) = 1 Then a = "" Else a = ",00"
+        DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(0).Value = ComboBox2.Text
+        DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value = TextBox10.Text
+        DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(2).Value = ComboBox5.Text
+        DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(3).Value = TextBox11.Text
+        Dim prez As Double
+        Double.TryParse(TextBox12.Text, prez)
+        DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value = Math.Round(prez, 2, MidpointRounding.AwayFromZero).ToString & a
+        DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(9).Value = Math.Round(prez, 3, MidpointRounding.AwayFromZero).ToString & a
+
+        If ComboBox3.Text = "0" Then
+            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value = 0
+            ARTIVA = 1
+            ComboBox6.Enabled = False
+        Else
+            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value = ComboBox3.Text
+        End If
+
+        If (UBound(Split(TextBox14.Text, ","))) = 1 Then a = "" Else a = ",00"
+        DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value = 1 * TextBox14.Text & a
+
+        DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value = (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value)
+
+        If Int(TextBox14.Text) <> 0 Then
+
+            Dim tot_prezzo As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(9).Value
+            Dim sconto As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value
+            Dim qta As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value
+            Dim aliquota As Integer = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value
+
+            Dim prezTOT As Object = Math.Round((tot_prezzo + ((tot_prezzo - (sconto / qta)) * aliquota) / 100) * qta - sconto, 2, MidpointRounding.AwayFromZero)
+
+            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(8).Value = prezTOT
+        Else
+            Double.TryParse(TextBox12.Text, prez)
+            prez = Math.Round(prez, 3, MidpointRounding.AwayFromZero)
+            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(8).Value = Math.Round(Math.Round(prez + (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(9).Value * (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value / 100)) - DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value, 2, MidpointRounding.AwayFromZero)
+        End If
+
+Errore1:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
+            File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
+        End If
+
+    End Sub
 End Class

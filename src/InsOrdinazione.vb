@@ -565,4 +565,28 @@ ErrHandler:
     Dim ENDC As Integer
     Dim RIGHEfatte As Integer
     Dim NumeroRighe As Integer
+
+    Private Sub controlloartiva()
+        'controllo la presenza di articoli senza iva
+        Dim i As Integer
+        For i = 0 To DataGridView1.RowCount - 1
+            If DataGridView1.Rows(i).Cells(6).Value = "0" Then
+                ARTIVA = 1
+                ComboBox6.Enabled = False
+                ComboBox6.Visible = True
+                TextBox13.Visible = True
+                Label17.Visible = True
+                Label18.Visible = True
+                Exit Sub
+            Else
+                ARTIVA = 0
+                ComboBox6.Enabled = True
+                ComboBox6.Visible = False
+                TextBox13.Visible = False
+                Label17.Visible = False
+                Label18.Visible = False
+            End If
+        Next
+    End Sub
+
 End Class

@@ -160,4 +160,26 @@ L0:
 
     End Sub
 
+    ''' <summary>
+    ''' Empties the three grids, so that riempirighefattura can add its rows from index 0, and
+    ''' clears the recipient fields.
+    ''' </summary>
+    Private Sub cancellafattura()
+        DataGridView1.Rows.Clear()
+        DataGridView2.Rows.Clear()
+        DataGridView3.Rows.Clear()
+        TextBox20.Text = ""
+        TextBox19.Text = ""
+        TextBox21.Text = ""
+        TextBox3.Text = ""
+        TextBox4.Text = ""
+        TextBox5.Text = ""
+        TextBox7.Text = ""
+        TextBox18.Text = ""
+        TextBox8.Text = ""
+        TextBox9.Text = ""
+        TextBox22.Text = ""
+        TextBox23.Text = ""
+        Button2.Visible = False
+    End Sub
 End Class

@@ -589,4 +589,235 @@ L2:
     Dim FIVA2 As Integer
     Dim FIVA3 As Integer
     Dim FIVA4 As Integer
+    Friend WithEvents RadioButton2 As RadioButton
+    Friend WithEvents PictureBox3 As PictureBox
+    Friend WithEvents Label29 As Label
+
+    ''' <summary>
+    ''' Empties the lines grid and the totals grid, so that riempifattura can add its rows from
+    ''' index 0, and clears the customer fields.
+    ''' </summary>
+    Private Sub cancellafattura()
+        DataGridView1.Rows.Clear()
+        DataGridView3.Rows.Clear()
+        TextBox20.Text = ""
+        TextBox19.Text = ""
+        TextBox21.Text = ""
+        TextBox3.Text = ""
+        TextBox4.Text = ""
+        TextBox5.Text = ""
+        TextBox7.Text = ""
+        TextBox18.Text = ""
+        TextBox8.Text = ""
+        TextBox9.Text = ""
+        TextBox22.Text = ""
+        TextBox23.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' With company name, surname and name all filled, the heading choice is shown. Otherwise it
+    ''' is hidden and forced: RadioButton1 when only TextBox20 is set, RadioButton2 otherwise.
+    ''' </summary>
+    Private Sub controlloradiobutton()
+        If TextBox20.Text <> "" And TextBox19.Text <> "" And TextBox21.Text <> "" Then
+            PictureBox3.Visible = True
+            Label29.Visible = True
+            RadioButton1.Visible = True
+            RadioButton2.Visible = True
+        ElseIf TextBox20.Text <> "" And (TextBox19.Text = "" Or TextBox21.Text = "") Then
+            PictureBox3.Visible = False
+            Label29.Visible = False
+            RadioButton1.Visible = False
+            RadioButton2.Visible = False
+            RadioButton1.Checked = True
+        Else
+            PictureBox3.Visible = False
+            Label29.Visible = False
+            RadioButton1.Visible = False
+            RadioButton2.Visible = False
+            RadioButton2.Checked = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Takes the four VAT rates stored for the invoice; when they cannot be read, the rates set on
+    ''' the main form are used.
+    ''' </summary>
+    Private Sub RiempicomboIVA(ByVal IDF As Integer)
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Try
+            Dim sql As String = "SELECT iva1,iva2,iva3,iva4 FROM IvaFatture WHERE IDfattura=?"
+            Dim objcmd As New OleDbCommand(sql, objConnection)
+            objcmd.Parameters.AddWithValue("?", IDF)
+            Dim rs As OleDbDataReader = objcmd.ExecuteReader()
+            rs.Read()
+            FIVA1 = rs.Item(0)
+            FIVA2 = rs.Item(1)
+            FIVA3 = rs.Item(2)
+            FIVA4 = rs.Item(3)
+            rs.Close()
+        Catch ex As Exception
+            FIVA1 = Principale.IVA1.Text
+            FIVA2 = Principale.IVA2.Text
+            FIVA3 = Principale.IVA3.Text
+            FIVA4 = Principale.IVA4.Text
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads the invoice chosen by number (ComboBox7), year (ComboBox1) and numbering
+    ''' (ComboBox10): header, exemption note, day, customer, lines with their totals and the
+    ''' "N° sc" field. Cell 9 keeps the stored unit price (Prez3), which emettifattura writes back.
+    ''' </summary>
+    Private Sub riempifattura()
+        On Error GoTo FINE
+        cancellafattura()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+
+        ComboBox1.Enabled = True
+
+        Dim select_query As String = "SELECT Pagamento,ST,SIN,SIM,ARTIVA,IPC,Giorno,ID FROM Fatture WHERE (Numero=? AND Anno=? AND Numerazione=?)"
+        Dim CmdFattura As New OleDbCommand(select_query, objConnection)
+        CmdFattura.Parameters.AddWithValue("?", CInt(ComboBox7.Text))
+        CmdFattura.Parameters.AddWithValue("?", CInt(ComboBox1.Text))
+        CmdFattura.Parameters.AddWithValue("?", ComboBox10.Text)
+        Dim FatturaRD As OleDbDataReader = CmdFattura.ExecuteReader
+        FatturaRD.Read()
+        ComboBox4.Text = FatturaRD(0).ToString
+        TextBox15.Text = FatturaRD(1).ToString
+        TextBox16.Text = FatturaRD(2).ToString
+        TextBox17.Text = FatturaRD(3).ToString
+        Dim varFattura As String = FatturaRD(4).ToString
+        If FatturaRD(5) = 1 Then
+            CheckBox4.Checked = True
+        Else
+            CheckBox4.Checked = False
+        End If
+        GIORNO = FatturaRD(6)
+        TextBox1.Text = FatturaRD(6).ToString
+        Dim IDFattura As Integer = FatturaRD(7)
+        FatturaRD.Close()
+        RiempicomboIVA(IDFattura)
+
+        If varFattura <> "" Then
+            select_query = "SELECT CampoA1,Note1 FROM Table03 WHERE Codice=?"
+            Dim CmdEsenzione As New OleDbCommand(select_query, objConnection)
+            CmdEsenzione.Parameters.AddWithValue("?", IDFattura.ToString)
+            Dim EsenzioneRD As OleDbDataReader = CmdEsenzione.ExecuteReader
+            EsenzioneRD.Read()
+            ComboBox6.Visible = True
+            TextBox13.Visible = True
+            TextBox13.Text = EsenzioneRD(1).ToString
+            ComboBox6.Text = EsenzioneRD(0).ToString
+            EsenzioneRD.Close()
+        End If
+
+        select_query = "SELECT count(*) FROM ClienteFattura WHERE Fattura=?"
+        Dim CmdContaCliente As New OleDbCommand(select_query, objConnection)
+        CmdContaCliente.Parameters.AddWithValue("?", IDFattura)
+        Dim ContaClienteRD As OleDbDataReader = CmdContaCliente.ExecuteReader
+        ContaClienteRD.Read()
+        Dim CountCliente As Integer = ContaClienteRD(0)
+        ContaClienteRD.Close()
+        If CountCliente = 0 Then
+            select_query = "INSERT INTO ClienteFattura (Fattura,RagSociale,Cognome,Nome,Via,N,CAP,Città,Piva,CF,Stato,Provincia,Intestazione) VALUES (?,'Nessun Dato','','','','','','','','','','','R')"
+            Dim CmdNuovoCliente As New OleDbCommand(select_query, objConnection)
+            CmdNuovoCliente.Parameters.AddWithValue("?", IDFattura)
+            Dim eseguicmd As OleDbDataAdapter = CmdNuovoCliente.ExecuteScalar
+        End If
+
+        select_query = "SELECT RagSociale,Cognome,Nome,Via,N,CAP,Città,Piva,CF,Stato,Provincia,Intestazione FROM ClienteFattura WHERE Fattura=?"
+        Dim CmdCliente As New OleDbCommand(select_query, objConnection)
+        CmdCliente.Parameters.AddWithValue("?", IDFattura)
+        Dim ClienteRD As OleDbDataReader = CmdCliente.ExecuteReader
+        ClienteRD.Read()
+        If ClienteRD(0).ToString = "" Then
+            ComboBox8.SelectedItem = ClienteRD(1).ToString & " " & ClienteRD(2).ToString
+        Else
+            ComboBox8.SelectedItem = ClienteRD(0).ToString & " (" & ClienteRD(1).ToString & " " & ClienteRD(2).ToString & ")"
+        End If
+        TextBox20.Text = ClienteRD(0).ToString
+        TextBox19.Text = ClienteRD(1).ToString
+        TextBox21.Text = ClienteRD(2).ToString
+        TextBox3.Text = ClienteRD(6).ToString
+        TextBox4.Text = ClienteRD(3).ToString
+        TextBox5.Text = ClienteRD(4).ToString
+        TextBox7.Text = ClienteRD(5).ToString
+        TextBox18.Text = ClienteRD(9).ToString
+        TextBox8.Text = ClienteRD(7).ToString
+        TextBox9.Text = ClienteRD(8).ToString
+        TextBox22.Text = ClienteRD(10).ToString
+        If ClienteRD(11).ToString = "R" Then
+            RadioButton1.Checked = True
+        Else
+            RadioButton2.Checked = True
+        End If
+        ClienteRD.Close()
+
+        select_query = "SELECT count(*) FROM ContenutoFattura WHERE Fattura=?"
+        Dim CmdContaRighe As New OleDbCommand(select_query, objConnection)
+        CmdContaRighe.Parameters.AddWithValue("?", IDFattura)
+        Dim ContaRigheRD As OleDbDataReader = CmdContaRighe.ExecuteReader
+        ContaRigheRD.Read()
+        Dim NumRighe As Integer = ContaRigheRD(0)
+        ContaRigheRD.Close()
+        If NumRighe > 0 Then
+            DataGridView1.Rows.Add(NumRighe)
+            DataGridView3.Rows.Add(1)
+            select_query = "SELECT * FROM ContenutoFattura WHERE Fattura=?"
+            Dim CmdRighe As New OleDbCommand(select_query, objConnection)
+            CmdRighe.Parameters.AddWithValue("?", IDFattura)
+            Dim RigheRD As OleDbDataReader = CmdRighe.ExecuteReader
+            For k As Integer = 0 To NumRighe - 1
+                RigheRD.Read()
+                Dim prezzo As Double = RigheRD(9).ToString
+                Dim quantita As Double = RigheRD(4).ToString
+                Dim aliquota As Integer = RigheRD(6) * 100
+                Dim sconto As Double = RigheRD(7).ToString
+                DataGridView1.Rows(k).Cells(0).Value = RigheRD(3).ToString
+                DataGridView1.Rows(k).Cells(1).Value = RigheRD(4).ToString
+                DataGridView1.Rows(k).Cells(2).Value = RigheRD(8).ToString
+                DataGridView1.Rows(k).Cells(3).Value = RigheRD(2).ToString
+                DataGridView1.Rows(k).Cells(4).Value = Math.Round(prezzo, 2, MidpointRounding.AwayFromZero)
+                DataGridView1.Rows(k).Cells(5).Value = Math.Round(quantita * prezzo, 2, MidpointRounding.AwayFromZero)
+                If aliquota = 0 Then
+                    DataGridView1.Rows(k).Cells(6).Value = "0"
+                Else
+                    DataGridView1.Rows(k).Cells(6).Value = aliquota
+                End If
+                DataGridView1.Rows(k).Cells(7).Value = RigheRD(7)
+                If Int(sconto) <> 0 Then
+                    DataGridView1.Rows(k).Cells(8).Value = Math.Round(((prezzo + (prezzo - sconto / quantita) * aliquota / 100) * quantita) - sconto, 2, MidpointRounding.AwayFromZero)
+                Else
+                    DataGridView1.Rows(k).Cells(8).Value = Math.Round(prezzo + (prezzo * (aliquota / 100)) - sconto, 2, MidpointRounding.AwayFromZero) * quantita
+                End If
+                DataGridView1.Rows(k).Cells(9).Value = RigheRD(9).ToString
+                DataGridView3.Rows(0).Cells(0).Value = DataGridView3.Rows(0).Cells(0).Value + DataGridView1.Rows(k).Cells(7).Value * 1
+                DataGridView3.Rows(0).Cells(1).Value = DataGridView3.Rows(0).Cells(1).Value + DataGridView1.Rows(k).Cells(8).Value * 1
+            Next
+            RigheRD.Close()
+        End If
+
+        select_query = "SELECT count(CampoA2) FROM Table01 WHERE CampoA1=?"
+        Dim CmdContaSc As New OleDbCommand(select_query, objConnection)
+        CmdContaSc.Parameters.AddWithValue("?", IDFattura.ToString)
+        Dim ContaScRD As OleDbDataReader = CmdContaSc.ExecuteReader
+        ContaScRD.Read()
+        Dim q3 As Integer = ContaScRD(0)
+        ContaScRD.Close()
+        If q3 > 0 Then
+            select_query = "SELECT CampoA2 FROM Table01 WHERE CampoA1=?"
+            Dim CmdSc As New OleDbCommand(select_query, objConnection)
+            CmdSc.Parameters.AddWithValue("?", IDFattura.ToString)
+            Dim ScRD As OleDbDataReader = CmdSc.ExecuteReader
+            ScRD.Read()
+            TextBox23.Text = ScRD(0).ToString
+            ScRD.Close()
+        End If
+FINE:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" + Err.Number.ToString + " in Form " + Me.Name.ToString + Chr(13) + Chr(10) + "Contattare il Fornitore del Software per segnalare l'errore.")
+            File.AppendAllText(Application.StartupPath() + "\Error.log", DateTime.Now.Day.ToString + "/" + DateTime.Now.Month.ToString + "/" + DateTime.Now.Year.ToString + " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " + Me.Name.ToString + " - Descrizione Tecnica: " + Err.Description + vbNewLine)
+        End If
+    End Sub
 End Class

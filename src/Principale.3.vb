@@ -84,6 +84,84 @@ Partial Public Class Principale
     End Sub
 
     ''' <summary>
+    ''' The online invoices (Fatture On Line, TextBoxFOL) stay off unless the MySQL server that
+    ''' InsFattura, DelFattura and VisualFattura connect to has been given.
+    ''' </summary>
+    Private Sub ControlloMySql()
+        If TextBoxDominioFatture.Text = "" Or TextBoxDataBaseFatture.Text = "" Or TextBoxUserFatture.Text = "" Then
+            controlloMySqlN = 0
+        Else
+            controlloMySqlN = 1
+        End If
+        TextBoxFOL.Text = controlloMySqlN.ToString
+    End Sub
+
+    ''' <summary>
+    ''' Puts the stored background image ("Img Sfondo" in ArcImg) behind the MDI area.
+    ''' </summary>
+    Private Sub ControlloSfondo()
+        Try
+            Me.BackgroundImage = ArcImg.PictureBox8.Image
+        Catch ex As Exception
+            Me.BackgroundImage = Nothing
+        End Try
+    End Sub
+
+    Private Sub ControlloDB()
+        On Error GoTo L0
+        If IO.File.Exists(Application.StartupPath & "\Database.mdb") = False Then
+            MsgBox("ERRORE 5059" & Chr(13) & "Contattare il fornitore al numero : " & numtel & Chr(13) & "per richiedere assistenza tecnica.")
+            Me.Close()
+        Else
+            DatiInterniToolStripMenuItem1.Enabled = True
+            EsportaToolStripMenuItem.Enabled = True
+            IO.File.SetAttributes(Application.StartupPath & "\Database.mdb", IO.FileAttributes.Normal)
+        End If
+L0:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Str$(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCr & vbLf)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Stores the serial of the C: volume as DatiHardware.CodiceHD (row ID 0), the value
+    ''' controlloSecutityDEMO compares with DatiSoftware.CodiceHD.
+    ''' </summary>
+    Private Sub assegnaDatiHardware()
+        On Error GoTo L0
+        Dim Drive As String
+        Dim ID As Integer
+        Dim RetValue As Integer
+        Dim SN As String = Space(255)
+        Dim FSN As String = Space(255)
+        Dim SNV, FSF, SFSN As Integer
+        Dim sql As String
+        Drive = "C:\"
+        RetValue = GetVolumeInformation(Drive, SN, 255, SFSN, SNV, FSF, FSN, 255)
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        sql = "SELECT count(*) FROM DatiHardware"
+        Dim dbcmd As New OleDbCommand(sql, objConnection)
+        Dim datareader As OleDbDataReader = dbcmd.ExecuteReader
+        datareader.Read()
+        ID = CInt(datareader(0))
+        datareader.Close()
+        If ID = 0 Then
+            sql = "INSERT INTO DatiHardware (ID,CodiceHD) VALUES (0,?)"
+        Else
+            sql = "UPDATE DatiHardware SET CodiceHD=? WHERE ID = 0"
+        End If
+        Dim sqlcmd As New OleDbCommand(sql, objConnection)
+        sqlcmd.Parameters.AddWithValue("?", CStr(SFSN))
+        Dim sqlesegui As OleDbDataAdapter = sqlcmd.ExecuteScalar
+L0:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Str$(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCr & vbLf)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Returns 0 on any failure. That covers a closed or unset objConnection, a missing table, no
     ''' row with ID=1, and a value that does not convert to Integer.
     ''' </summary>

@@ -639,4 +639,1870 @@ Partial Public Class Principale
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
         End Try
     End Sub
+    Private Sub TabFidelity()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM TessereFidelity"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table TessereFidelity (ID COUNTER primary key, Codice text(255), IDCliente text(255), DataIN datetime, note1 text(255), note2 text(255), note3 text(255), note4 text(255), PuntiA1 int DEFAULT 0, PuntiA2 int DEFAULT 0, PuntiA3 int DEFAULT 0, PuntiA4 int DEFAULT 0, PuntiA5 int DEFAULT 0, PuntiA6 int DEFAULT 0, PuntiA7 int DEFAULT 0, PuntiA8 int DEFAULT 0, PuntiA9 int DEFAULT 0, PuntiA10 int DEFAULT 0)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabFatture()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM Fatture"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table Fatture (ID COUNTER primary key, Numero int, Giorno int, Mese int, Anno int, Pagamento text(255), ST double, SIN double, SIM double, ARTIVA text(255), Numerazione text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Fattura) FROM ClienteFattura"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table ClienteFattura (Fattura int, RagSociale text(255), Cognome text(255), Nome text(255), Via text(255), N text(255), CAP text(255), Città text(255), Piva text(255), CF text(255), Stato text(255), Provincia text(255), Intestazione text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM ContenutoFattura"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table ContenutoFattura (ID COUNTER primary key, Fattura int, Descrizione text(255), Un text(255), Quantità text(255), PrezzoUni text(255), AliquotaIVA text(255), Sconto text(255), CODICE text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Fattura) FROM IntestazioneFattura"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table IntestazioneFattura (Fattura int, Nome text(255), Via text(255), N text(255), CAP text(255), Citta text(255), Stato text(255), Piva text(255), CF text(255), Reg text(255), Logo text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    ''' <summary>
+    ''' The Ricerca On Line settings row (CODICE 0) is added when missing.
+    ''' </summary>
+    Private Sub TabReteOnLine()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM ReteOnLine"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table ReteOnLine (ID int, CODICE int, Nome text(255), PasswordX text(255), NomeLocale text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        For Each Chiave As Object In New Object() {0}
+            Query = "SELECT count(*) FROM ReteOnLine WHERE CODICE=?"
+            Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+            cmdConta.Parameters.AddWithValue("?", Chiave)
+            Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+            mdReaderConta.Read()
+            Dim numero As Integer = CType(mdReaderConta(0), Integer)
+            mdReaderConta.Close()
+            If numero = 0 Then
+                Query = "INSERT INTO ReteOnLine (ID,CODICE,Nome,PasswordX,NomeLocale) VALUES (0,?,'','','')"
+                Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
+                cmdRiga.Parameters.AddWithValue("?", Chiave)
+                Dim ColumnsNumberR As OleDbDataAdapter
+                ColumnsNumberR = cmdRiga.ExecuteScalar
+            End If
+        Next
+    End Sub
+    Private Sub TabAGG()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM AggiornamentiV"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table AggiornamentiV (ID int primary key, Numero int)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Allarm updates the five alarm slots by ID (0 to 4) and never inserts, so the missing slots are added here.
+    ''' </summary>
+    Private Sub TabAllarme()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM Allarme"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table Allarme (ID int primary key, Data1 datetime, Ora1 int, Min1 int, Descrizione text(255), OK int)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        For Each Chiave As Object In New Object() {0, 1, 2, 3, 4}
+            Query = "SELECT count(*) FROM Allarme WHERE ID=?"
+            Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+            cmdConta.Parameters.AddWithValue("?", Chiave)
+            Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+            mdReaderConta.Read()
+            Dim numero As Integer = CType(mdReaderConta(0), Integer)
+            mdReaderConta.Close()
+            If numero = 0 Then
+                Query = "INSERT INTO Allarme (ID,Data1,Ora1,Min1,Descrizione,OK) VALUES (?,?,0,0,'',0)"
+                Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
+                cmdRiga.Parameters.AddWithValue("?", Chiave)
+                cmdRiga.Parameters.Add("?", OleDbType.Date).Value = Date.Today
+                Dim ColumnsNumberR As OleDbDataAdapter
+                ColumnsNumberR = cmdRiga.ExecuteScalar
+            End If
+        Next
+    End Sub
+    ''' <summary>
+    ''' ControlloOnLine reads the row with ID 0, so it is added with this version number when missing.
+    ''' </summary>
+    Private Sub TabNumeroV()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM TABNumeroV"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table TABNumeroV (ID int primary key, NumeroV int)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        For Each Chiave As Object In New Object() {0}
+            Query = "SELECT count(*) FROM TABNumeroV WHERE ID=?"
+            Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+            cmdConta.Parameters.AddWithValue("?", Chiave)
+            Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+            mdReaderConta.Read()
+            Dim numero As Integer = CType(mdReaderConta(0), Integer)
+            mdReaderConta.Close()
+            If numero = 0 Then
+                Query = "INSERT INTO TABNumeroV (ID,NumeroV) VALUES (?,?)"
+                Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
+                cmdRiga.Parameters.AddWithValue("?", Chiave)
+                cmdRiga.Parameters.AddWithValue("?", NumeroV)
+                Dim ColumnsNumberR As OleDbDataAdapter
+                ColumnsNumberR = cmdRiga.ExecuteScalar
+            End If
+        Next
+    End Sub
+    Private Sub TabOrdinazioni()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM Ordinazioni"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table Ordinazioni (ID COUNTER primary key, Numero int, Giorno int, Mese int, Anno int, Pagamento text(255), ST double, SIN double, SIM double, Validita text(255), Confermato text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Fattura) FROM ClienteOrdinazione"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table ClienteOrdinazione (Fattura int, RagSociale text(255), Cognome text(255), Nome text(255), Via text(255), N text(255), CAP text(255), Città text(255), Piva text(255), CF text(255), Stato text(255), Provincia text(255), Intestazione text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM ContenutoOrdinazione"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table ContenutoOrdinazione (ID COUNTER primary key, Fattura int, Descrizione text(255), Un text(255), Quantità text(255), PrezzoUni text(255), AliquotaIVA text(255), Sconto text(255), CODICE text(255), Prez3 text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Fattura) FROM IntestazioneOrdinazione"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table IntestazioneOrdinazione (Fattura int, Nome text(255), Via text(255), N text(255), CAP text(255), Citta text(255), Stato text(255), Piva text(255), CF text(255), Reg text(255), Logo text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM DatiOrdinazione"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table DatiOrdinazione (ID COUNTER primary key, Nome text(255), Via text(255), N text(255), CAP text(255), Citta text(255), Stato text(255), Piva text(255), CF text(255), Reg text(255), Logo text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabFornitori()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM Fornitori"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table Fornitori (ID COUNTER primary key, RagioneSociale text(255), Cognome text(255), Nome text(255), CodiceFiscale text(255), DataNascita datetime, Sesso text(255), ResCitta text(255), ResVia text(255), ResN text(255), ResCap text(255), ResStato text(255), DomCitta text(255), DomVia text(255), DomN text(255), DomCap text(255), DomStato text(255), Piva text(255), Mail1 text(255), Mail2 text(255), Tel1 text(255), Tel2 text(255), Fax1 text(255), Fax2 text(255), Cell1 text(255), Cell2 text(255), Nota1 text(255), Nota2 text(255), Nota3 text(255), Nota4 text(255), Data datetime, ResProvincia text(255), DomProvincia text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabFattureR()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM FattureR"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table FattureR (ID COUNTER primary key, Numero int, Giorno int, Mese int, Anno int, Pagamento text(255), ST double, SIN double, SIM double, ARTIVA text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Fattura) FROM ClienteFatturaR"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table ClienteFatturaR (Fattura int, RagSociale text(255), Cognome text(255), Nome text(255), Via text(255), N text(255), CAP text(255), Città text(255), Piva text(255), CF text(255), Stato text(255), Provincia text(255), Intestazione text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM ContenutoFatturaR"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table ContenutoFatturaR (ID COUNTER primary key, Fattura int, Descrizione text(255), Un text(255), Quantità text(255), PrezzoUni text(255), AliquotaIVA text(255), Sconto text(255), CODICE text(255), Prez3 text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Fattura) FROM IntestazioneFatturaR"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table IntestazioneFatturaR (Fattura int, Nome text(255), Via text(255), N text(255), CAP text(255), Citta text(255), Stato text(255), Piva text(255), CF text(255), Reg text(255), Logo text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabFattureR2()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(NumeroRBis) FROM FattureR"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table FattureR add column NumeroRBis text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE FattureR SET NumeroRBis=''"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabFattureR3()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Numerazione) FROM FattureR"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table FattureR add column Numerazione text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE FattureR SET Numerazione=''"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabFattPrez3()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Prez3) FROM ContenutoFattura"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table ContenutoFattura add column Prez3 text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub Tab19Client()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Clan) FROM Table19"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Table19 add column Clan text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabBollettini()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM Bollettini"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table Bollettini (ID COUNTER primary key, CODBAR text(255), Generato text(255), DataGen datetime, DataScad datetime, Stampato text(255), Spedito text(255), Pagato text(255), Anno int, IDCliente int, IDAgente int, NomeAgente text(255), Prefisso text(255), IBAN text(255), Contenuto memo, Importo double, CifraLettere text(255), ModPag text(255), DataPag datetime)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    ''' <summary>
+    ''' The slip data live in the row with ID 0, which TabDatiBollettiniM copies; it is added empty when missing.
+    ''' </summary>
+    Private Sub TabDatiBollettini()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM DatiBollettini"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table DatiBollettini (ID int primary key, Intestato memo, CC text(255), PrefissoCausale text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        For Each Chiave As Object In New Object() {0}
+            Query = "SELECT count(*) FROM DatiBollettini WHERE ID=?"
+            Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+            cmdConta.Parameters.AddWithValue("?", Chiave)
+            Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+            mdReaderConta.Read()
+            Dim numero As Integer = CType(mdReaderConta(0), Integer)
+            mdReaderConta.Close()
+            If numero = 0 Then
+                Query = "INSERT INTO DatiBollettini (ID,Intestato,CC,PrefissoCausale) VALUES (?,'','','')"
+                Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
+                cmdRiga.Parameters.AddWithValue("?", Chiave)
+                Dim ColumnsNumberR As OleDbDataAdapter
+                ColumnsNumberR = cmdRiga.ExecuteScalar
+            End If
+        Next
+    End Sub
+    Private Sub TabContenutoBollettini()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM ContenutoBollettini"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table ContenutoBollettini (ID COUNTER primary key, IDBollettino int, IDServizio int, Codice text(255), Descrizione text(255), Prezzo double, NomeServizio text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabFoglioRitiro()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM FoglioRitiro"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table FoglioRitiro (ID COUNTER primary key, IDCliente int, NomeCliente text(255), CittàCliente text(255), ProvCliente text(255), ViaCliente text(255), NCliente text(255), CapCliente text(255), TelCliente text(255), CFCliente text(255), NomeProdotto text(255), Quantità double, IDMagazzino int, NomeMagazzino text(255), Stato text(255), DataEmissione datetime, DataRitiro datetime)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM IntestazioneFoglioRitiro"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table IntestazioneFoglioRitiro (ID COUNTER primary key, FoglioRitiro int, Nome text(255), Via text(255), N text(255), CAP text(255), Citta text(255), Stato text(255), Piva text(255), CF text(255), Reg text(255), Logo text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabIntestazioneBollettini()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM IntestazioneBollettini"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table IntestazioneBollettini (ID COUNTER primary key, Intestato memo, CC text(255), IDBollettino int)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabClienteBollettini()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM ClienteBollettini"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table ClienteBollettini (ID COUNTER primary key, idbollettino int, Eseguito text(255), CoFisc text(255), Indirizzo text(255), Cap text(255), Località text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabMaterialeIVAconsigliata()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(IVAconsigliata) FROM Materiale"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Materiale add column IVAconsigliata text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabAnagraficaDittaPrivato()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(DittaPrivato) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column DittaPrivato text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET DittaPrivato='P'"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Makes sure the four services priced from the TabPrezzi tables exist in Servizi and puts their IDs in the hidden boxes that GestServizi compares with.
+    ''' </summary>
+    Private Sub TabServiziDU()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Dim Servizi(,) As String = {{"D.U.", "Domanda Unica"}, {"INT", "Integrato"}, {"BIO", "Biologico"}, {"I.C.", "Indennità Compensativa"}}
+        Dim CaselleID() As TextBox = {IDUnica, IDIntegrato, IDBiologico, IDIndennitàCompensativa}
+        Try
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            For k As Integer = 0 To 3
+                Query = "SELECT count(*) FROM Servizi WHERE Codice=?"
+                Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+                cmdConta.Parameters.AddWithValue("?", Servizi(k, 0))
+                Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+                mdReaderConta.Read()
+                Dim numero As Integer = CType(mdReaderConta(0), Integer)
+                mdReaderConta.Close()
+                If numero = 0 Then
+                    Query = "INSERT INTO Servizi (Codice,Descrizione,Prezzo) VALUES (?,?,0)"
+                    Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
+                    cmdRiga.Parameters.AddWithValue("?", Servizi(k, 0))
+                    cmdRiga.Parameters.AddWithValue("?", Servizi(k, 1))
+                    Dim ColumnsNumberR As OleDbDataAdapter
+                    ColumnsNumberR = cmdRiga.ExecuteScalar
+                End If
+                Query = "SELECT ID FROM Servizi WHERE Codice=? ORDER BY ID"
+                Dim cmdID As OleDbCommand = New OleDbCommand(Query, objConnection)
+                cmdID.Parameters.AddWithValue("?", Servizi(k, 0))
+                Dim mdReaderID As OleDbDataReader = cmdID.ExecuteReader
+                mdReaderID.Read()
+                CaselleID(k).Text = mdReaderID(0).ToString
+                mdReaderID.Close()
+            Next
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TabRinnovo()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM Statistica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table Statistica (ID COUNTER primary key, Valore1 text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    ''' <summary>
+    ''' The surcharge on the slips (percentage, and whether it applies to Domanda Unica) is kept in the row with ID 0.
+    ''' </summary>
+    Private Sub TabRincaro()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM Rincaro"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table Rincaro (ID int primary key, Percentuale double, DomandaUnica text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        For Each Chiave As Object In New Object() {0}
+            Query = "SELECT count(*) FROM Rincaro WHERE ID=?"
+            Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+            cmdConta.Parameters.AddWithValue("?", Chiave)
+            Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+            mdReaderConta.Read()
+            Dim numero As Integer = CType(mdReaderConta(0), Integer)
+            mdReaderConta.Close()
+            If numero = 0 Then
+                Query = "INSERT INTO Rincaro (ID,Percentuale,DomandaUnica) VALUES (?,0,'NO')"
+                Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
+                cmdRiga.Parameters.AddWithValue("?", Chiave)
+                Dim ColumnsNumberR As OleDbDataAdapter
+                ColumnsNumberR = cmdRiga.ExecuteScalar
+            End If
+        Next
+    End Sub
+    Private Sub TabDipendentiTip()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Tipologia) FROM Dipendenti"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Dipendenti add column Tipologia text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Dipendenti SET Tipologia='Interno'"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabMaterialeDistinct()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(CodInterno) FROM Materiale"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Materiale add column CodInterno text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabVersamenti()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Versato) FROM Bollettini"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Bollettini add column Versato text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Bollettini SET Versato='NO'"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    ''' <summary>
+    ''' CaricaOpzioni reads the rows AvvisoCompleanni and AutoSaveDB; the missing ones get the values the option boxes start with.
+    ''' </summary>
+    Private Sub TORVALIOOpzioni()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM TORVALIOOpzioni"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table TORVALIOOpzioni (ID COUNTER primary key, Descrizione text(255), Stato1 text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim Opzioni(,) As String = {{"AvvisoCompleanni", "NO"}, {"AutoSaveDB", "Mese"}}
+        For k As Integer = 0 To 1
+            Query = "SELECT count(*) FROM TORVALIOOpzioni WHERE Descrizione=?"
+            Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+            cmdConta.Parameters.AddWithValue("?", Opzioni(k, 0))
+            Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+            mdReaderConta.Read()
+            Dim numero As Integer = CType(mdReaderConta(0), Integer)
+            mdReaderConta.Close()
+            If numero = 0 Then
+                Query = "INSERT INTO TORVALIOOpzioni (Descrizione,Stato1) VALUES (?,?)"
+                Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
+                cmdRiga.Parameters.AddWithValue("?", Opzioni(k, 0))
+                cmdRiga.Parameters.AddWithValue("?", Opzioni(k, 1))
+                Dim ColumnsNumberR As OleDbDataAdapter
+                ColumnsNumberR = cmdRiga.ExecuteScalar
+            End If
+        Next
+    End Sub
+    Private Sub TabServiziB()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(CodBol) FROM Servizi"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Servizi add column CodBol text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Servizi SET CodBol=''"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    ''' <summary>
+    ''' CaricaTABDU and GestServizi read ten price bands, so the table is filled up to ten rows.
+    ''' </summary>
+    Private Sub TabPrezziDomandaUnica()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM TabPrezziDomandaUnica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table TabPrezziDomandaUnica (ID COUNTER primary key, Da double, A double, Base double, Percentuale double)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Query = "SELECT count(*) FROM TabPrezziDomandaUnica"
+        Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+        Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+        mdReaderConta.Read()
+        Dim numero As Integer = CType(mdReaderConta(0), Integer)
+        mdReaderConta.Close()
+        For riga As Integer = numero + 1 To 10
+            Query = "INSERT INTO TabPrezziDomandaUnica (Da,A,Base,Percentuale) VALUES (0,0,0,0)"
+            Dim ColumnsNumberR As OleDbDataAdapter
+            ColumnsNumberR = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Next
+    End Sub
+    ''' <summary>
+    ''' CaricaTABBIO reads ten price bands, so the table is filled up to ten rows.
+    ''' </summary>
+    Private Sub TabPrezziBiologico()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM TabPrezziBiologico"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table TabPrezziBiologico (ID COUNTER primary key, Da double, A double, Costo double)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Query = "SELECT count(*) FROM TabPrezziBiologico"
+        Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+        Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+        mdReaderConta.Read()
+        Dim numero As Integer = CType(mdReaderConta(0), Integer)
+        mdReaderConta.Close()
+        For riga As Integer = numero + 1 To 10
+            Query = "INSERT INTO TabPrezziBiologico (Da,A,Costo) VALUES (0,0,0)"
+            Dim ColumnsNumberR As OleDbDataAdapter
+            ColumnsNumberR = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Next
+    End Sub
+    ''' <summary>
+    ''' CaricaTABINT reads one row.
+    ''' </summary>
+    Private Sub TabPrezziIntegrato()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM TabPrezziIntegrato"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table TabPrezziIntegrato (ID COUNTER primary key, Analisi double, Ha double)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Query = "SELECT count(*) FROM TabPrezziIntegrato"
+        Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+        Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+        mdReaderConta.Read()
+        Dim numero As Integer = CType(mdReaderConta(0), Integer)
+        mdReaderConta.Close()
+        For riga As Integer = numero + 1 To 1
+            Query = "INSERT INTO TabPrezziIntegrato (Analisi,Ha) VALUES (0,0)"
+            Dim ColumnsNumberR As OleDbDataAdapter
+            ColumnsNumberR = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Next
+    End Sub
+    ''' <summary>
+    ''' CaricaTABIC reads ten price bands, so the table is filled up to ten rows.
+    ''' </summary>
+    Private Sub TabPrezziIndennitàCompensativa()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM TabPrezziIndennitàCompensativa"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table TabPrezziIndennitàCompensativa (ID COUNTER primary key, Da double, A double, Costo double)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Query = "SELECT count(*) FROM TabPrezziIndennitàCompensativa"
+        Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+        Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+        mdReaderConta.Read()
+        Dim numero As Integer = CType(mdReaderConta(0), Integer)
+        mdReaderConta.Close()
+        For riga As Integer = numero + 1 To 10
+            Query = "INSERT INTO TabPrezziIndennitàCompensativa (Da,A,Costo) VALUES (0,0,0)"
+            Dim ColumnsNumberR As OleDbDataAdapter
+            ColumnsNumberR = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Next
+    End Sub
+    Private Sub TabModulistica()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM Modulistica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table Modulistica (ID COUNTER primary key, Nome text(255), Percorso memo)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Each Anagrafica column is checked on its own, in the order the code reads them by position (34 to 39).
+    ''' </summary>
+    Private Sub EttariPlus()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Ettari) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column Ettari text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET Ettari='0'"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Comuni) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column Comuni int"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET Comuni=0"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(IDAgente) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column IDAgente int"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET IDAgente=0"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(NomeAgente) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column NomeAgente text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET NomeAgente=''"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(EttariBio) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column EttariBio text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET EttariBio='0'"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(EttariInd) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column EttariInd text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET EttariInd='0'"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabIvaFatture()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM IvaFatture"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table IvaFatture (ID COUNTER primary key, IDFattura int, IVA1 double, IVA2 double, IVA3 double, IVA4 double)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabIvaFattureR()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM IvaFattureR"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table IvaFattureR (ID COUNTER primary key, IDFattura int, IVA1 double, IVA2 double, IVA3 double, IVA4 double)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabIvaRicFisc()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM IvaRicFisc"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table IvaRicFisc (ID COUNTER primary key, IDFattura int, IVA1 double, IVA2 double, IVA3 double, IVA4 double)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabIvaOrdinazioni()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM IvaOrdinazioni"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table IvaOrdinazioni (ID COUNTER primary key, IDFattura int, IVA1 double, IVA2 double, IVA3 double, IVA4 double)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabIvaPreventivi()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM IvaPreventivi"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table IvaPreventivi (ID COUNTER primary key, IDFattura int, IVA1 double, IVA2 double, IVA3 double, IVA4 double)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub Tab19ModuloMOD2()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Note3) FROM Table19"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Table19 add column Note3 memo"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Fills the Null values left in the Anagrafica columns added by the earlier steps, with the values the code inserts for new clients.
+    ''' </summary>
+    Private Sub FixDB()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "UPDATE Anagrafica Set DittaPrivato='P' WHERE IsNull(DittaPrivato)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica Set Ettari='0' WHERE IsNull(Ettari)"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica Set Comuni=0 WHERE IsNull(Comuni)"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica Set IDAgente=0 WHERE IsNull(IDAgente)"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica Set NomeAgente='' WHERE IsNull(NomeAgente)"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica Set EttariBio='0' WHERE IsNull(EttariBio)"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica Set EttariInd='0' WHERE IsNull(EttariInd)"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TabFatturaIvaPerCassa()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(IPC) FROM Fatture"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Fatture add column IPC int"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Fatture SET IPC=0"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabAnagraficaCliAttivi()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Attivo) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column Attivo text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET Attivo='SI'"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabCoordStamp()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM CoordStamp"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table CoordStamp (ID COUNTER primary key, Nome text(255), X double, Y double)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    ''' <summary>
+    ''' VaggDB and MODVaggDB use the row with ID 1 of AggiornamentiV.
+    ''' </summary>
+    Private Sub TabAGGxAGG()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Numero) FROM AggiornamentiV"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table AggiornamentiV (ID int primary key, Numero int)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        For Each Chiave As Object In New Object() {1}
+            Query = "SELECT count(*) FROM AggiornamentiV WHERE ID=?"
+            Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
+            cmdConta.Parameters.AddWithValue("?", Chiave)
+            Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
+            mdReaderConta.Read()
+            Dim numero As Integer = CType(mdReaderConta(0), Integer)
+            mdReaderConta.Close()
+            If numero = 0 Then
+                Query = "INSERT INTO AggiornamentiV (ID,Numero) VALUES (?,0)"
+                Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
+                cmdRiga.Parameters.AddWithValue("?", Chiave)
+                Dim ColumnsNumberR As OleDbDataAdapter
+                ColumnsNumberR = cmdRiga.ExecuteScalar
+            End If
+        Next
+    End Sub
+    Private Sub TabAnagraficaClientiTIPOLOGIA()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Tipologia) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column Tipologia text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET Tipologia=''"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabAnagraficaMandatoRevoca()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Mandato) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column Mandato text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET Mandato='NO'"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Revoca) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column Revoca text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET Revoca='NO'"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabAnagraficaRecesso()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(Recesso) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column Recesso text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET Recesso='NO'"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Rows inserted without Attivo would match neither Attivo filter of AnagraficaClienti, so they are marked active.
+    ''' </summary>
+    Private Sub TabAnagraficaCliAttivi2()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "UPDATE Anagrafica Set Attivo='SI' WHERE IsNull(Attivo)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TABDadiBollettiniIBAN()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(IBAN) FROM DatiBollettini"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table DatiBollettini add column IBAN text(255)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE DatiBollettini SET IBAN=''"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabPrezziDomandaUnicaStorico()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM TabPrezziDomandaUnicaStorico"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table TabPrezziDomandaUnicaStorico (ID COUNTER primary key, Anno int, Da double, A double, Base double, Percentuale double)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabValoreDUAnagrafica()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ValoreRifDU) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column ValoreRifDU double"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET ValoreRifDU=0"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabCodiceLettere()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM CodiceLettere"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table CodiceLettere (ID COUNTER primary key, IDCLi int, Codice int, Inviata int)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabCAA()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM CAA"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table CAA (ID COUNTER primary key, Nome text(255), Descrizione text(255), Colore int, Note text(255))"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabMandati()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(ID) FROM Mandati"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "create table Mandati (ID COUNTER primary key, Nome text(255), IDCli int, Firmato text(255), Problematiche text(255), Appuntamento text(255), DataAppuntamento datetime, Nota memo)"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
+    Private Sub TabAnagraficaCAA()
+
+        Dim objConnection As OleDbConnection
+        objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+        Dim Query As String
+        Try
+
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(CAA) FROM Anagrafica"
+            Dim ctm = New OleDbCommand(Query, objConnection)
+            Dim mdReader As OleDbDataReader = ctm.ExecuteReader()
+            mdReader.Read()
+            Dim ris1 As Object
+            ris1 = mdReader(0)
+            mdReader.Close()
+
+        Catch ex As Exception
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "alter table Anagrafica add column CAA int"
+            Dim ColumnsNumber As OleDbDataAdapter
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Query = "UPDATE Anagrafica SET CAA=0"
+            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        End Try
+    End Sub
 End Class

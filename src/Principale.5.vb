@@ -63,7 +63,7 @@ Partial Public Class Principale
             command2.Parameters.AddWithValue("?", CStr(SerialNumber))
             Dim Insert = DirectCast(command2.ExecuteScalar(), OleDbDataAdapter)
 
-            objConnection.Open()
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Exit Sub
         End If
 
@@ -191,7 +191,7 @@ Partial Public Class Principale
                 MsgBox("La versione Demo si bloccherà tra giorni  " & (DurataDEMO - DifferenzaGiorni.Days) & Chr(13) _
                         & "Per acquistare il prodotto contattare il fornitore al numero : " & numtel)
             End If
-            objConnection.Open()
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             If DifferenzaGiorni.Days < DurataDEMO Then
                 ClientiToolStripMenuItem.Enabled = True
                 MerceToolStripMenuItem.Enabled = True
@@ -273,12 +273,12 @@ Partial Public Class Principale
 
                         ' Style 4 shows Yes/No buttons.
                         If MsgBox("Richiesto codice di attivazione valido." & Chr(13) & "Si dispone del codice d'attivazione?", 4) = vbYes Then
-                            objConnection.Open()
+                            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
                             InsSbloccoDEMO.MdiParent = Me
                             InsSbloccoDEMO.Show()
                             InsSbloccoDEMO.Close()
 
-                            objConnection.Open()
+                            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
                             SQL = "SELECT Sblocco FROM DatiSoftware"
                             Dim cmd10 As New System.Data.OleDb.OleDbCommand(SQL, objConnection)
                             Dim objReader10 As System.Data.OleDb.OleDbDataReader = cmd10.ExecuteReader()

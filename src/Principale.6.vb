@@ -193,6 +193,32 @@ Partial Public Class Principale
 
     End Sub
 
+    ''' <summary>
+    ''' Gate of the menu handlers: 0 when the database in TextBox5 is there and answers, 1 when it
+    ''' is not or when a start-up check has set ReFunControlli. The callers set ReFunControlli back
+    ''' to 0 afterwards.
+    ''' </summary>
+    Private Function controlli() As Integer
+        If File.Exists(TextBox5.Text) = False Then
+            ReFunControlli = 1
+        Else
+            Dim objConnectionC As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
+            Try
+                If objConnectionC.State = ConnectionState.Closed Then objConnectionC.Open()
+                Dim strSQL As String = "SELECT count(*) FROM Operazioni"
+                Dim cmd As New OleDbCommand(strSQL, objConnectionC)
+                Dim dr As OleDbDataReader = cmd.ExecuteReader
+                dr.Read()
+                Dim num As Integer = CInt(dr(0))
+                dr.Close()
+            Catch ex As Exception
+                ReFunControlli = 1
+            End Try
+            If objConnectionC.State = ConnectionState.Open Then objConnectionC.Close()
+        End If
+        Return CInt(ReFunControlli)
+    End Function
+
     Private Sub EsportaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EsportaToolStripMenuItem.Click
         ' The form opens only when controlli() returns 0. ReFunControlli is reset after every
         ' check so that a flag left by one check does not carry into the next.
@@ -277,7 +303,7 @@ Partial Public Class Principale
 
         If Sblocco = "" Then
             Sblocco = "000000000"
-            objConnection.Open()
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Exit Sub
         Else
             ' The stored key must equal the derived string exactly. On a mismatch the demo stays
@@ -285,7 +311,7 @@ Partial Public Class Principale
             If contr <> Sblocco Then
                 MsgBox("Codice Errato!")
                 MsgBox("Per ottenere il codice di accesso," & Chr(13) & "contattare il fornitore" & Chr(13) & "al numero telefonico : " & numtel)
-                objConnection.Open()
+                If objConnection.State = ConnectionState.Closed Then objConnection.Open()
 
                 controllaSECliente()
 

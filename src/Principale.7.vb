@@ -117,6 +117,21 @@ Partial Public Class Principale
         End If
     End Sub
 
+    ''' <summary>
+    ''' At start-up, when the remote-assistance program is missing and the machine is online,
+    ''' BackgroundWorker1 fetches it, as AggiornamentoPerAggiornamenti does for the updater.
+    ''' </summary>
+    Private Sub AssistenzaRemotaCheck()
+        If Not System.IO.File.Exists(Application.StartupPath & "/TORVALIOAssistenza.exe") Then
+            ConnessioneInternet()
+            If Connessione = True And (StatoInternet = 81 Or StatoInternet = 18 Or StatoInternet = 82) Then
+                If BackgroundWorker1.IsBusy <> True Then
+                    BackgroundWorker1.RunWorkerAsync()
+                End If
+            End If
+        End If
+    End Sub
+
     '-------------------------------------------------------------------------------------------------------
     Private Sub DatiEmailToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DatiEmailToolStripMenuItem.Click
         If controlli() = 0 Then

@@ -47,6 +47,13 @@ Partial Public Class Principale
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' Update chosen from the "aggiornamento disponibile" prompt: the same steps as AutoAGG.
+    ''' </summary>
+    Private Sub AggiornaDaMenu()
+        AutoAGG()
+    End Sub
+
     Private Sub ControlloNumeroV()
         Dim Messaggio As Integer
         If objConnection.State = 0 Then
@@ -153,6 +160,10 @@ ErrorHandler:
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString + "/" + DateTime.Now.Month.ToString + "/" + DateTime.Now.Year.ToString + " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString + " - Descrizione Tecnica: " + Err.Description + vbCrLf)
         End If
 
+    End Sub
+
+    Private Sub ConnessioneInternet()
+        Connessione = InternetGetConnectedState(StatoInternet, 0)
     End Sub
 
     Private Sub AggiornamentoPerAggiornamenti()
@@ -446,5 +457,44 @@ ErrorHandler:
             Return False
         End Try
     End Function
+
+    ''' <summary>
+    ''' Fetches Sms_Pub.exe into the program folder. A failed download reaches the Catch of
+    ''' ControllaFileSMS, which then returns False.
+    ''' </summary>
+    Private Sub downloadSMS1()
+        Cursor.Current = Cursors.WaitCursor
+        Try
+            SMS001.DownloadFile("http://www.vendor.example/public/Software/Sms_Pub.exe", Application.StartupPath & "\Sms_Pub.exe")
+        Finally
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Fetches Sms_Pub.exe.config into the program folder. A failed download reaches the Catch of
+    ''' ControllaFileSMS, which then returns False.
+    ''' </summary>
+    Private Sub downloadSMS2()
+        Cursor.Current = Cursors.WaitCursor
+        Try
+            SMS002.DownloadFile("http://www.vendor.example/public/Software/Sms_Pub.exe.config", Application.StartupPath & "\Sms_Pub.exe.config")
+        Finally
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Fetches Dati_SMS.mdb into the program folder. A failed download reaches the Catch of
+    ''' ControllaFileSMS, which then returns False.
+    ''' </summary>
+    Private Sub downloadSMS3()
+        Cursor.Current = Cursors.WaitCursor
+        Try
+            SMS003.DownloadFile("http://www.vendor.example/public/Software/Dati_SMS.mdb", Application.StartupPath & "\Dati_SMS.mdb")
+        Finally
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
 
 End Class

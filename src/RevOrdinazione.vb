@@ -650,4 +650,268 @@ Fine:
     Dim STARTC As Integer
     Dim ENDC As Integer
     Dim RIGHEfatte As Integer
+
+    Private Sub controlloradiobutton()
+
+        If (TextBox20.Text <> "" And (TextBox19.Text <> "" And TextBox21.Text <> "")) Then
+            PictureBox3.Visible = True
+            Label29.Visible = True
+            RadioButton1.Visible = True
+            RadioButton2.Visible = True
+
+        Else
+            If TextBox20.Text <> "" And (TextBox19.Text = "" Or TextBox21.Text = "") Then
+                PictureBox3.Visible = False
+                Label29.Visible = False
+                RadioButton1.Visible = False
+                RadioButton2.Visible = False
+                RadioButton1.Checked = True
+            Else
+                PictureBox3.Visible = False
+                Label29.Visible = False
+                RadioButton1.Visible = False
+                RadioButton2.Visible = False
+                RadioButton2.Checked = True
+            End If
+
+        End If
+    End Sub
+
+    Private Sub riempidaticlienti()
+        Dim objCommand As OleDbCommand
+        Dim sSQL As String
+        Dim objdatareader As OleDbDataReader
+        Dim codice As Integer
+        Dim objCommand4, objCommand7 As OleDbCommand
+        Dim objdatareader4, objdatareader7 As OleDbDataReader
+        On Error GoTo Gestore
+        If objConnection.State = ConnectionState.Closed Then
+            objConnection.Open()
+        End If
+        sSQL = "SELECT * FROM Fornitori WHERE ID=?"
+        objCommand = New OleDbCommand(sSQL, objConnection)
+        objCommand.Parameters.AddWithValue("?", CLIENTE(ComboBox1.SelectedIndex))
+        objdatareader = objCommand.ExecuteReader
+        objdatareader.Read()
+        TextBox20.Text = objdatareader(1).ToString
+        TextBox19.Text = objdatareader(3).ToString
+        TextBox21.Text = objdatareader(2).ToString
+        TextBox3.Text = objdatareader(7).ToString
+        TextBox4.Text = objdatareader(8).ToString
+        TextBox5.Text = objdatareader(9).ToString
+        TextBox7.Text = objdatareader(10).ToString
+        TextBox18.Text = objdatareader(11).ToString
+        TextBox8.Text = objdatareader(17).ToString
+        TextBox9.Text = objdatareader(4).ToString
+        TextBox6.Text = CLIENTE(ComboBox1.SelectedIndex)
+        TextBox22.Text = objdatareader(31).ToString
+        objdatareader.Close()
+
+        sSQL = "SELECT ID FROM Ordinazioni WHERE (Numero=? AND Anno=?)"
+        objCommand4 = New OleDbCommand(sSQL, objConnection)
+        objCommand4.Parameters.AddWithValue("?", CInt(ComboBox7.Text))
+        objCommand4.Parameters.AddWithValue("?", CInt(ComboBox1.Text))
+        objdatareader4 = objCommand4.ExecuteReader
+        objdatareader4.Read()
+        codice = objdatareader4(0)
+        objdatareader4.Close()
+
+        sSQL = "SELECT Intestazione FROM ClienteOrdinazione WHERE Fattura=?"
+        objCommand7 = New OleDbCommand(sSQL, objConnection)
+        objCommand7.Parameters.AddWithValue("?", codice)
+        objdatareader7 = objCommand7.ExecuteReader
+        objdatareader7.Read()
+        If objdatareader7(0).ToString = "R" Then
+            RadioButton1.Checked = True
+        Else
+            RadioButton2.Checked = True
+        End If
+        objdatareader7.Close()
+
+        If Not TextBox20.Text = "" And (Not TextBox19.Text = "" And Not TextBox21.Text = "") Then
+            PictureBox3.Visible = True
+            Label29.Visible = True
+            RadioButton1.Visible = True
+            RadioButton2.Visible = True
+        ElseIf Not TextBox20.Text = "" And (TextBox19.Text = "" Or TextBox21.Text = "") Then
+            PictureBox3.Visible = False
+            Label29.Visible = False
+            RadioButton1.Visible = False
+            RadioButton2.Visible = False
+            RadioButton1.Checked = True
+        Else
+            PictureBox3.Visible = False
+            Label29.Visible = False
+            RadioButton1.Visible = False
+            RadioButton2.Visible = False
+            RadioButton2.Checked = True
+        End If
+Gestore:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
+
+    Private Sub riempiiva(ByVal iva1, ByVal iva2, ByVal iva3, ByVal iva4)
+        ComboBox3.Items.Clear()
+        ComboBox3.Items.Add(iva1)
+        ComboBox3.Items.Add(iva2)
+        ComboBox3.Items.Add(iva3)
+        ComboBox3.Items.Add(iva4)
+        FIVA1 = iva1
+        FIVA2 = iva2
+        FIVA3 = iva3
+        FIVA4 = iva4
+    End Sub
+
+    Private Sub riempifattura()
+        On Error GoTo error_handler
+
+        cancellafattura()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+
+        Dim query As String = "SELECT ID,Giorno,Pagamento,ST,SIN,SIM,Validita,Confermato FROM Ordinazioni WHERE (Numero=? AND Anno=?)"
+        Dim cmd20 As New OleDbCommand(query, objConnection)
+        cmd20.Parameters.AddWithValue("?", CInt(ComboBox7.Text))
+        cmd20.Parameters.AddWithValue("?", CInt(ComboBox1.Text))
+        Dim rd20 As OleDbDataReader = cmd20.ExecuteReader
+        rd20.Read()
+        Dim intCampione As Integer = rd20(0)
+        GIORNO = rd20(1)
+        TextBox1.Text = rd20(1).ToString
+        ComboBox4.Text = rd20(2).ToString
+        TextBox15.Text = rd20(3).ToString
+        TextBox16.Text = rd20(4).ToString
+        TextBox17.Text = rd20(5).ToString
+        TextBox23.Text = rd20(6).ToString
+        If rd20(7).ToString = "SI" Then
+            CheckBox4.Checked = True
+        Else
+            CheckBox4.Checked = False
+        End If
+        rd20.Close()
+        RiempicomboIVA(intCampione)
+
+        'CARICO DATI CLIENTE
+        query = "SELECT count(*) FROM ClienteOrdinazione WHERE Fattura=?"
+        Dim cmd11b As New OleDbCommand(query, objConnection)
+        cmd11b.Parameters.AddWithValue("?", intCampione)
+        Dim rd11b As OleDbDataReader = cmd11b.ExecuteReader
+        rd11b.Read()
+        Dim CountClienti As Integer = rd11b(0)
+        rd11b.Close()
+        If CountClienti > 0 Then
+            query = "SELECT RagSociale,Cognome,Nome,Via,N,CAP,Città,Piva,CF,Stato,Provincia,Intestazione FROM ClienteOrdinazione WHERE Fattura=?"
+            Dim cmd12 As New OleDbCommand(query, objConnection)
+            cmd12.Parameters.AddWithValue("?", intCampione)
+            Dim rd12 As OleDbDataReader = cmd12.ExecuteReader
+            rd12.Read()
+            If rd12(0).ToString <> "" And rd12(1).ToString <> "" Then
+                ComboBox8.SelectedItem = rd12(0).ToString & " (" & rd12(1).ToString & " " & rd12(2).ToString & ")"
+            ElseIf rd12(0).ToString = "" And rd12(1).ToString <> "" Then
+                ComboBox8.SelectedItem = rd12(1).ToString & " " & rd12(2).ToString
+            Else
+                ComboBox8.SelectedItem = rd12(0).ToString
+            End If
+            TextBox20.Text = rd12(0).ToString
+            TextBox19.Text = rd12(1).ToString
+            TextBox21.Text = rd12(2).ToString
+            TextBox3.Text = rd12(6).ToString
+            TextBox4.Text = rd12(3).ToString
+            TextBox5.Text = rd12(4).ToString
+            TextBox7.Text = rd12(5).ToString
+            TextBox18.Text = rd12(9).ToString
+            TextBox8.Text = rd12(7).ToString
+            TextBox9.Text = rd12(8).ToString
+            TextBox22.Text = rd12(10).ToString
+            If rd12(11).ToString = "R" Then
+                RadioButton1.Checked = True
+            Else
+                RadioButton2.Checked = True
+            End If
+            rd12.Close()
+        End If
+
+        'CARICO RIGHE
+        query = "SELECT Un,Quantità,CODICE,Descrizione,PrezzoUni,AliquotaIVA,Sconto,Prez3 FROM ContenutoOrdinazione WHERE Fattura=?"
+        Dim cmd2 As New OleDbCommand(query, objConnection)
+        cmd2.Parameters.AddWithValue("?", intCampione)
+        Dim rd2 As OleDbDataReader = cmd2.ExecuteReader
+        While rd2.Read()
+            DataGridView1.Rows.Add(1)
+            Dim k As Integer = DataGridView1.Rows.Count - 1
+            DataGridView1.Rows(k).Cells(0).Value = rd2(0).ToString
+            DataGridView1.Rows(k).Cells(1).Value = rd2(1).ToString
+            DataGridView1.Rows(k).Cells(2).Value = rd2(2).ToString
+            DataGridView1.Rows(k).Cells(3).Value = rd2(3).ToString
+            DataGridView1.Rows(k).Cells(4).Value = rd2(4).ToString
+            Dim aliquota As Double
+            Double.TryParse(rd2(5).ToString, aliquota)
+            If aliquota = 0 Then
+                DataGridView1.Rows(k).Cells(6).Value = 0
+            Else
+                DataGridView1.Rows(k).Cells(6).Value = CInt(aliquota * 100).ToString
+            End If
+            DataGridView1.Rows(k).Cells(7).Value = rd2(6).ToString
+            DataGridView1.Rows(k).Cells(9).Value = rd2(7).ToString
+            DataGridView1.Rows(k).Cells(5).Value = DataGridView1.Rows(k).Cells(1).Value * DataGridView1.Rows(k).Cells(4).Value
+            If Int(DataGridView1.Rows(k).Cells(7).Value) <> 0 Then
+                Dim Arrov = CDbl(DataGridView1.Rows(k).Cells(9).Value)
+                Dim Arrot = CDbl(DataGridView1.Rows(k).Cells(7).Value)
+                Dim Arpre = CDbl(DataGridView1.Rows(k).Cells(1).Value)
+                Dim Arlid = CInt(DataGridView1.Rows(k).Cells(6).Value)
+                DataGridView1.Rows(k).Cells(8).Value = Math.Round((Arrov + (Arrov - (Arrot / Arpre)) * Arlid / 100) * Arpre - Arrot, 2, MidpointRounding.AwayFromZero)
+            Else
+                Dim sleutel As Double
+                Double.TryParse(DataGridView1.Rows(k).Cells(9).Value.ToString, sleutel)
+                DataGridView1.Rows(k).Cells(8).Value = Math.Round(Math.Round(sleutel + (sleutel * (DataGridView1.Rows(k).Cells(6).Value / 100)) - DataGridView1.Rows(k).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(k).Cells(1).Value, 2, MidpointRounding.AwayFromZero)
+            End If
+
+            Dim riganumero As Integer = 0
+            Select Case DataGridView1.Rows(k).Cells(6).Value.ToString
+                Case FIVA1
+                    riganumero = 0
+                Case FIVA2
+                    riganumero = 1
+                Case FIVA3
+                    riganumero = 2
+                Case FIVA4
+                    riganumero = 3
+            End Select
+            DataGridView2.Rows(riganumero).Cells(0).Value = (DataGridView2.Rows(riganumero).Cells(0).Value + DataGridView1.Rows(k).Cells(5).Value) * 1
+            DataGridView2.Rows(riganumero).Cells(2).Value = (DataGridView2.Rows(riganumero).Cells(2).Value) + (DataGridView1.Rows(k).Cells(7).Value * 1)
+            DataGridView2.Rows(riganumero).Cells(3).Value = (DataGridView2.Rows(riganumero).Cells(3).Value + DataGridView1.Rows(k).Cells(8).Value) * 1
+            DataGridView3.Rows(0).Cells(0).Value = (DataGridView3.Rows(0).Cells(0).Value) + (DataGridView1.Rows(k).Cells(7).Value * 1)
+            DataGridView3.Rows(0).Cells(1).Value = (DataGridView3.Rows(0).Cells(1).Value) + (DataGridView1.Rows(k).Cells(8).Value * 1)
+            sistemadecimali()
+        End While
+        rd2.Close()
+
+        'gestione validita
+        query = "SELECT count(CampoA4) FROM Table01 WHERE CampoA3=?"
+        Dim cmd14 As New OleDbCommand(query, objConnection)
+        cmd14.Parameters.AddWithValue("?", intCampione.ToString)
+        Dim rd15 As OleDbDataReader = cmd14.ExecuteReader
+        rd15.Read()
+        Dim q3 As Integer = rd15(0)
+        rd15.Close()
+        If q3 > 0 Then
+            query = "SELECT CampoA4 FROM Table01 WHERE CampoA3=?"
+            Dim cmd17 As New OleDbCommand(query, objConnection)
+            cmd17.Parameters.AddWithValue("?", intCampione.ToString)
+            Dim rd17 As OleDbDataReader = cmd17.ExecuteReader
+            rd17.Read()
+            TextBox23.Text = rd17(0).ToString
+            rd17.Close()
+        End If
+        controlloartiva()
+
+error_handler:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            File.AppendAllText(Application.StartupPath & "\Error.log", Now.Day.ToString & "/" & Now.Month.ToString() & "/" & Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
+
 End Class

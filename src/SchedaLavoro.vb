@@ -105,4 +105,176 @@ Partial Public Class SchedaLavoro
         aperta = 1
     End Sub
 
+
+    Dim aperta As Integer
+
+    Private Sub ControllaROL()
+        IDRete = Principale.TextBoxROL.Text
+        NomeLocale = Principale.TextBoxLocal.Text
+        objConnection3 = New MySql.Data.MySqlClient.MySqlConnection("Data Source=" & Principale.TextBoxDominioMySql.Text & ";Database=" & Principale.TextBoxDataBaseMySql.Text & ";User=" & Principale.TextBoxUserMySql.Text & ";Password=" & Principale.TextBoxPassMySql.Text & ";Connect Timeout=30;")
+    End Sub
+
+    Private Sub InLavorazione()
+        If TextBox8.Text <> "" And (ComboBox1.Text <> "Nessuno" Or ComboBox2.Text <> "Nessuno") And ComboBox3.Text <> "Nessuno" And (TextBox13.Text = "--" And ComboBox2.Text = "Nessuno" Or TextBox13.Text <> "0") Then
+            DataGridView1.Rows.Add(1)
+            Dim Conta As Integer = DataGridView1.RowCount - 1
+            DataGridView1.Item(0, Conta).Value = CLIENTElista3
+            DataGridView1.Item(1, Conta).Value = TextBox8.Text
+            DataGridView1.Item(2, Conta).Value = IDServizi(ComboBox1.SelectedIndex)
+            DataGridView1.Item(3, Conta).Value = ComboBox1.Text
+            DataGridView1.Item(4, Conta).Value = IDProdotti(ComboBox2.SelectedIndex)
+            DataGridView1.Item(5, Conta).Value = ComboBox2.Text
+            DataGridView1.Item(6, Conta).Value = IDOperatori(ComboBox3.SelectedIndex)
+            DataGridView1.Item(7, Conta).Value = ComboBox3.Text
+            Dim RiempiGridView4 As Integer = DataGridView4.RowCount
+            If RiempiGridView4 = 0 Then
+                DataGridView4.Rows.Add(1)
+                DataGridView4.Item(0, DataGridView4.RowCount - 1).Value = DataGridView1.Item(0, Conta).Value
+                DataGridView4.Item(1, DataGridView4.RowCount - 1).Value = DataGridView1.Item(1, Conta).Value
+            Else
+                Dim TrovatoClienteGV4 As Integer = 0
+                For Conta4 = 0 To RiempiGridView4 - 1
+                    If DataGridView4.Item(0, Conta4).Value = DataGridView1.Item(0, Conta).Value Then
+                        TrovatoClienteGV4 = 1
+                    End If
+                Next
+                If TrovatoClienteGV4 = 0 Then
+                    DataGridView4.Rows.Add(1)
+                    DataGridView4.Item(0, DataGridView4.RowCount - 1).Value = DataGridView1.Item(0, Conta).Value
+                    DataGridView4.Item(1, DataGridView4.RowCount - 1).Value = DataGridView1.Item(1, Conta).Value
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub scarica()
+    End Sub
+
+    Private Sub Totali()
+    End Sub
+
+    Private Sub PreparaStatCLIServizi()
+    End Sub
+
+    Private Sub PreparaStatCLIProdotti()
+    End Sub
+
+    Private Sub sistema_temp()
+    End Sub
+
+    Private Sub SalvaSituazione()
+        On Error GoTo Gestore
+        If aperta = 1 Then
+            Dim Query As String
+            Dim SchedaLavoro As Integer = 0
+            Dim Conto As Integer
+            Dim DataCorrente As String = DateTimePicker1.Value.Month & "/" & DateTimePicker1.Value.Day & "/" & DateTimePicker1.Value.Year
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+            Query = "SELECT count(*) FROM SchedeLavoro WHERE Data=?"
+            Dim objCommand As New OleDb.OleDbCommand(Query, objConnection)
+            objCommand.Parameters.AddWithValue("?", DataCorrente)
+            Dim objReader As OleDb.OleDbDataReader = objCommand.ExecuteReader
+            objReader.Read()
+            Conto = objReader.Item(0)
+            objReader.Close()
+            If Conto = 0 Then
+                Query = "INSERT INTO SchedeLavoro (Data,FondoCassa,Incasso,Contanti,Carta,Assegni) VALUES (?,?,?,?,?,?)"
+                Dim objCommand1 As New OleDb.OleDbCommand(Query, objConnection)
+                objCommand1.Parameters.AddWithValue("?", DataCorrente)
+                objCommand1.Parameters.AddWithValue("?", FondoCassa)
+                objCommand1.Parameters.AddWithValue("?", Incasso)
+                objCommand1.Parameters.AddWithValue("?", Contanti)
+                objCommand1.Parameters.AddWithValue("?", Carta)
+                objCommand1.Parameters.AddWithValue("?", Assegni)
+                objCommand1.ExecuteNonQuery()
+            End If
+            Query = "SELECT ID FROM SchedeLavoro WHERE Data=?"
+            Dim objCommand2 As New OleDb.OleDbCommand(Query, objConnection)
+            objCommand2.Parameters.AddWithValue("?", DataCorrente)
+            objReader = objCommand2.ExecuteReader
+            objReader.Read()
+            SchedaLavoro = objReader.Item(0)
+            objReader.Close()
+
+            'lista di attesa
+            Query = "DELETE FROM ContenutoLavoroAttesa WHERE SchedaLavoro=?"
+            Dim objCommand3 As New OleDb.OleDbCommand(Query, objConnection)
+            objCommand3.Parameters.AddWithValue("?", SchedaLavoro)
+            objCommand3.ExecuteNonQuery()
+            For Conta = 0 To DataGridView3.RowCount - 1
+                Query = "INSERT INTO ContenutoLavoroAttesa (SchedaLavoro,IDCliente) VALUES (?,?)"
+                Dim objCommand4 As New OleDb.OleDbCommand(Query, objConnection)
+                objCommand4.Parameters.AddWithValue("?", SchedaLavoro)
+                objCommand4.Parameters.AddWithValue("?", DataGridView3.Item(0, Conta).Value)
+                objCommand4.ExecuteNonQuery()
+            Next
+
+            'sezione 1
+            Query = "DELETE FROM ContenutoLavoroLavorazione WHERE SchedaLavoro=?"
+            Dim objCommand5 As New OleDb.OleDbCommand(Query, objConnection)
+            objCommand5.Parameters.AddWithValue("?", SchedaLavoro)
+            objCommand5.ExecuteNonQuery()
+            For Conta = 0 To DataGridView1.RowCount - 1
+                Query = "INSERT INTO ContenutoLavoroLavorazione (SchedaLavoro,IDCliente,IDServizio,IDProdotto,IDOperatore) VALUES (?,?,?,?,?)"
+                Dim objCommand6 As New OleDb.OleDbCommand(Query, objConnection)
+                objCommand6.Parameters.AddWithValue("?", SchedaLavoro)
+                objCommand6.Parameters.AddWithValue("?", DataGridView1.Item(0, Conta).Value)
+                objCommand6.Parameters.AddWithValue("?", DataGridView1.Item(2, Conta).Value)
+                objCommand6.Parameters.AddWithValue("?", DataGridView1.Item(4, Conta).Value)
+                objCommand6.Parameters.AddWithValue("?", DataGridView1.Item(6, Conta).Value)
+                objCommand6.ExecuteNonQuery()
+            Next
+
+            'resoconto
+            Query = "DELETE FROM ContenutoLavoroResoconto WHERE SchedaLavoro=?"
+            Dim objCommand7 As New OleDb.OleDbCommand(Query, objConnection)
+            objCommand7.Parameters.AddWithValue("?", SchedaLavoro)
+            objCommand7.ExecuteNonQuery()
+            Query = "DELETE FROM ContenutoLavoroResocontoServizi WHERE SchedaLavoro=?"
+            Dim objCommand8 As New OleDb.OleDbCommand(Query, objConnection)
+            objCommand8.Parameters.AddWithValue("?", SchedaLavoro)
+            objCommand8.ExecuteNonQuery()
+            Query = "DELETE FROM ContenutoLavoroResocontoProdotti WHERE SchedaLavoro=?"
+            Dim objCommand9 As New OleDb.OleDbCommand(Query, objConnection)
+            objCommand9.Parameters.AddWithValue("?", SchedaLavoro)
+            objCommand9.ExecuteNonQuery()
+            If TextBox9.Text <> "" Then
+                Query = "INSERT INTO ContenutoLavoroResoconto (SchedaLavoro,IDCliente,IVA,SCONTO) VALUES (?,?,?,?)"
+                Dim objCommand10 As New OleDb.OleDbCommand(Query, objConnection)
+                objCommand10.Parameters.AddWithValue("?", SchedaLavoro)
+                objCommand10.Parameters.AddWithValue("?", ClienteServito)
+                objCommand10.Parameters.AddWithValue("?", IVA)
+                objCommand10.Parameters.AddWithValue("?", SCONTO)
+                objCommand10.ExecuteNonQuery()
+                For Conta1 = 0 To DataGridView5.RowCount - 1
+                    Dim Checkx As String = "NO"
+                    If DataGridView5.Item(1, Conta1).Value = True Then Checkx = "SI"
+                    Query = "INSERT INTO ContenutoLavoroResocontoServizi (SchedaLavoro,IDServizio,Checkx,Prezzo) VALUES (?,?,?,?)"
+                    Dim objCommand11 As New OleDb.OleDbCommand(Query, objConnection)
+                    objCommand11.Parameters.AddWithValue("?", SchedaLavoro)
+                    objCommand11.Parameters.AddWithValue("?", DataGridView5.Item(0, Conta1).Value)
+                    objCommand11.Parameters.AddWithValue("?", Checkx)
+                    objCommand11.Parameters.AddWithValue("?", DataGridView5.Item(3, Conta1).Value)
+                    objCommand11.ExecuteNonQuery()
+                Next
+                For Conta1 = 0 To DataGridView6.RowCount - 1
+                    Dim Checkx As String = "NO"
+                    If DataGridView6.Item(1, Conta1).Value = True Then Checkx = "SI"
+                    Query = "INSERT INTO ContenutoLavoroResocontoProdotti (SchedaLavoro,IDProdotto,Checkx,Prezzo) VALUES (?,?,?,?)"
+                    Dim objCommand12 As New OleDb.OleDbCommand(Query, objConnection)
+                    objCommand12.Parameters.AddWithValue("?", SchedaLavoro)
+                    objCommand12.Parameters.AddWithValue("?", DataGridView6.Item(0, Conta1).Value)
+                    objCommand12.Parameters.AddWithValue("?", Checkx)
+                    objCommand12.Parameters.AddWithValue("?", DataGridView6.Item(3, Conta1).Value)
+                    objCommand12.ExecuteNonQuery()
+                Next
+            End If
+        End If
+Gestore:
+        If Err.Number <> 0 Then
+            MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
+            System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        End If
+    End Sub
+
 End Class

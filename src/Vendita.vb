@@ -670,4 +670,23 @@ Handleerr:
         calcolagiacenza()
     End Sub
 
+
+    Private Sub riempiFogliRitiro()
+    End Sub
+
+    Private Sub caricaDIPENDENTI()
+    End Sub
+
+    Private Sub riempicampidamerce2()
+    End Sub
+
+    Private Sub provabottone()
+    End Sub
+
+    Private Sub attivasecondostep()
+    End Sub
+
+    Private Sub calcolagiacenza()
+    End Sub
+
 End Class

@@ -134,7 +134,7 @@ Partial Public Class VisualFattura
             End If
             e.Graphics.DrawString(Stringa, Font10, Brushes.Black, 210, 175)
         Else
-            If ComboBox10.Text <> " " Then
+            If ComboBox11.Text <> " " Then
                 Stringa = ComboBox7.Text & "/" & ComboBox1.Text & "/" & ComboBox11.Text    'NUMERO DI DOCUMENTO
             Else
                 Stringa = ComboBox7.Text & "/" & ComboBox1.Text

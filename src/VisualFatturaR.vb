@@ -187,4 +187,151 @@ gestioneerrori:
     Dim FIVA2 As Integer
     Dim FIVA3 As Integer
     Dim FIVA4 As Integer
+    Private Sub riempiartiva()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim ris As String, comm As Object, numreg As Integer
+        comm = "SELECT count(*) FROM ARTIVA "
+        Dim myCommand1 As New OleDbCommand(comm, objConnection)
+        Dim myReader1 As OleDbDataReader = myCommand1.ExecuteReader
+        myReader1.Read()
+        numreg = myReader1.Item((0))
+        myReader1.Close()
+        comm = "SELECT ARTIVA FROM ARTIVA "
+        Dim myCommand As New OleDbCommand(comm, objConnection)
+        Dim myReader As OleDbDataReader = myCommand.ExecuteReader()
+        If numreg > 0 Then
+            For i As Integer = 0 To numreg - 1
+                myReader.Read()
+                ris = myReader(0).ToString
+                ComboBox6.Items.Add(ris)
+            Next
+            myReader.Close()
+        End If
+    End Sub
+
+    '---------------------------------
+    'CANCELLA TUTTI I DATI NEL DATAGRIDVIEW
+    '---------------------------------
+    Private Sub cancellafattura()
+        DataGridView1.Rows.Clear()
+        For i = 0 To 3
+            DataGridView2.Rows(i).Cells(0).Value = "0,00"
+            DataGridView2.Rows(i).Cells(2).Value = "0,00"
+            DataGridView2.Rows(i).Cells(3).Value = "0,00"
+        Next
+        DataGridView3.Rows(0).Cells(0).Value = "0,00"
+        DataGridView3.Rows(0).Cells(1).Value = "0,00"
+        TextBox20.Text = ""
+        TextBox19.Text = ""
+        TextBox21.Text = ""
+        TextBox3.Text = ""
+        TextBox4.Text = ""
+        TextBox5.Text = ""
+        TextBox7.Text = ""
+        TextBox18.Text = ""
+        TextBox8.Text = ""
+        TextBox9.Text = ""
+        TextBox22.Text = ""
+        TextBox23.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' Fills the year filter (ComboBox10) with the distinct years of the registered invoices.
+    ''' </summary>
+    Private Sub filtroanno()
+        On Error GoTo CentroErrori
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim comm = "SELECT count(*) FROM (SELECT DISTINCT Anno FROM FattureR WHERE Numerazione='')"
+        Dim myCommand1 As New OleDbCommand(comm, objConnection)
+        Dim myReader1 As OleDbDataReader = myCommand1.ExecuteReader
+        myReader1.Read()
+        Dim numreg As Integer = myReader1.Item(0)
+        myReader1.Close()
+        ComboBox10.Items.Clear()
+        If numreg <> 0 Then
+            Dim comm1 = "SELECT Anno FROM (SELECT DISTINCT Anno FROM FattureR WHERE Numerazione='')"
+            Dim myCommand As New OleDbCommand(comm1, objConnection)
+            Dim myReader As OleDbDataReader = myCommand.ExecuteReader()
+            For i As Integer = 0 To numreg - 1
+                myReader.Read()
+                ComboBox10.Items.Add(myReader(0))
+            Next
+            myReader.Close()
+            ComboBox10.Text = "Selezionare un Anno."
+        Else
+            ComboBox10.Text = "Nessuna fattura registrata"
+        End If
+        Exit Sub
+CentroErrori:
+        MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.", vbOKOnly)
+        File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+    End Sub
+
+    ''' <summary>
+    ''' Lists the registered invoices in DataGridView4, newest first, only those of the year in
+    ''' ComboBox10 once one is chosen: Anno, Mese, Giorno, supplier's number (NumeroRBis), archive
+    ''' number and supplier. An invoice without a ClienteFatturaR row gets the "Nessun Dato"
+    ''' placeholder.
+    ''' </summary>
+    Private Sub riempiGRIGLIAfatture()
+        On Error GoTo CentroErrori
+        DataGridView4.Rows.Clear()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim a As String = ""
+        If IsNumeric(ComboBox10.Text) Then a = " AND Anno=?"
+        Dim mySQL As String = "SELECT count(*) FROM FattureR WHERE Numerazione=''" & a
+        Dim myCommand As New OleDbCommand(mySQL, objConnection)
+        If a <> "" Then myCommand.Parameters.AddWithValue("?", CInt(ComboBox10.Text))
+        Dim myReader As OleDbDataReader = myCommand.ExecuteReader
+        myReader.Read()
+        Dim numRows As Integer = myReader(0)
+        myReader.Close()
+
+        If numRows <> 0 Then
+            mySQL = "SELECT ID,Numero,NumeroRBis,Giorno,Mese,Anno FROM FattureR WHERE Numerazione=''" & a & " ORDER BY Anno DESC,Numero DESC"
+            Dim myCommand2 As New OleDbCommand(mySQL, objConnection)
+            If a <> "" Then myCommand2.Parameters.AddWithValue("?", CInt(ComboBox10.Text))
+            Dim myReader2 As OleDbDataReader = myCommand2.ExecuteReader
+            For i As Integer = 0 To numRows - 1
+                myReader2.Read()
+                DataGridView4.Rows.Add(1)
+                DataGridView4.Rows(i).Cells(0).Value = myReader2(5).ToString
+                DataGridView4.Rows(i).Cells(1).Value = myReader2(4).ToString
+                DataGridView4.Rows(i).Cells(2).Value = myReader2(3).ToString
+                DataGridView4.Rows(i).Cells(3).Value = myReader2(2).ToString
+                DataGridView4.Rows(i).Cells(4).Value = myReader2(1).ToString
+                mySQL = "SELECT count(*) FROM ClienteFatturaR WHERE Fattura=?"
+                Dim myCommand3 As New OleDbCommand(mySQL, objConnection)
+                myCommand3.Parameters.AddWithValue("?", myReader2(0))
+                Dim myReader3 As OleDbDataReader = myCommand3.ExecuteReader
+                myReader3.Read()
+                Dim numrows2 As Integer = myReader3(0)
+                myReader3.Close()
+                If numrows2 > 0 Then
+                    mySQL = "SELECT RagSociale,Cognome,Nome,Intestazione FROM ClienteFatturaR WHERE Fattura=?"
+                    Dim myCommand4 As New OleDbCommand(mySQL, objConnection)
+                    myCommand4.Parameters.AddWithValue("?", myReader2(0))
+                    Dim myReader4 As OleDbDataReader = myCommand4.ExecuteReader
+                    myReader4.Read()
+                    If myReader4(3).ToString = "R" Or (myReader4(1).ToString = "" And myReader4(2).ToString = "") Then
+                        DataGridView4.Rows(i).Cells(5).Value = myReader4(0).ToString
+                    Else
+                        DataGridView4.Rows(i).Cells(5).Value = myReader4(1).ToString & " " & myReader4(2).ToString
+                    End If
+                    myReader4.Close()
+                Else
+                    DataGridView4.Rows(i).Cells(5).Value = "Nessun Dato"
+                    mySQL = "INSERT INTO ClienteFatturaR (Fattura,RagSociale,Cognome,Nome,Via,N,CAP,Città,Piva,CF,Stato,Provincia,Intestazione) VALUES (?,'Nessun Dato','','','','','','','','','','','R')"
+                    Dim MyCmd12 As New OleDbCommand(mySQL, objConnection)
+                    MyCmd12.Parameters.AddWithValue("?", myReader2(0))
+                    Dim Serie1 = MyCmd12.ExecuteScalar
+                End If
+            Next
+            myReader2.Close()
+        End If
+        Exit Sub
+CentroErrori:
+        MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.", vbOKOnly)
+        File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+    End Sub
 End Class

@@ -1,0 +1,10 @@
+#!/bin/bash
+# Builds the program and its tests, then runs the tests under Mono (needs a display: DISPLAY or Xvfb).
+set -e
+cd "$(dirname "$0")"
+dotnet build -nologo -v q tests/Principale.Tests.vbproj
+export MONO_IOMAP=all LANG=it_IT.UTF-8
+out=tests/bin/Debug
+# The runner is copied beside the tests so that the program's Application.StartupPath is that folder.
+cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/* "$out"/
+mono "$out"/xunit.console.exe "$out"/Principale.Tests.dll -parallel none
