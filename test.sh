@@ -7,4 +7,4 @@ export MONO_IOMAP=all LANG=it_IT.UTF-8
 out=tests/bin/Debug
 # The runner is copied beside the tests so that the program's Application.StartupPath is that folder.
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/* "$out"/
-mono "$out"/xunit.console.exe "$out"/Principale.Tests.dll -parallel none
+mono "$out"/xunit.console.exe "$out"/Principale.Tests.dll -parallel none -noshadow

@@ -18,6 +18,7 @@ Friend Module Ambiente
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not TypeOf f Is Global.Principale.Principale Then f.Close()
         Next
+        Application.DoEvents()
         Dim percorso As String = Path.Combine(Application.StartupPath, "Database.mdb")
         If File.Exists(percorso) Then File.Delete(percorso)
         SqliteConnection.CreateFile(percorso)
@@ -44,6 +45,29 @@ Friend Module Ambiente
                 f.Close()
             End If
         Next
+    End Sub
+
+    ' Starts the program as a new user meets it: a new database, the main window, the trial, and
+    ' the administrator account that the first start asks for. The menus are then enabled.
+    Public Sub Avvia(Optional ByVal utente As String = "admin", Optional ByVal password As String = "admin")
+        Chiudi()
+        NuovoDatabase()
+        Forms.Principale.Show()
+        Application.DoEvents()
+        Dim ins As InsUtente = Forms.InsUtente
+        ins.TextBox1.Text = utente
+        ins.TextBox3.Text = password
+        ins.TextBox4.Text = password
+        Premi(ins.Button1)
+    End Sub
+
+    ' Closes the main window, so that the next start runs its Load again.
+    Public Sub Chiudi()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not TypeOf f Is Global.Principale.Principale Then f.Close()
+        Next
+        If Forms.Principale.Visible Then Forms.Principale.Close()
+        Forms.Principale = Nothing
     End Sub
 
     Public Function Sql(ByVal query As String) As Object
