@@ -363,6 +363,7 @@ error_handler:
     End Function
 
     Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click
+        Principale.TextSchedaCli.Text = "1"
         SchedaCliente.MdiParent = Principale
         SchedaCliente.Show()
     End Sub

@@ -45,8 +45,8 @@ Partial Public Class AnagraficaClienti
         riempilista2()
     End Sub
     ''' <summary>
-    ''' Lists every client that has at least one Servito row with Insoluto &gt; 0, with one grid row
-    ''' per client.
+    ''' Lists every client that has at least one Servito row with Insoluto &lt; 0 (an amount still
+    ''' owed, as SchedaLavoro records it), with one grid row per client.
     ''' </summary>
     Private Sub riempilista2()
         Dim todate As String
@@ -57,7 +57,7 @@ Partial Public Class AnagraficaClienti
         End If
         Dim stringasql As String
 
-        stringasql = "SELECT Count(*) FROM (SELECT distinct(IDCliente) FROM Servito WHERE Insoluto>0)"
+        stringasql = "SELECT Count(*) FROM (SELECT distinct(IDCliente) FROM Servito WHERE Insoluto<0)"
         Dim objCmd As System.Data.OleDb.OleDbCommand
 
         objCmd = New System.Data.OleDb.OleDbCommand(stringasql, objConnection)
@@ -83,7 +83,7 @@ Partial Public Class AnagraficaClienti
                 Button3.Enabled = False
                 Button5.Enabled = False
             End If
-            stringasql = "SELECT IDCliente FROM (SELECT distinct(IDCliente) FROM Servito WHERE Insoluto>0)"
+            stringasql = "SELECT IDCliente FROM (SELECT distinct(IDCliente) FROM Servito WHERE Insoluto<0)"
             Dim objCmd6 As System.Data.OleDb.OleDbCommand
             objCmd6 = New System.Data.OleDb.OleDbCommand(stringasql, objConnection)
             Dim objReader6 As System.Data.OleDb.OleDbDataReader
@@ -211,13 +211,13 @@ Partial Public Class AnagraficaClienti
                 Dim sBufferDate As Date
                 ' Example: a birth date of 25 March gives "3/25/1980". Under an Italian culture
                 ' TryParse fails, so giornotrovatosql = 3 and mesetrovatasql = 25, and the
-                ' comparison below keeps the row when the picker shows 25 March. Which branch runs
-                ' depends on the machine's culture.
+                ' comparison below keeps the row when the picker shows 25 March. Whichever branch
+                ' runs, giornotrovatosql takes the month and mesetrovatasql the day.
                 datastringa = datatrovatasql.Month & "/" & datatrovatasql.Day & "/" & datatrovatasql.Year
                 If DateTime.TryParse(datastringa, sBufferDate) = True Then
                     'dd-mm-yyyy format
-                    mesetrovatasql = datatrovatasql.Month
-                    giornotrovatosql = datatrovatasql.Day
+                    giornotrovatosql = datatrovatasql.Month
+                    mesetrovatasql = datatrovatasql.Day
                 Else
                     'mm-dd-yyyy format
                     giornotrovatosql = datatrovatasql.Month
@@ -399,8 +399,8 @@ Partial Public Class AnagraficaClienti
                 datastringa = datatrovatasql.Month & "/" & datatrovatasql.Day & "/" & datatrovatasql.Year
                 If DateTime.TryParse(datastringa, sBufferDate) = True Then
                     'dd-mm-yyyy format
-                    mesetrovatasql = datatrovatasql.Month
-                    giornotrovatosql = datatrovatasql.Day
+                    giornotrovatosql = datatrovatasql.Month
+                    mesetrovatasql = datatrovatasql.Day
                 Else
                     'mm-dd-yyyy format
                     giornotrovatosql = datatrovatasql.Month

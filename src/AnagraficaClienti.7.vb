@@ -69,11 +69,11 @@ Partial Public Class AnagraficaClienti
 
     End Sub
 
-    'RIEMPI DataGridView1 DATI  SERVIZI
+    'RIEMPI DataGridView2 DATI  SERVIZI
     Private Sub riempiServiziIporto()
         On Error GoTo gestione
         Dim TrovatoServizio As Integer, i As Integer = 0
-        DataGridView1.Rows.Clear()
+        DataGridView2.Rows.Clear()
         If (objConnection.State = ConnectionState.Closed) Then objConnection.Open()
         Dim TotServizi As Integer
 

@@ -44,7 +44,7 @@ Partial Public Class AnagraficaClienti
             ' literal early.
             TEXTOPERAZIONI1 = TEXTOPERAZIONI1.Replace("'", "''")
             ' Minutes are not zero-padded, so 9:05 is stored as 9:5.
-            Stringa = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','" & "Attivato il cliente " & DataGridView1.Item(1, DataGridView1.CurrentRow.Index).Value.ToString.Replace("'", "''") & " (" & DataGridView1.Item(2, DataGridView1.CurrentRow.Index).Value.ToString.Replace("'", "''") & " " & DataGridView1.Item(3, DataGridView1.CurrentRow.Index).Value.ToString.Replace("'", "''") & ") " & "','" & TEXTOPERAZIONI1 & "');"
+            Stringa = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','" & IIf(VAR = "NO", "Disattivato", "Attivato") & " il cliente " & DataGridView1.Item(1, DataGridView1.CurrentRow.Index).Value.ToString.Replace("'", "''") & " (" & DataGridView1.Item(2, DataGridView1.CurrentRow.Index).Value.ToString.Replace("'", "''") & " " & DataGridView1.Item(3, DataGridView1.CurrentRow.Index).Value.ToString.Replace("'", "''") & ") " & "','" & TEXTOPERAZIONI1 & "');"
             objCommand = New System.Data.OleDb.OleDbCommand(Stringa, objConnection).ExecuteScalar()
             ' The grid is reloaded only after both the update and the log insert succeed. An error
             ' in either jumps to errHandler and leaves the old rows on screen.
@@ -395,6 +395,7 @@ errHandler:
             NumPagParziale = 1
             NumPagine = Int(DataGridView1.RowCount * 2)
             riga = 0
+            PaginaPari = 0
         Else
             e.HasMorePages = True
             NumPagParziale += 1

@@ -761,11 +761,34 @@ ErrHand:
     End Function
 
     Private Sub Button30_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button30.Click
-
+        PrintPreviewDialog1 = New PrintPreviewDialog()
+        PrintPreviewDialog1.Document = PrintDocument3
+        If Principale.TextBox8.Text <> "" Then
+            PrintPreviewDialog1.Document.PrinterSettings.PrinterName = Principale.TextBox8.Text
+        End If
+        PrintPreviewDialog1.ShowDialog()
     End Sub
 
+    ''' <summary>
+    ''' The selected slip on the ArcImg "Bollettino Intero" form: payee (ComboBox6), code, amount,
+    ''' contents and customer, stamped as paid when it is.
+    ''' </summary>
     Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
-
+        Dim Font1 As New Font("Arial", 10)
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim Comando As New OleDb.OleDbCommand("SELECT * FROM Bollettini WHERE ID=?", objConnection)
+        Comando.Parameters.AddWithValue("?", DataGridView6.Item(0, DataGridView6.CurrentRow.Index).Value)
+        Dim Dr As OleDb.OleDbDataReader = Comando.ExecuteReader
+        Dr.Read()
+        e.Graphics.DrawImage(ArcImg.PictureBox12.Image, 0, 0, 800, 370)
+        e.Graphics.DrawString(ComboBox6.Text, Font1, Brushes.Black, 60, 60)
+        e.Graphics.DrawString(Dr.Item(1).ToString, Font1, Brushes.Black, 500, 60)
+        If Not IsDBNull(Dr.Item(15)) Then e.Graphics.DrawString(Format(Dr.Item(15), "0.00"), Font1, Brushes.Black, 600, 100)
+        e.Graphics.DrawString(Dr.Item(14).ToString, Font1, Brushes.Black, 60, 140)
+        e.Graphics.DrawString(TextBox18.Text & " " & TextBox1.Text & " " & TextBox2.Text, Font1, Brushes.Black, 60, 220)
+        e.Graphics.DrawString(TextBox41.Text & " " & TextBox42.Text & " - " & TextBox43.Text & " " & TextBox3.Text, Font1, Brushes.Black, 60, 245)
+        If Dr.Item(7).ToString = "SI" Then e.Graphics.DrawImage(ArcImg.TimbroPagato.Image, 500, 150, 200, 100)
+        Dr.Close()
     End Sub
 
     Private Sub NumericUpDown9_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumericUpDown9.ValueChanged

@@ -6,7 +6,7 @@ Imports System.IO
 Partial Public Class CaricoMerceConFattura
     Inherits System.Windows.Forms.Form
 
-    Dim objConnection As OleDbConnection
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Dim objConnection3 As MySqlConnection
     Private IDRete As String
     Private NomeLocale As String
@@ -115,13 +115,13 @@ Partial Public Class CaricoMerceConFattura
 
         TextBox30.Text = CodiceBarra(1).ToString
         TextBox29.Text = CodiceBarra(4).ToString
-        ComboBox5.Text = ""
+        ComboBox6.Text = ""
 
-        ' RicIva runs only when column 7 equals one of the list's entries. Otherwise TextBox12 is
-        ' left as it is.
-        For I = 0 To ComboBox5.Items.Count - 1
-            If ComboBox5.Items(I).ToString = CodiceBarra(7).ToString Then
-                ComboBox5.SelectedText = CodiceBarra(7).ToString
+        ' Column 7 is the product's suggested VAT rate. RicIva runs only when it equals one of the
+        ' rates of ComboBox6. Otherwise TextBox29 is left as it is.
+        For I = 0 To ComboBox6.Items.Count - 1
+            If ComboBox6.Items(I).ToString = CodiceBarra(7).ToString Then
+                ComboBox6.SelectedText = CodiceBarra(7).ToString
                 RicIva()
                 Exit For
             End If
@@ -140,12 +140,12 @@ Err_Manager:
     End Sub
 
     ''' <summary>
-    ''' Strips VAT from TextBox12: 12.20 at a rate of 22 gives 10. 10 at 22 gives 8.19672, written
+    ''' Strips VAT from TextBox29: 12.20 at a rate of 22 gives 10. 10 at 22 gives 8.19672, written
     ''' as 8.197. With no matching rate, IVA is 0 and the price is unchanged.
     ''' </summary>
     Private Sub RicIva()
 
-        Dim prezzoDel As Double = TextBox12.Text
+        Dim prezzoDel As Double = TextBox29.Text
         Dim IVA As Integer
         Select Case ComboBox6.Text
             Case Principale.IVA1.Text
@@ -163,11 +163,11 @@ Err_Manager:
         Dim prezzoScorporato As Double = Math.Round(prezzoIVA, 2, MidpointRounding.AwayFromZero)
         Dim prezzoScorporato2 As Double = Math.Round(prezzoIVA, 3, MidpointRounding.AwayFromZero)
 
-        ' TextBox12 now holds the net price. Running this again would divide by the rate a second
+        ' TextBox29 now holds the net price. Running this again would divide by the rate a second
         ' time.
-        TextBox12.Text = prezzoScorporato2
+        TextBox29.Text = prezzoScorporato2
 
-        Button4.Enabled = False
+        Button6.Enabled = False
 
     End Sub
 

@@ -1,4 +1,5 @@
-﻿Partial Class CaricoMerceConFattura
+﻿<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class CaricoMerceConFattura
     Inherits System.Windows.Forms.Form
 
     'NOTA: la procedura che segue è richiesta da Progettazione Windows Form

@@ -44,7 +44,7 @@ Partial Public Class CaricoMerceConFattura
         diff = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value
 
 
-        If Int(TextBox14.Text) <> 0 Then
+        If Int(TextBox28.Text) <> 0 Then
             Dim ppn As Double
             Dim sco As Double
             Dim qt As Double
@@ -63,7 +63,7 @@ Partial Public Class CaricoMerceConFattura
         Else
             Double.TryParse(TextBox29.Text, np)
             np = Math.Round(np, 3, MidpointRounding.AwayFromZero).ToString() & FirstDec
-            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(8).Value = Math.Round(Math.Round(np + DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(9).Value * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value / 100 - DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value, 2, MidpointRounding.AwayFromZero)
+            DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value = Math.Round(Math.Round(np + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(9).Value * DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(6).Value / 100 - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value, 2, MidpointRounding.AwayFromZero)
 
         End If
 ErrorHandler:
@@ -162,6 +162,8 @@ ErrorHandler:
         TextBox21.Text = ""
         TextBox22.Text = ""
         TextBox18.Text = ""
+        DataGridView1.Rows.Clear()
+        totale()
 
         resetRiga()
     End Sub
@@ -435,7 +437,7 @@ ErrorHandler:
         Dim Utente As String
         Utente = My.Forms.Principale.TextBox6.Text
         Utente = Utente.Replace("'", "''")
-        mytext = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Registrata la Fattura N°" + TextBox1.Text.Replace("'", "''") + " del " + TextBox2.Text.Replace("'", "''") & "','" & Utente & "');"
+        mytext = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Registrata la Fattura N°" + TextBox34.Text.Replace("'", "''") + " del " + DateTimePicker2.Value.ToShortDateString & "','" & Utente & "');"
         Dim NewData4 As OleDb.OleDbDataAdapter
         Dim NewCmd4 As OleDb.OleDbCommand
         NewCmd4 = New OleDb.OleDbCommand(mytext, objConnection)
@@ -468,9 +470,13 @@ ErrorHandler:
 
     Private Sub Provabottone7()
         'TASTO INSERISCI RIGA
-        On Error Resume Next
-        Dim sconto As Double = (TextBox28.Text * 1)
-        Dim costoriga As Double = (TextBox29.Text * 1) * TextBox31.Text
+        Dim sconto As Double
+        Dim prezzo As Double
+        Dim quantita As Double
+        Double.TryParse(TextBox28.Text, sconto)
+        Double.TryParse(TextBox29.Text, prezzo)
+        Double.TryParse(TextBox31.Text, quantita)
+        Dim costoriga As Double = prezzo * quantita
         If TextBox31.Text <> "" And TextBox30.Text <> "" And TextBox29.Text <> "" And TextBox28.Text <> "" And ComboBox7.Text <> "" And ComboBox6.Text <> "" Then
             If sconto <= costoriga Then
                 Button7.Enabled = True

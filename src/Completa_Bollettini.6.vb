@@ -125,7 +125,7 @@ Partial Public Class Completa_Bollettini
         DateTimePicker5.Enabled = True
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         cancellacampi()
     End Sub
     Private Sub cancellacampi()

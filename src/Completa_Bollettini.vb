@@ -292,11 +292,214 @@ errore:
     End Sub
 
     Private Sub ControlloModuloSMS()
+        If Principale.TextBoxSMS.Text = "0" Then
+            Button27.Enabled = False
+        Else
+            Button27.Enabled = True
+        End If
     End Sub
 
+    ''' <summary>
+    ''' Generates this customer's slip of the year in NumericUpDown1 with the services not yet on a
+    ''' slip, as Gestione Bollettini does for each customer: payee ComboBox6, due date
+    ''' DateTimePicker9. With RadioButton2 it replaces the slip whose code is in TextBox40, deleted
+    ''' by then: it keeps that code and, when CheckBox5 is checked, is born paid on DateTimePicker10
+    ''' with the method of RadioButton5/6/7 (what the batch loads from the slip it replaces).
+    ''' </summary>
     Private Sub BottoneGenera()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim objCmd As New OleDbCommand("SELECT count(*) FROM DatiBollettiniM WHERE Intestato=?", objConnection)
+        objCmd.Parameters.AddWithValue("?", ComboBox6.Text)
+        Dim objReader As OleDbDataReader = objCmd.ExecuteReader()
+        objReader.Read()
+        Dim conta As Integer = objReader.Item(0)
+        objReader.Close()
+        If conta = 0 Then
+            MsgBox("Prima di poter generare bollettini si devono inserire i 'Dati Bollettini'.", vbCritical)
+            Exit Sub
+        End If
+        objCmd = New OleDbCommand("SELECT count(*) FROM TORVALIOPermessi WHERE Descrizione='GeneraBollettini' AND Stato1<>'Free'", objConnection)
+        objReader = objCmd.ExecuteReader()
+        objReader.Read()
+        Dim occupato As Integer = objReader.Item(0)
+        objReader.Close()
+        If occupato > 0 Then
+            MsgBox("Generazione bollettini in corso su un'altra postazione!", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Dim tmpReply As OleDbDataAdapter
+        tmpReply = New OleDbCommand("UPDATE TORVALIOPermessi SET Stato1='Occupato' WHERE Descrizione='GeneraBollettini'", objConnection).ExecuteScalar
+        Dim Anno As Integer = CInt(NumericUpDown1.Value)
+        objCmd = New OleDbCommand("SELECT count(*) FROM ServiziCliente WHERE IDCliente=? AND Anno=? AND IDBollettino=0", objConnection)
+        objCmd.Parameters.AddWithValue("?", ID)
+        objCmd.Parameters.AddWithValue("?", Anno)
+        objReader = objCmd.ExecuteReader()
+        objReader.Read()
+        Dim contaServizi As Integer = objReader.Item(0)
+        objReader.Close()
+        If contaServizi > 0 Then
+            Dim CodBar As String
+            Dim Sostituisce As Boolean = (RadioButton2.Checked = True And TextBox40.Text <> "") AndAlso controlloESISTENZABollettini(TextBox40.Text) = 1
+            If Sostituisce Then
+                CodBar = TextBox40.Text
+            Else
+                CodBar = generaCODBARBollettini()
+            End If
+            Dim Pagato As Boolean = Sostituisce And CheckBox5.Checked
+            objCmd = New OleDbCommand("SELECT Intestato,CC,IBAN FROM DatiBollettiniM WHERE Intestato=?", objConnection)
+            objCmd.Parameters.AddWithValue("?", ComboBox6.Text)
+            objReader = objCmd.ExecuteReader()
+            objReader.Read()
+            Dim Intestato As String = objReader.Item(0).ToString
+            Dim CC As String = objReader.Item(1).ToString
+            Dim IBAN As String = objReader.Item(2).ToString
+            objReader.Close()
+            objCmd = New OleDbCommand("SELECT RagioneSociale,Cognome,Nome,ResVia,ResN,CodiceFiscale,Piva,ResCap,ResCitta,ResProvincia,DittaPrivato,IDAgente,NomeAgente FROM Anagrafica WHERE ID=?", objConnection)
+            objCmd.Parameters.AddWithValue("?", ID)
+            objReader = objCmd.ExecuteReader()
+            objReader.Read()
+            Dim Cliente(12) As String
+            For c As Integer = 0 To 12
+                Cliente(c) = objReader.Item(c).ToString.TrimStart(Chr(32), Chr(0))
+            Next
+            objReader.Close()
+            Dim ModPag As String = ""
+            If RadioButton5.Checked = True Then ModPag = "Contanti"
+            If RadioButton6.Checked = True Then ModPag = "Assegni"
+            If RadioButton7.Checked = True Then ModPag = "Posta"
+            tmpReply = New OleDbCommand("UPDATE Anagrafica SET Attivo='SI' WHERE ID=" & ID, objConnection).ExecuteScalar
+            objCmd = New OleDbCommand("INSERT INTO Bollettini (CODBAR,Generato,DataGen,DataScad,Stampato,Spedito,Pagato,Anno,IDCliente,IDAgente,NomeAgente,Versato,Prefisso,IBAN,ModPag,DataPag) VALUES (?,'SI',?,?,'NO','NO',?,?,?,?,?,'NO',?,?,?,?)", objConnection)
+            objCmd.Parameters.AddWithValue("?", CodBar)
+            objCmd.Parameters.Add("?", OleDbType.Date).Value = Date.Today
+            objCmd.Parameters.Add("?", OleDbType.Date).Value = DateTimePicker9.Value.Date
+            If Pagato Then
+                objCmd.Parameters.AddWithValue("?", "SI")
+            Else
+                objCmd.Parameters.AddWithValue("?", "NO")
+            End If
+            objCmd.Parameters.AddWithValue("?", Anno)
+            objCmd.Parameters.AddWithValue("?", ID)
+            objCmd.Parameters.AddWithValue("?", Val(Cliente(11)))
+            objCmd.Parameters.AddWithValue("?", Cliente(12))
+            objCmd.Parameters.AddWithValue("?", Principale.PrefBoll.Text)
+            objCmd.Parameters.AddWithValue("?", IBAN)
+            If Pagato Then
+                objCmd.Parameters.AddWithValue("?", ModPag)
+                objCmd.Parameters.Add("?", OleDbType.Date).Value = DateTimePicker10.Value.Date
+            Else
+                objCmd.Parameters.AddWithValue("?", "")
+                objCmd.Parameters.AddWithValue("?", DBNull.Value)
+            End If
+            tmpReply = objCmd.ExecuteScalar
+            objReader = New OleDbCommand("SELECT MAX(ID) FROM Bollettini", objConnection).ExecuteReader()
+            objReader.Read()
+            Dim IDBollettino As Integer = objReader.Item(0)
+            objReader.Close()
+            ' Each service goes on the slip with its code and year, as AggiungiContenutoMulti writes it.
+            objCmd = New OleDbCommand("SELECT ID,Descrizione,CodBol,Prezzo FROM ServiziCliente WHERE IDCliente=? AND Anno=? AND IDBollettino=0 ORDER BY ID", objConnection)
+            objCmd.Parameters.AddWithValue("?", ID)
+            objCmd.Parameters.AddWithValue("?", Anno)
+            objReader = objCmd.ExecuteReader()
+            Dim Importo As Double = 0
+            Dim Contenuto As String = ""
+            For s As Integer = 0 To contaServizi - 1
+                objReader.Read()
+                Dim CodiceServizio As String = ""
+                If objReader.Item(2).ToString <> "" Then CodiceServizio = objReader.Item(2).ToString & " " & Anno
+                Dim objCmd2 As New OleDbCommand("UPDATE ServiziCliente SET IDBollettino=? WHERE ID=?", objConnection)
+                objCmd2.Parameters.AddWithValue("?", IDBollettino)
+                objCmd2.Parameters.AddWithValue("?", objReader.Item(0))
+                tmpReply = objCmd2.ExecuteScalar
+                objCmd2 = New OleDbCommand("INSERT INTO ContenutoBollettini (IDBollettino,IDServizio,Codice,Descrizione,Prezzo,NomeServizio) VALUES (?,?,?,?,?,?)", objConnection)
+                objCmd2.Parameters.AddWithValue("?", IDBollettino)
+                objCmd2.Parameters.AddWithValue("?", objReader.Item(0))
+                objCmd2.Parameters.AddWithValue("?", CodiceServizio)
+                objCmd2.Parameters.AddWithValue("?", objReader.Item(1).ToString)
+                objCmd2.Parameters.AddWithValue("?", Val(objReader.Item(3)))
+                objCmd2.Parameters.AddWithValue("?", objReader.Item(1).ToString)
+                tmpReply = objCmd2.ExecuteScalar
+                If IsNumeric(objReader.Item(3)) Then Importo += CDbl(objReader.Item(3))
+                Contenuto &= " - " & CodiceServizio
+            Next
+            objReader.Close()
+            Importo = Math.Round(Importo, 2, MidpointRounding.AwayFromZero)
+            Contenuto = Contenuto.TrimStart(Chr(32), Chr(0)).TrimStart("-", Chr(0))
+            If Principale.PrefBoll.Text <> "" Then Contenuto = Principale.PrefBoll.Text & " " & Contenuto
+            Dim ImportoString As String = GestBollettini.CentesimiOK(Importo.ToString).Replace(",", "").PadLeft(10, "0")
+            objCmd = New OleDbCommand("UPDATE Bollettini SET Contenuto=?,Importo=?,CifraLettere=? WHERE ID=?", objConnection)
+            objCmd.Parameters.AddWithValue("?", Contenuto)
+            objCmd.Parameters.AddWithValue("?", Importo)
+            objCmd.Parameters.AddWithValue("?", GestBollettini.NumeroInLettere(ImportoString))
+            objCmd.Parameters.AddWithValue("?", IDBollettino)
+            tmpReply = objCmd.ExecuteScalar
+            ' Payer as AssegnaCliente writes it: "Company (Cognome Nome)", tax code for a private
+            ' customer ("P"), VAT number for a firm.
+            Dim Eseguito As String
+            If Cliente(0) = "" Then
+                Eseguito = Cliente(1) & " " & Cliente(2)
+            ElseIf Cliente(1) = "" And Cliente(2) = "" Then
+                Eseguito = Cliente(0)
+            Else
+                Eseguito = Cliente(0) & " (" & Cliente(1) & " " & Cliente(2) & ")"
+            End If
+            objCmd = New OleDbCommand("INSERT INTO ClienteBollettini (idbollettino,Eseguito,CoFisc,Indirizzo,Cap,Località) VALUES (?,?,?,?,?,?)", objConnection)
+            objCmd.Parameters.AddWithValue("?", IDBollettino)
+            objCmd.Parameters.AddWithValue("?", Eseguito.TrimStart(Chr(32), Chr(0)))
+            If Cliente(10) = "P" Then
+                objCmd.Parameters.AddWithValue("?", Cliente(5))
+            Else
+                objCmd.Parameters.AddWithValue("?", Cliente(6))
+            End If
+            objCmd.Parameters.AddWithValue("?", Cliente(3) & " " & Cliente(4))
+            objCmd.Parameters.AddWithValue("?", Cliente(7))
+            objCmd.Parameters.AddWithValue("?", Cliente(8) & " (" & Cliente(9) & ")")
+            tmpReply = objCmd.ExecuteScalar
+            objCmd = New OleDbCommand("INSERT INTO IntestazioneBollettini (Intestato,CC,IDBollettino) VALUES (?,?,?)", objConnection)
+            objCmd.Parameters.AddWithValue("?", Intestato)
+            objCmd.Parameters.AddWithValue("?", CC)
+            objCmd.Parameters.AddWithValue("?", IDBollettino)
+            tmpReply = objCmd.ExecuteScalar
+        End If
+        tmpReply = New OleDbCommand("UPDATE TORVALIOPermessi SET Stato1='Free' WHERE Descrizione='GeneraBollettini'", objConnection).ExecuteScalar
+        riempiserviziCliente()
+        riempibollettini()
     End Sub
 
+    ''' <summary>
+    ''' The next free 13-digit slip code starting with 100 whose last digit checks the first 12, as
+    ''' Gestione Bollettini numbers its slips.
+    ''' </summary>
+    Private Function generaCODBARBollettini() As String
+        Dim ultimocodbar As Long = 1000000000000
+        Dim numeri(13) As Integer
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim objReader As OleDbDataReader = New OleDbCommand("SELECT count(*) FROM Bollettini WHERE CODBAR LIKE '100%' AND LEN(CODBAR)=13", objConnection).ExecuteReader()
+        objReader.Read()
+        Dim numBoll As Integer = objReader.Item(0)
+        objReader.Close()
+        If numBoll > 0 Then
+            objReader = New OleDbCommand("SELECT MAX(CODBAR) FROM Bollettini WHERE CODBAR LIKE '100%' AND LEN(CODBAR)=13", objConnection).ExecuteReader()
+            objReader.Read()
+            ultimocodbar = objReader.Item(0)
+            objReader.Close()
+        End If
+        Do
+            For j As Integer = 1 To 13
+                numeri(j) = Int(ultimocodbar.ToString.Chars(j - 1).ToString)
+            Next
+            Dim totale As Integer = (numeri(2) + numeri(4) + numeri(6) + numeri(8) + numeri(10) + numeri(12)) * 3 + numeri(1) + numeri(3) + numeri(5) + numeri(7) + numeri(9) + numeri(11)
+            If (totale + numeri(13)) Mod 10 = 0 AndAlso controlloESISTENZABollettini(ultimocodbar) = 1 Then Exit Do
+            ultimocodbar = ultimocodbar + 1
+        Loop
+        Return ultimocodbar.ToString
+    End Function
+
+    ''' <summary>
+    ''' An open Gestione Bollettini shows the slips the batch made.
+    ''' </summary>
     Private Sub AGGGestioneBollettini()
+        For Each Finestra As Form In Application.OpenForms
+            If TypeOf Finestra Is GestBollettini Then CType(Finestra, GestBollettini).riempilistabollettini()
+        Next
     End Sub
 End Class

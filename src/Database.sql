@@ -715,3 +715,31 @@ CREATE TABLE IntestazioneRicevutaFiscale (
   Reg TEXT(255),
   Logo TEXT(255)
 );
+
+CREATE TABLE DatiMail (
+  ID LONG PRIMARY KEY,
+  Mail TEXT(255),
+  Password TEXT(255),
+  SMTP TEXT(255),
+  Porta LONG,
+  SSL TEXT(255)
+);
+
+CREATE TABLE Magazzini (
+  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  Nome TEXT(255)
+);
+
+CREATE TABLE IntestazioneDDT (
+  Fattura LONG,
+  Nome TEXT(255),
+  Via TEXT(255),
+  N TEXT(255),
+  CAP TEXT(255),
+  Citta TEXT(255),
+  Stato TEXT(255),
+  Piva TEXT(255),
+  CF TEXT(255),
+  Reg TEXT(255),
+  Logo TEXT(255)
+);

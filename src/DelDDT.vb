@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 Partial Public Class DelDDT
     Inherits System.Windows.Forms.Form
 
-    Dim objConnection As OleDbConnection
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Dim GIORNO As Integer
     Dim NumeroRighe As Integer
     Dim NumPagParziale As Integer
@@ -528,7 +528,7 @@ L6:
         e.Handled = True
     End Sub
 
-    Private Sub ComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox1.KeyPress
         e.Handled = True
     End Sub
 

@@ -48,22 +48,21 @@ Partial Public Class DelFattura
     Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
 
     ''' <summary>
-    ''' Must point to a connection before the form loads. Every loader opens it when closed and
-    ''' leaves it open.
+    ''' The database of the main form. Every loader opens it when closed and leaves it open.
     ''' </summary>
-    Private objConnection As OleDbConnection
+    Private objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Dim ARTIVA
     ''' <summary>
     ''' Online invoices are released only when TextBoxFOL is not 0 and neither ModFattura nor
     ''' InsFattura is visible.
     ''' </summary>
-    Private Sub DelFattura_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub DelFattura_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Principale.TextBoxFOL.Text <> 0 Then
             If ModFattura.Visible = False And InsFattura.Visible = False Then SbloccaFattureOnline()
         End If
     End Sub
 
-    Private Sub InsFattura_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub InsFattura_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Four rows, one per VAT rate: row i shows rate IVA(i+1). Amounts are strings with a comma
         ' as the decimal separator.
         DataGridView2.Rows.Add(4)

@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class DelFatturaR
     Inherits Form
 
-    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         On Error Resume Next
         Dim cmd As New OleDbCommand
         Dim sql As String

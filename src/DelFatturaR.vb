@@ -5,7 +5,7 @@
     ''' This handler runs once per printed page. The paging state lives in fields outside this
     ''' method and is reset only on the last page.
     ''' </summary>
-    Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' Until the handler is switched below, errors on opening the connection or drawing the
         ' background are passed over rather than aborting the page.
         On Error Resume Next

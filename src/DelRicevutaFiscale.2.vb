@@ -37,6 +37,7 @@ Partial Public Class DelRicevutaFiscale
         objdatareader.Read()
         NumeroClienti = objdatareader(0)
         objdatareader.Close()
+        ReDim CLIENTE(NumeroClienti)
         If NumeroClienti > 0 Then
             sSQL = "SELECT ID,RagioneSociale,Cognome,Nome FROM Anagrafica ORDER BY RagioneSociale, Cognome, Nome"
             objCommand = New OleDb.OleDbCommand(sSQL, objConnection)
@@ -75,7 +76,7 @@ Gestore:
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
         End If
-        sSQL = "SELECT * FROM Anagrafica WHERE ID=" & CLIENTE(ComboBox1.SelectedIndex) & ""
+        sSQL = "SELECT * FROM Anagrafica WHERE ID=" & CLIENTE(ComboBox8.SelectedIndex) & ""
         objCommand = New OleDb.OleDbCommand(sSQL, objConnection)
         ' SELECT * ties the ordinals below to the column order of Anagrafica, so any change to
         ' that order shifts every field.
@@ -91,7 +92,7 @@ Gestore:
         TextBox18.Text = objdatareader(11).ToString
         TextBox8.Text = objdatareader(17).ToString
         TextBox9.Text = objdatareader(4).ToString
-        TextBox6.Text = CLIENTE(ComboBox1.SelectedIndex)
+        TextBox6.Text = CLIENTE(ComboBox8.SelectedIndex)
         TextBox22.Text = objdatareader(31).ToString
         objdatareader.Close()
 

@@ -53,14 +53,14 @@ Partial Public Class DelRicevutaFiscale
     Friend WithEvents PrintDocument2 As Printing.PrintDocument
     Friend WithEvents PrintPreviewDialog1 As PrintPreviewDialog
 
-    Dim objConnection As OleDbConnection
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Dim ARTIVA
     Dim FIVA1 As Integer
     Dim FIVA2 As Integer
     Dim FIVA3 As Integer
     Dim FIVA4 As Integer
 
-    Private Sub InsFattura_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub InsFattura_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Rows 0 to 3 line up with the four rates IVA1 to IVA4, one row per rate, so the row index
         ' picks the rate in the Select Case below.
         DataGridView2.Rows.Add(4)

@@ -234,5 +234,6 @@ errore:
         caricaRincaro()
         ControlloModuloSMS()
         CaricaIBAN()
+        riempilistabollettini()
     End Sub
 End Class

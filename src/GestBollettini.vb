@@ -71,7 +71,23 @@ Partial Public Class GestBollettini
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Adds, free, the lock row that the slip generation takes and sbloccaB releases.
+    ''' </summary>
     Private Sub FixDB()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim cmd As New OleDbCommand("SELECT count(*) FROM TORVALIOPermessi WHERE Descrizione=?", objConnection)
+        cmd.Parameters.AddWithValue("?", "GeneraBollettini")
+        Dim Rdr As OleDbDataReader = cmd.ExecuteReader
+        Rdr.Read()
+        Dim numero As Integer = Rdr.Item(0)
+        Rdr.Close()
+        If numero = 0 Then
+            Dim cmd1 As New OleDbCommand("INSERT INTO TORVALIOPermessi (Descrizione,Stato1) VALUES (?,?)", objConnection)
+            cmd1.Parameters.AddWithValue("?", "GeneraBollettini")
+            cmd1.Parameters.AddWithValue("?", "Free")
+            Dim tmpReply = CType(cmd1.ExecuteScalar(), OleDbDataAdapter)
+        End If
     End Sub
 
     Private Sub riempicomboagenti()
@@ -133,10 +149,28 @@ errore:
         End If
     End Sub
 
+    ''' <summary>
+    ''' The surcharge on the "Domanda Unica" rows kept in the Rincaro row 0: percentage into
+    ''' TextBox18, DomandaUnica 'SI' checks CheckBox11.
+    ''' </summary>
     Private Sub caricaRincaro()
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim cmd As New OleDbCommand("SELECT Percentuale,DomandaUnica FROM Rincaro WHERE ID=0", objConnection)
+        Dim Rdr As OleDbDataReader = cmd.ExecuteReader
+        If Rdr.Read() Then
+            If IsNumeric(Rdr.Item(0)) Then TextBox18.Text = Rdr.Item(0).ToString
+            CheckBox11.Checked = (Rdr.Item(1).ToString = "SI")
+        End If
+        Rdr.Close()
+        TextBox18.Enabled = CheckBox11.Checked
     End Sub
 
     Private Sub ControlloModuloSMS()
+        If Principale.TextBoxSMS.Text = "0" Then
+            Button13.Enabled = False
+        Else
+            Button13.Enabled = True
+        End If
     End Sub
 
     ''' <summary>
@@ -166,7 +200,7 @@ errore:
     ''' Returns the amount with a comma and exactly two decimals, e.g. "12.5" gives "12,50" and "7"
     ''' gives "7,00".
     ''' </summary>
-    Function CentesimiOK(ByVal cifra As String) As String
+    Shared Function CentesimiOK(ByVal cifra As String) As String
         cifra = cifra.Replace(".", ",")
         Dim valore = ""
         If UBound(Split(cifra, ",")) = 1 Then
@@ -188,7 +222,7 @@ errore:
     ''' printed on a payment slip: euros in Italian words, a slash and the cents in figures, e.g.
     ''' "CENTOVENTITRE/50".
     ''' </summary>
-    Function NumeroInLettere(ByVal ImportoString As String) As String
+    Shared Function NumeroInLettere(ByVal ImportoString As String) As String
         Dim Unita() As String = {"", "uno", "due", "tre", "quattro", "cinque", "sei", "sette", "otto", "nove", "dieci", "undici", "dodici", "tredici", "quattordici", "quindici", "sedici", "diciassette", "diciotto", "diciannove"}
         Dim Decine() As String = {"", "", "venti", "trenta", "quaranta", "cinquanta", "sessanta", "settanta", "ottanta", "novanta"}
         Dim Euro As Long = CLng(ImportoString.Substring(0, ImportoString.Length - 2))

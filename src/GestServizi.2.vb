@@ -163,7 +163,8 @@ Partial Public Class GestServizi
         OpenFileDialog1.Filter = "Access 2003 (*.mdb)|*.mdb|Excel 2003 (*.xls)|*.xls|Excel 2007 (*.xlsx)|*.xlsx|All files (*.*)|*.*"
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             TextBox25.Text = OpenFileDialog1.FileName
-            RicavaNomeFoglio()
+            If Not TextBox25.Text.ToLower.EndsWith(".mdb") Then RicavaNomeFoglio()
+            CaricaFile()
         End If
     End Sub
     ''' <summary>
@@ -299,5 +300,138 @@ Partial Public Class GestServizi
 
         End If
         MsgBox("Importi processati :" & NumRec & " , importi arrotondati :" & Arrotondati & ". Per un aumento totale di € " & sistemadecimali(EurUItimiQuattro))
+    End Sub
+
+    ''' <summary>
+    ''' Reads the CUAA and ANNO of the chosen file (table Tabella of an .mdb, or the sheet Foglio of an
+    ''' .xls/.xlsx, first row = column names) into DataGridView6, with the customer whose CodiceFiscale
+    ''' is the CUAA; a CUAA of no customer keeps column 0 empty.
+    ''' </summary>
+    Private Sub CaricaFile()
+        On Error GoTo ChkErr
+        DataGridView6.Rows.Clear()
+        Dim ElencoCUAA As New List(Of String), ElencoANNO As New List(Of String)
+        If TextBox25.Text.ToLower.EndsWith(".mdb") Then
+            Dim objConnectionFile As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox25.Text & ";Persist Security Info=False")
+            If objConnectionFile.State = ConnectionState.Closed Then objConnectionFile.Open()
+            Dim Comm As New OleDb.OleDbCommand("SELECT CUAA,ANNO FROM Tabella", objConnectionFile)
+            Dim drF As OleDb.OleDbDataReader = Comm.ExecuteReader
+            While drF.Read()
+                ElencoCUAA.Add(drF(0).ToString.Trim)
+                ElencoANNO.Add(drF(1).ToString.Trim)
+            End While
+            drF.Close()
+            Comm.Dispose()
+            objConnectionFile.Close()
+        Else
+            Dim xlApp As New Excel.Application()
+            Dim xlWorkBook As Excel.Workbook
+            xlWorkBook = xlApp.Workbooks.Open(TextBox25.Text)
+            Dim xlWorksheet As Excel.Worksheet = xlWorkBook.Worksheets(Foglio)
+            Dim Righe As Integer = xlWorksheet.UsedRange.Rows.Count
+            Dim Colonne As Integer = xlWorksheet.UsedRange.Columns.Count
+            Dim ColCUAA As Integer = 0, ColANNO As Integer = 0
+            For c As Integer = 1 To Colonne
+                If UCase(Trim(CStr(xlWorksheet.Cells(1, c).Value))) = "CUAA" Then ColCUAA = c
+                If UCase(Trim(CStr(xlWorksheet.Cells(1, c).Value))) = "ANNO" Then ColANNO = c
+            Next
+            If ColCUAA > 0 And ColANNO > 0 Then
+                For r As Integer = 2 To Righe
+                    If Trim(CStr(xlWorksheet.Cells(r, ColCUAA).Value)) <> "" Then
+                        ElencoCUAA.Add(Trim(CStr(xlWorksheet.Cells(r, ColCUAA).Value)))
+                        ElencoANNO.Add(Trim(CStr(xlWorksheet.Cells(r, ColANNO).Value)))
+                    End If
+                Next
+            End If
+            xlApp.Workbooks.Close()
+            xlApp.Quit()
+            releaseObject(xlApp)
+            releaseObject(xlWorkBook)
+            If ColCUAA = 0 Or ColANNO = 0 Then
+                MsgBox("Il file in formato xls o xlsx deve contenere le colonne CUAA e ANNO.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+        End If
+        If objConnection.State = ConnectionState.Closed Then
+            objConnection.Open()
+        End If
+        For i As Integer = 0 To ElencoCUAA.Count - 1
+            DataGridView6.Rows.Add()
+            DataGridView6.Item(1, i).Value = ElencoCUAA(i)
+            DataGridView6.Item(2, i).Value = ElencoANNO(i)
+            Dim Comms As New OleDb.OleDbCommand("SELECT ID,RagioneSociale,Cognome,Nome,DomCitta FROM Anagrafica WHERE CodiceFiscale=?", objConnection)
+            Comms.Parameters.AddWithValue("?", ElencoCUAA(i))
+            Dim drC As OleDb.OleDbDataReader = Comms.ExecuteReader
+            If drC.Read() Then
+                DataGridView6.Item(0, i).Value = drC(0)
+                DataGridView6.Item(3, i).Value = drC(1).ToString
+                DataGridView6.Item(4, i).Value = drC(2).ToString
+                DataGridView6.Item(5, i).Value = drC(3).ToString
+                DataGridView6.Item(6, i).Value = drC(4).ToString
+            End If
+            drC.Close()
+            Comms.Dispose()
+        Next
+        Label19.Text = "Clienti del file: " & ElencoCUAA.Count
+        Exit Sub
+ChkErr:
+        MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
+        File.AppendAllText(Application.StartupPath + "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " + Err.Number.ToString + " Line:" + Err.Erl.ToString + " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description + vbNewLine)
+    End Sub
+
+    Private Sub TextBox18_TextChanged(sender As Object, e As EventArgs) Handles TextBox18.TextChanged
+        If TextBox18.Text <> "" Then
+            Button18.Enabled = True
+        Else
+            Button18.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Renews the service of code TextBox18 from the year NumericUpDown5 into NumericUpDown4 for the
+    ''' customers valido lets through and that do not have it yet; the D.U. price is recomputed by
+    ''' CalcolaPrezzoRinnovo, the others keep the price they had.
+    ''' </summary>
+    Private Sub Button18_Click(sender As Object, e As EventArgs) Handles Button18.Click
+        On Error GoTo ChkErr
+        If objConnection.State = ConnectionState.Closed Then
+            objConnection.Open()
+        End If
+        Dim strSQL = "SELECT IDCliente,Codice,Descrizione,Prezzo,CodBol FROM ServiziCliente WHERE Codice=? and Anno=?"
+        Dim Comm As New OleDb.OleDbCommand(strSQL, objConnection)
+        Comm.Parameters.AddWithValue("?", TextBox18.Text)
+        Comm.Parameters.AddWithValue("?", NumericUpDown5.Value)
+        Dim drServCl As OleDb.OleDbDataReader = Comm.ExecuteReader
+        Dim Rinnovati As Integer = 0
+        While drServCl.Read()
+            Dim IDCliente As Integer = drServCl(0)
+            If valido(IDCliente) = True Then
+                If EsistenzaRinnovo(drServCl(1).ToString, drServCl(2).ToString, IDCliente) = False Then
+                    Dim Prezzo As Object = drServCl(3)
+                    If drServCl(1).ToString = "D.U." Then
+                        Prezzo = CalcolaPrezzoRinnovo(IDCliente)
+                    End If
+                    strSQL = "INSERT INTO ServiziCliente (IDCliente,Anno,Codice,Descrizione,Prezzo,CodBol,IDBollettino) VALUES (?,?,?,?,?,?,0)"
+                    Dim Comms As New OleDb.OleDbCommand(strSQL, objConnection)
+                    Comms.Parameters.AddWithValue("?", IDCliente)
+                    Comms.Parameters.AddWithValue("?", NumericUpDown4.Value)
+                    Comms.Parameters.AddWithValue("?", drServCl(1).ToString)
+                    Comms.Parameters.AddWithValue("?", drServCl(2).ToString)
+                    Comms.Parameters.AddWithValue("?", Prezzo)
+                    Comms.Parameters.AddWithValue("?", drServCl(4).ToString)
+                    Dim daF As OleDb.OleDbDataAdapter
+                    daF = Comms.ExecuteScalar
+                    Comms.Dispose()
+                    Rinnovati += 1
+                End If
+            End If
+        End While
+        drServCl.Close()
+        Comm.Dispose()
+        MsgBox(Rinnovati & " servizi rinnovati per l'anno " & NumericUpDown4.Value & ".", MsgBoxStyle.Information)
+        Exit Sub
+ChkErr:
+        MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
+        File.AppendAllText(Application.StartupPath + "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " + Err.Number.ToString + " Line:" + Err.Erl.ToString + " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description + vbNewLine)
     End Sub
 End Class

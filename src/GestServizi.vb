@@ -45,7 +45,7 @@ Partial Public Class GestServizi
     ''' <summary>
     ''' Shared by every method here. Each one opens it only when it is closed and leaves it open.
     ''' </summary>
-    Dim objConnection As OleDbConnection
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
 #Region "Declarations"
 
 #Region "Declare Constants"
@@ -56,13 +56,13 @@ Partial Public Class GestServizi
 #Region "Clean Code, Exit Application, Access Database"
     '  *** Dichiarazione Variabili ***
     Dim IVA2021 As Integer
-    Private Sub GestServizi_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub GestServizi_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
     ''' <summary>
     ''' The rate must be set before riempiiva, which offers it as the default VAT choice.
     ''' </summary>
-    Private Sub GestServizi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GestServizi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim oggi As Date
         ' Rebuilds today's date from its parts, so it parses back to today only under a culture
         ' that reads day first.
@@ -385,4 +385,53 @@ ChkErr:
             Return True
         End If
     End Function
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        salva()
+        cancella()
+        riempi()
+    End Sub
+
+    Private Sub salva()
+        On Error GoTo ChkErr
+
+        If objConnection.State = ConnectionState.Closed Then
+            objConnection.Open()
+        End If
+        Dim sql As String = "SELECT count(*) FROM Servizi WHERE Codice=?"
+        Dim mycmd As OleDbCommand = New OleDbCommand(sql, objConnection)
+        mycmd.Parameters.AddWithValue("?", TextBox2.Text)
+        Dim rs As OleDbDataReader = mycmd.ExecuteReader
+        rs.Read()
+        Dim num As Integer = rs.Item(0)
+        rs.Close()
+        If num = 0 Then
+            sql = "INSERT INTO Servizi (Codice,Descrizione,Prezzo,CodBol) VALUES (?,?,?,?)"
+            Dim dataadapter As OleDbDataAdapter
+            mycmd = New OleDbCommand(sql, objConnection)
+            mycmd.Parameters.AddWithValue("?", TextBox2.Text)
+            mycmd.Parameters.AddWithValue("?", TextBox5.Text)
+            mycmd.Parameters.AddWithValue("?", TextBox6.Text)
+            mycmd.Parameters.AddWithValue("?", TextBox24.Text)
+            dataadapter = mycmd.ExecuteScalar
+            Dim Note As String
+            Note = Principale.TextBox6.Text 'Inserimento Testo di Sistema
+            sql = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?);"
+            mycmd = New OleDbCommand(sql, objConnection)
+            mycmd.Parameters.AddWithValue("?", CStr(Now.Date))
+            mycmd.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
+            mycmd.Parameters.AddWithValue("?", "Inserito il servizio :" & TextBox5.Text & " COD:" & TextBox2.Text & " Prezzo €" & TextBox6.Text)
+            mycmd.Parameters.AddWithValue("?", Note)
+            dataadapter = mycmd.ExecuteScalar
+            MsgBox("Servizio salvato.", MsgBoxStyle.Information)
+            Button3.Enabled = False
+        Else
+            MsgBox("Servizio NON salvato." & vbNewLine & "Il codice " & TextBox2.Text & " è già utilizzato.", MsgBoxStyle.Exclamation)
+        End If
+        Exit Sub
+
+ChkErr:
+        MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
+        File.AppendAllText(Application.StartupPath + "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " + Err.Number.ToString + " Line:" + Err.Erl.ToString + " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description + vbNewLine)
+    End Sub
 End Class

@@ -197,7 +197,7 @@ L0:
             Dim data As Date = DateTime.Now
             sql = "INSERT INTO DatiSoftware (ID,DataInstall,CodiceHD,Sblocco,Licenza) VALUES (0,'" & data.Date & "','" & CInt(SFSN) & "','0000000000',-1)"
             Dim sqlcmd As OleDbDataAdapter = New OleDbCommand(sql, objConnection).ExecuteScalar
-            objConnection.Open()
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Else
             sql = "SELECT CodiceHD FROM DatiSoftware"
             Dim dbcmd1 As New OleDbCommand(sql, objConnection)
@@ -278,7 +278,7 @@ L0:
                 If Difference.Days > durataDEMO - 10 Then
                     MsgBox("La versione Demo si bloccherà tra giorni  " & durataDEMO - Difference.Days & Chr(13) & "Per acquistare il prodotto contattare il fornitore al numero : " & numtel)
                 End If
-                objConnection.Open()
+                If objConnection.State = ConnectionState.Closed Then objConnection.Open()
                 Exit Sub
             Else
                 If codSblocco = Codice Then
@@ -309,11 +309,11 @@ L0:
             End If
             If Codice1 <> codSblocco Then
                 If MsgBox("Richiesto codice di attivazione valido." & Chr(13) & "Si dispone del codice d'attivazione?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    objConnection.Open()
-                    InsSbloccoDEMO.MdiParent = Me
+                    If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+                    InsSbloccoDEMO.MdiParent = Principale
                     InsSbloccoDEMO.Show()
                     InsSbloccoDEMO.Close()
-                    objConnection.Open()
+                    If objConnection.State = ConnectionState.Closed Then objConnection.Open()
                     sql = "SELECT Sblocco FROM DatiSoftware"
                     Dim dbcmd9 As New OleDbCommand(sql, objConnection)
                     Dim datareader9 As OleDbDataReader = dbcmd9.ExecuteReader
@@ -434,7 +434,7 @@ L0:
         Codice = Replace(Codice, "-", codice0M)
         If Codice_di_Sblocco = "" Then
             Codice_di_Sblocco = "000000000"
-            objConnection.Open()
+            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Exit Sub
         End If
         If Codice <> Codice_di_Sblocco Then

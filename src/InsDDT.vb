@@ -5,7 +5,7 @@ Imports System.Drawing
 Partial Public Class InsDDT
     Inherits System.Windows.Forms.Form
 
-    Dim objConnection As OleDbConnection
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     ''' <summary>
     ''' The page state kept between PrintPage calls: rows to print, current page, total pages, the
     ''' row range of the page and the rows already drawn.
@@ -435,14 +435,14 @@ L6:     If Err.Number <> 0 Then
 
     End Sub
 
-    Private Sub ComboBox3_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub ComboBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox3.KeyPress
 
         ' Marks every key press handled, so typed characters never reach the control.
         e.Handled = True
 
     End Sub
 
-    Private Sub ComboBox2_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub ComboBox2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox2.KeyPress
 
         e.Handled = True
 

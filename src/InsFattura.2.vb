@@ -10,7 +10,7 @@ Imports Excel = Microsoft.Office.Interop.Excel '    Import the Excel library.
 Partial Public Class InsFattura
     Inherits System.Windows.Forms.Form
 
-    Dim objConnection As OleDbConnection
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Dim ARTIVA As Object
 
     Friend WithEvents Button3 As System.Windows.Forms.Button

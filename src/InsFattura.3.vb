@@ -8,7 +8,7 @@ Partial Public Class InsFattura
     ''' NumPagine, STARTC, ENDC, RIGHEfatte, RigaI) and carries over between calls. It is reset only
     ''' when the last page has been drawn.
     ''' </summary>
-    Private Sub PrintDocument2_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument2_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         ' Errors while opening the connection or drawing the background are skipped and drawing
         ' continues.
         On Error Resume Next

@@ -33,17 +33,17 @@ Partial Public Class InsFattura
     Friend WithEvents TextBox23 As System.Windows.Forms.TextBox
     Friend WithEvents ComboBox7 As System.Windows.Forms.ComboBox
 
-    Private Sub ComboBox7_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ComboBox7_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox7.KeyPress
         ' Every keystroke is discarded, so the numbering can only be chosen from the list.
         e.Handled = True
 
     End Sub
 
-    Private Sub ComboBox7_SelectedIndexChanged(sender As Object, e As System.EventArgs)
+    Private Sub ComboBox7_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles ComboBox7.SelectedIndexChanged
         numerofattura()
     End Sub
 
-    Private Sub TextBox20_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub TextBox20_TextChanged(sender As Object, e As System.EventArgs) Handles TextBox20.TextChanged
         ' The same rule runs for TextBox19, TextBox20 and TextBox21, so the order of typing does
         ' not matter. The options appear only when all three are filled. If TextBox20 is filled
         ' but a name is missing, they are hidden and RadioButton1 is selected; if TextBox20 is
@@ -73,7 +73,7 @@ Partial Public Class InsFattura
         End If
     End Sub
 
-    Private Sub TextBox19_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub TextBox19_TextChanged(sender As Object, e As System.EventArgs) Handles TextBox19.TextChanged
         ' Keep this rule identical to the one in TextBox20_TextChanged and TextBox21_TextChanged.
         If TextBox20.Text <> "" And (TextBox19.Text <> "" And TextBox21.Text <> "") Then
             PictureBox3.Visible = True
@@ -100,7 +100,7 @@ Partial Public Class InsFattura
         End If
     End Sub
 
-    Private Sub TextBox21_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub TextBox21_TextChanged(sender As Object, e As System.EventArgs) Handles TextBox21.TextChanged
         ' Keep this rule identical to the one in TextBox20_TextChanged and TextBox19_TextChanged.
         If TextBox20.Text <> "" And (TextBox19.Text <> "" And TextBox21.Text <> "") Then
             PictureBox3.Visible = True
@@ -129,7 +129,7 @@ Partial Public Class InsFattura
     Private Sub Label24_Click(sender As Object, e As System.EventArgs) Handles Label24.Click
     End Sub
 
-    Private Sub Button11_Click(sender As Object, e As System.EventArgs)
+    Private Sub Button11_Click(sender As Object, e As System.EventArgs) Handles Button11.Click
         ' Cancel or non-integer input returns a failed parse and shows the error.
         If Integer.TryParse(InputBox("Numero Fattura", TextBox1.Text), NewNum) = True Then
             ' Only a number greater than the current one replaces it; an equal or smaller value is

@@ -4,7 +4,7 @@ Imports Microsoft.Office.Interop
 Partial Public Class InsOrdinazione
     Inherits System.Windows.Forms.Form
 
-    Dim objConnection As OleDbConnection
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Dim ARTIVA
 
     Friend WithEvents DataGridView1 As DataGridView
@@ -249,7 +249,7 @@ TrapError:
         myReader02.Close()
     End Sub
 
-    Private Sub DataGridView1_Click(sender As Object, e As EventArgs)
+    Private Sub DataGridView1_Click(sender As Object, e As EventArgs) Handles DataGridView1.Click
         If DataGridView1.RowCount = 0 Then
             MsgBox("Per inserire una riga usare gli appositi campi in basso e poi premere il tasto ""inserisci riga"".", MsgBoxStyle.Information)
         End If

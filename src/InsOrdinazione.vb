@@ -10,7 +10,7 @@ Partial Public Class InsOrdinazione
     ''' NumPagine, RIGHEfatte, NumeroRighe) and carries over between calls. The last page resets it
     ''' for the next print.
     ''' </summary>
-    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
 
         ' Until the next On Error statement, failures are skipped silently. This covers opening
         ' the shared connection and drawing the background.

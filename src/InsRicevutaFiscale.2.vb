@@ -11,7 +11,7 @@ Partial Public Class InsRicevutaFiscale
     ''' NumPagine are read from the first page on, so they must already hold the counts for the
     ''' current grid.
     ''' </summary>
-    Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' Until the handler below is set, errors are skipped, so a failed open or a missing
         ' background image does not stop the page.
         On Error Resume Next

@@ -7,7 +7,7 @@ Imports System.Drawing.Printing
 Partial Public Class InsRicevutaFiscale
     Inherits System.Windows.Forms.Form
 
-    Private Sub PrintDocument2_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument2_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         ' Until the On Error GoTo L2 below, errors are skipped and drawing carries on; after it,
         ' any error jumps to L2 and is reported.
         On Error Resume Next

@@ -2,7 +2,7 @@
 Partial Public Class InsRicevutaFiscale
     Inherits System.Windows.Forms.Form
 
-    Dim objConnection As OleDbConnection
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Dim CLIENTE() As Integer
 
     Private NumeroRighe As Integer
@@ -75,6 +75,7 @@ err_riempicodici:
         objDR.Read()
         Dim conta As Integer = CInt(objDR(0))
         objDR.Close()
+        ReDim CLIENTE(conta)
         If conta > 0 Then
             sql = "SELECT ID,RagioneSociale,Cognome,Nome FROM Anagrafica ORDER BY RagioneSociale, Cognome, Nome"
             Dim objCMD1 As New OleDbCommand(sql, objConnection)
@@ -89,7 +90,7 @@ err_riempicodici:
                     ComboBox1.Items.Add(objDR1(2) & " " & objDR1(3))
                 End If
                 ' CLIENTE maps each combo index to its Anagrafica ID, so items and IDs must be
-                ' added in the same order; the array must already hold at least conta elements.
+                ' added in the same order.
                 CLIENTE(i) = CInt(objDR1(0))
             Next
             objDR1.Close()

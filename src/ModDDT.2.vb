@@ -79,6 +79,7 @@ ErrorHandler:
         myreader.Read()
         NumDDT = myreader.Item(0)
         myreader.Close()
+        ReDim CLIENTE(NumDDT)
         If NumDDT > 0 Then 'se NumDDT>0 è perche ci sono fatture che sto caricando
             ' The ORDER BY sets both the display order and the index-to-ID pairing in CLIENTE.
             comando = "SELECT ID,RagioneSociale,Cognome,Nome FROM Fornitori ORDER BY RagioneSociale, Cognome, Nome"
@@ -103,6 +104,7 @@ ErrorHandler:
             Next i
             myreader.Close()
         End If
+        riempicomboanagrafica()
 ErrorHandler:
         ' Error handling code.
         If Err.Number <> 0 Then
@@ -128,8 +130,8 @@ ErrorHandler:
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
 
         ' Columns below are read by position in SELECT *, so adding or reordering columns in
-        ' Fornitori changes which field lands in each box.
-        comando = "SELECT * FROM Fornitori WHERE ID=" & CLIENTE(ComboBox8.SelectedIndex) & ""
+        ' Fornitori or Anagrafica changes which field lands in each box.
+        comando = "SELECT * FROM " & TabellaParte() & " WHERE ID=" & CLIENTE(ComboBox8.SelectedIndex) & ""
         mycmd = New OleDb.OleDbCommand(comando, objConnection)
         myreader = mycmd.ExecuteReader
         myreader.Read()

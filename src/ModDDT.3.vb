@@ -17,7 +17,7 @@ Partial Public Class ModDDT
     ''' count of rows already drawn.
     ''' </summary>
     Dim GIORNO As Integer
-    Dim NumPagParziale As Integer
+    Dim NumPagParziale As Integer = 1
     Dim STARTC As Integer
     Dim ENDC As Integer
     Dim RIGHEfatte As Integer
@@ -445,13 +445,13 @@ L6:
 
     End Sub
 
-    Private Sub ComboBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ComboBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox2.KeyPress
 
         e.Handled = True
 
     End Sub
 
-    Private Sub ComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox1.KeyPress
 
         e.Handled = True
     End Sub

@@ -239,7 +239,7 @@ errHandler:
 
 
     End Sub
-    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         On Error Resume Next
         Dim prezzo As Double = TextBox14.Text
         Dim quantita As Double = TextBox12.Text

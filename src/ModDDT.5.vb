@@ -149,8 +149,8 @@ Err_Handler:
         ' Selecting the placeholder does not load anything.
         If ComboBox9.Text <> "Selezionare" Then
             ComboBox7.Enabled = True
-            riempinumeri()
             cancellafattura()
+            riempinumeri()
         End If
     End Sub
 
@@ -252,12 +252,12 @@ Err_Handler:
         Dim chk As Integer
         dr4.Read()
         ' Builds the same label as the customer list. With both company name and surname it reads
-        ' "RagSociale (Nome Cognome)". With only a surname it reads "Nome Cognome". Otherwise it
+        ' "RagSociale (Cognome Nome)". With only a surname it reads "Cognome Nome". Otherwise it
         ' is the company name alone. The text must equal an entry in ComboBox8 to select it.
         If dr4(0).ToString <> "" And dr4(1).ToString <> "" Then
-            ComboBox8.SelectedItem = dr4(0).ToString & " (" & dr4(2).ToString & " " & dr4(1).ToString & ")"
+            ComboBox8.SelectedItem = dr4(0).ToString & " (" & dr4(1).ToString & " " & dr4(2).ToString & ")"
         ElseIf dr4(0).ToString = "" And dr4(1).ToString <> "" Then
-            ComboBox8.SelectedItem = dr4(2).ToString & " " & dr4(1).ToString
+            ComboBox8.SelectedItem = dr4(1).ToString & " " & dr4(2).ToString
         Else
             ComboBox8.SelectedItem = dr4(0).ToString
         End If

@@ -142,7 +142,7 @@ errorhandler:
 #End Region
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        ModFornitore.Show()
+        If TabellaParte() = "Anagrafica" Then ModCliente.Show() Else ModFornitore.Show()
     End Sub
 
     Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress

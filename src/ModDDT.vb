@@ -50,9 +50,9 @@ Partial Public Class ModDDT
     Friend WithEvents Label36 As System.Windows.Forms.Label
     Friend WithEvents Button2 As System.Windows.Forms.Button
 
-    Dim objConnection As OleDbConnection
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
 
-    Private Sub InsFattura_Load(sender As Object, e As EventArgs)
+    Private Sub InsFattura_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any error jumps to L0 and skips every later step, so the lists and totals below stay
         ' unset if an earlier step fails.
         On Error GoTo L0

@@ -4,7 +4,7 @@ Imports System.Drawing.Printing
 Partial Public Class ModFattura
     Inherits System.Windows.Forms.Form
 
-    Dim objConnection As System.Data.OleDb.OleDbConnection
+    Dim objConnection As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Dim CLIENTE() As Integer
     Dim GIORNO As Integer
     Dim NumeroRighe As Integer
@@ -134,14 +134,14 @@ Partial Public Class ModFattura
         select_query = "UPDATE IntestazioneFattura SET Nome='" + Nom + "',Via='" + Indirizzo + "',N='" + Civico + "',CAP='" + CAP + "',Citta='" + Citt + "',Stato='" + Stato + "',Piva='" + Piva + "',CF='" + CF + "',Reg='" + Prov + "',Logo='" + Mail + "' WHERE Fattura=" + IDFattura.ToString + ""
         Dim eseguicmd1 As OleDb.OleDbDataAdapter = New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar
 
-        select_query = "SELECT count(*) FROM Anagrafica WHERE ID=" + CLIENTE(ComboBox1.SelectedIndex).ToString + ""
+        select_query = "SELECT count(*) FROM Anagrafica WHERE ID=" + CLIENTE(ComboBox8.SelectedIndex).ToString + ""
         Dim SelectRDControllo As OleDb.OleDbDataReader
         SelectRDControllo = New OleDb.OleDbCommand(select_query, objConnection).ExecuteReader
         SelectRDControllo.Read()
         ' Customer data is taken from Anagrafica only when that record exists and CheckBox2 is
         ' checked. Otherwise the values shown on screen are written.
         If SelectRDControllo(0) = 1 And CheckBox2.Checked Then
-            select_query = "SELECT * FROM Anagrafica WHERE ID=" + CLIENTE(ComboBox1.SelectedIndex).ToString + ""
+            select_query = "SELECT * FROM Anagrafica WHERE ID=" + CLIENTE(ComboBox8.SelectedIndex).ToString + ""
             Dim Add1 As New OleDb.OleDbCommand(select_query, objConnection)
             Dim AddRD1 As OleDb.OleDbDataReader = Add1.ExecuteReader
             AddRD1.Read()
@@ -328,8 +328,8 @@ Partial Public Class ModFattura
     End Sub
 
     Private Sub TextBox15_MouseClick(sender As Object, e As MouseEventArgs) Handles TextBox15.MouseClick
-        If TextBox12.Text = "0,00" Then
-            TextBox12.Text = ""
+        If TextBox15.Text = "0,00" Then
+            TextBox15.Text = ""
         End If
     End Sub
 
@@ -341,8 +341,8 @@ Partial Public Class ModFattura
     End Sub
 
     Private Sub TextBox16_MouseClick(sender As Object, e As MouseEventArgs) Handles TextBox16.MouseClick
-        If TextBox12.Text = "0,00" Then
-            TextBox12.Text = ""
+        If TextBox16.Text = "0,00" Then
+            TextBox16.Text = ""
         End If
     End Sub
 
@@ -354,8 +354,8 @@ Partial Public Class ModFattura
     End Sub
 
     Private Sub TextBox17_MouseClick(sender As Object, e As MouseEventArgs) Handles TextBox17.MouseClick
-        If TextBox12.Text = "0,00" Then
-            TextBox12.Text = ""
+        If TextBox17.Text = "0,00" Then
+            TextBox17.Text = ""
         End If
     End Sub
 
@@ -486,11 +486,11 @@ FINE:
         End If
     End Sub
 
-    Private Sub ComboBox9_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub ComboBox9_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox9.KeyPress
         e.Handled = True
     End Sub
 
-    Private Sub ComboBox9_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox9_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox9.SelectedIndexChanged
         If ComboBox7.Enabled Then
             cancellafattura()
         End If

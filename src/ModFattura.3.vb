@@ -1,7 +1,7 @@
 Partial Public Class ModFattura
 
     Inherits System.Windows.Forms.Form
-    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         ' Errors are ignored only while the background is drawn. From the next On Error on, any
         ' failure jumps to FINE and the rest of the page is skipped.
         On Error Resume Next

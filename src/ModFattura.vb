@@ -16,7 +16,7 @@ Partial Public Class ModFattura
     ''' NumPagParziale, NumPagine, RigaI, RIGHEfatte) that carry over between calls. Only the last
     ''' page resets them, so a later print starts again from the first row.
     ''' </summary>
-    Private Sub PrintDocument1_PrintPage(sender As Object, e As PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' Until the On Error GoTo below, any failure opening the connection or drawing the
         ' background is skipped silently rather than logged.
         On Error Resume Next

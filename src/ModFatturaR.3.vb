@@ -2,7 +2,7 @@ Imports System.IO
 Partial Public Class ModFatturaR
     Inherits System.Windows.Forms.Form
 
-    Dim objConnection As OleDb.OleDbConnection
+    Dim objConnection As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
 #Region "variabili"
     Dim ARTIVA
     Dim FIVA1 As Integer
@@ -16,7 +16,7 @@ Partial Public Class ModFatturaR
         e.Handled = True
     End Sub
 
-    Private Sub ComboBox2_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ComboBox2_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox2.KeyPress
         e.Handled = True
     End Sub
 

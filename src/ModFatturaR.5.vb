@@ -7,7 +7,7 @@ Partial Public Class ModFatturaR
     Dim NumeroRighe, NumPagine As Integer
     Dim MESER, ANNOR As Integer
     Private Sub emettifattura()
-
+        On Error GoTo Err
 
         Dim DATARAGSOC As String = ""
         Dim DATACOGN As String = ""
@@ -112,7 +112,7 @@ Partial Public Class ModFatturaR
 
         'AGGIORNA TABELLA CLIENTE FATTURE
 
-        sql = "SELECT count(*) FROM Fornitori WHERE ID=" & CLIENTE(ComboBox1.SelectedIndex) & ""
+        sql = "SELECT count(*) FROM Fornitori WHERE ID=" & CLIENTE(ComboBox8.SelectedIndex) & ""
         Dim command3 As OleDb.OleDbCommand = New OleDb.OleDbCommand(sql, objConnection)
         Dim myDataReader3 As OleDb.OleDbDataReader = command3.ExecuteReader()
         myDataReader3.Read()
@@ -121,14 +121,14 @@ Partial Public Class ModFatturaR
 
 
         If ESISTE1 = 1 And CheckBox2.Checked = True Then
-            sql = "SELECT * FROM Fornitori WHERE ID=" & CLIENTE(ComboBox1.SelectedIndex) & ""
+            sql = "SELECT * FROM Fornitori WHERE ID=" & CLIENTE(ComboBox8.SelectedIndex) & ""
             Dim command2 As OleDb.OleDbCommand = New OleDb.OleDbCommand(sql, objConnection)
             Dim myDataReader2 As OleDb.OleDbDataReader = command2.ExecuteReader()
             myDataReader2.Read()
 
             DATARAGSOC = myDataReader2(1).ToString
-            DATACOGN = myDataReader2(3).ToString
-            DATANOME = myDataReader2(2).ToString
+            DATACOGN = myDataReader2(2).ToString
+            DATANOME = myDataReader2(3).ToString
             DATAVIA = myDataReader2(8).ToString
             DATANCIVICO = myDataReader2(9).ToString
             DATACAP = myDataReader2(10).ToString

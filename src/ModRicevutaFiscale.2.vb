@@ -5,7 +5,7 @@ Imports Microsoft.Office.Interop
 Partial Public Class ModRicevutaFiscale
     Inherits System.Windows.Forms.Form
 
-    Dim objConnection As OleDbConnection
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Dim ARTIVA
     ''' <summary>
     ''' FIVA1 to FIVA4 are the four rate values that aggiornatotali matches against ComboBox3 to
@@ -39,22 +39,23 @@ Partial Public Class ModRicevutaFiscale
     Friend WithEvents TextBox10 As System.Windows.Forms.TextBox
     Friend WithEvents Button3 As System.Windows.Forms.Button
 
-    Private Sub ComboBox3_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub ComboBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox3.KeyPress
         ' Swallowing every key makes the combo selectable only from its list.
         e.Handled = True
     End Sub
-    Private Sub ComboBox2_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub ComboBox2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox2.KeyPress
         e.Handled = True
     End Sub
     Private Sub ComboBox1_KeyPress(sender As Object, e As KeyPressEventArgs)
         e.Handled = True
     End Sub
 
-    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
         ModCliente.Show()
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox8.SelectedIndexChanged
+        Button3.Enabled = True
         riempidaticlienti()
         ' Button6 needs at least one receipt line and a chosen payment method.
         If DataGridView1.RowCount > 0 And ComboBox4.Text <> "" Then
@@ -63,7 +64,7 @@ Partial Public Class ModRicevutaFiscale
             Button6.Enabled = False
         End If
     End Sub
-    Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox1.CheckedChanged
         riempidaticlienti()
     End Sub
     Private Sub riempiMisura()
@@ -130,14 +131,14 @@ errhand:
         End If
     End Sub
 
-    Private Sub TextBox10_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox10_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox10.KeyPress
         ' Only digits, backspace and the comma (code 44), the decimal separator used throughout,
         ' are let through.
         If Not IsNumeric(e.KeyChar) And Asc(e.KeyChar) <> Keys.Back And Asc(e.KeyChar) <> 44 Then
             e.Handled = True
         End If
     End Sub
-    Private Sub TextBox10_Leave(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox10_Leave(sender As System.Object, e As System.EventArgs) Handles TextBox10.Leave
         If TextBox10.Text = "" Then TextBox10.Text = ""
         Dim quantita As String() = Split(TextBox10.Text, ",")
         ' Split returns one more element than there are commas, so UBound above 1 means two or
@@ -148,7 +149,7 @@ errhand:
             MsgBox("Quantità NON corretta")
         End If
     End Sub
-    Private Sub TextBox10_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox10_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox10.TextChanged
         On Error Resume Next
         ' Resume Next skips a failed conversion on empty or partial text. The emptiness checks in
         ' the If below still keep Button5 disabled in that case.
@@ -162,7 +163,7 @@ errhand:
             Button5.Enabled = False
         End If
     End Sub
-    Private Sub TextBox11_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox11_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox11.TextChanged
         On Error Resume Next
         Dim bbb = CDbl(TextBox14.Text) * 1
         Dim aaa = CDbl(TextBox12.Text) * 1 * CDbl(TextBox10.Text)
@@ -173,12 +174,12 @@ errhand:
         End If
     End Sub
 
-    Private Sub TextBox12_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox12_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox12.KeyPress
         If Not IsNumeric(e.KeyChar) And Asc(e.KeyChar) <> Keys.Back And Asc(e.KeyChar) <> 44 Then
             e.Handled = True
         End If
     End Sub
-    Private Sub TextBox12_Leave(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox12_Leave(sender As System.Object, e As System.EventArgs) Handles TextBox12.Leave
         ' An empty price is replaced by the placeholder "0,00", which the MouseClick handler
         ' clears again.
         If TextBox12.Text = "" Then TextBox12.Text = "0,00"
@@ -188,13 +189,13 @@ errhand:
             MsgBox("Cifra NON corretta")
         End If
     End Sub
-    Private Sub TextBox12_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TextBox12_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles TextBox12.MouseClick
         ' Clearing the placeholder lets the user type without first deleting "0,00".
         If TextBox12.Text = "0,00" Then
             TextBox12.Text = ""
         End If
     End Sub
-    Private Sub TextBox12_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox12_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox12.TextChanged
         On Error Resume Next
         Dim importo As Double = 1
         If TextBox14.Text <> "" Then importo = CDbl(TextBox14.Text)
@@ -215,12 +216,12 @@ errhand:
     End Sub
 
 
-    Private Sub TextBox14_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox14_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox14.KeyPress
         If Not IsNumeric(e.KeyChar) And Asc(e.KeyChar) <> Keys.Back And Asc(e.KeyChar) <> 44 Then
             e.Handled = True
         End If
     End Sub
-    Private Sub TextBox14_Leave(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox14_Leave(sender As System.Object, e As System.EventArgs) Handles TextBox14.Leave
         If TextBox14.Text = "" Then TextBox14.Text = "0,00"
         Dim prezzo As String() = Split(TextBox14.Text, ",")
         If UBound(prezzo) > 1 Then
@@ -228,12 +229,12 @@ errhand:
             MsgBox("Cifra NON corretta")
         End If
     End Sub
-    Private Sub TextBox14_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TextBox14_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles TextBox14.MouseClick
         If TextBox14.Text = "0,00" Then
             TextBox14.Text = ""
         End If
     End Sub
-    Private Sub TextBox14_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox14_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox14.TextChanged
         On Error Resume Next
         Dim bbb = CDbl(TextBox14.Text) * 1
         Dim aaa = CDbl(TextBox12.Text) * 1 * CDbl(TextBox10.Text)
@@ -244,7 +245,7 @@ errhand:
         End If
     End Sub
 
-    Private Sub ComboBox2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         On Error Resume Next
         Dim bbb = CDbl(TextBox14.Text)
         Dim aaa = CDbl(TextBox12.Text)
@@ -254,7 +255,7 @@ errhand:
             Button5.Enabled = False
         End If
     End Sub
-    Private Sub ComboBox3_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub ComboBox3_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
         On Error Resume Next
         Dim bbb = CDbl(TextBox14.Text)
         Dim aaa = CDbl(TextBox12.Text)
@@ -283,7 +284,7 @@ errhand:
         End If
     End Sub
 
-    Private Sub Button5_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click
         ' And binds tighter than Or, so this reads (Button3 enabled And payment chosen) Or
         ' TextBox20 filled Or (TextBox21 And TextBox19 filled).
         If Button3.Enabled = True And ComboBox4.Text <> "" Or (TextBox20.Text <> "" Or TextBox21.Text <> "" And TextBox19.Text <> "") Then

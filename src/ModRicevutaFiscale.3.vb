@@ -108,7 +108,7 @@ Fine:
         ComboBox3.Text = ""
     End Sub
 
-    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         If DataGridView1.RowCount <> 0 Then
             ' Copies the selected row back into the input fields; the price comes from cell 9, the
             ' three-decimal value, not from cell 4.
@@ -123,7 +123,7 @@ Fine:
         End If
     End Sub
 
-    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseDown
         On Error GoTo Fine
         If e.Button = Windows.Forms.MouseButtons.Right And DataGridView1.Rows.Count > 0 Then
             If MsgBox("Eliminare la riga selezionata? " + vbCrLf + "Descrizione: " & DataGridView1.CurrentRow.Cells(2).Value, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -207,7 +207,7 @@ Fine:
         Next i
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         If MsgBox("Cancellare tutte le righe della Ricevuta Fiscale?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             cancellafattura()
         End If
@@ -243,12 +243,12 @@ Fine:
         TextBox23.Text = ""
     End Sub
 
-    Private Sub ComboBox4_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ComboBox4_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox4.KeyPress
         ' Discards every key, so the value can only be picked from the list.
         e.Handled = True
     End Sub
 
-    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
         ' Issuing is enabled only while both Button3 and Button5 are enabled.
         If Button3.Enabled And Button5.Enabled = True Then
             Button6.Enabled = True
@@ -261,7 +261,7 @@ Fine:
         PrintDialog1.ShowDialog()
     End Sub
 
-    Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5.SelectedIndexChanged
         On Error GoTo Fine
         ' The connection is opened on first use and left open for later lookups.
         If objConnection.State = ConnectionState.Closed Then
@@ -294,7 +294,7 @@ Fine:
         End If
     End Sub
 
-    Private Sub Button6_Click(sender As Object, e As EventArgs)
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         emettifattura()
         MsgBox("Ricevuta Fiscale modificata")
     End Sub

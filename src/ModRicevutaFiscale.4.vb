@@ -115,12 +115,12 @@ Partial Public Class ModRicevutaFiscale
         End If
         SQLInserimento = "UPDATE IntestazioneRicevutaFiscale SET Nome='" & a1 & "',Via='" & a2 & "',N='" & a3 & "',CAP='" & a4 & "',Citta='" & a5 & "',Stato='" & a6 & "',Piva='" & a7 & "',CF='" & a8 & "',Reg='" & a9 & "',Logo='" & an & "' WHERE Fattura=" & NUMFATTURA & ""
         Dim da As OleDbDataAdapter = New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar
-        SQLInserimento = "SELECT count(*) FROM Anagrafica WHERE ID=" & CLIENTE(ComboBox1.SelectedIndex) & ""
+        SQLInserimento = "SELECT count(*) FROM Anagrafica WHERE ID=" & If(ComboBox8.SelectedIndex = -1, 0, CLIENTE(ComboBox8.SelectedIndex)) & ""
         Dim objcmd5 As New OleDbCommand(SQLInserimento, objConnection)
         Dim rs3 As OleDbDataReader = objcmd5.ExecuteReader()
         rs3.Read()
         If rs3.Item(0) = 1 And CheckBox2.Checked = True Then
-            SQLInserimento = "SELECT * FROM Anagrafica WHERE ID=" & CLIENTE(ComboBox1.SelectedIndex) & ""
+            SQLInserimento = "SELECT * FROM Anagrafica WHERE ID=" & CLIENTE(ComboBox8.SelectedIndex) & ""
             Dim objcmd4 As New OleDbCommand(SQLInserimento, objConnection)
             Dim rs2c As OleDbDataReader = objcmd4.ExecuteReader()
             rs2c.Read()
@@ -285,8 +285,8 @@ Partial Public Class ModRicevutaFiscale
     End Sub
 
     Private Sub TextBox15_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox15.MouseClick
-        If TextBox12.Text = "0,00" Then
-            TextBox12.Text = ""
+        If TextBox15.Text = "0,00" Then
+            TextBox15.Text = ""
         End If
     End Sub
 
@@ -297,20 +297,20 @@ Partial Public Class ModRicevutaFiscale
     End Sub
 
     Private Sub TextBox16_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox16.MouseClick
-        If TextBox12.Text = "0,00" Then
-            TextBox12.Text = ""
+        If TextBox16.Text = "0,00" Then
+            TextBox16.Text = ""
         End If
     End Sub
 
-    Private Sub TextBox17_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox17_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox17.KeyPress
         If Not IsNumeric(e.KeyChar) And Not Asc(e.KeyChar) = 8 And Not Asc(e.KeyChar) = 44 Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub TextBox17_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        If TextBox12.Text = "0,00" Then
-            TextBox12.Text = ""
+    Private Sub TextBox17_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox17.MouseClick
+        If TextBox17.Text = "0,00" Then
+            TextBox17.Text = ""
         End If
     End Sub
 
@@ -417,8 +417,8 @@ ExitHandler:
         End If
         If ComboBox9.Text <> "Selezionare" Then
             ComboBox7.Enabled = True
-            riempinumeri()
             cancellafattura()
+            riempinumeri()
         End If
     End Sub
 

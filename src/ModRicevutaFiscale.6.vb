@@ -11,7 +11,7 @@ Partial Public Class ModRicevutaFiscale
     ''' page.
     ''' </summary>
     Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e _
-           As System.Drawing.Printing.PrintPageEventArgs)
+           As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         ' Until the next On Error, failures are skipped silently, including a missing background
         ' image. Later steps then run with whatever state was left.
         On Error Resume Next

@@ -1,4 +1,5 @@
-﻿Partial Class ModRicevutaFiscale
+﻿<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ModRicevutaFiscale
     Inherits System.Windows.Forms.Form
 
     'NOTA: la procedura che segue è richiesta da Progettazione Windows Form

@@ -711,7 +711,7 @@ errorhandler:
         End If
         sSQL = "SELECT * FROM Anagrafica WHERE ID=?"
         objCommand = New OleDbCommand(sSQL, objConnection)
-        objCommand.Parameters.AddWithValue("?", CLIENTE(ComboBox1.SelectedIndex))
+        objCommand.Parameters.AddWithValue("?", CLIENTE(ComboBox8.SelectedIndex))
         objdatareader = objCommand.ExecuteReader
         objdatareader.Read()
         TextBox20.Text = objdatareader(1).ToString
@@ -724,7 +724,7 @@ errorhandler:
         TextBox18.Text = objdatareader(11).ToString
         TextBox8.Text = objdatareader(17).ToString
         TextBox9.Text = objdatareader(4).ToString
-        TextBox6.Text = CLIENTE(ComboBox1.SelectedIndex)
+        TextBox6.Text = CLIENTE(ComboBox8.SelectedIndex)
         TextBox22.Text = objdatareader(31).ToString
         objdatareader.Close()
 

@@ -58,9 +58,10 @@ Partial Public Class Principale
             controllaSECliente()
 
 
-            ' When Rinnovo is False the load stops here. The user check, the PC date check, the
-            ' options and the birthday reminder are all skipped.
-            If Rinnovo = False Then
+            ' When Rinnovo is False, or a hardware or date check has set ReFunControlli, the load
+            ' stops here. The user check, the PC date check, the options and the birthday reminder
+            ' are all skipped, so only the menus those checks left on stay usable.
+            If Rinnovo = False Or ReFunControlli = 1 Then
                 Exit Sub
             End If
 
@@ -97,11 +98,30 @@ Partial Public Class Principale
     End Sub
 
     ''' <summary>
-    ''' Puts the stored background image ("Img Sfondo" in ArcImg) behind the MDI area.
+    ''' Puts the background chosen in Opzioni › Sfondo behind the MDI area: the image file named
+    ''' by the row 'Sfondo' of TORVALIOOpzioni in the Database.mdb of the program folder, or the
+    ''' default image ("Img Sfondo" in ArcImg) when the row is empty, missing or its file is gone.
     ''' </summary>
     Private Sub ControlloSfondo()
+        Dim Percorso As String = ""
+        Dim conSfondo As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\Database.mdb;Persist Security Info=False")
         Try
-            Me.BackgroundImage = ArcImg.PictureBox8.Image
+            If conSfondo.State = ConnectionState.Closed Then conSfondo.Open()
+            Dim cmd As New OleDbCommand("SELECT Stato1 FROM TORVALIOOpzioni WHERE Descrizione=?", conSfondo)
+            cmd.Parameters.AddWithValue("?", "Sfondo")
+            Dim dr As OleDbDataReader = cmd.ExecuteReader
+            If dr.Read() Then Percorso = dr(0).ToString
+            dr.Close()
+        Catch ex As Exception
+            Percorso = ""
+        End Try
+        If conSfondo.State = ConnectionState.Open Then conSfondo.Close()
+        Try
+            If Percorso <> "" And IO.File.Exists(Percorso) Then
+                Me.BackgroundImage = Image.FromFile(Percorso)
+            Else
+                Me.BackgroundImage = ArcImg.PictureBox8.Image
+            End If
         Catch ex As Exception
             Me.BackgroundImage = Nothing
         End Try

@@ -219,7 +219,7 @@ Partial Public Class Principale
         Return CInt(ReFunControlli)
     End Function
 
-    Private Sub EsportaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EsportaToolStripMenuItem.Click
+    Private Sub EsportaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EsportaToolStripMenuItem.Click, ToolStripButton8.Click
         ' The form opens only when controlli() returns 0. ReFunControlli is reset after every
         ' check so that a flag left by one check does not carry into the next.
         If controlli() = 0 Then
@@ -505,7 +505,7 @@ Partial Public Class Principale
         End If
     End Sub
 
-    Private Sub ClientiToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClientiToolStripMenuItem1.Click
+    Private Sub ClientiToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClientiToolStripMenuItem1.Click, ToolStripButton1.Click
         If controlli() = 0 Then
             AnagraficaClienti.MdiParent = Me
             AnagraficaClienti.Show()
@@ -545,7 +545,7 @@ Partial Public Class Principale
         ReFunControlli = 0
     End Sub
 
-    Private Sub ScadenzarioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScadenzarioToolStripMenuItem.Click
+    Private Sub ScadenzarioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScadenzarioToolStripMenuItem.Click, ToolStripButton5.Click
         If controlli() = 0 Then
             Scadenzario.MdiParent = Me
             Scadenzario.Show()
@@ -604,7 +604,7 @@ Partial Public Class Principale
         ReFunControlli = 0
     End Sub
 
-    Private Sub CaricoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CaricoToolStripMenuItem.Click
+    Private Sub CaricoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CaricoToolStripMenuItem.Click, ToolStripButton6.Click
         If controlli() = 0 Then
             CaricoMerce.MdiParent = Me
             CaricoMerce.Show()

@@ -83,7 +83,7 @@ Partial Public Class Principale
         ReFunControlli = 0
     End Sub
     '------------------------------------------ASSISTENZA REMOTA-----------------------------------------------
-    Private Sub AssistenzaRemotaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AssistenzaRemotaToolStripMenuItem.Click
+    Private Sub AssistenzaRemotaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AssistenzaRemotaToolStripMenuItem.Click, ToolStripButton10.Click
         If Not System.IO.File.Exists(Application.StartupPath & "/TORVALIOAssistenza.exe") Then
             Try
                 Cursor.Current = Cursors.WaitCursor

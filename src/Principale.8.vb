@@ -207,7 +207,7 @@ ErrorHandler:
         ReFunControlli = 0
     End Sub
 
-    Private Sub TipoContattoToolStripMenuItem1_Click_1(sender As Object, e As EventArgs)
+    Private Sub TipoContattoToolStripMenuItem1_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem25.Click, ToolStripButton2.Click
         If controlli() = 0 Then
             GestServizi.MdiParent = Me
             GestServizi.Show()

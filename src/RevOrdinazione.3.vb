@@ -101,7 +101,7 @@ Partial Public Class RevOrdinazione
         ComboBox2.Text = ""
         ComboBox3.Text = ""
     End Sub
-    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         If DataGridView1.RowCount <> 0 Then
             ComboBox2.SelectedItem = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString
             TextBox10.Text = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value.ToString
@@ -115,23 +115,22 @@ Partial Public Class RevOrdinazione
             Button2.Visible = True
         End If
     End Sub
-    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseDown
         On Error GoTo 100
         If e.Button = Windows.Forms.MouseButtons.Right And DataGridView1.Rows.Count > 0 Then
             ' A right click with no confirmation still hides Button2 and reruns controlloartiva.
             If MsgBox("Eliminare la riga selezionata? " & vbCrLf & "Descrizione: " & DataGridView1.CurrentRow.Cells(2).Value, MsgBoxStyle.YesNo) = vbYes Then
                 Dim indice As Integer = 0
-                ' This maps the row's VAT text to a summary row in DataGridView2: "Esente" to 0,
-                ' "4" to 1, "10" to 2, "20" to 3. Any other value, including the 0 that
-                ' inserisciriga writes for exempt rows, stays at row 0.
+                ' This maps the row's VAT rate to its summary row in DataGridView2: FIVA1 to 0,
+                ' FIVA2 to 1, FIVA3 to 2, FIVA4 to 3, as aggiornatotali does.
                 Select Case DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(6).Value.ToString
-                    Case "Esente"
+                    Case FIVA1
                         indice = 0
-                    Case "4"
+                    Case FIVA2
                         indice = 1
-                    Case "10"
+                    Case FIVA3
                         indice = 2
-                    Case "20"
+                    Case FIVA4
                         indice = 3
                 End Select
 
@@ -199,7 +198,7 @@ Partial Public Class RevOrdinazione
             End If
         Next
     End Sub
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         If MsgBox("Cancellare tutte le righe dell'ordinazione?", MsgBoxStyle.YesNo) = vbYes Then
             cancellafattura()
         End If
@@ -234,11 +233,11 @@ Partial Public Class RevOrdinazione
         TextBox22.Text = ""
         TextBox23.Text = ""
     End Sub
-    Private Sub ComboBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ComboBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox4.KeyPress
         ' Marking every key as handled blocks typing, so a value can only come from the list.
         e.Handled = True
     End Sub
-    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
         ' The confirm button is enabled only when both Button3 and Button5 are enabled.
         If Button3.Enabled And Button5.Enabled Then
             Button6.Enabled = True
@@ -246,7 +245,7 @@ Partial Public Class RevOrdinazione
             Button6.Enabled = False
         End If
     End Sub
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' A new dialog replaces the field on each click, and its result is not used.
         PrintDialog1 = New PrintDialog()
         PrintDialog1.ShowDialog()

@@ -5,7 +5,7 @@ Partial Public Class RevOrdinazione
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Holds the supplier IDs looked up by ComboBox1.SelectedIndex when reading Fornitori.
+    ''' Holds the supplier IDs looked up by ComboBox8.SelectedIndex when reading Fornitori.
     ''' </summary>
     Dim CLIENTE() As Integer
     Dim GIORNO As Integer
@@ -146,19 +146,19 @@ Partial Public Class RevOrdinazione
         objCmd77.SelectCommand.ExecuteScalar()
 
         'controlla se il cliente è nella tabella clienti
-        vSQL = "SELECT count(*) FROM Fornitori WHERE ID=" & CLIENTE(ComboBox1.SelectedIndex) & ""
+        vSQL = "SELECT count(*) FROM Fornitori WHERE ID=" & CLIENTE(ComboBox8.SelectedIndex) & ""
         Dim objCmd6 As New OleDbCommand(vSQL, objConnection)
         Dim objReader6 As OleDbDataReader = objCmd6.ExecuteReader
         objReader6.Read()
         'se il cliente è nella tabella Clienti...altrimenti niente!
         If objReader6.Item(0) = 1 And CheckBox5.Checked = True Then
-            vSQL = "SELECT * FROM Fornitori WHERE ID=" & CLIENTE(ComboBox1.SelectedIndex) & ""
+            vSQL = "SELECT * FROM Fornitori WHERE ID=" & CLIENTE(ComboBox8.SelectedIndex) & ""
             Dim objCmd4 As New OleDbCommand(vSQL, objConnection)
             Dim objReader4 As OleDbDataReader = objCmd4.ExecuteReader
             objReader4.Read()
             RAGSOCIALE = objReader4.Item(1).ToString
-            COGNOME = objReader4.Item(3).ToString ' cognome
-            NOME = objReader4.Item(2).ToString
+            COGNOME = objReader4.Item(2).ToString ' cognome
+            NOME = objReader4.Item(3).ToString
             VIA = objReader4.Item(8).ToString
             N = objReader4.Item(9).ToString
             CAP = objReader4.Item(10).ToString
@@ -375,13 +375,13 @@ Partial Public Class RevOrdinazione
         If TextBox12.Text = "0,00" Then TextBox12.Text = ""
     End Sub
 
-    Private Sub ComboBox1_KeyPress1(sender As Object, e As KeyPressEventArgs)
+    Private Sub ComboBox1_KeyPress1(sender As Object, e As KeyPressEventArgs) Handles ComboBox1.KeyPress
         ' Swallowing every key makes the combo selection-only, so its text comes from the list or
         ' from code.
         e.Handled = True
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged_1(sender As Object, e As EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged_1(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         ' "Selezionare" is the placeholder. Any real year enables the month list, refills it and
         ' clears the chosen number.
         If ComboBox1.Text <> "Selezionare" Then
@@ -516,8 +516,8 @@ ErrorHandler:
 
         If ComboBox9.Text <> "Selezionare" Then
             ComboBox7.Enabled = True
-            riempinumeri()
             cancellafattura()
+            riempinumeri()
         End If
 
     End Sub

@@ -8,7 +8,7 @@ Partial Public Class RevOrdinazione
     ''' rewriting it, aggiornatotaliMOD then adds the new figures, and only then are all figures
     ''' padded to two decimals.
     ''' </summary>
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ' And binds tighter than Or, so TextBox21 and TextBox19 count only when both are filled.
         If Button3.Enabled = True And (ComboBox4.Text <> "" Or TextBox20.Text <> "" Or TextBox21.Text <> "" And TextBox19.Text <> "") Then
 

@@ -690,12 +690,12 @@ Fine:
         End If
         sSQL = "SELECT * FROM Fornitori WHERE ID=?"
         objCommand = New OleDbCommand(sSQL, objConnection)
-        objCommand.Parameters.AddWithValue("?", CLIENTE(ComboBox1.SelectedIndex))
+        objCommand.Parameters.AddWithValue("?", CLIENTE(ComboBox8.SelectedIndex))
         objdatareader = objCommand.ExecuteReader
         objdatareader.Read()
         TextBox20.Text = objdatareader(1).ToString
-        TextBox19.Text = objdatareader(3).ToString
-        TextBox21.Text = objdatareader(2).ToString
+        TextBox19.Text = objdatareader(2).ToString
+        TextBox21.Text = objdatareader(3).ToString
         TextBox3.Text = objdatareader(7).ToString
         TextBox4.Text = objdatareader(8).ToString
         TextBox5.Text = objdatareader(9).ToString
@@ -703,7 +703,7 @@ Fine:
         TextBox18.Text = objdatareader(11).ToString
         TextBox8.Text = objdatareader(17).ToString
         TextBox9.Text = objdatareader(4).ToString
-        TextBox6.Text = CLIENTE(ComboBox1.SelectedIndex)
+        TextBox6.Text = CLIENTE(ComboBox8.SelectedIndex)
         TextBox22.Text = objdatareader(31).ToString
         objdatareader.Close()
 

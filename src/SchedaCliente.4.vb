@@ -325,7 +325,7 @@ Partial Public Class SchedaCliente
         comando.Parameters.AddWithValue("?", NumericUpDown2.Value)
         comando.Parameters.AddWithValue("?", NumericUpDown5.Value.ToString)
         comando.Parameters.AddWithValue("?", NumericUpDown7.Value.ToString)
-        comando.Parameters.AddWithValue("?", TextBox29.Text)
+        comando.Parameters.AddWithValue("?", TextBox47.Text)
         comando.Parameters.AddWithValue("?", Mandato)
         comando.Parameters.AddWithValue("?", TextBox50.Text)
         Dim x2 As OleDb.OleDbDataAdapter

@@ -176,9 +176,9 @@ Partial Public Class SchedaCliente
         TOTAssegniD = 0
         TOTCartaD = 0
         Dim valoreDT As Date = DateTimePicker8.Value 'DUM1
-        Dim DUM1 As String = valoreDT.Day & "/" & valoreDT.Month & "/" & valoreDT.Year
+        Dim DUM1 As String = valoreDT.Month & "/" & valoreDT.Day & "/" & valoreDT.Year
         valoreDT = DateTimePicker7.Value 'DUM2
-        Dim DUM2 As String = valoreDT.Day & "/" & valoreDT.Month & "/" & valoreDT.Year
+        Dim DUM2 As String = valoreDT.Month & "/" & valoreDT.Day & "/" & valoreDT.Year
         Dim STRsql As String = ""
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()

@@ -127,9 +127,6 @@ errore:
         End If
     End Sub
 
-    Private Sub ControlloModuloSMS()
-    End Sub
-
     ''' <summary>
     ''' Saves the edited StatCli row loaded by caricaPERmodifica: TextBox29 Qta, TextBox30 QtaTOT,
     ''' TextBox31 ImportoPagato, TextBox32 PrezzoDovuto, CheckBox3 CH ('S'/'N'); TextBox33 is the ID.

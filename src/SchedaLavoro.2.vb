@@ -11,9 +11,9 @@ Partial Public Class SchedaLavoro
     ''' </summary>
     Private CLIENTElista2 As Integer
     Private CLIENTElista3 As Integer
-    Private IDServizi() As Integer
-    Private IDProdotti() As Integer
-    Private IDOperatori() As Integer
+    Private IDServizi(0) As Integer
+    Private IDProdotti(0) As Integer
+    Private IDOperatori(0) As Integer
     Private Contanti As Double
     Private Carta As Double
     Private Assegni As Double
@@ -21,7 +21,7 @@ Partial Public Class SchedaLavoro
     ''' A single shared connection is used by every method. Each method opens it if it is closed and
     ''' leaves it open.
     ''' </summary>
-    Private objConnection As OleDbConnection
+    Private objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Private IVA2021 As Integer
 
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
@@ -74,8 +74,7 @@ Partial Public Class SchedaLavoro
     Private Sub RiempoComboServizi()
         ComboBox1.Items.Clear()
         ComboBox1.Items.Add("Nessuno")
-        ' Slot 0 pairs with the "Nessuno" item and slot i holds the ID of combo item i. The array
-        ' must have at least count+1 elements before this runs.
+        ' Slot 0 pairs with the "Nessuno" item and slot i holds the ID of combo item i.
         IDServizi(0) = 0
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -86,6 +85,7 @@ Partial Public Class SchedaLavoro
         readerCount.Read()
         Dim count As Integer = CInt(readerCount(0))
         readerCount.Close()
+        ReDim Preserve IDServizi(count)
         If count > 0 Then
             sql = "SELECT ID,Descrizione FROM Servizi "
             Dim cmd As New OleDbCommand(sql, objConnection)
@@ -117,6 +117,7 @@ Partial Public Class SchedaLavoro
         readerCount.Read()
         Dim count As Integer = CInt(readerCount(0))
         readerCount.Close()
+        ReDim Preserve IDProdotti(count)
         If count > 0 Then
             sql = "SELECT CODICE,CampoA3 FROM Table20 WHERE CampoN2=1"
             Dim cmd As New OleDbCommand(sql, objConnection)
@@ -144,6 +145,7 @@ Partial Public Class SchedaLavoro
         readerCount.Read()
         Dim count As Integer = CInt(readerCount(0))
         readerCount.Close()
+        ReDim Preserve IDOperatori(count)
         If count > 0 Then
             sql = "SELECT ID,Cognome,Nome FROM Dipendenti "
             Dim cmd As New OleDbCommand(sql, objConnection)

@@ -382,10 +382,7 @@ Partial Public Class SchedaLavoro
 
 
     Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
-        ' IDProdotti maps a combo position to a value that is then used as a position, so it must
-        ' lie within ComboBox2's items, and ComboBox2 must have a selection or the array lookup
-        ' fails.
-        Dim ItemSelected As Integer = IDProdotti(ComboBox2.SelectedIndex)
+        Dim ItemSelected As Integer = ComboBox2.SelectedIndex
         ' Going through index 0 makes the change back to ItemSelected raise SelectedIndexChanged,
         ' since setting the index it already has raises nothing.
         ComboBox2.SelectedIndex = 0
@@ -440,6 +437,34 @@ Partial Public Class SchedaLavoro
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' The served client's summary: its services and products with their prices, then the
+        ' totals and the payment, on one page.
+        Dim Carattere As New Font("Arial", 10)
+        Dim Titolo As New Font("Arial", 12, FontStyle.Bold)
+        Dim Riga As Single = 60
+        e.Graphics.DrawString("Cliente: " & TextBox9.Text, Titolo, Brushes.Black, 60, Riga)
+        e.Graphics.DrawString("Data: " & DateTimePicker1.Value.ToShortDateString, Carattere, Brushes.Black, 550, Riga)
+        Riga += 40
+        For Conta = 0 To DataGridView5.RowCount - 1
+            e.Graphics.DrawString(DataGridView5.Item(2, Conta).Value.ToString, Carattere, Brushes.Black, 60, Riga)
+            e.Graphics.DrawString("€ " & Format(DataGridView5.Item(3, Conta).Value, "0.00"), Carattere, Brushes.Black, 600, Riga)
+            Riga += 20
+        Next
+        For Conta = 0 To DataGridView6.RowCount - 1
+            e.Graphics.DrawString(DataGridView6.Item(2, Conta).Value.ToString, Carattere, Brushes.Black, 60, Riga)
+            e.Graphics.DrawString("€ " & Format(DataGridView6.Item(3, Conta).Value, "0.00"), Carattere, Brushes.Black, 600, Riga)
+            Riga += 20
+        Next
+        Riga += 20
+        e.Graphics.DrawString("Sconto " & NumericUpDown1.Value & "%", Carattere, Brushes.Black, 60, Riga)
+        e.Graphics.DrawString("Imponibile € " & TextBox11.Text, Carattere, Brushes.Black, 400, Riga)
+        Riga += 20
+        e.Graphics.DrawString("IVA " & ComboBox4.Text, Carattere, Brushes.Black, 60, Riga)
+        e.Graphics.DrawString("IVA € " & TextBox12.Text, Carattere, Brushes.Black, 400, Riga)
+        Riga += 20
+        e.Graphics.DrawString("Pagamento: " & ComboBox5.Text, Carattere, Brushes.Black, 60, Riga)
+        e.Graphics.DrawString("Totale € " & TextBox10.Text, Titolo, Brushes.Black, 400, Riga)
+        e.HasMorePages = False
     End Sub
 
     ''' <summary>

@@ -332,7 +332,7 @@ Partial Public Class SchedaLavoro
         Else
             'non esiste, cio aggiungiamo alla tabella scheda di lavoro
             'salvo Scheda di Lavoro
-            sql = "INSERT INTO SchedeLavoro (Data,FondoCassa,Incasso,Contanti,Carta,Assegni) VALUES ('" & Data & "'," & FondoCassa & "," & Incasso & "," & Contanti & "," & Carta & "," & Assegni & ")"
+            sql = "INSERT INTO SchedeLavoro (Data,FondoCassa,Incasso,Contanti,Carta,Assegni) VALUES ('" & Data & "','" & FondoCassa & "','" & Incasso & "','" & Contanti & "','" & Carta & "','" & Assegni & "')"
             Dim database_data_adapter2 As OleDbDataAdapter = New OleDbCommand(sql, objConnection).ExecuteScalar
         End If
 

@@ -64,11 +64,11 @@ Partial Public Class SchedaLavoro
     ''' <summary>
     ''' State is saved on every close, and the close is never cancelled here.
     ''' </summary>
-    Private Sub SchedaLavoro_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub SchedaLavoro_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         SalvaSituazione()
     End Sub
 
-    Private Sub SchedaLavoro_Load(sender As Object, e As EventArgs)
+    Private Sub SchedaLavoro_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Aliquota As Date
         ' Today's date is rebuilt as day/month/year text and parsed with the current culture, so
         ' the value carries no time part. If parsing fails, TryParse leaves Date.MinValue.
@@ -96,7 +96,7 @@ Partial Public Class SchedaLavoro
         DataGridView6.Columns(0).Visible = False
     End Sub
 
-    Private Sub SchedaLavoro_Shown(sender As Object, e As EventArgs)
+    Private Sub SchedaLavoro_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Call CaricaClienti()
         Call RiempiCombo()
         Call CaricaSituazione()
@@ -147,19 +147,172 @@ Partial Public Class SchedaLavoro
         End If
     End Sub
 
+    ''' <summary>
+    ''' Takes one piece of the product chosen in ComboBox2 off the first stock row of Table20 that
+    ''' still has some, and writes a 'SCARICO' row of 1 to Movimenti.
+    ''' </summary>
     Private Sub scarica()
+        Dim Query As String
+        Dim IDProdotto As Integer = IDProdotti(ComboBox2.SelectedIndex)
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Query = "SELECT ID FROM Table20 WHERE CODICE=? AND CampoN1>0 ORDER BY ID"
+        Dim objCommand As New OleDb.OleDbCommand(Query, objConnection)
+        objCommand.Parameters.AddWithValue("?", CStr(IDProdotto))
+        Dim objReader As OleDb.OleDbDataReader = objCommand.ExecuteReader
+        If Not objReader.Read() Then
+            objReader.Close()
+            Exit Sub
+        End If
+        Dim IDRiga As Integer = objReader.Item(0)
+        objReader.Close()
+        Query = "UPDATE Table20 SET CampoN1=CampoN1-1, Data01=? WHERE ID=?"
+        Dim objCommand1 As New OleDb.OleDbCommand(Query, objConnection)
+        objCommand1.Parameters.AddWithValue("?", DateTimePicker1.Value.Date)
+        objCommand1.Parameters.AddWithValue("?", IDRiga)
+        Dim Responso As OleDb.OleDbDataAdapter = objCommand1.ExecuteScalar
+        Query = "INSERT INTO Movimenti (DATA,Merce,Tipologia,Quantita) VALUES (?,?,'SCARICO',1)"
+        Dim objCommand2 As New OleDb.OleDbCommand(Query, objConnection)
+        objCommand2.Parameters.AddWithValue("?", DateTimePicker1.Value.Date)
+        objCommand2.Parameters.AddWithValue("?", IDProdotto)
+        Responso = objCommand2.ExecuteScalar
     End Sub
 
+    ''' <summary>
+    ''' Totals of the served client: the prices of DataGridView5 and DataGridView6 less the
+    ''' SCONTO percent of NumericUpDown1 give the taxable amount (TextBox11), the IVA of ComboBox4
+    ''' on it gives TextBox12, and their sum is the amount due (TextBox10).
+    ''' </summary>
     Private Sub Totali()
+        Dim Imponibile As Double = 0
+        For Conta = 0 To DataGridView5.RowCount - 1
+            Imponibile += DataGridView5.Item(3, Conta).Value
+        Next
+        For Conta = 0 To DataGridView6.RowCount - 1
+            Imponibile += DataGridView6.Item(3, Conta).Value
+        Next
+        Select Case ComboBox4.SelectedIndex
+            Case 1
+                IVA = 4
+            Case 2
+                IVA = 10
+            Case 3
+                IVA = IVA2021
+            Case Else
+                IVA = 0
+        End Select
+        SCONTO = NumericUpDown1.Value
+        Imponibile = Imponibile - ((Imponibile / 100) * SCONTO)
+        Dim Imposta As Double = (Imponibile / 100) * IVA
+        TextBox11.Text = Format(Imponibile, "0.00")
+        TextBox12.Text = Format(Imposta, "0.00")
+        TextBox10.Text = Format(Imponibile + Imposta, "0.00")
     End Sub
 
+    ''' <summary>
+    ''' ID of the SchedeLavoro row of the date in DateTimePicker1, 0 when there is none.
+    ''' </summary>
+    Private Function SchedaCorrente() As Integer
+        Dim DataCorrente As String = DateTimePicker1.Value.Month & "/" & DateTimePicker1.Value.Day & "/" & DateTimePicker1.Value.Year
+        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim objCommand As New OleDb.OleDbCommand("SELECT ID FROM SchedeLavoro WHERE Data=?", objConnection)
+        objCommand.Parameters.AddWithValue("?", DataCorrente)
+        Dim objReader As OleDb.OleDbDataReader = objCommand.ExecuteReader
+        Dim Scheda As Integer = 0
+        If objReader.Read() Then Scheda = objReader.Item(0)
+        objReader.Close()
+        Return Scheda
+    End Function
+
+    ''' <summary>
+    ''' Operator of the served client's row in progress whose column (2 service, 4 product) holds
+    ''' the ID; "" when none.
+    ''' </summary>
+    Private Function OperatoreDi(ByVal Colonna As Integer, ByVal ID As Object) As String
+        For Conta = 0 To DataGridView1.RowCount - 1
+            If DataGridView1.Item(0, Conta).Value = ClienteServito And DataGridView1.Item(Colonna, Conta).Value = ID Then
+                Return CStr(DataGridView1.Item(6, Conta).Value)
+            End If
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' One StatisticheClienti row (QTA 1) for each service of the served client, with its operator,
+    ''' the day's sheet, the check of the row, IVA and SCONTO.
+    ''' </summary>
     Private Sub PreparaStatCLIServizi()
+        Dim Scheda As Integer = SchedaCorrente()
+        For Conta = 0 To DataGridView5.RowCount - 1
+            Dim Checkx As String = "NO"
+            If DataGridView5.Item(1, Conta).Value = True Then Checkx = "SI"
+            Dim Query As String = "INSERT INTO StatisticheClienti (IDCliente,DATA,IDServizio,IDProdotto,IDOperatore,IDPacchetto,SchedaLavoro,QTA,Checkx,IVA,SCONTO) VALUES (?,?,?,?,?,?,?,?,?,?,?)"
+            Dim objCommand As New OleDb.OleDbCommand(Query, objConnection)
+            objCommand.Parameters.AddWithValue("?", CStr(ClienteServito))
+            objCommand.Parameters.AddWithValue("?", DateTimePicker1.Value.Date)
+            objCommand.Parameters.AddWithValue("?", CStr(DataGridView5.Item(0, Conta).Value))
+            objCommand.Parameters.AddWithValue("?", "")
+            objCommand.Parameters.AddWithValue("?", OperatoreDi(2, DataGridView5.Item(0, Conta).Value))
+            objCommand.Parameters.AddWithValue("?", "")
+            objCommand.Parameters.AddWithValue("?", Scheda)
+            objCommand.Parameters.AddWithValue("?", 1)
+            objCommand.Parameters.AddWithValue("?", Checkx)
+            objCommand.Parameters.AddWithValue("?", IVA)
+            objCommand.Parameters.AddWithValue("?", SCONTO)
+            Dim Responso As OleDb.OleDbDataAdapter = objCommand.ExecuteScalar
+        Next
     End Sub
 
+    ''' <summary>
+    ''' The same for each product of the served client.
+    ''' </summary>
     Private Sub PreparaStatCLIProdotti()
+        Dim Scheda As Integer = SchedaCorrente()
+        For Conta = 0 To DataGridView6.RowCount - 1
+            Dim Checkx As String = "NO"
+            If DataGridView6.Item(1, Conta).Value = True Then Checkx = "SI"
+            Dim Query As String = "INSERT INTO StatisticheClienti (IDCliente,DATA,IDServizio,IDProdotto,IDOperatore,IDPacchetto,SchedaLavoro,QTA,Checkx,IVA,SCONTO) VALUES (?,?,?,?,?,?,?,?,?,?,?)"
+            Dim objCommand As New OleDb.OleDbCommand(Query, objConnection)
+            objCommand.Parameters.AddWithValue("?", CStr(ClienteServito))
+            objCommand.Parameters.AddWithValue("?", DateTimePicker1.Value.Date)
+            objCommand.Parameters.AddWithValue("?", "")
+            objCommand.Parameters.AddWithValue("?", CStr(DataGridView6.Item(0, Conta).Value))
+            objCommand.Parameters.AddWithValue("?", OperatoreDi(4, DataGridView6.Item(0, Conta).Value))
+            objCommand.Parameters.AddWithValue("?", "")
+            objCommand.Parameters.AddWithValue("?", Scheda)
+            objCommand.Parameters.AddWithValue("?", 1)
+            objCommand.Parameters.AddWithValue("?", Checkx)
+            objCommand.Parameters.AddWithValue("?", IVA)
+            objCommand.Parameters.AddWithValue("?", SCONTO)
+            Dim Responso As OleDb.OleDbDataAdapter = objCommand.ExecuteScalar
+        Next
     End Sub
 
+    ''' <summary>
+    ''' The served client leaves the day's saved situation: its rows in progress and its summary
+    ''' are removed, so a resumed sheet does not show it again.
+    ''' </summary>
     Private Sub sistema_temp()
+        Dim Scheda As Integer = SchedaCorrente()
+        Dim Query As String = "DELETE FROM ContenutoLavoroLavorazione WHERE SchedaLavoro=? AND IDCliente=?"
+        Dim objCommand As New OleDb.OleDbCommand(Query, objConnection)
+        objCommand.Parameters.AddWithValue("?", Scheda)
+        objCommand.Parameters.AddWithValue("?", ClienteServito)
+        objCommand.ExecuteNonQuery()
+        Query = "SELECT count(*) FROM ContenutoLavoroResoconto WHERE SchedaLavoro=? AND IDCliente=?"
+        Dim objCommand1 As New OleDb.OleDbCommand(Query, objConnection)
+        objCommand1.Parameters.AddWithValue("?", Scheda)
+        objCommand1.Parameters.AddWithValue("?", ClienteServito)
+        Dim objReader As OleDb.OleDbDataReader = objCommand1.ExecuteReader
+        objReader.Read()
+        Dim Conto As Integer = objReader.Item(0)
+        objReader.Close()
+        If Conto > 0 Then
+            For Each Tabella As String In New String() {"ContenutoLavoroResoconto", "ContenutoLavoroResocontoServizi", "ContenutoLavoroResocontoProdotti"}
+                Dim objCommand2 As New OleDb.OleDbCommand("DELETE FROM " & Tabella & " WHERE SchedaLavoro=?", objConnection)
+                objCommand2.Parameters.AddWithValue("?", Scheda)
+                objCommand2.ExecuteNonQuery()
+            Next
+        End If
     End Sub
 
     Private Sub SalvaSituazione()

@@ -171,16 +171,67 @@ Public Class Sian_plus_DU
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         Timer1.Interval = 3000
-        CFTemp = DataGridView1.Item(0, riga).Value
-        WebBrowser1.Navigate("https://www.sian.it/cons10unica/controlliProgress.do?SINSESSIONID=1705479106118&amp;codiceFiscale=XXXYYY00A01Z999Z&amp;idAtto=119472678&amp;tipo=C&amp;idUfficio=13932&amp;caller=consAtto/atto.do?SINSESSIONID=1705479106118#controlliProgress")
-        riga += 1
-        ' Processing stops once riga passes the last grid row.
+        ' Processing stops once riga passes the last grid row, one tick after the last code, so
+        ' that Timer2 reads its page first.
         If riga > DataGridView1.RowCount - 1 Then
             Timer2.Stop()
             Timer1.Stop()
             MsgBox("Finito.", MsgBoxStyle.Information)
             Exit Sub
         End If
+        CFTemp = DataGridView1.Item(0, riga).Value
+        WebBrowser1.Navigate("https://www.sian.it/cons10unica/controlliProgress.do?SINSESSIONID=" & SINSESSIONID & "&amp;codiceFiscale=" & CFTemp & "&amp;idAtto=119472678&amp;tipo=C&amp;idUfficio=13932&amp;caller=consAtto/atto.do?SINSESSIONID=" & SINSESSIONID & "#controlliProgress")
+        riga += 1
+    End Sub
+
+    ''' <summary>
+    ''' Reads the page Timer1 opened for CFTemp, as Sian_plus does for DatiSian1: the D.U. value
+    ''' goes into column 1 of its grid row and into DatiSian2, 0 when the client has no application.
+    ''' Nothing is stored outside a client session, for a code already stored that year, or when
+    ''' the page's campaign is not the row's year ("Anno NO" in the grid).
+    ''' </summary>
+    Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
+        Timer2.Interval = 3000
+        ' Timer1 has already moved riga past the row whose page is loaded.
+        Dim RigaLetta As Integer = riga - 1
+        Dim Valore As String = ""
+
+        If WebBrowser1.DocumentText.Contains("Consultazione domanda unica") Then
+            Dim B1 As String() = Split(WebBrowser1.DocumentText, "selected=" & Chr(34) & "selected" & Chr(34))
+            Dim Anno As String = B1(1).Substring(1, 4).Replace(" ", "") 'anno
+            If WebBrowser1.DocumentText.Contains("Nessuna domanda presentata") Then
+                Valore = "0"
+            Else
+                Valore = Split(Split(Split(WebBrowser1.DocumentText, "Importo domanda:")(1), "<div style=" & Chr(34) & "text-align:right;white-space:nowrap;" & Chr(34) & ">")(1), "<")(0).Replace(" ", "") 'Valore
+            End If
+
+            If Anno = DataGridView1.Item(2, RigaLetta).Value Then
+                DataGridView1.Item(1, RigaLetta).Value = Valore
+                If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+                Dim mySQL As String = "SELECT Count(*) FROM DatiSian2 Where CUAA=? AND Anno=?"
+                Dim objComando As New OleDbCommand(mySQL, objConnection)
+                objComando.Parameters.AddWithValue("?", CFTemp)
+                objComando.Parameters.AddWithValue("?", CInt(Anno))
+                Dim objReader As OleDbDataReader = objComando.ExecuteReader
+                objReader.Read()
+                Dim esiste As Integer = objReader.Item(0)
+                objReader.Close()
+                objComando.Dispose()
+                If esiste = 0 Then
+                    mySQL = "INSERT INTO DatiSian2 (CUAA, Anno, Valore) VALUES (?,?,?)"
+                    objComando = New OleDbCommand(mySQL, objConnection)
+                    objComando.Parameters.AddWithValue("?", CFTemp)
+                    objComando.Parameters.AddWithValue("?", CInt(Anno))
+                    objComando.Parameters.AddWithValue("?", Valore)
+                    objComando.ExecuteNonQuery()
+                    objComando.Dispose()
+                End If
+            Else
+                DataGridView1.Item(1, RigaLetta).Value = "Anno NO"
+            End If
+        End If
+        ' As in Sian_plus, the bar advances once per tick, in a session or not.
+        ProgressBar1.Value += 1
     End Sub
 
 End Class

@@ -9,7 +9,7 @@ Imports System.Runtime.InteropServices.Marshal
 Partial Public Class Vendita
     Inherits System.Windows.Forms.Form
 
-    Dim objConnection As OleDbConnection
+    Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     ''' <summary>
     ''' Each holds the database IDs in the same order as the items of ComboBox4 and ComboBox3, so
     ''' SelectedIndex is used directly as the index.
@@ -18,7 +18,7 @@ Partial Public Class Vendita
     Dim CLIENTE() As Integer
 
     Dim NumeroRighe As Integer
-    Dim NumPagParziale As Integer
+    Dim NumPagParziale As Integer = 1
     Dim STARTC As Integer
     Dim ENDC As Integer
     Dim NumPagine As Integer
@@ -50,13 +50,14 @@ Partial Public Class Vendita
         Dim Contoiban As String = ""
         Dim DittamittenteLUI As String
         Dim LOCAZIONE As String = ""
-        Dim GIACENZA As Integer = Int(TextBox18.Text) - Int(TextBox13.Text)
+        Dim GIACENZA As Integer
         strSQL = ""
 
         Dim INSERIMENTO As Integer = 0
         ' Int on non-numeric text throws. The Catch turns that into a message and leaves before
         ' the database is touched.
         Try
+            GIACENZA = Int(TextBox18.Text) - Int(TextBox13.Text)
             If Int(TextBox22.Text) > Int(TextBox18.Text) - Int(TextBox13.Text) Then
                 INSERIMENTO = 1
 
@@ -226,7 +227,7 @@ Partial Public Class Vendita
         End If
     End Sub
 
-    Private Sub PrintDocument1_PrintPage(sender As Object, e As Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         On Error Resume Next
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -444,7 +445,7 @@ FINE:
         End If
     End Sub
 
-    Private Sub Button6_Click(sender As Object, e As EventArgs)
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
 
         If DataGridView2.RowCount > 0 Then
             NumeroRighe = 1
@@ -461,7 +462,7 @@ FINE:
 
     End Sub
 
-    Private Sub Button7_Click(sender As Object, e As EventArgs)
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         eliminaselezionato()
         riempiFogliRitiro()
     End Sub
@@ -503,7 +504,7 @@ Handleerr:
         End If
     End Sub
 
-    Private Sub Button8_Click(sender As Object, e As EventArgs)
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         modificaFoglio()
         riempiFogliRitiro()
     End Sub
@@ -532,7 +533,7 @@ Handleerr:
 
     End Sub
 
-    Private Sub DataGridView2_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView2_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellClick
         If DataGridView2.RowCount <> 0 Then
             ' Column 6 holds the state text. Only collected slips show the date picker, which is
             ' then loaded with that slip's DataRitiro.
@@ -564,11 +565,11 @@ Handleerr:
         dtrd.Close()
     End Sub
 
-    Private Sub DataGridView2_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView2_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellContentClick
 
     End Sub
 
-    Private Sub Button9_Click(sender As Object, e As EventArgs)
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
         If DataGridView1.RowCount > 0 Then
             Dim risposta As Integer = MsgBox("Generare una fattura da questa lista di vendita?", vbYesNo)
             If risposta = vbYes Then
@@ -653,11 +654,11 @@ Handleerr:
     ''' Marking every key as handled blocks typing, so ComboBox5 changes only through list
     ''' selection.
     ''' </summary>
-    Private Sub ComboBox5_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub ComboBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox5.KeyPress
         e.Handled = True
     End Sub
 
-    Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5.SelectedIndexChanged
 
         TextBox1.Text = ""
         TextBox2.Text = ComboBox5.Text
@@ -668,25 +669,6 @@ Handleerr:
         attivasecondostep()
         ComboBox1.SelectedIndex = 0
         calcolagiacenza()
-    End Sub
-
-
-    Private Sub riempiFogliRitiro()
-    End Sub
-
-    Private Sub caricaDIPENDENTI()
-    End Sub
-
-    Private Sub riempicampidamerce2()
-    End Sub
-
-    Private Sub provabottone()
-    End Sub
-
-    Private Sub attivasecondostep()
-    End Sub
-
-    Private Sub calcolagiacenza()
     End Sub
 
 End Class

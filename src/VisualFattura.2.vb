@@ -10,7 +10,7 @@ Partial Public Class VisualFattura
     ''' NumPagine, NumeroRighe and RIGHEfatte. These must be set before printing starts, and the
     ''' last page resets them for the next run.
     ''' </summary>
-    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         ' Until the jump to CHIUDI is armed, failures in the connection or background drawing are
         ' skipped silently.
         On Error Resume Next

@@ -3,12 +3,12 @@ Imports MySql.Data.MySqlClient
 Partial Public Class VisualFattura
     Inherits System.Windows.Forms.Form
 
-    Private Sub ComboBox11_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ComboBox11_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox11.KeyPress
         ' Swallowing every keystroke keeps the year selectable only from the list, so the filter
         ' never sees typed text.
         e.Handled = True
     End Sub
-    Private Sub ComboBox11_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub ComboBox11_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox11.SelectedIndexChanged
         ' The other filters are reset before the reload so the grid that follows is filtered by
         ' the new year alone.
         ComboBox1.Text = "Selezionare"
@@ -59,7 +59,7 @@ Partial Public Class VisualFattura
         End Try
     End Sub
 
-    Private Sub VisualFattura_Shown(sender As Object, e As System.EventArgs)
+    Private Sub VisualFattura_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
         ' A value of 0 means invoices are kept locally; any other value means the online database.
         If Principale.TextBoxFOL.Text = 0 Then
             'abbiamo le fatture interne

@@ -4,7 +4,7 @@ Imports System.IO
 Partial Public Class VisualFattura
     Inherits System.Windows.Forms.Form
 
-    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
 
         'Funzione di stampa della Fattura
         On Error Resume Next
@@ -746,8 +746,8 @@ CentroErrori:
 
     ''' <summary>
     ''' Lists the invoices of the numbering in ComboBox11 in DataGridView4, newest first, only
-    ''' those of the year in ComboBox10 once one is chosen: Anno, Mese, Giorno, Numero and
-    ''' customer. An invoice without a ClienteFattura row gets the "Nessun Dato" placeholder.
+    ''' those of the year in ComboBox10 once one is chosen: Anno, Mese, Giorno, Numero, customer
+    ''' and total. An invoice without a ClienteFattura row gets the "Nessun Dato" placeholder.
     ''' Public because NumerazioniDateContabilità refreshes the list after changing numbers or
     ''' dates.
     ''' </summary>
@@ -807,6 +807,7 @@ CentroErrori:
                 End If
             Next
             myReader2.Close()
+            totalifatture()
         End If
         Exit Sub
 CentroErrori:

@@ -52,9 +52,9 @@ Partial Public Class VisualFatturaR
     Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents TextBox24 As System.Windows.Forms.TextBox
     Friend WithEvents Label34 As System.Windows.Forms.Label
-    Private objConnection As OleDbConnection
+    Private objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
 
-    Private Sub InsFattura_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub InsFattura_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Any error below jumps to gestioneerrori, so the remaining setup steps are skipped and
         ' the form opens only partly filled.
         On Error GoTo gestioneerrori

@@ -1,7 +1,7 @@
 Partial Public Class VisualRicevutaFiscale
     Inherits System.Windows.Forms.Form
 
-    Private Sub PrintDocument2_PrintPage(sender As Object, e As Printing.PrintPageEventArgs)
+    Private Sub PrintDocument2_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         ' Any error up to the logo query is skipped and execution goes on to the next statement.
         On Error Resume Next
         Dim cmd As New OleDb.OleDbCommand

@@ -6,7 +6,7 @@ Partial Public Class VisualRicevutaFiscale
     Inherits System.Windows.Forms.Form
 
     'START PRINT RICEVUTA ELETTRONICA
-    Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
 
         ' Up to the header query, errors are skipped silently: opening the connection and
         ' drawing the background do not stop the page.

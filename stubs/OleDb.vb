@@ -42,8 +42,7 @@ Namespace Global.System.Data.OleDb
 
         Private _stato As ConnectionState = ConnectionState.Closed
         Friend Sqlite As SqliteConnection
-        Friend ColonneData As HashSet(Of String)
-        Friend ColonneNumero As HashSet(Of String)
+        Private PercorsoFile As String
 
         Public Property ConnectionString As String
 
@@ -69,19 +68,53 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Open()
             If _stato = ConnectionState.Open Then Throw New InvalidOperationException("La connessione non è stata chiusa. Lo stato corrente della connessione è aperto.")
-            Dim percorso As String = DataSource.Replace("\", IO.Path.DirectorySeparatorChar)
+            ' As MONO_IOMAP does for the program's own files: "\" separators, and no drive letter.
+            Dim percorso As String = Regex.Replace(DataSource, "^[A-Za-z]:", "").Replace("\", IO.Path.DirectorySeparatorChar)
             If Not IO.File.Exists(percorso) Then Throw New OleDbException("Impossibile trovare il file '" & DataSource & "'.", Nothing)
+            PercorsoFile = percorso
             Sqlite = New SqliteConnection("Data Source=" & percorso & ";Version=3;DateTimeFormat=ISO8601")
             Sqlite.Open()
             _stato = ConnectionState.Open
             CaricaColonne()
         End Sub
 
-        ' Names of the date and number columns, so that values given as text reach them as Jet
-        ' would convert them.
+        ' The kind of each column, "D" date, "N" number, "T" text, by "table.column" and by the
+        ' column name alone (where the tables agree), so that values given as text reach them as
+        ' Jet would convert them. Kept per file and schema version, so that each Open does not read
+        ' the whole schema again.
+        Private Shared ReadOnly Schemi As New Dictionary(Of String, Tuple(Of Long, Dictionary(Of String, Char)))
+        Private Tipi As Dictionary(Of String, Char)
+        Friend TabellaCorrente As String
+
+        Friend Function EData(ByVal colonna As String) As Boolean
+            Return Tipo(colonna) = "D"c
+        End Function
+
+        Friend Function ENumero(ByVal colonna As String) As Boolean
+            Return Tipo(colonna) = "N"c
+        End Function
+
+        Private Function Tipo(ByVal colonna As String) As Char
+            Dim t As Char
+            If TabellaCorrente IsNot Nothing AndAlso Tipi.TryGetValue(TabellaCorrente & "." & colonna, t) Then Return t
+            If Tipi.TryGetValue(colonna, t) Then Return t
+            Return "T"c
+        End Function
+
         Friend Sub CaricaColonne()
-            ColonneData = New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
-            ColonneNumero = New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+            Dim versione As Long
+            Using c As New SqliteCommand("PRAGMA schema_version", Sqlite)
+                versione = Convert.ToInt64(c.ExecuteScalar())
+            End Using
+            Dim chiave As String = IO.Path.GetFullPath(PercorsoFile)
+            Dim noto As Tuple(Of Long, Dictionary(Of String, Char)) = Nothing
+            SyncLock Schemi
+                If Schemi.TryGetValue(chiave, noto) AndAlso noto.Item1 = versione Then
+                    Tipi = noto.Item2
+                    Return
+                End If
+            End SyncLock
+            Tipi = New Dictionary(Of String, Char)(StringComparer.OrdinalIgnoreCase)
             Dim tabelle As New List(Of String)
             Using c As New SqliteCommand("SELECT name FROM sqlite_master WHERE type='table'", Sqlite)
                 Using r As SqliteDataReader = c.ExecuteReader()
@@ -95,15 +128,27 @@ Namespace Global.System.Data.OleDb
                     Using r As SqliteDataReader = c.ExecuteReader()
                         While r.Read()
                             Dim tipo As String = Convert.ToString(r.GetValue(2)).ToUpperInvariant()
+                            Dim k As Char = "T"c
                             If tipo.StartsWith("DATE") Then
-                                ColonneData.Add(r.GetString(1))
+                                k = "D"c
                             ElseIf tipo.StartsWith("INT") OrElse tipo.StartsWith("LONG") OrElse tipo.StartsWith("DOUBLE") OrElse tipo.StartsWith("COUNTER") OrElse tipo.StartsWith("SINGLE") OrElse tipo.StartsWith("CURRENCY") OrElse tipo.StartsWith("REAL") OrElse tipo.StartsWith("NUMBER") OrElse tipo.StartsWith("SHORT") OrElse tipo.StartsWith("BYTE") Then
-                                ColonneNumero.Add(r.GetString(1))
+                                k = "N"c
+                            End If
+                            Dim nome As String = r.GetString(1)
+                            Tipi(t & "." & nome) = k
+                            Dim prima As Char
+                            If Not Tipi.TryGetValue(nome, prima) Then
+                                Tipi(nome) = k
+                            ElseIf prima <> k Then
+                                Tipi(nome) = "T"c
                             End If
                         End While
                     End Using
                 End Using
             Next
+            SyncLock Schemi
+                Schemi(chiave) = Tuple.Create(versione, Tipi)
+            End SyncLock
         End Sub
 
         Public Sub Close()
@@ -172,7 +217,9 @@ Namespace Global.System.Data.OleDb
 
         Private Function Prepara() As SqliteCommand
             If Connection Is Nothing OrElse Connection.State <> ConnectionState.Open Then Throw New InvalidOperationException("ExecuteReader: la proprietà Connection non è stata inizializzata o la connessione è chiusa.")
-            Dim sql As String = JetSql.Letterali(JetSql.Traduci(CommandText), Connection)
+            Dim sql As String = JetSql.Traduci(CommandText)
+            Connection.TabellaCorrente = JetSql.Tabella(sql)
+            sql = JetSql.Letterali(sql, Connection)
             Dim c As New SqliteCommand(sql, Connection.Sqlite)
             Dim destinazioni As List(Of String) = JetSql.ColonneDeiParametri(sql)
             For i As Integer = 0 To Parameters.Count - 1
@@ -422,10 +469,15 @@ Namespace Global.System.Data.OleDb
             Dim v As String = valore.Trim()
             If v.Length < 2 OrElse Not v.StartsWith("'") OrElse Not v.EndsWith("'") Then Return valore
             Dim testo As String = v.Substring(1, v.Length - 2)
-            If conn.ColonneData.Contains(colonna) Then
+            If conn.EData(colonna) Then
                 Dim d As Date
                 If Date.TryParse(testo, Cultura, DateTimeStyles.AllowWhiteSpaces, d) Then Return "'" & d.ToString(FormatoData, CultureInfo.InvariantCulture) & "'"
-            ElseIf conn.ColonneNumero.Contains(colonna) Then
+                ' Text that is no date under the settings is read as a literal is: month/day/year.
+                Try
+                    Return "'" & DataLetterale(testo).ToString(FormatoData, CultureInfo.InvariantCulture) & "'"
+                Catch ex As OleDbException
+                End Try
+            ElseIf conn.ENumero(colonna) Then
                 Dim n As Double
                 If testo.Trim() = "" Then Return "NULL"
                 If Double.TryParse(testo, NumberStyles.Float Or NumberStyles.AllowThousands, Cultura, n) Then Return n.ToString("R", CultureInfo.InvariantCulture)
@@ -440,6 +492,13 @@ Namespace Global.System.Data.OleDb
             If Date.TryParseExact(testo.Trim(), formati, CultureInfo.InvariantCulture, DateTimeStyles.AllowWhiteSpaces, d) Then Return d
             If Date.TryParse(testo.Trim(), Cultura, DateTimeStyles.AllowWhiteSpaces, d) Then Return d
             Throw New OleDbException("Errore di sintassi nella data dell'espressione della query '#" & testo & "#'.", Nothing)
+        End Function
+
+        ' The table a statement writes or first reads.
+        Friend Function Tabella(ByVal sql As String) As String
+            Dim m As Match = Regex.Match(sql, "^\s*(?:INSERT\s+INTO|UPDATE)\s+\[?(\w+)", RegexOptions.IgnoreCase)
+            If Not m.Success Then m = Regex.Match(sql, "\bFROM\s+\[?(\w+)", RegexOptions.IgnoreCase)
+            Return If(m.Success, m.Groups(1).Value, Nothing)
         End Function
 
         ' For each ? of the statement, the column it is compared with or stored into, if any.
@@ -486,8 +545,8 @@ Namespace Global.System.Data.OleDb
             If TypeOf v Is Boolean Then Return If(CBool(v), -1, 0)
             If TypeOf v Is String Then
                 Dim s As String = CStr(v)
-                Dim data As Boolean = p.OleDbType = OleDbType.Date OrElse p.OleDbType = OleDbType.DBDate OrElse (colonna IsNot Nothing AndAlso conn.ColonneData.Contains(colonna))
-                Dim numero As Boolean = colonna IsNot Nothing AndAlso conn.ColonneNumero.Contains(colonna)
+                Dim data As Boolean = p.OleDbType = OleDbType.Date OrElse p.OleDbType = OleDbType.DBDate OrElse (colonna IsNot Nothing AndAlso conn.EData(colonna))
+                Dim numero As Boolean = colonna IsNot Nothing AndAlso conn.ENumero(colonna)
                 Dim d As Date
                 If data AndAlso Date.TryParse(s, Cultura, DateTimeStyles.AllowWhiteSpaces, d) Then Return d.ToString(FormatoData, CultureInfo.InvariantCulture)
                 If numero Then

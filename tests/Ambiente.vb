@@ -3,9 +3,11 @@ Imports System.Reflection
 Imports Mono.Data.Sqlite
 
 ' What the tests share: a new empty database beside the program, the main window pointed at it,
-' message boxes answered as they show, and a way to press a button or call a form's method.
+' message boxes closed as they show, and a way to press a button or call a form's method.
 Friend Module Ambiente
     Public ReadOnly Messaggi As New List(Of String)
+    ' Yes/No questions are closed unanswered (a No for the code) unless a test sets this.
+    Public RispondiSi As Boolean
     Private WithEvents Chiusore As Timer
 
     Public ReadOnly Property Forms As Global.Principale.My.MyProject.MyForms
@@ -19,6 +21,14 @@ Friend Module Ambiente
             If Not TypeOf f Is Global.Principale.Principale Then f.Close()
         Next
         Application.DoEvents()
+        ' Forms made but never shown (GestBollettini on every exit) keep a connection to the old file.
+        For Each campo In GetType(Global.Principale.My.MyProject.MyForms).GetFields(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+            Dim modulo = TryCast(campo.GetValue(Forms), Form)
+            If modulo IsNot Nothing AndAlso Not TypeOf modulo Is Global.Principale.Principale Then
+                modulo.Dispose()
+                campo.SetValue(Forms, Nothing)
+            End If
+        Next
         Dim percorso As String = Path.Combine(Application.StartupPath, "Database.mdb")
         If File.Exists(percorso) Then File.Delete(percorso)
         SqliteConnection.CreateFile(percorso)
@@ -30,6 +40,7 @@ Friend Module Ambiente
         End Using
         Global.Principale.My.MyProject.Forms.Principale.TextBox5.Text = percorso
         Messaggi.Clear()
+        RispondiSi = False
         If Chiusore Is Nothing Then
             Chiusore = New Timer() With {.Interval = 100}
             Chiusore.Start()
@@ -42,7 +53,8 @@ Friend Module Ambiente
             If f.GetType().Name = "MessageBoxForm" Then
                 Dim testi = f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f)))
                 Messaggi.Add(String.Join(" ", testi))
-                f.Close()
+                Dim si As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.Text = "Yes" OrElse b.Text = "Sì")
+                If RispondiSi AndAlso si IsNot Nothing Then si.PerformClick() Else f.Close()
             End If
         Next
     End Sub
@@ -71,7 +83,7 @@ Friend Module Ambiente
     End Sub
 
     Public Function Sql(ByVal query As String) As Object
-        Using c As New SqliteConnection("Data Source=" & Global.Principale.My.MyProject.Forms.Principale.TextBox5.Text & ";Version=3")
+        Using c As New SqliteConnection("Data Source=" & Global.Principale.My.MyProject.Forms.Principale.TextBox5.Text.Replace("\", "/") & ";Version=3")
             c.Open()
             Using cmd As New SqliteCommand(query, c)
                 Return cmd.ExecuteScalar()

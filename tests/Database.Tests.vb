@@ -41,16 +41,9 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub OperationsLogListsTheChosenDayOnly()
-        NuovoDatabase()
-        Dim ins As InsUtente = Forms.InsUtente
-        ins.Show()
-        ins.TextBox1.Text = "anna"
-        ins.TextBox3.Text = "x"
-        ins.TextBox4.Text = "x"
-        Premi(ins.Button1)
-
+        Avvia("anna", "x")
+        Forms.Principale.ToolStripMenuItem53.PerformClick()
         Dim arch As ArchivioOperazioni = Forms.ArchivioOperazioni
-        arch.Show()
         arch.DateTimePicker1.Value = Today
         Assert.Equal(1, arch.DataGridView1.Rows.Count)
         Assert.Contains("Aggiunto l'Utente: anna", arch.DataGridView1.Rows(0).Cells(1).Value)
