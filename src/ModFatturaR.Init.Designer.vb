@@ -375,7 +375,7 @@ Partial Class ModFatturaR
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(103, 13)
         Me.Label11.TabIndex = 435
-        Me.Label11.Text = "Cliente Selezionato :"
+        Me.Label11.Text = "Fornitore Selezionato :"
         '
         'ComboBox8
         '

@@ -125,6 +125,8 @@ Namespace Global.System.Windows.Forms
                 Try
                     Dim richiesta As HttpWebRequest = CType(WebRequest.Create(verso), HttpWebRequest)
                     richiesta.AllowAutoRedirect = False
+                    richiesta.Proxy = Nothing
+                    richiesta.Timeout = 15000
                     richiesta.Method = metodo
                     If metodo = "POST" Then
                         Dim dati As Byte() = Encoding.UTF8.GetBytes(If(corpo, ""))

@@ -31,6 +31,7 @@ Friend Module Ambiente
         Next
         Dim percorso As String = Path.Combine(Application.StartupPath, "Database.mdb")
         If File.Exists(percorso) Then File.Delete(percorso)
+        If File.Exists(percorso & "-journal") Then File.Delete(percorso & "-journal")
         SqliteConnection.CreateFile(percorso)
         Using c As New SqliteConnection("Data Source=" & percorso & ";Version=3")
             c.Open()

@@ -77,6 +77,28 @@ Public Class FattureRicevuteTests
         Assert.Equal(0, f.DataGridView1.RowCount)
     End Sub
 
+    ' Picks the invoice of this year and month with the given archive number through the year,
+    ' month and number lists.
+    Private Sub Scegli(ByVal anno As ComboBox, ByVal mese As ComboBox, ByVal numero As ComboBox, ByVal n As Integer)
+        anno.SelectedItem = Now.Year
+        mese.SelectedItem = Now.Month
+        numero.SelectedItem = n
+        Application.DoEvents()
+    End Sub
+
+    ' Presses a preview button; the preview is closed once it has drawn its pages.
+    Private Sub Anteprima(ByVal pulsante As Button)
+        Dim t As New Timer With {.Interval = 1500}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If TypeOf f Is PrintPreviewDialog Then f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Premi(pulsante)
+        t.Stop()
+    End Sub
+
     ' Pages the document draws while stampa runs.
     Private Function Pagine(ByVal documento As Drawing.Printing.PrintDocument, ByVal stampa As Action) As Integer
         Dim n As Integer
@@ -106,7 +128,7 @@ Public Class FattureRicevuteTests
         Assert.Equal("9,80", f.DataGridView3.Rows(0).Cells(1).Value)
         Assert.Equal("8,80", f.DataGridView2.Rows(2).Cells(3).Value)
         Assert.True(f.ComboBox6.Visible)
-        Assert.Equal(1, Pagine(f.PrintDocument2, Sub() DDTTests.Anteprima(f.Button7)))
+        Assert.Equal(1, Pagine(f.PrintDocument2, Sub() Anteprima(f.Button7)))
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
     End Sub
 
@@ -118,7 +140,7 @@ Public Class FattureRicevuteTests
         Registra("F-2", "8002|4,00|2|10")
         Forms.Principale.ToolStripMenuItem17.PerformClick()
         Dim f As ModFatturaR = Forms.ModFatturaR
-        FattureEmesseTests.Scegli(f.ComboBox1, f.ComboBox9, f.ComboBox7, 1)
+        Scegli(f.ComboBox1, f.ComboBox9, f.ComboBox7, 1)
         Assert.Equal("F-1", f.TextBox24.Text)
         Assert.Equal("Verdi", f.TextBox19.Text)
         Assert.Equal("Agri Srl (Verdi Luca)", f.ComboBox8.Text)
@@ -142,7 +164,7 @@ Public Class FattureRicevuteTests
         f.DateTimePicker1.Value = New Date(Now.Year, Now.Month, 1)
         f.ComboBox4.SelectedItem = "Contanti"
         f.CheckBox2.Checked = True
-        DDTTests.Anteprima(f.Button7)
+        Anteprima(f.Button7)
         Premi(f.Button6)
         Assert.Contains(Messaggi, Function(m) m.StartsWith("Fattura modificata"))
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
@@ -161,12 +183,12 @@ Public Class FattureRicevuteTests
         Registra("F-2", "8002|4,00|2|10")
         Forms.Principale.ToolStripMenuItem18.PerformClick()
         Dim f As DelFatturaR = Forms.DelFatturaR
-        FattureEmesseTests.Scegli(f.ComboBox1, f.ComboBox9, f.ComboBox7, 1)
+        Scegli(f.ComboBox1, f.ComboBox9, f.ComboBox7, 1)
         Assert.Equal("F-1", f.TextBox24.Text)
         Assert.Equal("Agri Srl", f.TextBox20.Text)
         Assert.Equal(1, f.DataGridView1.RowCount)
         Dim id = Sql("SELECT ID FROM FattureR WHERE Numero=1")
-        Assert.Equal(1, Pagine(f.PrintDocument2, Sub() DDTTests.Anteprima(f.Button7)))
+        Assert.Equal(1, Pagine(f.PrintDocument2, Sub() Anteprima(f.Button7)))
         Premi(f.Button6)
         Assert.Equal(2L, Sql("SELECT count(*) FROM FattureR"))
         RispondiSi = True
