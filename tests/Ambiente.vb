@@ -83,6 +83,78 @@ Friend Module Ambiente
         Forms.Principale = Nothing
     End Sub
 
+    Private Const Campi As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+
+    ' A new start of the program on the database it already has.
+    Public Function Riavvia() As Global.Principale.Principale
+        Chiudi()
+        Messaggi.Clear()
+        Dim p As Global.Principale.Principale = Forms.Principale
+        p.Show()
+        For k As Integer = 1 To 5
+            Application.DoEvents()
+        Next
+        Return p
+    End Function
+
+    ' Runs the action answering Yes to the message boxes whose text holds one of the words, as a
+    ' user would; the others are closed and noted as the shared closer does, which waits meanwhile.
+    Public Sub ConSi(ByVal azione As Action, ParamArray parole() As String)
+        Chiusore.Stop()
+        Dim t As New Timer() With {.Interval = 20}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+                                       Dim testo As String = String.Join(" ", f.GetType().GetFields(Campi).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f))))
+                                       Messaggi.Add(testo)
+                                       If parole.Any(Function(w) testo.Contains(w)) Then
+                                           f.GetType().GetMethod("YesClick", Campi).Invoke(f, {f, EventArgs.Empty})
+                                       Else
+                                           f.Close()
+                                       End If
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Stop()
+            Chiusore.Start()
+        End Try
+    End Sub
+
+    ' Runs the action answering its first input box, file dialog or folder dialog with the text, as
+    ' a user types it.
+    Public Sub Scrivi(ByVal testo As String, ByVal azione As Action)
+        Dim t As New Timer() With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.GetType().Name = "DialogForm" Then
+                                       Dim dialogo As Object = f.GetType().GetField("owner", Campi).GetValue(f)
+                                       t.Stop()
+                                       If TypeOf dialogo Is FolderBrowserDialog Then
+                                           CType(dialogo, FolderBrowserDialog).SelectedPath = testo
+                                           CType(GetType(FolderBrowserDialog).GetField("okButton", Campi).GetValue(dialogo), Button).PerformClick()
+                                       Else
+                                           CType(GetType(FileDialog).GetField("fileNameComboBox", Campi).GetValue(dialogo), ComboBox).Text = testo
+                                           CType(GetType(FileDialog).GetField("openSaveButton", Campi).GetValue(dialogo), Button).PerformClick()
+                                       End If
+                                   ElseIf f.Modal AndAlso f.AcceptButton IsNot Nothing AndAlso f.Controls.OfType(Of TextBox).Count = 1 Then
+                                       t.Stop()
+                                       f.Controls.OfType(Of TextBox).First().Text = testo
+                                       f.AcceptButton.PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Stop()
+        End Try
+    End Sub
+
     Public Function Sql(ByVal query As String) As Object
         Using c As New SqliteConnection("Data Source=" & Global.Principale.My.MyProject.Forms.Principale.TextBox5.Text.Replace("\", "/") & ";Version=3")
             c.Open()
