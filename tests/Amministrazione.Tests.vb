@@ -50,6 +50,11 @@ Public Class AmministrazioneTests
         Dim sel As SelUtente = Forms.SelUtente
         Assert.True(sel.Visible)
         sel.UsernameTextBox.Text = "luca"
+        sel.PasswordTextBox.Text = "x2"
+        Premi(sel.OK)
+        Assert.Contains(Messaggi, Function(m) m.Contains("Accesso Negato."))
+        Assert.False(p.ClientiToolStripMenuItem.Enabled)
+        sel.UsernameTextBox.Text = "luca"
         sel.PasswordTextBox.Text = "x1"
         Premi(sel.OK)
         Assert.True(p.ClientiToolStripMenuItem.Enabled)
@@ -175,8 +180,10 @@ Public Class AmministrazioneTests
         a.NumericUpDown2.Value = 30
         a.TextBox2.Text = "Chiamare Rossi"
         Premi(a.Button1)
-        a.DateTimePicker2.Value = Today.AddDays(-1)
-        a.NumericUpDown4.Value = 9
+        ' A month back at midnight: the start's check takes the day and the time of day apart.
+        a.DateTimePicker2.Value = Today.AddMonths(-1)
+        a.NumericUpDown4.Value = 0
+        a.NumericUpDown3.Value = 0
         a.TextBox3.Text = "Pagare la bolletta"
         Premi(a.Button2)
         Assert.Equal("OK", a.Button1.Text)

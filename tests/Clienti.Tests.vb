@@ -573,8 +573,10 @@ Friend Module Dialoghi
                 Messaggi.Add(testo)
                 f.DialogResult = If(RisposteNo.Any(Function(r) testo.Contains(r)), DialogResult.No, DialogResult.Yes)
             ElseIf TypeOf f Is PrintPreviewDialog Then
+                ' The preview is closed once it has drawn its pages (Mono keeps them in page_infos).
+                Dim pagine = GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(CType(f, PrintPreviewDialog).PrintPreviewControl)
                 Attese += 1
-                If Attese > 10 Then
+                If pagine IsNot Nothing OrElse Attese > 300 Then
                     Attese = 0
                     Anteprime += 1
                     f.Close()
