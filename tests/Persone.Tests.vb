@@ -39,26 +39,6 @@ Public Class PersoneTests
         Premi(ins.Button1)
     End Sub
 
-    ' Presses the button and answers Yes to the confirmation it asks, as a user would; the shared
-    ' closer, which answers by closing the box, waits meanwhile.
-    Private Sub PremiConfermando(ByVal pulsante As Button)
-        Dim chiusore As Timer = GetType(Ambiente).GetProperty("Chiusore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        chiusore.Stop()
-        Dim t As New Timer() With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.GetType().Name = "MessageBoxForm" Then
-                                       t.Stop()
-                                       f.GetType().GetMethod("YesClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {f, EventArgs.Empty})
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Premi(pulsante)
-        t.Stop()
-        chiusore.Start()
-    End Sub
-
     Private Sub Seleziona(ByVal griglia As DataGridView, ByVal riga As Integer)
         griglia.CurrentCell = griglia.Rows(riga).Cells(2)
         Application.DoEvents()
@@ -127,7 +107,7 @@ Public Class PersoneTests
         Avvia()
         NuovoOperatore("Rossi", "Mario", False)
         Seleziona(Forms.AnagraficaDipendenti.DataGridView1, 0)
-        PremiConfermando(Forms.AnagraficaDipendenti.Button3)
+        ConSi(Sub() Premi(Forms.AnagraficaDipendenti.Button3), "Eliminare ")
         Assert.Equal(0L, Sql("SELECT count(*) FROM Dipendenti"))
         Assert.Equal(1L, Sql("SELECT count(*) FROM Operazioni WHERE Testo='Eliminato il dipendente Rossi Mario'"))
         Assert.Equal("Nessun elemento trovato", Forms.AnagraficaDipendenti.Label3.Text)
@@ -183,7 +163,7 @@ Public Class PersoneTests
         Forms.SchedaRappresentante.Close()
 
         Seleziona(Forms.AnagraficaRappresentanti.DataGridView1, 0)
-        PremiConfermando(Forms.AnagraficaRappresentanti.Button3)
+        ConSi(Sub() Premi(Forms.AnagraficaRappresentanti.Button3), "Eliminare ")
         Assert.Equal(0L, Sql("SELECT count(*) FROM Rappresentanti"))
         Assert.Equal(1L, Sql("SELECT count(*) FROM Operazioni WHERE Testo LIKE 'Eliminato il rappresentante (Ottica Srl) Verdi Rappresentanze%'"))
     End Sub
@@ -230,7 +210,7 @@ Public Class PersoneTests
         Assert.Equal(1L, Sql("SELECT count(*) FROM Fornitori WHERE RagioneSociale='Ottica Srl' AND ResVia='Via Mare' AND ResN='3' AND ResCitta='Rimini'"))
 
         Forms.AnagraficaFornitori.DataGridView1.CurrentCell = Forms.AnagraficaFornitori.DataGridView1.Rows(0).Cells(1)
-        PremiConfermando(Forms.AnagraficaFornitori.Button3)
+        ConSi(Sub() Premi(Forms.AnagraficaFornitori.Button3), "Eliminare ")
         Assert.Equal(0L, Sql("SELECT count(*) FROM Fornitori"))
         Assert.Equal(1L, Sql("SELECT count(*) FROM Operazioni WHERE Testo LIKE 'Eliminato il fornitore Ottica Srl%'"))
     End Sub

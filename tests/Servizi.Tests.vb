@@ -42,29 +42,6 @@ Public Class ServiziTests
         Sql("INSERT INTO ServiziCliente (IDCliente,Anno,Codice,Descrizione,Prezzo,CodBol,IDBollettino) VALUES (" & idCliente & "," & anno & ",'" & codice & "','Servizio " & codice & "'," & prezzo & ",'" & codice & "'," & idBollettino & ")")
     End Sub
 
-    ' Presses the button, answering Sì to the confirmation it asks: the shared message closer, which
-    ' closes a message box with no answer (MsgBox then gives No), is held meanwhile.
-    Private WithEvents Risponditore As Timer
-
-    Private Sub PremiConfermando(ByVal pulsante As Button)
-        Dim chiusore As Timer = GetType(ServiziTests).Assembly.GetType("Principale.Tests.Ambiente").GetField("_Chiusore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        chiusore.Stop()
-        Risponditore = New Timer() With {.Interval = 30}
-        Risponditore.Start()
-        Premi(pulsante)
-        Risponditore.Stop()
-        chiusore.Start()
-    End Sub
-
-    Private Sub Risponditore_Tick(sender As Object, e As EventArgs) Handles Risponditore.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.GetType().Name = "MessageBoxForm" Then
-                Messaggi.Add(String.Join(" ", f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f)))))
-                f.DialogResult = DialogResult.Yes
-            End If
-        Next
-    End Sub
-
     <Fact>
     Public Sub NewServiceIsSavedAndListed()
         Dim g As GestServizi = ApriServizi()
@@ -94,7 +71,7 @@ Public Class ServiziTests
         Dim g As GestServizi = ApriServizi()
         NuovoServizio(g, "CONS", "Consulenza", "25")
         Seleziona(g, "CONS")
-        PremiConfermando(g.Button1)
+        ConSi(Sub() Premi(g.Button1), "Eliminare il servizio")
         Assert.Contains(Messaggi, Function(m) m.Contains("Eliminare il servizio Consulenza (CONS) ?"))
         Assert.Equal(0L, Sql("SELECT count(*) FROM Servizi WHERE Codice='CONS'"))
         Assert.Equal(1L, Sql("SELECT count(*) FROM Operazioni WHERE Testo LIKE 'Eliminato il servizio :Consulenza%'"))
