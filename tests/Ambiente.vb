@@ -155,6 +155,49 @@ Friend Module Ambiente
         End Try
     End Sub
 
+    ' Runs the action, which starts the worker, and waits for its end. The worker's own message
+    ' boxes are answered on their thread, Yes when their text holds one of the words, closed
+    ' otherwise; meanwhile this thread paints nothing, as two threads painting at once can crash
+    ' Mono's drawing library.
+    Public Sub Attendi(ByVal lavoro As ComponentModel.BackgroundWorker, ByVal azione As Action, ParamArray parole() As String)
+        Dim fatto As Boolean
+        Dim fine As ComponentModel.DoWorkEventHandler = Sub(s, e) fatto = True
+        Dim visti As New HashSet(Of Form)
+        Dim limite As Date = Now.AddSeconds(30)
+        AddHandler lavoro.DoWork, fine
+        Try
+            azione()
+            While lavoro.IsBusy AndAlso Not fatto AndAlso Now < limite
+                Threading.Thread.Sleep(20)
+                Dim aperte As List(Of Form)
+                Try
+                    aperte = Application.OpenForms.Cast(Of Form).ToList()
+                Catch ex As InvalidOperationException
+                    Continue While
+                End Try
+                For Each f As Form In aperte
+                    If f.GetType().Name = "MessageBoxForm" AndAlso f.IsHandleCreated AndAlso f.Visible AndAlso visti.Add(f) Then
+                        Dim testo As String = String.Join(" ", f.GetType().GetFields(Campi).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f))))
+                        Messaggi.Add(testo)
+                        Dim box As Form = f
+                        If parole.Any(Function(w) testo.Contains(w)) Then
+                            box.BeginInvoke(New MethodInvoker(Sub() box.GetType().GetMethod("YesClick", Campi).Invoke(box, {box, EventArgs.Empty})))
+                        Else
+                            box.BeginInvoke(New MethodInvoker(AddressOf box.Close))
+                        End If
+                    End If
+                Next
+            End While
+        Finally
+            RemoveHandler lavoro.DoWork, fine
+        End Try
+        While lavoro.IsBusy AndAlso Now < limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Application.DoEvents()
+    End Sub
+
     Public Function Sql(ByVal query As String) As Object
         Using c As New SqliteConnection("Data Source=" & Global.Principale.My.MyProject.Forms.Principale.TextBox5.Text.Replace("\", "/") & ";Version=3")
             c.Open()

@@ -5,12 +5,16 @@ Public Class BollettiniTests
     Private ReadOnly Anno As Integer = Date.Today.Year
 
     ' A user first opens the tab that holds the button, then presses it.
-    Private Sub PremiNellaScheda(ByVal pulsante As Button)
+    Private Sub MostraScheda(ByVal pulsante As Button)
         Dim c As Control = pulsante
         While c IsNot Nothing
             If TypeOf c Is TabPage AndAlso TypeOf c.Parent Is TabControl Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
             c = c.Parent
         End While
+    End Sub
+
+    Private Sub PremiNellaScheda(ByVal pulsante As Button)
+        MostraScheda(pulsante)
         Premi(pulsante)
     End Sub
 
@@ -64,52 +68,11 @@ Public Class BollettiniTests
         Return Forms.GestBollettini
     End Function
 
-    ' The generation asks its confirmation from the worker's thread, where the shared closer may
-    ' meet the box before its buttons are there: while it runs, the boxes are answered here through
-    ' their result, Sì to the question when the test wants it.
-    Private WithEvents Risponditore As Timer
-    Private ReadOnly Visti As New HashSet(Of Form)
-    Private Si As Boolean
-
-    Private Sub Risponditore_Tick(sender As Object, e As EventArgs) Handles Risponditore.Tick
-        Dim aperte As List(Of Form)
-        Try
-            aperte = Application.OpenForms.Cast(Of Form).ToList()
-        Catch ex As InvalidOperationException
-            Exit Sub
-        End Try
-        For Each f As Form In aperte
-            If f.GetType().Name = "MessageBoxForm" Then
-                Dim testo = String.Join(" ", f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f))))
-                If Visti.Add(f) Then Messaggi.Add(testo)
-                f.DialogResult = If(Si, DialogResult.Yes, DialogResult.No)
-            End If
-        Next
-    End Sub
-
-    ' Runs the action with the message boxes answered here (Sì or No) instead of by the shared closer.
-    Private Sub Rispondendo(ByVal conferma As Boolean, ByVal azione As Action)
-        Dim chiusore As Timer = GetType(BollettiniTests).Assembly.GetType("Principale.Tests.Ambiente").GetField("_Chiusore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        chiusore.Stop()
-        Si = conferma
-        Risponditore = New Timer() With {.Interval = 50}
-        Risponditore.Start()
-        azione()
-        Risponditore.Stop()
-        chiusore.Start()
-        Application.DoEvents()
-    End Sub
-
-    ' Presses Genera, says Sì to its confirmation and waits for the end of the generation.
+    ' Presses Genera, on its tab, says Sì to its confirmation and waits for the end of the generation.
     Private Sub Genera(ByVal g As GestBollettini)
-        Rispondendo(True, Sub()
-                              PremiNellaScheda(g.Button1)
-                              Dim limite = Now.AddSeconds(30)
-                              While (g.BackgroundWorker1.IsBusy Or g.Button1.Text <> "Genera") And Now < limite
-                                  Application.DoEvents()
-                                  Threading.Thread.Sleep(20)
-                              End While
-                          End Sub)
+        MostraScheda(g.Button1)
+        Application.DoEvents()
+        Attendi(g.BackgroundWorker1, AddressOf g.Button1.PerformClick, "Generare tutti i bollettini")
     End Sub
 
     Private Function Generati() As GestBollettini
@@ -208,7 +171,7 @@ Public Class BollettiniTests
         g.RadioButton1.Checked = True
         g.ComboBox2.SelectedIndex = g.ComboBox2.Items.Cast(Of String).ToList().FindIndex(Function(x) x.StartsWith("Rossi"))
         Assert.Equal(1, g.DataGridView6.RowCount)
-        Rispondendo(True, Sub() Premi(g.Button10))
+        ConSi(Sub() Premi(g.Button10), "Eliminare il bollettino")
         Assert.Equal(1L, Sql("SELECT count(*) FROM Bollettini"))
         Assert.Equal(2L, Sql("SELECT count(*) FROM ServiziCliente WHERE IDBollettino=0"))
         ' The slips of the list, two a page, and the list itself.
@@ -262,7 +225,7 @@ Public Class BollettiniTests
         Premi(v.Button1)
         Assert.Equal(1, v.DataGridView1.RowCount)
         Assert.Equal("150,50", v.TextBox1.Text)
-        Rispondendo(True, Sub() Premi(v.Button2))
+        ConSi(Sub() Premi(v.Button2), "Segnare come versati")
         Assert.Equal(1L, Sql("SELECT count(*) FROM Bollettini WHERE Versato='SI'"))
         Assert.Equal(0, v.DataGridView1.RowCount)
         v.RadioButton2.Checked = True

@@ -1,6 +1,12 @@
 ' Lavoro: the day's work sheet (Gestione › Attività: opening float, waiting list, work in progress,
 ' checkout, closing) and the archive of the saved days (Archivio Situazioni / Situazioni Vendite).
 Public Class LavoroTests
+    Implements IDisposable
+
+    ' The answering timer stops with each test, so that it answers no other class's input boxes.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Risponditore IsNot Nothing Then Risponditore.Stop()
+    End Sub
 
     ' The opening float asked by InputBox is answered with Fondo; InputBoxChiesti counts the asks.
     Private Shared WithEvents Risponditore As Timer
@@ -42,10 +48,8 @@ Public Class LavoroTests
 
     ' Gestione › Attività as its (hidden) menu item opens it.
     Private Function ApriScheda() As SchedaLavoro
-        If Risponditore Is Nothing Then
-            Risponditore = New Timer() With {.Interval = 30}
-            Risponditore.Start()
-        End If
+        If Risponditore Is Nothing Then Risponditore = New Timer() With {.Interval = 30}
+        Risponditore.Start()
         Chiama(Forms.Principale, "SchedaAttivitàToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         For i As Integer = 1 To 5
             Application.DoEvents()

@@ -2,36 +2,6 @@
 ' what the program uses after a new start on the same database.
 Public Class OpzioniTests
 
-    ' A new start of the program on the database it already has.
-    Private Shared Sub Riavvia()
-        Chiudi()
-        Forms.Principale.Show()
-        For k As Integer = 1 To 5
-            Application.DoEvents()
-        Next
-    End Sub
-
-    ' Answers the next file dialog or input box with the given text, as a user would type it.
-    Private Shared Sub Rispondi(ByVal testo As String)
-        Dim t As New Timer() With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.GetType().Name = "DialogForm" Then
-                                       Dim dialogo As Object = f.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
-                                       Dim campi As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-                                       CType(GetType(FileDialog).GetField("fileNameComboBox", campi).GetValue(dialogo), ComboBox).Text = testo
-                                       CType(GetType(FileDialog).GetField("openSaveButton", campi).GetValue(dialogo), Button).PerformClick()
-                                       t.Stop()
-                                   ElseIf f.Modal AndAlso f.AcceptButton IsNot Nothing AndAlso f.Controls.OfType(Of TextBox).Count = 1 Then
-                                       f.Controls.OfType(Of TextBox).First().Text = testo
-                                       f.AcceptButton.PerformClick()
-                                       t.Stop()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     <Fact>
     Public Sub DatiSocietariGoToEveryDocumentHeaderAndComeBack()
         Avvia()
@@ -132,8 +102,7 @@ Public Class OpzioniTests
         Using b As New Drawing.Bitmap(7, 5)
             b.Save(immagine, Drawing.Imaging.ImageFormat.Png)
         End Using
-        Rispondi(immagine)
-        Forms.Principale.PersonalizzaToolStripMenuItem.PerformClick()
+        Scrivi(immagine, AddressOf Forms.Principale.PersonalizzaToolStripMenuItem.PerformClick)
         Assert.Equal(7, Forms.Principale.BackgroundImage.Width)
 
         Riavvia()
@@ -173,8 +142,7 @@ Public Class OpzioniTests
         IO.File.WriteAllText(modulo, "delega")
         Forms.Principale.ModulisticaToolStripMenuItem.PerformClick()
         Application.DoEvents()
-        Rispondi(modulo)
-        Premi(Forms.Modulistica.Button4)
+        Scrivi(modulo, Sub() Premi(Forms.Modulistica.Button4))
         Assert.Equal("Delega Ritiro", Forms.Modulistica.TextBox1.Text)
         Premi(Forms.Modulistica.Button1)
 
@@ -196,8 +164,7 @@ Public Class OpzioniTests
         Avvia()
         Dim p = Forms.Principale
         p.InserisciCodiceValiditàToolStripMenuItem.Visible = True
-        Rispondi("ABC")
-        p.InserisciCodiceValiditàToolStripMenuItem.PerformClick()
+        Scrivi("ABC", AddressOf p.InserisciCodiceValiditàToolStripMenuItem.PerformClick)
         Application.DoEvents()
         Assert.Contains(Messaggi, Function(m) m.Contains("Codice Errato"))
         Assert.Equal(0L, Sql("SELECT count(*) FROM Statistica"))

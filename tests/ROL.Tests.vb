@@ -57,12 +57,9 @@ Public Class ROLTests
 
     ' Opens Sincronizza Rete and waits for its worker's closing message.
     Private Shared Sub Sincronizza()
-        Apri(Forms.SincronizzaROL)
-        Dim limite = Now.AddSeconds(30)
-        While Not Messaggi.Any(Function(m) m.StartsWith("Sincronizzazione Terminata.")) And Now < limite
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        End While
+        Dim f As SincronizzaROL = Forms.SincronizzaROL
+        f.MdiParent = Forms.Principale
+        Attendi(f.BackgroundWorker1, AddressOf f.Show)
         Assert.Contains(Messaggi, Function(m) m.StartsWith("Sincronizzazione Terminata."))
     End Sub
 
