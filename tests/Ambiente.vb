@@ -8,7 +8,7 @@ Friend Module Ambiente
     Public ReadOnly Messaggi As New List(Of String)
     ' Yes/No questions are closed unanswered (a No for the code) unless a test sets this.
     Public RispondiSi As Boolean
-    Private WithEvents Chiusore As Timer
+    Friend WithEvents Chiusore As Timer
 
     Public ReadOnly Property Forms As Global.Principale.My.MyProject.MyForms
         Get
@@ -52,8 +52,7 @@ Friend Module Ambiente
     Private Sub Chiusore_Tick(sender As Object, e As EventArgs) Handles Chiusore.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name = "MessageBoxForm" Then
-                Dim testi = f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f)))
-                Messaggi.Add(String.Join(" ", testi))
+                Messaggi.Add(TestoDi(f))
                 Dim si As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.Text = "Yes" OrElse b.Text = "Sì")
                 If RispondiSi AndAlso si IsNot Nothing Then si.PerformClick() Else f.Close()
             End If
@@ -85,6 +84,11 @@ Friend Module Ambiente
 
     Private Const Campi As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
 
+    ' The text of a message box: its caption and message.
+    Public Function TestoDi(ByVal f As Form) As String
+        Return String.Join(" ", f.GetType().GetFields(Campi).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f))))
+    End Function
+
     ' A new start of the program on the database it already has.
     Public Function Riavvia() As Global.Principale.Principale
         Chiudi()
@@ -105,7 +109,7 @@ Friend Module Ambiente
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                    If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
-                                       Dim testo As String = String.Join(" ", f.GetType().GetFields(Campi).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f))))
+                                       Dim testo As String = TestoDi(f)
                                        Messaggi.Add(testo)
                                        If parole.Any(Function(w) testo.Contains(w)) Then
                                            f.GetType().GetMethod("YesClick", Campi).Invoke(f, {f, EventArgs.Empty})
@@ -177,7 +181,7 @@ Friend Module Ambiente
                 End Try
                 For Each f As Form In aperte
                     If f.GetType().Name = "MessageBoxForm" AndAlso f.IsHandleCreated AndAlso f.Visible AndAlso visti.Add(f) Then
-                        Dim testo As String = String.Join(" ", f.GetType().GetFields(Campi).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f))))
+                        Dim testo As String = TestoDi(f)
                         Messaggi.Add(testo)
                         Dim box As Form = f
                         If parole.Any(Function(w) testo.Contains(w)) Then

@@ -549,13 +549,9 @@ Friend Module Dialoghi
     Private WithEvents Risponditore As Timer
     Private Attese As Integer
 
-    Private Function Chiusore() As Timer
-        Return CType(GetType(Dialoghi).Assembly.GetType("Principale.Tests.Ambiente").GetField("_Chiusore", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Timer)
-    End Function
-
     Public Sub Inizia()
         Ambiente.Avvia()
-        Chiusore().Stop()
+        Chiusore.Stop()
         If Risponditore Is Nothing Then Risponditore = New Timer() With {.Interval = 30}
         Anteprime = 0
         Risponditore.Start()
@@ -563,13 +559,13 @@ Friend Module Dialoghi
 
     Public Sub Ferma()
         If Risponditore IsNot Nothing Then Risponditore.Stop()
-        If Chiusore() IsNot Nothing Then Chiusore().Start()
+        If Chiusore IsNot Nothing Then Chiusore.Start()
     End Sub
 
     Private Sub Risponditore_Tick(sender As Object, e As EventArgs) Handles Risponditore.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name = "MessageBoxForm" Then
-                Dim testo = String.Join(" ", f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f))))
+                Dim testo = TestoDi(f)
                 Messaggi.Add(testo)
                 f.DialogResult = If(RisposteNo.Any(Function(r) testo.Contains(r)), DialogResult.No, DialogResult.Yes)
             ElseIf TypeOf f Is PrintPreviewDialog Then

@@ -12,25 +12,10 @@ Public Class LavoroTests
     Private Shared WithEvents Risponditore As Timer
     Private Shared Fondo As String
     Private Shared InputBoxChiesti As Integer
-    Private Shared Si As Boolean
-
-    ' Presses the button answering Sì to its questions (the shared closer, which answers No, is held
-    ' meanwhile).
-    Private Sub PremiSi(ByVal pulsante As Button)
-        Dim chiusore As Timer = GetType(LavoroTests).Assembly.GetType("Principale.Tests.Ambiente").GetField("_Chiusore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        chiusore.Stop()
-        Si = True
-        Premi(pulsante)
-        Si = False
-        chiusore.Start()
-    End Sub
 
     Private Shared Sub Risponditore_Tick(sender As Object, e As EventArgs) Handles Risponditore.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Si AndAlso f.GetType().Name = "MessageBoxForm" Then
-                Messaggi.Add(String.Join(" ", f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f)))))
-                f.DialogResult = DialogResult.Yes
-            ElseIf f.Modal AndAlso f.GetType() Is GetType(Form) Then
+            If f.Modal AndAlso f.GetType() Is GetType(Form) Then
                 For Each c As Control In f.Controls
                     If TypeOf c Is TextBox Then c.Text = Fondo
                 Next
@@ -254,7 +239,7 @@ Public Class LavoroTests
         Dim pagine As Integer = 0
         Dim conta As Drawing.Printing.PrintPageEventHandler = Sub(o, e) pagine += 1
         AddHandler s.PrintDocument1.PrintPage, conta
-        PremiSi(s.Button7)
+        ConSi(Sub() Premi(s.Button7), "Si desidera stampare")
         RemoveHandler s.PrintDocument1.PrintPage, conta
         Assert.Contains(Messaggi, Function(m) m.Contains("Si desidera stampare 2 copie"))
         Assert.Equal(2, pagine)
@@ -308,7 +293,7 @@ Public Class LavoroTests
         Assert.Contains(Messaggi, Function(m) m.Contains("Cifra NON corretta"))
         Assert.Equal("0,00", s.TextBox15.Text)
         s.TextBox15.Text = "15,00"
-        PremiSi(s.Button4)
+        ConSi(Sub() Premi(s.Button4), "Assegnare una tessera", "Si desidera stampare")
         Assert.Contains(Messaggi, Function(m) m.Contains("non ha una Fidelity Card"))
         Assert.Equal(20L, Sql("SELECT PuntiA6 FROM TessereFidelity WHERE IDCliente='" & id & "'"))
         Assert.Equal(-5.0, Sql("SELECT Insoluto FROM Servito WHERE IDCliente='" & id & "' AND Pagato=15"))
