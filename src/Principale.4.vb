@@ -1198,7 +1198,7 @@ Partial Public Class Principale
         End Try
     End Sub
     ''' <summary>
-    ''' The slip data live in the row with ID 0, which TabDatiBollettiniM copies; it is added empty when missing.
+    ''' The slip data live in the row with ID 0, which Dati Bollettini writes (DatiBoll.AggiornaPrimo).
     ''' </summary>
     Private Sub TabDatiBollettini()
 
@@ -1222,23 +1222,6 @@ Partial Public Class Principale
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
         End Try
-        If objConnection.State = ConnectionState.Closed Then objConnection.Open()
-        For Each Chiave As Object In New Object() {0}
-            Query = "SELECT count(*) FROM DatiBollettini WHERE ID=?"
-            Dim cmdConta As OleDbCommand = New OleDbCommand(Query, objConnection)
-            cmdConta.Parameters.AddWithValue("?", Chiave)
-            Dim mdReaderConta As OleDbDataReader = cmdConta.ExecuteReader
-            mdReaderConta.Read()
-            Dim numero As Integer = CType(mdReaderConta(0), Integer)
-            mdReaderConta.Close()
-            If numero = 0 Then
-                Query = "INSERT INTO DatiBollettini (ID,Intestato,CC,PrefissoCausale) VALUES (?,'','','')"
-                Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
-                cmdRiga.Parameters.AddWithValue("?", Chiave)
-                Dim ColumnsNumberR As OleDbDataAdapter
-                ColumnsNumberR = cmdRiga.ExecuteScalar
-            End If
-        Next
     End Sub
     Private Sub TabContenutoBollettini()
 

@@ -35,6 +35,7 @@ Partial Public Class RevOrdinazione
         ModCliente.Show()
     End Sub
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox8.SelectedIndexChanged
+        Button3.Enabled = True
         riempidaticlienti()
         ' Button6 requires at least one order line and a payment term.
         If DataGridView1.RowCount > 0 And ComboBox4.Text <> "" Then

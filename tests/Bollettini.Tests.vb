@@ -37,9 +37,18 @@ Public Class BollettiniTests
         Sql("INSERT INTO ServiziCliente (IDCliente,Anno,Codice,Descrizione,Prezzo,CodBol,IDBollettino) VALUES (" & idCliente & "," & anno & ",'" & codice & "','" & descrizione & "'," & prezzo & ",'" & codice & "',0)")
     End Sub
 
-    ' The payee of the slips, as Dati Bollettini keeps it.
+    ' The payee of the slips, entered as a new row of Opzioni › Dati Bollettini.
     Private Sub Intestatario()
-        Sql("UPDATE DatiBollettiniM SET Intestato='Coop Agricola',CC='12345678',PrefissoCausale='QUOTA',IBAN='IT60X0542811101000000123456'")
+        Forms.Principale.ToolStripMenuItem20.PerformClick()
+        Application.DoEvents()
+        Dim f As DatiBoll = Forms.DatiBoll
+        Premi(f.Button1)
+        f.TextBox1.Text = "Coop Agricola"
+        f.TextBox2.Text = "12345678"
+        f.TextBox3.Text = "QUOTA"
+        f.TextBox4.Text = "IT60X0542811101000000123456"
+        Premi(f.Button2)
+        f.Close()
     End Sub
 
     ' Closing the main window of the previous test made a Gestione Bollettini (its sbloccaB) on the
@@ -274,7 +283,10 @@ Public Class BollettiniTests
         ' Neri gets his first slip, Rossi's keeps as it was.
         Assert.Equal(1L, Sql("SELECT count(*) FROM Bollettini WHERE IDCliente=(SELECT ID FROM Anagrafica WHERE Cognome='Neri') AND Importo=95 AND Pagato='NO' AND CODBAR<>'" & codice & "' AND length(CODBAR)=13"))
         Assert.Equal("Neri Luca", Sql("SELECT Eseguito FROM ClienteBollettini WHERE idbollettino=(SELECT ID FROM Bollettini WHERE IDCliente=(SELECT ID FROM Anagrafica WHERE Cognome='Neri'))"))
-        Assert.Equal("Coop Agricola", Sql("SELECT Intestato FROM IntestazioneBollettini WHERE IDBollettino=(SELECT ID FROM Bollettini WHERE IDCliente=(SELECT ID FROM Anagrafica WHERE Cognome='Neri'))"))
+        Dim neri = Sql("SELECT ID FROM Bollettini WHERE IDCliente=(SELECT ID FROM Anagrafica WHERE Cognome='Neri')")
+        Assert.Equal("Coop Agricola|12345678", Sql("SELECT Intestato || '|' || CC FROM IntestazioneBollettini WHERE IDBollettino=" & neri))
+        Assert.Equal("IT60X0542811101000000123456", Sql("SELECT IBAN FROM Bollettini WHERE ID=" & neri))
+        Assert.StartsWith("QUOTA ", CStr(Sql("SELECT Contenuto FROM Bollettini WHERE ID=" & neri)))
         Assert.Equal(rossi, Sql("SELECT ID FROM Bollettini WHERE IDCliente=(SELECT ID FROM Anagrafica WHERE Cognome='Rossi')"))
         Assert.Equal(0L, Sql("SELECT count(*) FROM ServiziCliente WHERE IDBollettino=0"))
         Assert.Equal("Free", Sql("SELECT Stato1 FROM TORVALIOPermessi WHERE Descrizione='GeneraBollettini'"))

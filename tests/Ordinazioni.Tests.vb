@@ -86,6 +86,11 @@ Public Class OrdinazioniTests
         Assert.Equal(2, f.DataGridView1.RowCount)
         Assert.Equal("30 giorni", f.TextBox23.Text)
         Assert.False(f.CheckBox4.Checked)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(0)
+        Chiama(f, "DataGridView1_CellClick", f.DataGridView1, New DataGridViewCellEventArgs(0, 0))
+        f.TextBox10.Text = "3"
+        Premi(f.Button2)
+        Assert.True(f.Button6.Enabled)
         f.TextBox23.Text = "60 giorni"
         f.CheckBox4.Checked = True
         f.CheckBox5.Checked = True
@@ -100,6 +105,7 @@ Public Class OrdinazioniTests
         Assert.Equal("Verdi", Sql("SELECT Cognome FROM ClienteOrdinazione WHERE Fattura=" & id))
         Assert.Equal("Luca", Sql("SELECT Nome FROM ClienteOrdinazione WHERE Fattura=" & id))
         Assert.Equal(2L, Sql("SELECT count(*) FROM ContenutoOrdinazione WHERE Fattura=" & id))
+        Assert.Equal(1L, Sql("SELECT count(*) FROM ContenutoOrdinazione WHERE Fattura=" & id & " AND Quantità='3' AND AliquotaIVA='0,22'"))
         Assert.Equal("NO", Sql("SELECT Confermato FROM Ordinazioni WHERE Numero=1"))
     End Sub
 
