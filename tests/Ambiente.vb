@@ -219,4 +219,35 @@ Friend Module Ambiente
         pulsante.PerformClick()
         Application.DoEvents()
     End Sub
+
+    ' Presses a preview button; the preview is closed once it has drawn its pages.
+    Public Sub Anteprima(ByVal pulsante As Button)
+        Dim t As New Timer With {.Interval = 1500}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If TypeOf f Is PrintPreviewDialog Then f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Premi(pulsante)
+        t.Stop()
+    End Sub
+
+    ' The PDFs the CUPS PDF printer has written so far.
+    Private Function Pdf() As Integer
+        Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PDF")
+        If Not Directory.Exists(cartella) Then Return 0
+        Return Directory.GetFiles(cartella, "*.pdf").Length
+    End Function
+
+    ' Prints the document and returns how many PDFs the printer wrote, waiting up to 20 seconds.
+    Public Function PdfStampati(ByVal documento As Printing.PrintDocument) As Integer
+        Dim prima = Pdf()
+        documento.Print()
+        Dim limite = Now.AddSeconds(20)
+        While Pdf() = prima And Now < limite
+            Threading.Thread.Sleep(200)
+        End While
+        Return Pdf() - prima
+    End Function
 End Module

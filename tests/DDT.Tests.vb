@@ -1,5 +1,3 @@
-Imports System.IO
-
 ' Delivery notes (DDT): issued, changed, listed, printed and deleted through the Contabilità › DDT
 ' menu, as a user does.
 Public Class DDTTests
@@ -112,26 +110,6 @@ Public Class DDTTests
         Assert.Equal(1L, Sql("SELECT count(*) FROM ContenutoDDT WHERE Fattura<>" & id))
     End Sub
 
-    ' Presses a preview button; the preview is closed once it has drawn its pages.
-    Friend Shared Sub Anteprima(ByVal pulsante As Button)
-        Dim t As New Timer With {.Interval = 1500}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If TypeOf f Is PrintPreviewDialog Then f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Premi(pulsante)
-        t.Stop()
-    End Sub
-
-    ' The PDFs the CUPS PDF printer has written so far.
-    Friend Shared Function Pdf() As Integer
-        Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PDF")
-        If Not Directory.Exists(cartella) Then Return 0
-        Return Directory.GetFiles(cartella, "*.pdf").Length
-    End Function
-
     <Fact>
     Public Sub ListaDDTMostraClientiETotaliEStampaIlDDTScelto()
         Avvia()
@@ -148,13 +126,7 @@ Public Class DDTTests
         Chiama(f, "DataGridView4_CellClick", f.DataGridView4, New DataGridViewCellEventArgs(0, 1))
         Assert.Equal("Agri Srl", f.TextBox20.Text)
         Assert.Equal(2, f.DataGridView1.RowCount)
-        Dim prima = Pdf()
-        f.PrintDocument1.Print()
-        Dim limite = Now.AddSeconds(20)
-        While Pdf() = prima And Now < limite
-            Threading.Thread.Sleep(200)
-        End While
-        Assert.Equal(prima + 1, Pdf())
+        Assert.Equal(1, PdfStampati(f.PrintDocument1))
         Anteprima(f.Button7)
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
     End Sub

@@ -42,7 +42,7 @@ Public Class FattureEmesseTests
         Assert.Equal("24,40", f.DataGridView2.Rows(3).Cells(3).Value)
         f.ComboBox4.SelectedItem = "Contanti"
         f.TextBox23.Text = "77"
-        DDTTests.Anteprima(f.Button7)
+        Anteprima(f.Button7)
         Premi(f.Button6)
         Assert.Contains(Messaggi, Function(m) m.StartsWith("Fattura Emessa"))
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
@@ -99,7 +99,7 @@ Public Class FattureEmesseTests
         Assert.Equal("Rossi", f.TextBox19.Text)
         Assert.Equal(2, f.DataGridView1.RowCount)
         Dim id = Sql("SELECT ID FROM Fatture WHERE Numero=1")
-        DDTTests.Anteprima(f.Button7)
+        Anteprima(f.Button7)
         Premi(f.Button6)
         Assert.Equal(2L, Sql("SELECT count(*) FROM Fatture"))
         RispondiSi = True
@@ -130,7 +130,7 @@ Public Class FattureEmesseTests
         f.TextBox1.Text = "3"
         f.TextBox23.Text = "88"
         f.CheckBox4.Checked = True
-        DDTTests.Anteprima(f.Button7)
+        Anteprima(f.Button7)
         Premi(f.Button6)
         Assert.Contains(Messaggi, Function(m) m.StartsWith("Fattura modificata"))
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
@@ -161,14 +161,8 @@ Public Class FattureEmesseTests
         Assert.Equal("Rossi", f.TextBox19.Text)
         Assert.Equal(2, f.DataGridView1.RowCount)
         Assert.Equal("29,6", f.DataGridView3.Rows(0).Cells(1).Value.ToString)
-        Dim prima = DDTTests.Pdf()
-        f.PrintDocument2.Print()
-        Dim limite = Now.AddSeconds(20)
-        While DDTTests.Pdf() = prima And Now < limite
-            Threading.Thread.Sleep(200)
-        End While
-        Assert.Equal(prima + 1, DDTTests.Pdf())
-        DDTTests.Anteprima(f.Button7)
+        Assert.Equal(1, PdfStampati(f.PrintDocument2))
+        Anteprima(f.Button7)
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
     End Sub
 

@@ -86,19 +86,6 @@ Public Class FattureRicevuteTests
         Application.DoEvents()
     End Sub
 
-    ' Presses a preview button; the preview is closed once it has drawn its pages.
-    Private Sub Anteprima(ByVal pulsante As Button)
-        Dim t As New Timer With {.Interval = 1500}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If TypeOf f Is PrintPreviewDialog Then f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Premi(pulsante)
-        t.Stop()
-    End Sub
-
     ' Pages the document draws while stampa runs.
     Private Function Pagine(ByVal documento As Drawing.Printing.PrintDocument, ByVal stampa As Action) As Integer
         Dim n As Integer

@@ -56,7 +56,7 @@ Public Class OrdinazioniTests
         Assert.Equal("41,60", f.DataGridView3.Rows(0).Cells(1).Value)
         f.ComboBox4.SelectedItem = "Contanti"
         f.TextBox23.Text = "30 giorni"
-        DDTTests.Anteprima(f.Button7)
+        Anteprima(f.Button7)
         Premi(f.Button6)
         Assert.Contains(Messaggi, Function(m) m.StartsWith("Ordinazione emessa"))
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
@@ -94,7 +94,7 @@ Public Class OrdinazioniTests
         f.TextBox23.Text = "60 giorni"
         f.CheckBox4.Checked = True
         f.CheckBox5.Checked = True
-        DDTTests.Anteprima(f.Button7)
+        Anteprima(f.Button7)
         Premi(f.Button6)
         Assert.Contains(Messaggi, Function(m) m.StartsWith("Ordinazione modificata"))
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
@@ -126,14 +126,8 @@ Public Class OrdinazioniTests
         f.ComboBox7.SelectedItem = 1
         Assert.Equal("Agri Srl", f.TextBox20.Text)
         Assert.Equal("8,80", f.DataGridView3.Rows(0).Cells(1).Value)
-        Dim prima = DDTTests.Pdf()
-        f.PrintDocument1.Print()
-        Dim limite = Now.AddSeconds(20)
-        While DDTTests.Pdf() = prima And Now < limite
-            Threading.Thread.Sleep(200)
-        End While
-        Assert.Equal(prima + 1, DDTTests.Pdf())
-        DDTTests.Anteprima(f.Button7)
+        Assert.Equal(1, PdfStampati(f.PrintDocument1))
+        Anteprima(f.Button7)
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
     End Sub
 
@@ -149,7 +143,7 @@ Public Class OrdinazioniTests
         Assert.Equal("Verdi Luca", f.ComboBox8.Text)
         Assert.Equal(2, f.DataGridView1.RowCount)
         Dim id = Sql("SELECT ID FROM Ordinazioni WHERE Numero=1")
-        DDTTests.Anteprima(f.Button7)
+        Anteprima(f.Button7)
         Premi(f.Button6)
         Assert.Equal(2L, Sql("SELECT count(*) FROM Ordinazioni"))
         RispondiSi = True

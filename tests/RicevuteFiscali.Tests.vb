@@ -1,5 +1,3 @@
-Imports System.IO
-
 ' Fiscal receipts (Contabilità › Ricevute Fiscali): issued, changed, listed, printed and deleted
 ' through their menu, as a user does.
 Public Class RicevuteFiscaliTests
@@ -53,25 +51,6 @@ Public Class RicevuteFiscaliTests
         numero.SelectedItem = n
         Application.DoEvents()
     End Sub
-
-    ' Closes the print preview that a button opens.
-    Private Shared Sub Anteprima(ByVal pulsante As Button)
-        Dim t As New Timer With {.Interval = 1500}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If TypeOf f Is PrintPreviewDialog Then f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Premi(pulsante)
-        t.Stop()
-    End Sub
-
-    Private Shared Function Pdf() As Integer
-        Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PDF")
-        If Not Directory.Exists(cartella) Then Return 0
-        Return Directory.GetFiles(cartella, "*.pdf").Length
-    End Function
 
     <Fact>
     Public Sub EmettiRicevutaFiscaleSalvaTutteLeTabelle()
@@ -194,13 +173,7 @@ Public Class RicevuteFiscaliTests
         Assert.Equal("SC-2", f.TextBox23.Text)
         Assert.True(f.ComboBox6.Visible)
         Assert.Equal("29,40", f.DataGridView3.Rows(0).Cells(1).Value)
-        Dim prima = Pdf()
-        f.PrintDocument2.Print()
-        Dim limite = Now.AddSeconds(20)
-        While Pdf() = prima And Now < limite
-            Threading.Thread.Sleep(200)
-        End While
-        Assert.True(Pdf() > prima)
+        Assert.True(PdfStampati(f.PrintDocument2) > 0)
         Anteprima(f.Button7)
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
     End Sub

@@ -146,7 +146,7 @@ Public Class VenditaTests
         Chiama(f, "DataGridView2_CellClick", f.DataGridView2, New DataGridViewCellEventArgs(1, 1))
         Assert.True(f.CheckBox2.Checked)
         Assert.Equal(Date.Today.AddDays(2), f.DateTimePicker2.Value.Date)
-        DDTTests.Anteprima(f.Button6)
+        Anteprima(f.Button6)
         f.DataGridView2.CurrentCell = f.DataGridView2.Rows(0).Cells(1)
         RispondiSi = True
         Premi(f.Button7)
@@ -205,7 +205,7 @@ Public Class VenditaTests
         Chiama(f, "DataGridView1_MouseDown", f.DataGridView1, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
         Assert.Equal(0L, Sql("SELECT count(*) FROM Table07 WHERE Note1='Mese scorso'"))
         Assert.Equal("-49,50", f.TextBox1.Text)
-        DDTTests.Anteprima(f.Button7)
+        Anteprima(f.Button7)
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
     End Sub
 
