@@ -526,6 +526,13 @@ L0:
             Principale.ToolStripMenuItem53.Enabled = False
             Principale.ToolStripMenuItem57.Enabled = False
             Principale.ElencoUtentiToolStripMenuItem.Enabled = False
+            Principale.ClientiToolStripMenuItem.Enabled = False
+            Principale.MerceToolStripMenuItem.Enabled = False
+            Principale.MagazzinoToolStripMenuItem.Enabled = False
+            Principale.OrdinazioniToolStripMenuItem.Enabled = False
+            Principale.FatturazioneToolStripMenuItem1.Enabled = False
+            Principale.DatiInterniToolStripMenuItem.Enabled = False
+            Principale.ToolStripMenuItem54.Enabled = False
             SelUtente.MdiParent = Principale
             SelUtente.Show()
         End If

@@ -139,6 +139,7 @@ Partial Public Class Principale
             ClientiToolStripMenuItem.Enabled = False
             MerceToolStripMenuItem.Enabled = False
             MagazzinoToolStripMenuItem.Enabled = False
+            OrdinazioniToolStripMenuItem.Enabled = False
             FatturazioneToolStripMenuItem1.Enabled = False
             DatiInterniToolStripMenuItem.Enabled = False
             ToolStripMenuItem54.Enabled = False

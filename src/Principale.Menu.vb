@@ -27,6 +27,23 @@ Partial Public Class Principale
     Private Sub PrefBoll_TextChanged(sender As Object, e As EventArgs) Handles PrefBoll.TextChanged
     End Sub
 
+    '----------------------------------------------------------------------Barra degli strumenti-------------------------------------------
+    ' Each toolbar button is on only while its menu twin and the section that holds it are on,
+    ' so that with nobody logged in the toolbar opens nothing.
+    Private Sub SezioneToolStripMenuItem_EnabledChanged(sender As Object, e As EventArgs) Handles ClientiToolStripMenuItem.EnabledChanged, MerceToolStripMenuItem.EnabledChanged, FatturazioneToolStripMenuItem1.EnabledChanged, DatiInterniToolStripMenuItem.EnabledChanged, EsportaToolStripMenuItem.EnabledChanged, AggiornamentoSoftwareToolStripMenuItem.EnabledChanged
+        ToolStripButton1.Enabled = ClientiToolStripMenuItem.Enabled
+        ToolStripButton2.Enabled = ClientiToolStripMenuItem.Enabled
+        ToolStripButton3.Enabled = ClientiToolStripMenuItem.Enabled
+        ToolStripButton4.Enabled = ClientiToolStripMenuItem.Enabled
+        ToolStripButton5.Enabled = ClientiToolStripMenuItem.Enabled
+        ToolStripButton6.Enabled = MerceToolStripMenuItem.Enabled
+        ToolStripButton7.Enabled = MerceToolStripMenuItem.Enabled
+        ToolStripButton9.Enabled = FatturazioneToolStripMenuItem1.Enabled
+        ToolStripButton8.Enabled = DatiInterniToolStripMenuItem.Enabled And EsportaToolStripMenuItem.Enabled
+        ToolStripButton10.Enabled = DatiInterniToolStripMenuItem.Enabled
+        ToolStripButton11.Enabled = DatiInterniToolStripMenuItem.Enabled And AggiornamentoSoftwareToolStripMenuItem.Enabled
+    End Sub
+
     '----------------------------------------------------------------------Sian-------------------------------------------
     Private Sub SianWebToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SianWebToolStripMenuItem.Click
         If controlli() = 0 Then

@@ -58,12 +58,15 @@ Public Class AmministrazioneTests
         sel.PasswordTextBox.Text = "x1"
         Premi(sel.OK)
         Assert.True(p.ClientiToolStripMenuItem.Enabled)
+        Assert.True(p.ToolStripButton1.Enabled)
         Assert.Equal("Socio", p.TextBox1.Text)
         Assert.False(p.ToolStripMenuItem49.Available)
         Assert.False(p.ToolStripMenuItem51.Enabled)
 
         ConSi(Sub() Clicca(p.ToolStripMenuItem48), "disconnettere")
         Assert.False(p.ClientiToolStripMenuItem.Enabled)
+        Assert.False(p.OrdinazioniToolStripMenuItem.Enabled)
+        Assert.False(p.ToolStripButton1.Enabled)
         Assert.True(p.ToolStripMenuItem47.Enabled)
         Assert.Equal(1L, Sql("SELECT count(*) FROM Operazioni WHERE Testo='L''Utente con username: luca si è disconnesso' AND Utente='luca'"))
     End Sub
@@ -152,20 +155,29 @@ Public Class AmministrazioneTests
         Directory.CreateDirectory(cartella)
         Dim attuale As String = Forms.Principale.TextBox5.Text
         Dim scelto As String = Path.Combine(cartella, "DatabaseUfficio.mdb")
-        File.Copy(attuale, scelto)
         NuovoAccount("luca", "x1", "Socio")
+        File.Copy(attuale, scelto)
+        NuovoAccount("sara", "x2", "Socio")
 
         ' A file whose name does not say Database is refused.
         File.Copy(scelto, Path.Combine(cartella, "Altro.mdb"))
         Clicca(Forms.Principale.ImportaToolStripMenuItem)
         Scrivi(Path.Combine(cartella, "Altro.mdb"), Sub() Premi(Forms.ImportDB.Button1))
         Assert.Contains(Messaggi, Function(t) t.Contains("I dati non sono stati importati."))
-        Assert.Equal(1L, Sql("SELECT count(*) FROM Utente WHERE Nome='luca'"))
+        Assert.Equal(1L, Sql("SELECT count(*) FROM Utente WHERE Nome='sara'"))
 
         Clicca(Forms.Principale.ImportaToolStripMenuItem)
         Scrivi(scelto, Sub() ConSi(Sub() Premi(Forms.ImportDB.Button1), "PROCEDERE?"))
         Assert.Contains(Messaggi, Function(t) t.Contains("I dati sono stati importati."))
-        Assert.Equal(0L, Sql("SELECT count(*) FROM Utente WHERE Nome='luca'"))
+        Assert.Equal(0L, Sql("SELECT count(*) FROM Utente WHERE Nome='sara'"))
+        ' The imported database has two users: nothing opens until one logs in.
+        Dim p = Forms.Principale
+        Assert.False(p.ClientiToolStripMenuItem.Enabled Or p.OrdinazioniToolStripMenuItem.Enabled Or p.DatiInterniToolStripMenuItem.Enabled)
+        Assert.False(p.ToolStripButton1.Enabled Or p.ToolStripButton9.Enabled Or p.ToolStripButton8.Enabled)
+        Forms.SelUtente.UsernameTextBox.Text = "luca"
+        Forms.SelUtente.PasswordTextBox.Text = "x1"
+        Premi(Forms.SelUtente.OK)
+        Assert.True(p.OrdinazioniToolStripMenuItem.Enabled And p.ToolStripButton1.Enabled)
         File.Delete(Directory.GetFiles(Path.GetDirectoryName(attuale), "Database*Import.mdb").Single())
         Directory.Delete(cartella, True)
     End Sub

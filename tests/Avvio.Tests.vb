@@ -23,6 +23,8 @@ Public Class AvvioTests
         Sql("INSERT INTO Utente (Nome,Cognome,Password,Ruolo,Indirizzo,Telefono,Cellulare,Attivo) VALUES ('luca','-','x1','Socio','-','-','-','SI')")
         p = Riavvia()
         Assert.False(p.ClientiToolStripMenuItem.Enabled)
+        Assert.False(p.OrdinazioniToolStripMenuItem.Enabled)
+        Assert.False(p.ToolStripButton1.Enabled)
         Assert.True(p.ToolStripMenuItem47.Enabled)
         Assert.True(Forms.SelUtente.Visible)
     End Sub
