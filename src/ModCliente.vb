@@ -83,8 +83,8 @@
         TextBox5.Text = objread(17).ToString
         TextBox25.Text = objread(18).ToString
         TextBox26.Text = objread(19).ToString
-        TextBox19.Text = objread(20).ToString
-        TextBox20.Text = objread(21).ToString
+        TextBox19.Text = objread("Tel1").ToString
+        TextBox20.Text = objread("Tel2").ToString
         TextBox23.Text = objread(22).ToString
         TextBox24.Text = objread(23).ToString
         TextBox21.Text = objread(24).ToString

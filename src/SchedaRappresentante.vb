@@ -39,8 +39,8 @@
         TextBox17.Text = objread(17).ToString
         TextBox18.Text = objread(18).ToString
         TextBox19.Text = objread(19).ToString
-        TextBox20.Text = objread(20).ToString
-        TextBox21.Text = objread(21).ToString
+        TextBox20.Text = objread("Tel1").ToString
+        TextBox21.Text = objread("Tel2").ToString
         TextBox22.Text = objread(22).ToString
         TextBox23.Text = objread(23).ToString
         TextBox24.Text = objread(24).ToString

@@ -37,7 +37,7 @@ Public MustInherit Class ClientiBase
         ins.TextBox2.Text = cognome
         ins.TextBox3.Text = nome
         ins.TextBox4.Text = cf
-        ins.TextBox20.Text = telefono
+        ins.TextBox19.Text = telefono
         ins.TextBox27.Text = note
         ins.DateTimePicker1.Value = nascita
         ins.CheckBox1.Checked = mandato
@@ -148,6 +148,7 @@ Public Class ClientiTests
         Assert.Equal({"Bianchi"}, Cerca(registro, registro.RadioButton3, "Luc"))
         Assert.Equal({"Bianchi"}, Cerca(registro, registro.RadioButton14, "BNCLCU"))
         Assert.Equal({"Rossi"}, Cerca(registro, registro.RadioButton4, "061234"))
+        Assert.Equal("061234", registro.DataGridView1.Item(6, 0).Value)
         Assert.Equal({"Rossi"}, Cerca(registro, registro.RadioButton5, "1990"))
         Dim idBianchi = Sql("SELECT ID FROM Anagrafica WHERE Cognome='Bianchi'")
         Assert.Equal({"Bianchi"}, Cerca(registro, registro.RadioButton15, CStr(idBianchi)))

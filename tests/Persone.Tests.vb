@@ -54,6 +54,7 @@ Public Class PersoneTests
         Assert.True(lista.Visible)
         Assert.Equal("Rossi", lista.DataGridView1.Rows(0).Cells(2).Value)
         Assert.Equal("Via Roma", lista.DataGridView1.Rows(0).Cells(9).Value)
+        Assert.Equal("0541 123456", lista.DataGridView1.Rows(0).Cells(5).Value)
     End Sub
 
     <Fact>
@@ -85,7 +86,7 @@ Public Class PersoneTests
         modifica.TextBox3.Text = "Marco"
         modifica.RadioButton2.Checked = True
         Premi(modifica.Button1)
-        Assert.Equal(1L, Sql("SELECT count(*) FROM Dipendenti WHERE Nome='Marco' AND Tipologia='Esterno'"))
+        Assert.Equal(1L, Sql("SELECT count(*) FROM Dipendenti WHERE Nome='Marco' AND Tipologia='Esterno' AND Tel1='0541 123456' AND Tel2=''"))
         Assert.Equal("Marco", Forms.AnagraficaDipendenti.DataGridView1.Rows(0).Cells(3).Value)
     End Sub
 
@@ -123,6 +124,7 @@ Public Class PersoneTests
         Assert.Equal({"Ottica Srl"}, ins.ComboBox2.Items.Cast(Of String)().ToArray())
         ins.TextBox2.Text = "Neri"
         ins.TextBox3.Text = "Paolo"
+        ins.TextBox20.Text = "0541 654321"
         ins.ComboBox2.SelectedIndex = 0
         Premi(ins.Button1)
         Assert.Equal(1L, Sql("SELECT count(*) FROM Rappresentanti WHERE Cognome='Neri' AND Nome='Paolo' AND FornitoreNome='Ottica Srl'"))
@@ -130,6 +132,7 @@ Public Class PersoneTests
         Assert.True(lista.Visible)
         Assert.Equal("Ottica Srl", lista.DataGridView1.Rows(0).Cells(1).Value)
         Assert.Equal("Neri", lista.DataGridView1.Rows(0).Cells(3).Value)
+        Assert.Equal("0541 654321", lista.DataGridView1.Rows(0).Cells(6).Value)
     End Sub
 
     <Fact>
