@@ -86,9 +86,17 @@ Partial Public Class Principale
 
     ''' <summary>
     ''' The online invoices (Fatture On Line, TextBoxFOL) stay off unless the MySQL server that
-    ''' InsFattura, DelFattura and VisualFattura connect to has been given.
+    ''' InsFattura, DelFattura and VisualFattura connect to has been given in the settings
+    ''' (Principale.exe.config).
     ''' </summary>
     Private Sub ControlloMySql()
+        TextBoxDominioFatture.Text = My.Settings.DominioFatture
+        TextBoxDataBaseFatture.Text = My.Settings.DataBaseFatture
+        TextBoxUserFatture.Text = My.Settings.UserFatture
+        TextBoxPassFatture.Text = My.Settings.PassFatture
+        TextBoxCircuitoFatture.Text = My.Settings.CircuitoFatture
+        TextBoxNMaxFatture.Text = My.Settings.NMaxFatture
+        TextBoxNegozioFatture.Text = My.Settings.NegozioFatture
         If TextBoxDominioFatture.Text = "" Or TextBoxDataBaseFatture.Text = "" Or TextBoxUserFatture.Text = "" Then
             controlloMySqlN = 0
         Else

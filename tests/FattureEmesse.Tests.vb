@@ -179,20 +179,22 @@ Public Class FattureEmesseTests
 
     <Fact>
     Public Sub ConFatturePlusLaFatturaEmessaECancellataVaSulServerOnLine()
-        Avvia()
-        DatiDiBase()
+        ' The server in the program's settings, as Principale.exe.config gives it (README), for
+        ' this start only.
         Dim circuito As String = "T" & Now.Ticks
-        ' The state the Fatture Plus check and ControlloMySql leave when the module is on and the
-        ' server is given.
+        Dim impostazioni = Global.Principale.My.MySettings.Default
+        For Each v In {"DominioFatture|127.0.0.1", "DataBaseFatture|FattureOnLine", "UserFatture|fatture", "PassFatture|fatture", "CircuitoFatture|" & circuito, "NMaxFatture|2", "NegozioFatture|2"}
+            impostazioni(v.Split("|"c)(0)) = v.Split("|"c)(1)
+        Next
+        Try
+            Avvia()
+        Finally
+            impostazioni.Reload()
+        End Try
+        Assert.Equal("1", Forms.Principale.TextBoxFOL.Text)
+        DatiDiBase()
+        ' The state the Fatture Plus check leaves when the module is on.
         Forms.Principale.TextBox7.Text = "SI"
-        Forms.Principale.TextBoxDominioFatture.Text = "127.0.0.1"
-        Forms.Principale.TextBoxDataBaseFatture.Text = "FattureOnLine"
-        Forms.Principale.TextBoxUserFatture.Text = "fatture"
-        Forms.Principale.TextBoxPassFatture.Text = "fatture"
-        Forms.Principale.TextBoxCircuitoFatture.Text = circuito
-        Forms.Principale.TextBoxNMaxFatture.Text = "2"
-        Forms.Principale.TextBoxNegozioFatture.Text = "2"
-        Forms.Principale.TextBoxFOL.Text = "1"
         Emetti(0, "2|10|22", "1|5|0")
         Dim filtro = " WHERE Circuito='" & circuito & "'"
         Dim id = OnLine("SELECT ID FROM Fatture" & filtro & " AND Operazione='INS' AND Numero=1 AND Negozio2='2' AND Negozio1='0' AND iva4=22")
