@@ -183,9 +183,13 @@ Public Class FattureEmesseTests
         ' this start only.
         Dim circuito As String = "T" & Now.Ticks
         Dim impostazioni = Global.Principale.My.MySettings.Default
-        For Each v In {"DominioFatture|127.0.0.1", "DataBaseFatture|FattureOnLine", "UserFatture|fatture", "PassFatture|fatture", "CircuitoFatture|" & circuito, "NMaxFatture|2", "NegozioFatture|2"}
-            impostazioni(v.Split("|"c)(0)) = v.Split("|"c)(1)
-        Next
+        impostazioni("DominioFatture") = "127.0.0.1"
+        impostazioni("DataBaseFatture") = "FattureOnLine"
+        impostazioni("UserFatture") = "fatture"
+        impostazioni("PassFatture") = "fatture"
+        impostazioni("CircuitoFatture") = circuito
+        impostazioni("NMaxFatture") = "2"
+        impostazioni("NegozioFatture") = "2"
         Try
             Avvia()
         Finally
