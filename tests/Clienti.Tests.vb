@@ -37,7 +37,7 @@ Public MustInherit Class ClientiBase
         ins.TextBox2.Text = cognome
         ins.TextBox3.Text = nome
         ins.TextBox4.Text = cf
-        ins.TextBox19.Text = telefono
+        ins.TextBox20.Text = telefono
         ins.TextBox27.Text = note
         ins.DateTimePicker1.Value = nascita
         ins.CheckBox1.Checked = mandato

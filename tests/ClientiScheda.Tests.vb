@@ -8,7 +8,7 @@ Public Class ClientiSchedaTests
     ' Starts the program, adds Mario Rossi and opens his card from the registry's Scheda button.
     Private Function ApriScheda() As SchedaCliente
         Inizia()
-        IDCliente = Inserisci("Rossi", "Mario", "RSSMRA80C25H501X")
+        IDCliente = Inserisci("Rossi", "Mario", "RSSMRA80C25H501X", "061234")
         Return RiapriScheda()
     End Function
 
@@ -42,7 +42,7 @@ Public Class ClientiSchedaTests
         scheda.CheckBox8.Checked = True
         Premi(scheda.Button2)
         Assert.Contains("I dati del cliente sono stati modificati.", Ultimo())
-        Assert.Equal(1L, Sql("SELECT count(*) FROM Anagrafica WHERE ID=" & IDCliente & " AND Tipologia='Olivicoltore' AND DomCitta='Lecce' AND Mail1='mario@rossi.it' AND Mandato='SI'"))
+        Assert.Equal(1L, Sql("SELECT count(*) FROM Anagrafica WHERE ID=" & IDCliente & " AND Tipologia='Olivicoltore' AND DomCitta='Lecce' AND Mail1='mario@rossi.it' AND Mandato='SI' AND Tel1='' AND Tel2='061234'"))
         Assert.Equal(1L, Sql("SELECT count(*) FROM Operazioni WHERE Testo LIKE 'Modificati, da scheda, i dati del Cliente: Rossi Mario'"))
     End Sub
 

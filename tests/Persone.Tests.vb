@@ -11,6 +11,7 @@ Public Class PersoneTests
         ins.TextBox2.Text = cognome
         ins.TextBox3.Text = nome
         ins.TextBox20.Text = "0541 123456"
+        ins.TextBox21.Text = "0541 654321"
         ins.TextBox12.Text = "Via Roma"
         ins.RadioButton2.Checked = esterno
         Premi(ins.Button1)
@@ -23,6 +24,8 @@ Public Class PersoneTests
         ins.TextBox2.Text = cognome
         ins.TextBox3.Text = nome
         ins.ComboBox2.Text = fornitore
+        ins.TextBox20.Text = "0541 111111"
+        ins.TextBox21.Text = "0541 222222"
         Premi(ins.Button1)
     End Sub
 
@@ -54,7 +57,7 @@ Public Class PersoneTests
         Assert.True(lista.Visible)
         Assert.Equal("Rossi", lista.DataGridView1.Rows(0).Cells(2).Value)
         Assert.Equal("Via Roma", lista.DataGridView1.Rows(0).Cells(9).Value)
-        Assert.Equal("0541 123456", lista.DataGridView1.Rows(0).Cells(5).Value)
+        Assert.Equal("0541 654321", lista.DataGridView1.Rows(0).Cells(5).Value)
     End Sub
 
     <Fact>
@@ -86,7 +89,7 @@ Public Class PersoneTests
         modifica.TextBox3.Text = "Marco"
         modifica.RadioButton2.Checked = True
         Premi(modifica.Button1)
-        Assert.Equal(1L, Sql("SELECT count(*) FROM Dipendenti WHERE Nome='Marco' AND Tipologia='Esterno' AND Tel1='0541 123456' AND Tel2=''"))
+        Assert.Equal(1L, Sql("SELECT count(*) FROM Dipendenti WHERE Nome='Marco' AND Tipologia='Esterno' AND Tel1='0541 123456' AND Tel2='0541 654321'"))
         Assert.Equal("Marco", Forms.AnagraficaDipendenti.DataGridView1.Rows(0).Cells(3).Value)
     End Sub
 
@@ -124,7 +127,7 @@ Public Class PersoneTests
         Assert.Equal({"Ottica Srl"}, ins.ComboBox2.Items.Cast(Of String)().ToArray())
         ins.TextBox2.Text = "Neri"
         ins.TextBox3.Text = "Paolo"
-        ins.TextBox20.Text = "0541 654321"
+        ins.TextBox21.Text = "0541 654321"
         ins.ComboBox2.SelectedIndex = 0
         Premi(ins.Button1)
         Assert.Equal(1L, Sql("SELECT count(*) FROM Rappresentanti WHERE Cognome='Neri' AND Nome='Paolo' AND FornitoreNome='Ottica Srl'"))
@@ -157,7 +160,7 @@ Public Class PersoneTests
         Assert.Equal("Ottica Srl", modifica.ComboBox2.Text)
         modifica.TextBox1.Text = "Verdi Rappresentanze"
         Premi(modifica.Button1)
-        Assert.Equal(1L, Sql("SELECT count(*) FROM Rappresentanti WHERE RagioneSociale='Verdi Rappresentanze' AND Cognome='Verdi' AND FornitoreNome='Ottica Srl'"))
+        Assert.Equal(1L, Sql("SELECT count(*) FROM Rappresentanti WHERE RagioneSociale='Verdi Rappresentanze' AND Cognome='Verdi' AND FornitoreNome='Ottica Srl' AND Tel1='0541 111111' AND Tel2='0541 222222'"))
 
         Seleziona(Forms.AnagraficaRappresentanti.DataGridView1, 0)
         Premi(Forms.AnagraficaRappresentanti.Button5)
