@@ -47,6 +47,7 @@ Public Class Allarm
         End If
 
         reader.Close()
+        objConnection.Close()
     End Sub
 
     Private Sub Allarm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
