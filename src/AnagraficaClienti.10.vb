@@ -13,11 +13,12 @@ Partial Public Class AnagraficaClienti
 
         Dim newCaa As Integer = 0
         Dim valCaa$
-        ' If the selected CAA has no numeric ID, the method returns without a message, even after
-        ' the user confirmed.
+        ' If the selected CAA has no numeric ID, the error is shown and the method returns without
+        ' changing anything.
         Try
             newCaa = CInt(ComboBoxCAAID.Text)
         Catch ex As Exception
+            MsgBox(ex.Message)
             Exit Sub
         End Try
 
@@ -259,8 +260,8 @@ Partial Public Class AnagraficaClienti
             ResetArchivio()
         Else ' dal... al...
             ' Both ends are grid row indexes and both are included: 3 to 5 writes rows 3, 4 and 5.
-            ' A start greater than the end writes nothing, yet still shows the saved message.
-            For i As Integer = CInt(TextBoxArcInizioR.Text) To CInt(TextBoxArcFineR.Text)
+            ' A start greater than the end covers the same rows, taken from the lower index.
+            For i As Integer = Math.Min(CInt(TextBoxArcInizioR.Text), CInt(TextBoxArcFineR.Text)) To Math.Max(CInt(TextBoxArcInizioR.Text), CInt(TextBoxArcFineR.Text))
                 Dim popola$ = "UPDATE Anagrafica SET Archivio='" & TextBoxArcArc.Text.Replace("'", "''") & "' WHERE ID=?"
                 Dim objDataAdapter As OleDbDataAdapter
                 Dim aCmd As OleDbCommand = New OleDbCommand(popola, objConnection)
@@ -289,6 +290,7 @@ Partial Public Class AnagraficaClienti
             riga = 0
 
             ' A new dialog per click means no preview state is carried over from a previous run.
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New PrintPreviewDialog
 
             PrintPreviewDialog1.Document = PrintDocument7
@@ -326,6 +328,8 @@ Partial Public Class AnagraficaClienti
             e.Graphics.DrawString(DataGridView1.Item(0, riga).Value, drawFont11, Brushes.Black, 550, 1055)
             riga += 1
         End If
+
+        drawFont11.Dispose()
 
         ' The counters are fields, so they are reset on the last page. A later print or re-render
         ' of the same document then starts again from row 0 instead of from past the end.
@@ -409,6 +413,7 @@ Partial Public Class AnagraficaClienti
             NumPagine = Int(1 + ((DataGridView1.Rows.Count / 5) - 0.01))
         End If
 
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog
 
         PrintPreviewDialog1.Document = PrintDocument8
