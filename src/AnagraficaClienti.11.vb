@@ -105,10 +105,11 @@ Partial Public Class AnagraficaClienti
 
                         Dim sqlm As New OleDb.OleDbCommand(Sql, objConnection)
                         sqlm.Parameters.AddWithValue("?", cf.Substring(11, 4))
-                        Dim Pannullo As OleDb.OleDbDataReader = sqlm.ExecuteReader()
-                        Pannullo.Read()
-                        Datianagrafici = Datianagrafici & " Comune di Nascita: " & Pannullo(0).ToString & vbCrLf
-                        Pannullo.Close()
+                        Using Pannullo As OleDb.OleDbDataReader = sqlm.ExecuteReader()
+                            Pannullo.Read()
+                            Datianagrafici = Datianagrafici & " Comune di Nascita: " & Pannullo(0).ToString & vbCrLf
+                            Pannullo.Close()
+                        End Using
                     Catch ex As Exception
 
                     End Try
@@ -121,7 +122,7 @@ Partial Public Class AnagraficaClienti
                 Pannullo1.Read()
                 ' Column 31 holds the province. When it is empty, only this town gets "(CZ)"
                 ' added.
-                If Pannullo1(31) <> "" Then
+                If Pannullo1(31).ToString <> "" Then
                     Datianagrafici = Datianagrafici & "Residenza: " & Pannullo1(8) & "," & Pannullo1(9) & " - " & Pannullo1(10) & " - " & Pannullo1(7) & " (" & Pannullo1(31) & ")"
                 Else
                     If Pannullo1(7).ToString.ToUpper.TrimEnd(" ") = "LAMEZIA TERME" Then
@@ -131,16 +132,16 @@ Partial Public Class AnagraficaClienti
                     End If
                 End If
                 Datianagrafici = Datianagrafici & vbCrLf & "Recapiti: "
-                If Pannullo1(20) <> "" Then
+                If Pannullo1(20).ToString <> "" Then
                     Datianagrafici = Datianagrafici & " Tel:" & Pannullo1(20)
                 End If
-                If Pannullo1(21) <> "" And Pannullo1(21) <> Pannullo1(20) Then
+                If Pannullo1(21).ToString <> "" And Pannullo1(21).ToString <> Pannullo1(20).ToString Then
                     Datianagrafici = Datianagrafici & " Tel:" & Pannullo1(21)
                 End If
-                If Pannullo1(24) <> "" Then
+                If Pannullo1(24).ToString <> "" Then
                     Datianagrafici = Datianagrafici & " Cel:" & Pannullo1(24)
                 End If
-                If Pannullo1(25).ToString.Replace(" ", "") <> "" And Pannullo1(25) <> Pannullo1(24) Then
+                If Pannullo1(25).ToString.Replace(" ", "") <> "" And Pannullo1(25).ToString <> Pannullo1(24).ToString Then
                     Datianagrafici = Datianagrafici & " Cel:" & Pannullo1(25)
                 End If
                 If Pannullo1(18).ToString.Replace(" ", "") <> "" Then
@@ -200,6 +201,10 @@ Partial Public Class AnagraficaClienti
             e.HasMorePages = True
             NumPagParziale = NumPagParziale + 1
         End If
+        prFont.Dispose()
+        prFont1.Dispose()
+        prFont2.Dispose()
+        prFont3.Dispose()
 
     End Sub
     Sub TextAreaPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal Testo As String, ByVal FontTypeP As String, ByVal FontSizeP As Integer, ByVal PenP As Brush, ByVal Xini As Integer, ByVal Yini As Integer, ByVal Xfin As Integer, ByVal Yfin As Integer, ByVal Interlinea As Integer, ByVal Rettangolo As Integer, ByVal Linee As Integer)
@@ -254,10 +259,17 @@ Partial Public Class AnagraficaClienti
                 X1 = Xini
                 RigaApp = Parole(I) & " "
                 X1 = X1 + LungParola
+                If Parole(I).Contains(vbCrLf) Then
+                    e.Graphics.DrawString(Parole(I).Replace(vbCrLf, ""), prFont, PenP, Xini, Y1)
+                    Y1 = Y1 + Interlinea
+                    X1 = Xini
+                    RigaApp = ""
+                End If
             End If
 
         Next
         e.Graphics.DrawString(RigaApp, prFont, PenP, Xini, Y1)
+        prFont.Dispose()
     End Sub
 
     Private Sub DataGridView2_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellClick
