@@ -61,7 +61,8 @@ Partial Public Class AnagraficaClienti
         End If
         If RadioButton4.Checked = True Then
             NameSearch = "Tel1"
-            StringProva = " OR Tel2='" & Ricerca.Replace("'", "''") & "' "
+            VarDopo2 = "("
+            StringProva = " OR Tel2='" & Ricerca.Replace("'", "''") & "') "
             Estensione = "Tel2" 'Critico Con il like di cui sotto
         End If
         If RadioButton7.Checked = True Then
@@ -231,11 +232,6 @@ Partial Public Class AnagraficaClienti
                     DataGridView1.Rows(j).Cells(5).Style.BackColor = Color.Gray
                 End If
                 '@@@@@@@@@@@@@@@            STATO BOLLETTINI 
-                If CheckBox12.Checked = True Then
-                    ' With the limit on, the loop stops once the grid holds NumericUpDown4 rows.
-                    ' For example, a limit of 50 stops after the 50th row is added.
-                    If DataGridView1.RowCount > NumericUpDown4.Value - 1 Then Exit For
-                End If
                 Dim VarNumCAA As Integer
                 If Not IsDBNull(reader(46)) Then
                     ' A null service-centre number is treated as 0, meaning none.
@@ -258,6 +254,12 @@ Partial Public Class AnagraficaClienti
                     Next
                 End If
 
+
+                If CheckBox12.Checked = True Then
+                    ' With the limit on, the loop stops once the grid holds NumericUpDown4 rows.
+                    ' For example, a limit of 50 stops after the 50th row is added.
+                    If DataGridView1.RowCount > NumericUpDown4.Value - 1 Then Exit For
+                End If
 
             Next
             reader.Close()
@@ -293,6 +295,7 @@ Partial Public Class AnagraficaClienti
 ' error the rows added so far stay in the grid and the totals are not updated.
 Lab:
         If Err.Number <> 0 Then
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             ' The date is written as day/month/year with no zero padding, for example 5/3/2024
             ' Ora:9:7.
@@ -311,10 +314,10 @@ Lab:
         Dim stringaCode As String = ""
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         For il As Integer = 0 To Num - 1
+            Dim objReader As OleDb.OleDbDataReader = Nothing
             Try
                 Dim strQuery As Object = "SELECT * FROM Mandati WHERE IDCli=" & DataGridView1.Item(0, il).Value
                 Dim objCommand As OleDb.OleDbCommand = New OleDb.OleDbCommand(strQuery, objConnection)
-                Dim objReader As OleDb.OleDbDataReader
                 ' eseguiamo una query SELECT
                 objReader = objCommand.ExecuteReader()
                 objReader.Read()
@@ -336,6 +339,7 @@ Lab:
                 ' A client with no Mandati record, or with a null field in those columns, ends up
                 ' here and gets a white cell.
                 DataGridView1.Item(14, il).Style.BackColor = Color.White
+                If objReader IsNot Nothing AndAlso Not objReader.IsClosed Then objReader.Close()
             End Try
 
         Next
