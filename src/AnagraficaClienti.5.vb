@@ -17,6 +17,7 @@ Partial Public Class AnagraficaClienti
         Dim Norecord As Integer
         Dim Tel1OK As Integer
         Dim MailPECOK As Integer
+        Dim objReader As OleDbDataReader = Nothing
 
         ' Any runtime error jumps to error_handler, which shows a message and appends to Error.log
         ' beside the executable. The grid keeps whatever was filled so far.
@@ -164,7 +165,6 @@ Partial Public Class AnagraficaClienti
             objCmdSelect2 = New OleDbCommand(mysqlstringa, objConnection)
 
             ''eseguo la query e il datareader "restituisce" il risult.
-            Dim objReader As OleDbDataReader
             objReader = objCmdSelect2.ExecuteReader()
             ''ora nel reader ho il risultato
             ''finchè sono nel ciclo conto il num di record e carico la lista
@@ -305,6 +305,7 @@ Partial Public Class AnagraficaClienti
 
 ' Reached on success too, and the Err.Number test tells the two cases apart.
 error_handler:
+        If objReader IsNot Nothing AndAlso Not objReader.IsClosed Then objReader.Close()
 
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -427,6 +428,7 @@ error_handler:
 
                 ' If the client has several mandates for the year, only the first one read is
                 ' shown.
+                Try
                 objReaderCas.Read()
                 TextBoxMandatiCAA.Text = ComboBoxCAA.Text
                 TextBoxMandatiID.Text = objReaderCas.Item(0)
@@ -443,7 +445,9 @@ error_handler:
                 TextBoxMandatiNote.Text = objReaderCas.Item(7)
 
 
+                Finally
                 objReaderCas.Close()
+                End Try
 
             Else
                 TextBoxMandatiCAA.Text = ComboBoxCAA.Text
