@@ -28,7 +28,7 @@ Partial Public Class AnagraficaClienti
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
-        If DataGridView1.CurrentRow.Index <> DataGridView1.RowCount Then
+        If DataGridView1.CurrentRow IsNot Nothing AndAlso DataGridView1.CurrentRow.Index <> DataGridView1.RowCount Then
             Principale.TextSchedaCli.Text = "1"
             ' Close disposes the default instance, so the next reference creates a new
             ' SchedaCliente, shown as an MDI child of Principale. TextSchedaCli is set before that
@@ -115,6 +115,7 @@ Partial Public Class AnagraficaClienti
                 DataGridView1.Rows(s).Cells(10).Value = objReader7.Item(18)
                 objReader7.Close()
             Next s
+            objReader6.Close()
         End If
         If Err.Number Then
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -455,7 +456,7 @@ Partial Public Class AnagraficaClienti
     ''' sex from the tax code.
     ''' </summary>
     Private Sub IMP()
-        Dim new_conn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=F:\TORVALIO\PRODOTTI\SOFTWARE\Su Richiesta\Vellavio\Anagperimport.mdb;Persist Security Info=False")
+        Using new_conn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=F:\TORVALIO\PRODOTTI\SOFTWARE\Su Richiesta\Vellavio\Anagperimport.mdb;Persist Security Info=False")
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
         End If
@@ -539,11 +540,11 @@ Partial Public Class AnagraficaClienti
                 Try
                     Dim sBufferDate As Date
                     ' The string is anno/mese/giorno, for example 12/10/85 for the characters
-                    ' 85T50. TryParse follows the current culture. A value that is invalid under
-                    ' any reading, such as 2/31/85, makes the row take today's date instead.
+                    ' 85T50. TryParse reads it as month/day/year in the invariant culture. A value
+                    ' that is invalid, such as 2/31/85, makes the row take today's date instead.
                     Dim todate As String = anno & "/" & mese & "/" & giorno
 
-                    If DateTime.TryParse(todate, sBufferDate) = True Then
+                    If DateTime.TryParse(todate, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, sBufferDate) = True Then
                         finitodavvero = anno & "/" & mese & "/" & giorno
 
                     Else
@@ -557,13 +558,14 @@ Partial Public Class AnagraficaClienti
                 ' keeps them inside their literals. res, via, ck and pr are written to both the
                 ' Res and the Dom fields, and surname, name and contacts are left empty. Jet reads
                 ' #...# literals as month/day/year.
-                stringasql = "INSERT INTO Anagrafica (RagioneSociale,Cognome,Nome,CodiceFiscale,DataNascita,Sesso,ResCitta,ResVia,ResN,ResCap,ResStato,DomCitta,DomVia,DomN,DomCap,DomStato,Piva,Mail1,Mail2,Tel1,Tel2,Fax1,Fax2,Cell1,Cell2,Nota1,Nota2,Nota3,Nota4,Data,ResProvincia,DomProvincia) VALUES ('" & RS & "','','','" & cf & "',#" & finitodavvero & "#,'" & dom & "','" & res & "','" & via & "','','" & ck & "','','" & res & "','" & via & "','','" & ck & "','','','','','','','','','','','','','','',#" & Date.Now.Date & "#,'" & pr & "','" & pr & "')"
+                stringasql = "INSERT INTO Anagrafica (RagioneSociale,Cognome,Nome,CodiceFiscale,DataNascita,Sesso,ResCitta,ResVia,ResN,ResCap,ResStato,DomCitta,DomVia,DomN,DomCap,DomStato,Piva,Mail1,Mail2,Tel1,Tel2,Fax1,Fax2,Cell1,Cell2,Nota1,Nota2,Nota3,Nota4,Data,ResProvincia,DomProvincia) VALUES ('" & RS & "','','','" & cf & "',#" & finitodavvero & "#,'" & dom & "','" & res & "','" & via & "','','" & ck & "','','" & res & "','" & via & "','','" & ck & "','','','','','','','','','','','','','','',#" & Date.Now.Month & "/" & Date.Now.Day & "/" & Date.Now.Year & "#,'" & pr & "','" & pr & "')"
                 Dim objCmd4 As New System.Data.OleDb.OleDbCommand(stringasql, objConnection)
                 ' Runs the INSERT on the main connection while the reader on new_conn stays open.
                 Dim objReader4 As OleDbDataAdapter = objCmd4.ExecuteScalar
             Next s
             objReader.Close()
         End If
+        End Using
 
     End Sub
 End Class
