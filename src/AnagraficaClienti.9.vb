@@ -28,10 +28,11 @@ Partial Public Class AnagraficaClienti
                 Dim CAAID As Integer = 0
 
                 Try
-                    ' Non-numeric or empty text makes the conversion throw, and the sub leaves
-                    ' without changing anything or telling the user.
+                    ' Non-numeric or empty text makes the conversion throw; the error is shown
+                    ' and the sub leaves without changing anything.
                     CAAID = ComboBoxCAAID.Text
                 Catch ex As Exception
+                    MsgBox(ex.Message)
                     Exit Sub
                 End Try
 
@@ -42,6 +43,7 @@ Partial Public Class AnagraficaClienti
                 Dim Conn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox11.Text & ";Persist Security Info=False")
                 ' TextBox11 holds the path of the external file, which is opened as a Jet database
                 ' and must contain Tabella with a column CAA.
+                Try
                 If Conn.State = ConnectionState.Closed Then
                     Conn.Open()
                 End If
@@ -131,7 +133,7 @@ Partial Public Class AnagraficaClienti
                                         selectSql = selectSql & "'','','','','',"
                                         selectSql = selectSql & "'','" & CF.Replace("'", "''") & "','','','',"
                                         selectSql = selectSql & "'','','','','',"
-                                        selectSql = selectSql & "'Inserito Automaticamente da Elenco CAA','','','',#" & Date.Today.Date & "#,"
+                                        selectSql = selectSql & "'Inserito Automaticamente da Elenco CAA','','','',#" & Date.Today.Date.Month & "/" & Date.Today.Date.Day & "/" & Date.Today.Date.Year & "#,"
                                         selectSql = selectSql & "'','','P',0,'',"
                                         selectSql = selectSql & "'0',0,'0','0','',"
                                         selectSql = selectSql & "'NO','NO','NO','0'," & CAAID & ")"
@@ -173,6 +175,10 @@ Partial Public Class AnagraficaClienti
                     dr1.Close()
 
                 End If
+
+                Finally
+                    Conn.Close()
+                End Try
 
                 TastoRicerca()
 
@@ -265,7 +271,7 @@ Partial Public Class AnagraficaClienti
         ' exist without its Operazioni entry.
         On Error GoTo errorHandler
 
-        Dim Nota As String = TextBoxMandatiNote.Text.Replace("'", "''")
+        Dim Nota As String = TextBoxMandatiNote.Text
         Dim Mexar(3) As String
         Mexar(0) = ""
         Mexar(1) = ""
@@ -274,15 +280,15 @@ Partial Public Class AnagraficaClienti
         Dim I As Integer = 0
 
         Do While I <> 4
-            ' Splits the escaped note into at most four 250-character pieces for Nota1 to Nota4. A
+            ' Splits the note into at most four 250-character pieces for Nota1 to Nota4. A
             ' 600-character note gives pieces of 250, 250 and 100 characters and leaves Nota4
             ' empty. A note of exactly 250 characters gives one piece, and an empty note gives one
-            ' empty piece. Anything past 1000 characters is dropped, and the lengths count the
-            ' doubled quotes.
+            ' empty piece. Anything past 1000 characters is dropped, and each piece is escaped
+            ' after the split, so the lengths do not count the doubled quotes.
             If Nota.Length - 250 * I > 250 Then
-                Mexar(I) = Nota.Substring(250 * I, 250)
+                Mexar(I) = Nota.Substring(250 * I, 250).Replace("'", "''")
             Else
-                Mexar(I) = Nota.Substring(250 * I, Nota.Length - 250 * I)
+                Mexar(I) = Nota.Substring(250 * I, Nota.Length - 250 * I).Replace("'", "''")
                 Exit Do
             End If
             I = I + 1
@@ -372,7 +378,7 @@ errorHandler:
 
         On Error GoTo errorHandler
 
-        Dim Nota As String = TextBoxMandatiNote.Text.Replace("'", "''")
+        Dim Nota As String = TextBoxMandatiNote.Text
         Dim Mexar(3) As String
         Mexar(0) = ""
         Mexar(1) = ""
@@ -382,9 +388,9 @@ errorHandler:
 
         Do While I <> 4
             If Nota.Length - 250 * I > 250 Then
-                Mexar(I) = Nota.Substring(250 * I, 250)
+                Mexar(I) = Nota.Substring(250 * I, 250).Replace("'", "''")
             Else
-                Mexar(I) = Nota.Substring(250 * I, Nota.Length - 250 * I)
+                Mexar(I) = Nota.Substring(250 * I, Nota.Length - 250 * I).Replace("'", "''")
                 Exit Do
             End If
             I = I + 1
