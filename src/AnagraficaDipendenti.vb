@@ -16,6 +16,10 @@ Public Class AnagraficaDipendenti
         riempilista()
     End Sub
 
+    Private Sub AnagraficaDipendenti_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        objConnection.Dispose()
+    End Sub
+
     Private Sub TextBox1_GotFocus(sender As Object, e As EventArgs) Handles TextBox1.GotFocus
         ' This literal must match the designer text and the check in riempilista, or the
         ' placeholder would be searched as text.
@@ -79,17 +83,19 @@ Public Class AnagraficaDipendenti
         If RadioButton3.Checked = True Then criterioricerca = "Nome"
         If RadioButton4.Checked = True Then criterioricerca = "CodiceFiscale"
 
-        ' The placeholder means no filter: "%%" matches every non-null value, but rows whose
-        ' column is NULL still fail LIKE.
+        ' The placeholder means no filter: "%%" matches every non-null value, and rows whose
+        ' column is NULL are taken too.
+        Dim condizione As String = criterioricerca & " LIKE ?"
         If TextBox1.Text = "*Mostra Tutti*" Then
             testoricerca = ""
+            condizione = "(" & condizione & " OR " & criterioricerca & " IS NULL)"
         Else
             testoricerca = TextBox1.Text
         End If
         ' Rows are counted first so the grid can be given that many empty rows; the second query
         ' must keep the same WHERE, or the loop below reads past the last row and ends in the
         ' error handler.
-        querypreventivi = "SELECT Count(*) FROM Dipendenti WHERE " & textfiltro & " AND " & textfiltro2 & " AND " & criterioricerca & " LIKE ?"
+        querypreventivi = "SELECT Count(*) FROM Dipendenti WHERE " & textfiltro & " AND " & textfiltro2 & " AND " & condizione
 
         Dim commandpreventivi As New OleDbCommand(querypreventivi, objConnection)
         commandpreventivi.Parameters.AddWithValue("?", "%" & testoricerca & "%")
@@ -117,7 +123,7 @@ Public Class AnagraficaDipendenti
         End If
 
         If elementitrovati > 0 Then
-            querypreventivi = "SELECT * FROM Dipendenti WHERE " & textfiltro & " AND " & textfiltro2 & " AND " & criterioricerca & " LIKE ? ORDER BY " & criterioricerca & ""
+            querypreventivi = "SELECT * FROM Dipendenti WHERE " & textfiltro & " AND " & textfiltro2 & " AND " & condizione & " ORDER BY " & criterioricerca & ""
             Dim commandpreventivi2 As New OleDbCommand(querypreventivi, objConnection)
             commandpreventivi2.Parameters.AddWithValue("?", "%" & testoricerca & "%")
             Dim readerpreventivi2 As OleDbDataReader = commandpreventivi2.ExecuteReader()
@@ -144,6 +150,7 @@ Public Class AnagraficaDipendenti
 L0:
         ' Execution also reaches L0 on success, so only a nonzero Err.Number means a failure.
         If Err.Number <> 0 Then
+            objConnection.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -223,7 +230,7 @@ L0:
     End Sub
 
     Private Sub DataGridView1_SelectionChanged(sender As Object, e As EventArgs) Handles DataGridView1.SelectionChanged
-        If DataGridView1.CurrentRow.Index <> DataGridView1.RowCount Then
+        If DataGridView1.CurrentRow IsNot Nothing AndAlso Not DataGridView1.CurrentRow.IsNewRow Then
             Button2.Enabled = True
             Button3.Enabled = True
             Button5.Enabled = True
