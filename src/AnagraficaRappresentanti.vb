@@ -13,6 +13,10 @@ Public Class AnagraficaRappresentanti
         riempilista()
     End Sub
 
+    Private Sub AnagraficaRappresentanti_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        objConnection.Dispose()
+    End Sub
+
     Private Sub TextBox1_GotFocus(sender As Object, e As EventArgs) Handles TextBox1.GotFocus
         ' "*Mostra Tutti*" is a placeholder that riempilista treats as an empty filter. It is
         ' cleared on focus so typing starts from a blank box.
@@ -73,19 +77,21 @@ Public Class AnagraficaRappresentanti
             selectedCriterio = "FornitoreNome"
         End If
         Dim TextJet As String
+        Dim condizione As String = selectedCriterio & " LIKE ?"
         If TextBox1.Text = "*Mostra Tutti*" Then
             TextJet = ""
+            condizione = "(" & condizione & " OR " & selectedCriterio & " IS NULL)"
         Else
             TextJet = TextBox1.Text
         End If
         ' Rows are counted first so the grid can be given exactly that many rows before filling.
         ' The count and the SELECT at 496 must keep the same WHERE clause and parameter, or the
         ' fill loop indexes rows that do not exist.
-        sqlString = "SELECT Count(*) FROM Rappresentanti WHERE " & selectedCriterio & " LIKE ?"
+        sqlString = "SELECT Count(*) FROM Rappresentanti WHERE " & condizione
         Dim cmd As New OleDb.OleDbCommand(sqlString, objConnection)
         ' OLE DB uses positional parameters, so the name "?" is ignored and only the order of
         ' additions matters. Empty text gives "%%", which matches every row whose search column is
-        ' not null.
+        ' not null; with the placeholder, rows whose column is NULL are taken too.
         cmd.Parameters.AddWithValue("?", "%" & TextJet & "%")
         Dim salva1 As OleDb.OleDbDataReader = cmd.ExecuteReader()
         Dim num_rec As Integer
@@ -105,7 +111,7 @@ Public Class AnagraficaRappresentanti
             Button5.Enabled = False
         End If
         If num_rec > 0 Then
-            sqlString = "SELECT * FROM Rappresentanti WHERE " & selectedCriterio & " LIKE ? ORDER BY " & selectedCriterio
+            sqlString = "SELECT * FROM Rappresentanti WHERE " & condizione & " ORDER BY " & selectedCriterio
             sqlString = sqlString & ""
             cmd = New OleDb.OleDbCommand(sqlString, objConnection)
             cmd.Parameters.AddWithValue("?", "%" & TextJet & "%")
@@ -134,6 +140,7 @@ Public Class AnagraficaRappresentanti
         ' Any runtime error in this method lands here. It is shown to the user and appended to
         ' Error.log in the application folder.
         err_:
+        objConnection.Close()
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
