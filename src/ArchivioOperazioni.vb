@@ -14,6 +14,10 @@ Public Class ArchivioOperazioni
 
     End Sub
 
+    Private Sub ArchivioOperazioni_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        objConnection.Close()
+    End Sub
+
     Private Sub ComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
 
         e.Handled = True
@@ -74,9 +78,9 @@ Public Class ArchivioOperazioni
 
                 dataora_rich = ReadRecord.Item(2).ToString
                 dataora_mov = ReadRecord.Item(1).ToString
-                ' The date comes from column 1 and the time from column 2; minutes are not
-                ' zero-padded, so 9:05 shows as "9:5".
-                DataGridView1.Rows(i).Cells(0).Value = dataora_mov.Date & "  /  " & dataora_rich.Hour.ToString & ":" & dataora_rich.Minute.ToString
+                ' The date comes from column 1 and the time from column 2; minutes are
+                ' zero-padded, so 9:05 shows as "9:05".
+                DataGridView1.Rows(i).Cells(0).Value = dataora_mov.Date & "  /  " & dataora_rich.Hour.ToString & ":" & dataora_rich.Minute.ToString("00")
 
                 DataGridView1.Rows(i).Cells(1).Value = ReadRecord.Item(3).ToString
                 DataGridView1.Rows(i).Cells(2).Value = ReadRecord.Item(4).ToString
@@ -88,6 +92,7 @@ Public Class ArchivioOperazioni
 ' Normal completion also reaches this label; Err.Number is then 0, so nothing is shown or logged.
 Errore:
         If Err.Number <> 0 Then
+            If ReadRecord IsNot Nothing AndAlso Not ReadRecord.IsClosed Then ReadRecord.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
 
