@@ -2,9 +2,9 @@ Public Class Backup
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
 On Error GoTo err_Button1_Click
 
-        FolderBrowserDialog1.ShowDialog()
-        ' An empty SelectedPath counts as a cancelled choice.
-        If FolderBrowserDialog1.SelectedPath <> "" Then
+        Dim FolderChoice As System.Windows.Forms.DialogResult = FolderBrowserDialog1.ShowDialog()
+        ' A dialog not closed with OK, or an empty SelectedPath, counts as a cancelled choice.
+        If FolderChoice = System.Windows.Forms.DialogResult.OK AndAlso FolderBrowserDialog1.SelectedPath <> "" Then
             ' Parts are unpadded, so month 1 and day 5 give "15"; the leading backslash joins the
             ' name to the chosen folder.
             Dim PathwithName As String = "\Database" & Date.Now.Year.ToString & Date.Now.Month.ToString & Date.Now.Day.ToString & Date.Now.Hour.ToString & Date.Now.Minute.ToString & Date.Now.Second.ToString & ".mdb"
