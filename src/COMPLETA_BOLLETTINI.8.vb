@@ -579,12 +579,13 @@ ErrHand:
             ' DatiSian1 under SELECT *.
             Me.TextBox52.Text = Dr.Item(3)
             Me.TextBox53.Text = Dr.Item(4)
-            Dr.Close()
         Catch ex As Exception
             Me.TextBox52.BackColor = Color.Orange
             Me.TextBox53.BackColor = Color.Orange
             Me.TextBox52.Text = "0"
             Me.TextBox53.Text = "0"
+        Finally
+            Dr.Close()
         End Try
         Comando.Dispose()
     End Sub
@@ -666,6 +667,8 @@ ErrHand:
         e.Graphics.DrawString(Me.TextBox39.Text, Font1, System.Drawing.Brushes.Black, 105, 225)
 
         Dr.Close()
+        Font1.Dispose()
+        Font2.Dispose()
 
 
     End Sub
@@ -761,6 +764,7 @@ ErrHand:
     End Function
 
     Private Sub Button30_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button30.Click
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog()
         PrintPreviewDialog1.Document = PrintDocument3
         If Principale.TextBox8.Text <> "" Then
@@ -789,6 +793,7 @@ ErrHand:
         e.Graphics.DrawString(TextBox41.Text & " " & TextBox42.Text & " - " & TextBox43.Text & " " & TextBox3.Text, Font1, Brushes.Black, 60, 245)
         If Dr.Item(7).ToString = "SI" Then e.Graphics.DrawImage(ArcImg.TimbroPagato.Image, 500, 150, 200, 100)
         Dr.Close()
+        Font1.Dispose()
     End Sub
 
     Private Sub NumericUpDown9_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumericUpDown9.ValueChanged
