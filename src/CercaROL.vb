@@ -14,9 +14,8 @@ Public Class CercaROL
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Try
             Call ConnessioneInternet()
-            ' The search runs only when the call returns True and the state value is exactly 81,
-            ' 18 or 82; anything else closes the form.
-            If Connessione = True And (StatoInternet = 81 Or StatoInternet = 18 Or StatoInternet = 82) Then
+            ' The search runs only when the call returns True; anything else closes the form.
+            If Connessione = True Then
                 Call CercoROL()
             Else
                 MsgBox("Nessuna connessione Internet!", vbCritical)
@@ -42,7 +41,7 @@ Public Class CercaROL
         Dim SqlWhere3 As String = ""
         Dim SqlWhere4 As String = ""
         Dim scelta As Integer
-        Dim objDataReader As MySqlDataReader
+        Dim objDataReader As MySqlDataReader = Nothing
         Dim objCommand As MySqlCommand
         Dim Sql As Object
         Try
@@ -74,10 +73,10 @@ Public Class CercaROL
                 objCommand = New MySqlCommand(Sql, objConnection2)
                 AggiungiParametri(objCommand)
                 objDataReader = objCommand.ExecuteReader()
-                ' The loop reads exactly the count from the first query, so both queries must keep
-                ' the same WHERE text.
-                For i = 0 To scelta - 1
-                    objDataReader.Read()
+                ' The loop reads every row the second query returns; both queries keep the same
+                ' WHERE text.
+                Dim i As Integer = 0
+                While objDataReader.Read()
                     DataGridView1.Rows.Add(1)
                     DataGridView1.Rows(i).Cells(0).Value = objDataReader(0) 'ID
                     DataGridView1.Rows(i).Cells(1).Value = objDataReader(1) 'Qnt
@@ -85,9 +84,10 @@ Public Class CercaROL
                     DataGridView1.Rows(i).Cells(3).Value = objDataReader(3) 'Desc
                     ' Reader columns 4 and 5 are swapped into grid columns 5 and 4. Only the first
                     ' 10 characters of the value are kept.
-                    DataGridView1.Rows(i).Cells(4).Value = (objDataReader(5)).ToString.Substring(0, 10) 'Data
+                    DataGridView1.Rows(i).Cells(4).Value = Mid((objDataReader(5)).ToString, 1, 10) 'Data
                     DataGridView1.Rows(i).Cells(5).Value = objDataReader(4) 'Local
-                Next
+                    i += 1
+                End While
                 objDataReader.Close()
             Else
                 MsgBox("Nessun Elemento trovato.", vbInformation)
@@ -95,6 +95,7 @@ Public Class CercaROL
         Catch ex As Exception
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString() & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString() & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            If objDataReader IsNot Nothing AndAlso Not objDataReader.IsClosed Then objDataReader.Close()
         End Try
     End Sub
 
