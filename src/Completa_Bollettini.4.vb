@@ -10,7 +10,7 @@ Partial Public Class Completa_Bollettini
         ' The string is parsed by the current culture as day/month/year and gives the first day of
         ' the current month.
         DateTimePicker2.Value = "01/" & Date.Today.Month & "/" & Date.Today.Year
-        DateTimePicker3.Value = Date.Today.AddMonths(1).AddDays(-Date.DaysInMonth(Date.Today.Year, Date.Today.Month)).Date
+        DateTimePicker3.Value = New Date(Date.Today.Year, Date.Today.Month, Date.DaysInMonth(Date.Today.Year, Date.Today.Month))
 
 
         ModuloFidelity()
@@ -428,6 +428,7 @@ Partial Public Class Completa_Bollettini
             objConnection.Open()
         End If
         Dim sSQL As String
+        Dim drr As OleDb.OleDbDataReader = Nothing
         ' The count and the row query must use the same condition from StringaScadenzario, because
         ' the loop reads exactly that many rows.
         sSQL = "SELECT count(*) FROM Scadenzario WHERE " & StringaScadenzario(ID) & ""
@@ -443,7 +444,6 @@ Partial Public Class Completa_Bollettini
 
             sSQL = "SELECT * FROM Scadenzario WHERE  " & StringaScadenzario(ID) & " ORDER BY Fatto, Datainserimento ASC"
             Dim cmdOLD As New OleDb.OleDbCommand(sSQL, objConnection)
-            Dim drr As OleDb.OleDbDataReader
             drr = cmdOLD.ExecuteReader
             For i As Integer = 0 To Controllo - 1
                 drr.Read()
@@ -483,6 +483,7 @@ Partial Public Class Completa_Bollettini
         End If
         Exit Sub
 ErrorDescription:
+        If drr IsNot Nothing AndAlso Not drr.IsClosed Then drr.Close()
         MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
         'La procedura di gestione errori scrive i dettagli dell'errore
         File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
