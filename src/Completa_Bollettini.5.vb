@@ -243,17 +243,15 @@ Partial Public Class Completa_Bollettini
         note(3) = ""
         DittaSocPriv = "P"
         'Switch nome note
-        TextBox9.Text = TextBox9.Text.Replace("'", "''")
         For z As Integer = 0 To 3
             If TextBox9.Text.Length - (250 * z) > 250 Then
-                note(z) = TextBox9.Text.Substring(250 * z, 250)
+                note(z) = TextBox9.Text.Substring(250 * z, 250).Replace("'", "''")
 
             Else
-                note(z) = TextBox9.Text.Substring(250 * z, (TextBox9.Text.Length - (250 * z)))
+                note(z) = TextBox9.Text.Substring(250 * z, (TextBox9.Text.Length - (250 * z))).Replace("'", "''")
                 Exit For
             End If
         Next
-        TextBox9.Text = TextBox9.Text.Replace("''", "'")
         If RadioButton4.Checked = True Then
             DittaSocPriv = "D"
         End If
@@ -366,13 +364,15 @@ Partial Public Class Completa_Bollettini
             query = "SELECT * FROM StatisticheClienti WHERE IDCliente='" & ID & "' AND (DATA>#" & datainizioN & "# AND DATA<#" & datafineN & "#)" & CheckX & " ORDER BY DATA DESC"
             Dim x = New OleDbCommand(query, objConnection)
             Dim xr As OleDb.OleDbDataReader = x.ExecuteReader
+            Dim jjr, kr, zr, kkkr, yr As OleDb.OleDbDataReader
+            Try
             For i As Integer = 0 To kk - 1
                 xr.Read()
                 DataGridView1.Item(0, i).Value = xr.Item(0)
                 If Integer.TryParse(xr(3).ToString, pp) Then
                     query = "SELECT Descrizione,Prezzo FROM ServiziOLD WHERE ID=" & xr(3) & ""
                     Dim jj = New OleDbCommand(query, objConnection)
-                    Dim jjr As OleDb.OleDbDataReader = jj.ExecuteReader
+                    jjr = jj.ExecuteReader
                     jjr.Read()
                     If xr(6).ToString = "" Then
                         query = "SELECT count(*) FROM ServiziOLD WHERE ID=" & xr(3) & ""
@@ -393,8 +393,12 @@ Partial Public Class Completa_Bollettini
                     Else
                         query = "SELECT Modo,Prezzo,Sconto FROM Pacchetti WHERE ID=" & xr(6) & ""
                         Dim k = New OleDbCommand(query, objConnection)
-                        Dim kr As OleDb.OleDbDataReader = k.ExecuteReader
+                        kr = k.ExecuteReader
                         kr.Read()
+                        If Not jjr.HasRows Then
+                            DataGridView1.Item(1, i).Value = "Servizio rimosso"
+                            DataGridView1.Item(5, i).Value = 0
+                        Else
                         Select Case kr(0)
                             Case "ABBOMANENTO"
                                 DataGridView1.Item(1, i).Value = jjr(0).ToString
@@ -403,6 +407,7 @@ Partial Public Class Completa_Bollettini
                                 DataGridView1.Item(1, i).Value = jjr(0).ToString
                                 DataGridView1.Item(5, i).Value = xr(8) * (jjr(1) - ((jjr(1) / 100) * kr(2)))
                         End Select
+                        End If
                         kr.Close()
                         DataGridView1.Rows(i).DefaultCellStyle.ForeColor = Color.Green
                     End If
@@ -414,15 +419,15 @@ Partial Public Class Completa_Bollettini
                 If Integer.TryParse(xr(4).ToString, pp) Then
                     query = "SELECT CampoA3,CampoV2 FROM Table20 WHERE Codice='" & xr(4).ToString & "'"
                     Dim z = New OleDbCommand(query, objConnection)
-                    Dim zr As OleDb.OleDbDataReader = z.ExecuteReader
+                    zr = z.ExecuteReader
                     zr.Read()
-                    If xr(6) = "" Then
+                    If xr(6).ToString = "" Then
                         DataGridView1.Item(1, i).Value = zr(0).ToString
                         DataGridView1.Item(5, i).Value = xr(8) * ((zr(1) - ((zr(1) / 100) * xr(11))) + (((zr(1) / 100) * xr(11) / 100) * xr(10)))
                     Else
                         query = "SELECT Modo,Prezzo,Sconto FROM Pacchetti WHERE ID=" & xr(6) & ""
                         Dim kkk = New OleDbCommand(query, objConnection)
-                        Dim kkkr As OleDb.OleDbDataReader = kkk.ExecuteReader
+                        kkkr = kkk.ExecuteReader
                         kkkr.Read()
                         Select Case kkkr(0)
                             Case "ABBOMANENTO"
@@ -441,7 +446,7 @@ Partial Public Class Completa_Bollettini
                 End If
                 query = "SELECT Cognome, Nome FROM Dipendenti WHERE ID=" & xr(5) & ""
                 Dim y = New OleDbCommand(query, objConnection)
-                Dim yr As OleDb.OleDbDataReader = y.ExecuteReader
+                yr = y.ExecuteReader
                 yr.Read()
                 DataGridView1.Item(3, i).Value = yr(0).ToString & " " & yr(1).ToString
 
@@ -456,7 +461,12 @@ Partial Public Class Completa_Bollettini
 
                 End If
             Next
-            xr.Close()
+            Finally
+                xr.Close()
+                For Each r As OleDb.OleDbDataReader In {jjr, kr, zr, kkkr, yr}
+                    If r IsNot Nothing AndAlso Not r.IsClosed Then r.Close()
+                Next
+            End Try
         End If
 
     End Sub
