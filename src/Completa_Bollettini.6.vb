@@ -15,12 +15,12 @@ Partial Public Class Completa_Bollettini
         NumericUpDownIntOliv.Value = 10
         NumericUpDownIntAgru.Value = 10
 
+        Dim objReader As OleDbDataReader = Nothing
         Try
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Dim str As Object
             str = "SELECT * FROM FattoriBiologico WHERE IDCliente=" & ID
             Dim objCmd As New OleDbCommand(str, objConnection)
-            Dim objReader As OleDbDataReader
             objReader = objCmd.ExecuteReader()
             objReader.Read()
 
@@ -36,7 +36,7 @@ Partial Public Class Completa_Bollettini
 
             objReader.Close()
         Catch ex As Exception
-
+            If objReader IsNot Nothing AndAlso Not objReader.IsClosed Then objReader.Close()
         End Try
     End Sub
     Public Sub CaricaSituazioneSian()
@@ -158,24 +158,22 @@ Partial Public Class Completa_Bollettini
         On Error GoTo salvanuono_Error
 
         Dim str, Reperibilita As String
+        Dim Escapati As Boolean = False
 
         Dim appo(3) As String
         appo(0) = ""
         appo(1) = ""
         appo(2) = ""
         appo(3) = ""
-        TextBox26.Text = TextBox26.Text.Replace("'", "''")
         Dim j As Integer
         For j = 0 To 3
             If TextBox26.Text.Length - 250 * j > 250 Then
-                appo(j) = TextBox26.Text.Substring(250 * j, 250)
+                appo(j) = TextBox26.Text.Substring(250 * j, 250).Replace("'", "''")
             Else
-                appo(j) = TextBox26.Text.Substring(250 * j, TextBox26.Text.Length - 250 * j)
+                appo(j) = TextBox26.Text.Substring(250 * j, TextBox26.Text.Length - 250 * j).Replace("'", "''")
                 Exit For
             End If
         Next
-
-        TextBox26.Text = TextBox26.Text.Replace("''", "'")
 
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -187,6 +185,7 @@ Partial Public Class Completa_Bollettini
         TextBox11.Text = TextBox11.Text.Replace("'", "''")
         TextBox10.Text = TextBox10.Text.Replace("'", "''")
         TextBox4.Text = TextBox4.Text.Replace("'", "''")
+        Escapati = True
         Dim DataApp As Object
         Dim tempo As Date = DateTimePicker4.Value.Date
         DataApp = tempo.Month & "/" & tempo.Day & "/" & tempo.Year
@@ -209,6 +208,7 @@ Partial Public Class Completa_Bollettini
         TextBox11.Text = TextBox11.Text.Replace("''", "'")
         TextBox10.Text = TextBox10.Text.Replace("''", "'")
         TextBox4.Text = TextBox4.Text.Replace("''", "'")
+        Escapati = False
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
         End If
@@ -232,6 +232,15 @@ Partial Public Class Completa_Bollettini
         Exit Sub
 
 salvanuono_Error:
+        If Escapati Then
+            TextBox16.Text = TextBox16.Text.Replace("''", "'")
+            TextBox15.Text = TextBox15.Text.Replace("''", "'")
+            TextBox14.Text = TextBox14.Text.Replace("''", "'")
+            TextBox11.Text = TextBox11.Text.Replace("''", "'")
+            TextBox10.Text = TextBox10.Text.Replace("''", "'")
+            TextBox4.Text = TextBox4.Text.Replace("''", "'")
+            Escapati = False
+        End If
         MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
         System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & System.Environment.NewLine)
 
@@ -250,24 +259,22 @@ salvanuono_Error:
         Dim Fatto As String
         Dim Datafatto As String
         Dim str, Reperibilita As String
+        Dim Escapati As Boolean = False
 
         Dim appo(3) As String
         appo(0) = ""
         appo(1) = ""
         appo(2) = ""
         appo(3) = ""
-        TextBox26.Text = TextBox26.Text.Replace("'", "''")
         Dim j As Integer
         For j = 0 To 3
             If TextBox26.Text.Length - 250 * j > 250 Then
-                appo(j) = TextBox26.Text.Substring(250 * j, 250)
+                appo(j) = TextBox26.Text.Substring(250 * j, 250).Replace("'", "''")
             Else
-                appo(j) = TextBox26.Text.Substring(250 * j, TextBox26.Text.Length - 250 * j)
+                appo(j) = TextBox26.Text.Substring(250 * j, TextBox26.Text.Length - 250 * j).Replace("'", "''")
                 Exit For
             End If
         Next
-
-        TextBox26.Text = TextBox26.Text.Replace("''", "'")
 
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -287,6 +294,7 @@ salvanuono_Error:
         TextBox11.Text = TextBox11.Text.Replace("'", "''")
         TextBox10.Text = TextBox10.Text.Replace("'", "''")
         TextBox4.Text = TextBox4.Text.Replace("'", "''")
+        Escapati = True
         Dim DataApp As Object
         Dim tempo As Date = DateTimePicker4.Value.Date
         DataApp = tempo.Month & "/" & tempo.Day & "/" & tempo.Year
@@ -309,6 +317,7 @@ salvanuono_Error:
         TextBox11.Text = TextBox11.Text.Replace("''", "'")
         TextBox10.Text = TextBox10.Text.Replace("''", "'")
         TextBox4.Text = TextBox4.Text.Replace("''", "'")
+        Escapati = False
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
         End If
@@ -332,6 +341,15 @@ salvanuono_Error:
         Exit Sub
 
 salvanuono_Error:
+        If Escapati Then
+            TextBox16.Text = TextBox16.Text.Replace("''", "'")
+            TextBox15.Text = TextBox15.Text.Replace("''", "'")
+            TextBox14.Text = TextBox14.Text.Replace("''", "'")
+            TextBox11.Text = TextBox11.Text.Replace("''", "'")
+            TextBox10.Text = TextBox10.Text.Replace("''", "'")
+            TextBox4.Text = TextBox4.Text.Replace("''", "'")
+            Escapati = False
+        End If
         MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
         System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & System.Environment.NewLine)
 
