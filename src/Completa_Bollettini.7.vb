@@ -66,7 +66,7 @@ Partial Public Class Completa_Bollettini
         ' Every change writes a row to Operazioni with the user name taken from the main form.
         SQL = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "',?,?);"
         Dim objComando66 As New OleDbCommand(SQL, objConnection)
-        objComando66.Parameters.AddWithValue("@Testo", "Modificato il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text)
+        objComando66.Parameters.AddWithValue("@Testo", "Modificato il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " Del " & DateTimePicker5.Value.Date & " Ore:" & ComboBox2.Text)
         objComando66.Parameters.AddWithValue("@Utente", Utente)
         Dim objAdapter66 As OleDbDataAdapter = objComando66.ExecuteScalar
         MsgBox("Il Contatto è stato modificato.")
@@ -175,9 +175,9 @@ errore:
         IDappuntamento = objLettore(0)
         Dim oralif = objLettore(2).ToString() & ":00"
         ComboBox2.SelectedItem = oralif.ToString()
-        ' When the hour is not one of the list items, SelectedItem leaves the text empty, so the
+        ' When the hour is not one of the list items, SelectedItem leaves the previous text, so the
         ' value is typed in directly.
-        If ComboBox2.Text = "" Then
+        If ComboBox2.Text <> oralif.ToString() Then
             ComboBox2.Text = oralif.ToString()
         End If
 
@@ -213,6 +213,7 @@ errore:
         ComboBox2.SelectedItem = objLettore(2).ToString() & ":00"
         objLettore.Close()
 errore:
+        If objLettore IsNot Nothing AndAlso Not objLettore.IsClosed Then objLettore.Close()
         If Err.Number Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath + "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
@@ -281,14 +282,14 @@ errore:
                 ' Durata is in months and sets the end date Data2. For example, Durata 3 on the
                 ' 31st lands on the last day of a shorter month, because AddMonths clamps. Durata
                 ' 0 makes the end date equal the start date.
-                If objLettore8(2) <> 0 Then
+                If Not IsDBNull(objLettore8(2)) AndAlso objLettore8(2) <> 0 Then
                     datarif = DateTimePicker6.Value.Date.AddMonths(objLettore8(2))
                     dataoggi = datarif.Month & "/" & datarif.Day & "/" & datarif.Year
                 Else
                     dataoggi = datainserimento
                 End If
                 ' Empty slots are skipped, so a package can fill fewer than five.
-                If objLettore8(0) <> "" Then
+                If objLettore8(0).ToString() <> "" Then
                     SQL = "INSERT INTO ABBControlS "
                     SQL &= " (IDAbbonamento,IDPacchetto,IDServizio,IDCliente,"
                     SQL &= "Tipo,Data1,Data2,"
@@ -315,7 +316,7 @@ errore:
                 Dim objComando8 As New OleDbCommand(SQL, objConnection)
                 Dim objLettore8 As OleDbDataReader = objComando8.ExecuteReader()
                 objLettore8.Read()
-                If objLettore8(0) <> "" Then
+                If objLettore8(0).ToString() <> "" Then
                     SQL = "INSERT INTO ABBControlP "
                     SQL &= " (IDAbbonamento,IDPacchetto,IDProdotto,IDCliente,"
                     SQL &= "Tipo,Data1,Data2,"
