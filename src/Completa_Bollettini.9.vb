@@ -131,6 +131,7 @@ Partial Public Class Completa_Bollettini
                                 ' are not processed, and no final count is shown.
                                 If Spedito = "SI" Then
                                     MsgBox("Impossibile eliminare il bollettino perchè è già stato spedito!", MsgBoxStyle.Critical)
+                                    objReader.Close() : AGGGestioneBollettini()
                                     Return
                                 Else
                                 End If
@@ -180,7 +181,7 @@ Partial Public Class Completa_Bollettini
                     End If
                 End If
                 ProgressBar1.Value += 1
-                Label71.Text = "(" & sp & "/" & ProgressBar1.Maximum & ")"
+                Label71.Text = "(" & (sp + 1) & "/" & ProgressBar1.Maximum & ")"
             Next
             objReader.Close() : AGGGestioneBollettini()
             MsgBox(conta & " bollettini generati.")
