@@ -17,6 +17,7 @@ Public Class Controllo_Amministratore
         DRVerificaUtenti.Read()
         Dim NumUtenti As Integer = CInt(DRVerificaUtenti.Item(0))
         DRVerificaUtenti.Close()
+        objConnection.Close()
         'Verificare se è un utente amministratore 
         If NumUtenti = 0 Then
             InsUtente.MdiParent = Principale
