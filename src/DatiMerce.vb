@@ -8,6 +8,9 @@ Public Class DatiMerce
     Private Sub DatiMerce_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
+    Private Sub DatiMerce_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        objConnection.Close()
+    End Sub
 
 
     Private Sub DatiMerce_Shown(sender As Object, e As EventArgs) Handles Me.Shown
