@@ -54,7 +54,9 @@ Partial Public Class DelFattura
         If System.IO.File.Exists(Logo_PATH) Then
             'se c'è
             'carico il logo selezionato
-            e.Graphics.DrawImage(System.Drawing.Image.FromFile(Logo_PATH), 40, 10, 200, 100)
+            Dim logoImg As System.Drawing.Image = System.Drawing.Image.FromFile(Logo_PATH)
+            e.Graphics.DrawImage(logoImg, 40, 10, 200, 100)
+            logoImg.Dispose()
             ' With a logo the letterhead moves under it in 7-point bold at 10-unit spacing.
             ' Without one it starts at the top in 11-point bold at 25-unit spacing.
             testo = leggir.Item(1).ToString
@@ -197,8 +199,8 @@ Partial Public Class DelFattura
 
                     Dim rigd As Integer
                     ' A long description is cut into 35-character chunks. A 70-character text
-                    ' gives Int(70/36)+1 = 2 lines, characters 0-34 and 35-69.
-                    rigd = Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 36) + 1
+                    ' gives Int(70/35)+1 = 3 lines, characters 0-34, 35-69 and an empty last one.
+                    rigd = Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 35) + 1
 
                     'rigd conta le righe occupate dalla descrizione della voce che stiamo stampando
                     'avvio il ciclo per scrivere le varie righe
@@ -292,7 +294,7 @@ Partial Public Class DelFattura
                     'Metto questa istruzione perchè ho scoperto che i totali verrebbero visualizzati 
                     'tante volte quanto vale DataGridView1.RowCount tenuto conto del fatto che il primo giro dà valore 0 all'articolo
                     '*********MODIFICA FONDAMENTALE PER CALCOLO IVA SU PIù PAGINE
-                    TxtTemp = TotalCI1.ToString.Substring(0, TotalCI1.ToString.IndexOf(",") + 2)
+                    TxtTemp = FinoADueDecimali(TotalCI1.ToString)
                     If UBound(Split(TotalCI1, ",")) = 1 Then
                         If TxtTemp.LastIndexOf(",") = TxtTemp.Length - 2 Then
                             resto = 10
@@ -318,7 +320,7 @@ Partial Public Class DelFattura
                     TotalIVAD1 = "0,00"
                     e.Graphics.DrawString(TotalIVAD1 & ",00", MyFont10, Brushes.Black, 300 - Int(TotalIVAD1.ToString.Length) * 5 + resto, 873)
 
-                    TxtTemp = TotalCI2.ToString.Substring(0, TotalCI2.ToString.IndexOf(",") + 2)
+                    TxtTemp = FinoADueDecimali(TotalCI2.ToString)
                     If UBound(Split(TotalCI2, ",")) = 1 Then
                         If TxtTemp.LastIndexOf(",") = TxtTemp.Length - 2 Then
                             resto = 10
@@ -341,7 +343,7 @@ Partial Public Class DelFattura
                     TotalIVAD2 = (TotalCI2 - TotalCA2) / 100 * FIVA2
                     'arrotondo l'iva
                     TotalIVAD2 = Math.Round(TotalIVAD2, 2, MidpointRounding.AwayFromZero)
-                    Dim cis As String = TotalIVAD2.ToString.Substring(0, TotalIVAD2.ToString.IndexOf(",") + 2)
+                    Dim cis As String = FinoADueDecimali(TotalIVAD2.ToString)
                     If UBound(Split(TotalIVAD2, ",")) = 1 Then
                         If cis.LastIndexOf(",") = cis.Length - 2 Then
                             resto = 10
@@ -360,7 +362,7 @@ Partial Public Class DelFattura
                     End If
                     e.Graphics.DrawString(TotalIVAD2 & cd, MyFont10, Brushes.Black, 300 - Int(cis.ToString.Length) * 5 + resto, 895)
 
-                    TxtTemp = TotalCI3.ToString.Substring(0, TotalCI3.ToString.IndexOf(",") + 2)
+                    TxtTemp = FinoADueDecimali(TotalCI3.ToString)
                     If UBound(Split(TotalCI3, ",")) = 1 Then
                         If TxtTemp.LastIndexOf(",") = TxtTemp.Length - 2 Then
                             resto = 10
@@ -383,7 +385,7 @@ Partial Public Class DelFattura
                     TotalIVAD3 = (TotalCI3 - TotalCA3) / 100 * FIVA3
                     'arrotondo l'iva
                     TotalIVAD3 = Math.Round(TotalIVAD3, 2, MidpointRounding.AwayFromZero)
-                    Dim cia As String = TotalIVAD3.ToString.Substring(0, TotalIVAD3.ToString.IndexOf(",") + 2)
+                    Dim cia As String = FinoADueDecimali(TotalIVAD3.ToString)
                     If UBound(Split(TotalIVAD3, ",")) = 1 Then
                         If cia.LastIndexOf(",") = cia.Length - 2 Then
                             resto = 10
@@ -402,7 +404,7 @@ Partial Public Class DelFattura
                     End If
                     e.Graphics.DrawString(TotalIVAD3 & cd, MyFont10, Brushes.Black, 300 - Int(cia.ToString.Length) * 5 + resto, 917)
 
-                    TxtTemp = TotalCI4.ToString.Substring(0, TotalCI4.ToString.IndexOf(",") + 2)
+                    TxtTemp = FinoADueDecimali(TotalCI4.ToString)
                     If UBound(Split(TxtTemp, ",")) = 1 Then
                         If TxtTemp.LastIndexOf(",") = TxtTemp.Length - 2 Then
                             resto = 10
@@ -427,7 +429,7 @@ Partial Public Class DelFattura
                     TotalIVAD4 = (TotalCI4 - TotalCA4) / 100 * FIVA4
                     'arrotondo l'iva
                     TotalIVAD4 = Math.Round(TotalIVAD4, 2, MidpointRounding.AwayFromZero)
-                    Dim ciaq As String = TotalIVAD4.ToString.Substring(0, TotalIVAD4.ToString.IndexOf(",") + 2)
+                    Dim ciaq As String = FinoADueDecimali(TotalIVAD4.ToString)
                     If UBound(Split(TotalIVAD4, ",")) = 1 Then
                         If ciaq.LastIndexOf(",") = ciaq.Length - 2 Then
                             resto = 10
@@ -450,7 +452,7 @@ Partial Public Class DelFattura
 
             '****************************************************************',
             TotalCAT = TotalCA1 + TotalCA2 + TotalCA3 + TotalCA4
-            Dim IvaDimp1 As String = TotalCAT.ToString.Substring(0, TotalCAT.ToString.IndexOf(",") + 2)
+            Dim IvaDimp1 As String = FinoADueDecimali(TotalCAT.ToString)
             If UBound(Split(TotalCAT, ",")) = 1 Then
                 If IvaDimp1.LastIndexOf(",") = IvaDimp1.Length - 2 Then
                     resto = 10
@@ -471,7 +473,7 @@ Partial Public Class DelFattura
             '****************************
             Dim TOTALE_FINALE As Object
             TOTALE_FINALE = TotalCI1 + TotalCI2 + TotalCI3 + TotalCI4
-            Dim VAT1 As String = TOTALE_FINALE.ToString.Substring(0, TOTALE_FINALE.ToString.IndexOf(",") + 2)
+            Dim VAT1 As String = FinoADueDecimali(TOTALE_FINALE.ToString)
             If UBound(Split(TOTALE_FINALE, ",")) = 1 Then
                 If VAT1.LastIndexOf(",") = VAT1.Length - 2 Then
                     resto = 10
@@ -493,7 +495,7 @@ Partial Public Class DelFattura
 
             'qui il valore dell'imponibile oggetto di fattura
             Dim TOTALETOTFATT As Double = (TOTALE_FINALE - TotalCAT) + (CDbl(TextBox15.Text) * 1) + (CDbl(TextBox16.Text) * 1) + (CDbl(TextBox17.Text) * 1)
-            TOTALEIMPONIBILE_SENZA_IVA = TOTALETOTFATT.ToString.Substring(0, TOTALEIMPONIBILE_SENZA_IVA.ToString.IndexOf(",") + 2)
+            TOTALEIMPONIBILE_SENZA_IVA = FinoADueDecimali(TOTALETOTFATT.ToString)
             If UBound(Split(TOTALETOTFATT, ",")) = 1 Then
                 If TOTALEIMPONIBILE_SENZA_IVA.LastIndexOf(",") = TOTALEIMPONIBILE_SENZA_IVA.Length - 2 Then
                     resto = 10
@@ -513,7 +515,7 @@ Partial Public Class DelFattura
             e.Graphics.DrawString(TOTALETOTFATT & cd, MyFont10, Brushes.Black, 700 - Int(TOTALETOTFATT.ToString.Length) * 5 + resto, 807)
             '********************************************************************
             Dim TOTIVA As Double = TotalIVAD1 + TotalIVAD2 + TotalIVAD3 + TotalIVAD4
-            Dim TOTALE_IVA As String = TOTIVA.ToString.Substring(0, TOTIVA.ToString.IndexOf(",") + 2)
+            Dim TOTALE_IVA As String = FinoADueDecimali(TOTIVA.ToString)
             If UBound(Split(TOTIVA, ",")) = 1 Then
                 If TOTALE_IVA.LastIndexOf(",") = TOTALE_IVA.Length - 2 Then
                     resto = 10
@@ -624,15 +626,30 @@ Partial Public Class DelFattura
             ' reads the counters advanced here.
             NumPagParziale += 1
         End If
+        MyFont.Dispose() : MyFont10.Dispose() : MyFont11.Dispose() : MyFont12.Dispose() : MyFont16.Dispose() : MyFontINT.Dispose()
         Exit Sub
 L2:
+        If leggi IsNot Nothing AndAlso Not leggi.IsClosed Then leggi.Close()
+        If leggir IsNot Nothing AndAlso Not leggir.IsClosed Then leggir.Close()
+        MyFont.Dispose() : MyFont10.Dispose() : MyFont11.Dispose() : MyFont12.Dispose() : MyFont16.Dispose() : MyFontINT.Dispose()
 
         ' The log line is appended to Error.log in the program folder.
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            STARTC = 0
+            ENDC = 0
+            NumPagParziale = 1
+            RIGHEfatte = 0
+            RigaI = 0
         End If
     End Sub
+
+    ' Keeps the amount up to its second decimal digit; without a comma only the first character is kept.
+    Private Function FinoADueDecimali(ByVal valore As String) As String
+        If valore.IndexOf(",") < 0 Then Return valore.Substring(0, 1)
+        Return valore.Substring(0, Math.Min(valore.Length, valore.IndexOf(",") + 3))
+    End Function
 
 
 End Class
