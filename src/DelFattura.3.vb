@@ -200,6 +200,7 @@ Partial Public Class DelFattura
 ' logged.
 error_handler:
         If Err.Number <> 0 Then
+            If rd20 IsNot Nothing AndAlso Not rd20.IsClosed Then rd20.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Now.Day.ToString & "/" & Now.Month.ToString() & "/" & Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -276,9 +277,9 @@ error_handler:
                 DataGridView1.Rows(k).Cells(7).Value = rd2(7)
                 imp2 = (CType(rd2(4), Object) * CType(rd2(5), Object)) - CType(rd2(7), Object) + ((CType(rd2(4), Object) * CType(rd2(5), Object)) - CType(rd2(7), Object)) * CType(rd2(6), Object)
 
-                ' Int truncates, so a column 7 value between 0 and 1, such as 0,50, counts as zero
-                ' and goes to the per-unit branch below, where it is still subtracted.
-                If Int(DataGridView1.Rows(k).Cells(7).Value) <> 0 Then
+                ' Any column 7 value other than zero, also one between 0 and 1 such as 0,50, takes
+                ' this branch.
+                If DataGridView1.Rows(k).Cells(7).Value <> 0 Then
                     Dim qameno As Double = imp1
                     Dim ritenuta As Double = CType(DataGridView1.Rows(k).Cells(7).Value, Object)
                     Dim qta As Double = CType(DataGridView1.Rows(k).Cells(1).Value, Object)
