@@ -52,7 +52,9 @@ Partial Public Class DelFattura
         ' With a logo, the letterhead text goes under it in the small font, starting at y 111.
         ' Without a logo, the larger font is used and the text starts at y 20.
         If IO.File.Exists(logoIntestazione) Then
-            e.Graphics.DrawImage(Image.FromFile(logoIntestazione), 40, 10, 200, 100)
+            Dim logoImg As Image = Image.FromFile(logoIntestazione)
+            e.Graphics.DrawImage(logoImg, 40, 10, 200, 100)
+            logoImg.Dispose()
             'Scrittura Pagina
             Rec = reader1(1).ToString
             e.Graphics.DrawString(Rec, font2, Brushes.Black, 40, 111)
@@ -233,7 +235,7 @@ Partial Public Class DelFattura
                     ' current culture writes it with a decimal comma.
                     STRING1 = Imp1.ToString.Substring(0, Imp1.ToString.IndexOf(",") + 2)
                     If UBound(Split(Imp1, ",")) = 1 Then
-                        If STRING1.LastIndexOf(",") = STRING1.Length - 2 Then
+                        If Imp1.ToString.LastIndexOf(",") = Imp1.ToString.Length - 2 Then
                             spaziomarca = 10
                             SEGNO = "0"
                         ElseIf STRING1.LastIndexOf(",") = STRING1.Length - 1 Then
@@ -256,7 +258,7 @@ Partial Public Class DelFattura
 
                     STRING2 = Imp2.ToString.Substring(0, Imp2.ToString.IndexOf(",") + 2)
                     If UBound(Split(Imp2, ",")) = 1 Then
-                        If STRING2.LastIndexOf(",") = STRING2.Length - 2 Then
+                        If Imp2.ToString.LastIndexOf(",") = Imp2.ToString.Length - 2 Then
                             spaziomarca = 10
                             SEGNO = "0"
                         ElseIf STRING2.LastIndexOf(",") = STRING2.Length - 1 Then
@@ -279,7 +281,7 @@ Partial Public Class DelFattura
                     IVA2 = Math.Round(IVA2, 2, MidpointRounding.AwayFromZero)
                     STRING5 = IVA2.ToString.Substring(0, IVA2.ToString.IndexOf(",") + 2)
                     If UBound(Split(IVA2, ",")) = 1 Then
-                        If STRING5.LastIndexOf(",") = STRING5.Length - 2 Then
+                        If IVA2.ToString.LastIndexOf(",") = IVA2.ToString.Length - 2 Then
                             spaziomarca = 10
                             SEGNO = "0"
                         ElseIf STRING5.LastIndexOf(",") = STRING5.Length - 1 Then
@@ -296,7 +298,7 @@ Partial Public Class DelFattura
 
                     STRING3 = Imp3.ToString.Substring(0, Imp3.ToString.IndexOf(",") + 2)
                     If UBound(Split(Imp3, ",")) = 1 Then
-                        If STRING3.LastIndexOf(",") = STRING3.Length - 2 Then
+                        If Imp3.ToString.LastIndexOf(",") = Imp3.ToString.Length - 2 Then
                             spaziomarca = 10
                             SEGNO = "0"
                         ElseIf STRING3.LastIndexOf(",") = STRING3.Length - 1 Then
@@ -315,7 +317,7 @@ Partial Public Class DelFattura
                     IVA3 = Math.Round(IVA3, 2, MidpointRounding.AwayFromZero)
                     STRING5 = IVA3.ToString.Substring(0, IVA3.ToString.IndexOf(",") + 2)
                     If UBound(Split(IVA3, ",")) = 1 Then
-                        If STRING5.LastIndexOf(",") = STRING5.Length - 2 Then
+                        If IVA3.ToString.LastIndexOf(",") = IVA3.ToString.Length - 2 Then
                             spaziomarca = 10
                             SEGNO = "0"
                         ElseIf STRING5.LastIndexOf(",") = STRING5.Length - 1 Then
@@ -332,7 +334,7 @@ Partial Public Class DelFattura
 
                     STRING4 = Imp4.ToString.Substring(0, Imp4.ToString.IndexOf(",") + 2)
                     If UBound(Split(STRING4, ",")) = 1 Then
-                        If STRING4.LastIndexOf(",") = STRING4.Length - 2 Then
+                        If Imp4.ToString.LastIndexOf(",") = Imp4.ToString.Length - 2 Then
                             spaziomarca = 10
                             SEGNO = "0"
                         ElseIf STRING4.LastIndexOf(",") = STRING4.Length - 1 Then
@@ -351,7 +353,7 @@ Partial Public Class DelFattura
                     IVA4 = Math.Round(IVA4, 2, MidpointRounding.AwayFromZero)
                     STRING5 = IVA4.ToString.Substring(0, IVA4.ToString.IndexOf(",") + 2)
                     If UBound(Split(IVA4, ",")) = 1 Then
-                        If STRING5.LastIndexOf(",") = STRING5.Length - 2 Then
+                        If IVA4.ToString.LastIndexOf(",") = IVA4.ToString.Length - 2 Then
                             spaziomarca = 10
                             SEGNO = "0"
                         ElseIf STRING5.LastIndexOf(",") = STRING5.Length - 1 Then
@@ -375,7 +377,7 @@ Partial Public Class DelFattura
             '9 500 Totale IVA
             STRING4 = TOTALEIVATO.ToString.Substring(0, TOTALEIVATO.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEIVATO, ",")) = 1 Then
-                If STRING4.LastIndexOf(",") = STRING4.Length - 2 Then
+                If TOTALEIVATO.ToString.LastIndexOf(",") = TOTALEIVATO.ToString.Length - 2 Then
                     spaziomarca = 10
                     SEGNO = "0"
                 ElseIf STRING4.LastIndexOf(",") = STRING4.Length - 1 Then
@@ -395,7 +397,7 @@ Partial Public Class DelFattura
 
             tot = TOTALEGENERALE.ToString.Substring(0, TOTALEGENERALE.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEGENERALE, ",")) = 1 Then
-                If tot.LastIndexOf(",") = tot.Length - 2 Then
+                If TOTALEGENERALE.ToString.LastIndexOf(",") = TOTALEGENERALE.ToString.Length - 2 Then
                     spaziomarca = 10
                     SEGNO = "0"
                 ElseIf tot.LastIndexOf(",") = tot.Length - 1 Then
@@ -410,13 +412,13 @@ Partial Public Class DelFattura
             End If
             e.Graphics.DrawString(TOTALEGENERALE & SEGNO, fontv, Brushes.Black, 90 - (Int(tot.ToString.Length) * 5) + spaziomarca, 807)
 
-            ' CDbl raises an error on empty or non-numeric text. That sends control to the error
-            ' label, and nothing after this point is drawn on the page.
-            TOTALEIMPONIBILE = TOTALEGENERALE - TOTALEIVATO + (CDbl(TextBox15.Text) * 1.0) + (CDbl(TextBox16.Text) * 1.0) + (CDbl(TextBox17.Text) * 1.0)
+            ' An empty box counts as zero. CDbl raises an error on non-numeric text. That sends control
+            ' to the error label, and nothing after this point is drawn on the page.
+            TOTALEIMPONIBILE = TOTALEGENERALE - TOTALEIVATO + If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1.0) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1.0) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1.0)
 
-            TOTT = TOTALEIMPONIBILE.ToString.Substring(0, TOTT.ToString.IndexOf(",") + 2)
+            TOTT = TOTALEIMPONIBILE.ToString.Substring(0, TOTALEIMPONIBILE.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEIMPONIBILE, ",")) = 1 Then
-                If TOTT.LastIndexOf(",") = TOTT.Length - 2 Then
+                If TOTALEIMPONIBILE.ToString.LastIndexOf(",") = TOTALEIMPONIBILE.ToString.Length - 2 Then
                     spaziomarca = 10
                     SEGNO = "0"
                 ElseIf TOTT.LastIndexOf(",") = TOTT.Length - 1 Then
@@ -436,7 +438,7 @@ Partial Public Class DelFattura
 
             STRING4 = TOTALEAgadatreinta.ToString.Substring(0, TOTALEAgadatreinta.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEAgadatreinta, ",")) = 1 Then
-                If STRING4.LastIndexOf(",") = STRING4.Length - 2 Then
+                If TOTALEAgadatreinta.ToString.LastIndexOf(",") = TOTALEAgadatreinta.ToString.Length - 2 Then
                     spaziomarca = 10
                     SEGNO = "0"
                 ElseIf STRING4.LastIndexOf(",") = STRING4.Length - 1 Then
@@ -535,11 +537,23 @@ Partial Public Class DelFattura
         ' reported.
         GoTo nessunaIntestazione
 nessunaIntestazione:
+        If reader IsNot Nothing Then reader.Close()
+        If reader1 IsNot Nothing Then reader1.Close()
+        fontF.Dispose()
+        fontv.Dispose()
+        font1.Dispose()
+        font5.Dispose()
+        font4.Dispose()
+        font2.Dispose()
         ' The error is shown to the user and then appended to Error.log in the application's
         ' startup folder.
         If Err.Number Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - " & "Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            STARTC = 0
+            ENDC = 0
+            NumPagParziale = 1
+            RIGHEfatte = 0
         End If
 
 
