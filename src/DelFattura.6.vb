@@ -44,8 +44,9 @@ Partial Public Class DelFattura
     ''' logged, not raised.
     ''' </summary>
     Private Sub SbloccaFattureOnline()
+        Dim myConnection As MySqlConnection = Nothing
         Try
-            Dim myConnection As New MySqlConnection("Data Source=" & Principale.TextBoxDominioFatture.Text & ";" _
+            myConnection = New MySqlConnection("Data Source=" & Principale.TextBoxDominioFatture.Text & ";" _
                                                    & "Database=" & Principale.TextBoxDataBaseFatture.Text & ";" _
                                                    & "User=" & Principale.TextBoxUserFatture.Text & ";" _
                                                    & "Password=" & Principale.TextBoxPassFatture.Text & ";" _
@@ -75,6 +76,8 @@ Partial Public Class DelFattura
             ' Appends to Error.log in the startup folder, creating the file if missing. The date
             ' is written as day/month/year.
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" + DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString + " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number() & " Line:" & Err.Erl() & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " + Err.Description & vbCrLf)
+        Finally
+            If myConnection IsNot Nothing Then myConnection.Dispose()
         End Try
     End Sub
     Private Sub UpFatturaOnLine()
@@ -124,6 +127,7 @@ Partial Public Class DelFattura
         adapter2.SelectCommand.Parameters.AddWithValue("@Circuito", Principale.TextBoxCircuitoFatture.Text)
 
         Dim MSG2 = (adapter2.SelectCommand.ExecuteScalar())
+        If myConnection.State = ConnectionState.Open Then myConnection.Close()
     End Sub
 
     Private Sub PrintPreviewDialog1_Load(sender As Object, e As EventArgs) Handles PrintPreviewDialog1.Load
