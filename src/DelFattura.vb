@@ -168,8 +168,8 @@ Partial Public Class DelFattura
                 ris = myReader(0).ToString
                 ComboBox6.Items.Add(ris)
             Next
-            myReader.Close()
         End If
+        myReader.Close()
     End Sub
     Private Sub riempicombofatture()
         riempianni()
@@ -265,15 +265,17 @@ CentroErrori:
     ''' </summary>
     Private Sub RiempicomboIVA(ByVal IDF As Integer)
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim rs As OleDbDataReader = Nothing
         Try
             Dim sql As String = "SELECT iva1,iva2,iva3,iva4 FROM IvaFatture WHERE IDfattura=?"
             Dim objcmd As New OleDbCommand(sql, objConnection)
             objcmd.Parameters.AddWithValue("?", IDF)
-            Dim rs As OleDbDataReader = objcmd.ExecuteReader()
+            rs = objcmd.ExecuteReader()
             rs.Read()
             riempiiva(rs.Item(0), rs.Item(1), rs.Item(2), rs.Item(3))
             rs.Close()
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             riempiiva(FIVA1, FIVA2, FIVA3, FIVA4)
         End Try
     End Sub
