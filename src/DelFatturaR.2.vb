@@ -28,7 +28,7 @@ Partial Public Class DelFatturaR
         ' The background form image is drawn first so all text lands on top of it.
         e.Graphics.DrawImage(ArcImg.PictureBox1.Image, 0, 0, 800, 1200)
         ' From here any error jumps to VediErrore. HasMorePages then keeps its default of False,
-        ' so printing stops after this page, and the paging fields are not reset.
+        ' so printing stops after this page, and the paging fields are reset there.
         On Error GoTo VediErrore
 
         'Intestizione Cliente
@@ -186,11 +186,11 @@ Partial Public Class DelFatturaR
                 ' equals NumeroRighe, so every row has been summed by then.
                 If k = ENDC - 1 Then
                     ' This keeps the text up to one digit past the comma, e.g. "12,345" becomes
-                    ' "12,3". One digit after the comma pads "0" and shifts 10; a trailing comma
-                    ' pads "00" and shifts 20; no comma appends ",00".
+                    ' "12,3". One digit after the comma in the full value pads "0" and shifts 10; a
+                    ' trailing comma pads "00" and shifts 20; no comma appends ",00".
                     Imp1 = IVATot1.ToString.Substring(0, IVATot1.ToString.IndexOf(",") + 2)
                     If UBound(Split(IVATot1, ",")) = 1 Then
-                        If Imp1.LastIndexOf(",") = Imp1.Length - 2 Then
+                        If IVATot1.ToString.LastIndexOf(",") = IVATot1.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf Imp1.LastIndexOf(",") = Imp1.Length - 1 Then
@@ -213,7 +213,7 @@ Partial Public Class DelFatturaR
 
                     Imp2 = iva2.ToString.Substring(0, iva2.ToString.IndexOf(",") + 2)
                     If UBound(Split(iva2, ",")) = 1 Then
-                        If Imp2.LastIndexOf(",") = Imp2.Length - 2 Then
+                        If iva2.ToString.LastIndexOf(",") = iva2.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf Imp2.LastIndexOf(",") = Imp2.Length - 1 Then
@@ -235,7 +235,7 @@ Partial Public Class DelFatturaR
                     ImpTot2 = Math.Round(ImpTot2, 2, MidpointRounding.AwayFromZero)
                     ImTot2 = ImpTot2.ToString.Substring(0, ImpTot2.ToString.IndexOf(",") + 2)
                     If UBound(Split(ImpTot2, ",")) = 1 Then
-                        If ImTot2.LastIndexOf(",") = ImTot2.Length - 2 Then
+                        If ImpTot2.ToString.LastIndexOf(",") = ImpTot2.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf ImTot2.LastIndexOf(",") = ImTot2.Length - 1 Then
@@ -252,7 +252,7 @@ Partial Public Class DelFatturaR
 
                     Imp3 = iva3.ToString.Substring(0, iva3.ToString.IndexOf(",") + 2)
                     If UBound(Split(iva3, ",")) = 1 Then
-                        If Imp3.LastIndexOf(",") = Imp3.Length - 2 Then
+                        If iva3.ToString.LastIndexOf(",") = iva3.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf Imp3.LastIndexOf(",") = Imp3.Length - 1 Then
@@ -271,7 +271,7 @@ Partial Public Class DelFatturaR
                     ImpTot3 = Math.Round(ImpTot3, 2, MidpointRounding.AwayFromZero)
                     Dim ImTot3 As String = ImpTot3.ToString.Substring(0, ImpTot3.ToString.IndexOf(",") + 2)
                     If UBound(Split(ImpTot3, ",")) = 1 Then
-                        If ImTot3.LastIndexOf(",") = ImTot3.Length - 2 Then
+                        If ImpTot3.ToString.LastIndexOf(",") = ImpTot3.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf ImTot3.LastIndexOf(",") = ImTot3.Length - 1 Then
@@ -287,7 +287,7 @@ Partial Public Class DelFatturaR
                     e.Graphics.DrawString(ImpTot3 & TestoRiga, Font10, Brushes.Black, 300 - Int(ImTot3.ToString.Length) * 5 + a, 917)
                     Imp4 = iva4.ToString.Substring(0, iva4.ToString.IndexOf(",") + 2)
                     If UBound(Split(Imp4, ",")) = 1 Then
-                        If Imp4.LastIndexOf(",") = Imp4.Length - 2 Then
+                        If iva4.ToString.LastIndexOf(",") = iva4.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf Imp4.LastIndexOf(",") = Imp4.Length - 1 Then
@@ -306,7 +306,7 @@ Partial Public Class DelFatturaR
                     ImpTot4 = Math.Round(ImpTot4, 2, MidpointRounding.AwayFromZero)
                     ImTot4 = ImpTot4.ToString.Substring(0, ImpTot4.ToString.IndexOf(",") + 2)
                     If UBound(Split(ImpTot4, ",")) = 1 Then
-                        If ImTot4.LastIndexOf(",") = ImTot4.Length - 2 Then
+                        If ImpTot4.ToString.LastIndexOf(",") = ImpTot4.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf ImTot4.LastIndexOf(",") = ImTot4.Length - 1 Then
@@ -325,7 +325,7 @@ Partial Public Class DelFatturaR
             ImpTot = ImportoTot1 + ImportoTot2 + ImportoTot3 + ImportoTot4
             ImposteImp4 = ImpTot.ToString.Substring(0, ImpTot.ToString.IndexOf(",") + 2)
             If UBound(Split(ImpTot, ",")) = 1 Then
-                If ImposteImp4.LastIndexOf(",") = ImposteImp4.Length - 2 Then
+                If ImpTot.ToString.LastIndexOf(",") = ImpTot.ToString.Length - 2 Then
                     a = 10
                     TestoRiga = "0"
                 ElseIf ImposteImp4.LastIndexOf(",") = ImposteImp4.Length - 1 Then
@@ -342,7 +342,7 @@ Partial Public Class DelFatturaR
             ImpIvaTot = (IVATot1 + iva2 + iva3 + iva4)
             TotFatt = ImpIvaTot.ToString.Substring(0, ImpIvaTot.ToString.IndexOf(",") + 2)
             If UBound(Split(ImpIvaTot, ",")) = 1 Then
-                If TotFatt.LastIndexOf(",") = TotFatt.Length - 2 Then
+                If ImpIvaTot.ToString.LastIndexOf(",") = ImpIvaTot.ToString.Length - 2 Then
                     a = 10
                     TestoRiga = "0"
                 ElseIf TotFatt.LastIndexOf(",") = TotFatt.Length - 1 Then
@@ -360,7 +360,7 @@ Partial Public Class DelFatturaR
             TOTALE = ((ImpIvaTot) - (ImpTot)) + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
             TotFattcontributi = TOTALE.ToString.Substring(0, TOTALE.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALE, ",")) = 1 Then
-                If TotFattcontributi.LastIndexOf(",") = TotFattcontributi.Length - 2 Then
+                If TOTALE.ToString.LastIndexOf(",") = TOTALE.ToString.Length - 2 Then
                     a = 10
                     TestoRiga = "0"
                 ElseIf TotFattcontributi.LastIndexOf(",") = TotFattcontributi.Length - 1 Then
@@ -377,7 +377,7 @@ Partial Public Class DelFatturaR
             ImposteTotale = ImpTot1 + ImpTot2 + ImpTot3 + ImpTot4
             ImposteImp3 = ImposteTotale.ToString.Substring(0, ImposteTotale.ToString.IndexOf(",") + 2)
             If UBound(Split(ImposteTotale, ",")) = 1 Then
-                If ImposteImp3.LastIndexOf(",") = ImposteImp3.Length - 2 Then
+                If ImposteTotale.ToString.LastIndexOf(",") = ImposteTotale.ToString.Length - 2 Then
                     a = 10
                     TestoRiga = "0"
                 ElseIf ImposteImp3.LastIndexOf(",") = ImposteImp3.Length - 1 Then
@@ -469,6 +469,7 @@ Partial Public Class DelFatturaR
             e.HasMorePages = True
             NumPagParziale = NumPagParziale + 1
         End If
+        FontFormData.Dispose() : Font10.Dispose() : FontIntestaz.Dispose() : Font15.Dispose() : Font20.Dispose() : Font7.Dispose()
         Exit Sub
 VediErrore:
         ' The error is shown to the user and appended to Error.log in the application folder. The
@@ -476,7 +477,14 @@ VediErrore:
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            STARTC = 0
+            ENDC = 0
+            NumPagParziale = 1
+            RIGHEfatte = 0
         End If
+        If rs2 IsNot Nothing AndAlso Not rs2.IsClosed Then rs2.Close()
+        If rs3 IsNot Nothing AndAlso Not rs3.IsClosed Then rs3.Close()
+        FontFormData.Dispose() : Font10.Dispose() : FontIntestaz.Dispose() : Font15.Dispose() : Font20.Dispose() : Font7.Dispose()
     End Sub
 
 End Class
