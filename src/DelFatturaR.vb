@@ -3,7 +3,7 @@
 
     ''' <summary>
     ''' This handler runs once per printed page. The paging state lives in fields outside this
-    ''' method and is reset only on the last page.
+    ''' method and is reset on the last page or after an error.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' Until the handler is switched below, errors on opening the connection or drawing the
@@ -149,9 +149,9 @@
                     RIGHEfatte += 1
                 Else
                     ' The wrapped description is cut into pieces of up to 35 characters. The piece
-                    ' count is Int(length/36 + 1), so 80 characters give Int(3.22) = 3 pieces:
-                    ' 0-35, 35-70 and 70-80.
-                    Dim intlung As Integer = Int(((DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 36)) + 1)
+                    ' count is Int(length/35) + 1, so 80 characters give Int(2.29) + 1 = 3 pieces:
+                    ' 0-35, 35-70 and 70-80; at 70 characters the third piece is empty.
+                    Dim intlung As Integer = Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 35) + 1
                     Dim stempstringa As Integer = 0
                     Dim K As Integer
                     For K = 0 To intlung - 1
@@ -232,14 +232,14 @@
                 ' empty grid draws none of them.
                 If K = DataGridView1.RowCount - 1 Then
                     ' The text is cut to one digit after the comma, and the padding is chosen from
-                    ' that cut text. 12,5 prints as 12,50, and a value with no comma gets ",00"
+                    ' the full text. 12,5 prints as 12,50, and a value with no comma gets ",00"
                     ' appended.
                     StringaTOT = Tiva1.ToString.Substring(0, Tiva1.ToString.IndexOf(",") + 2)
                     If UBound(Split(Tiva1, ",")) = 1 Then
-                        If StringaTOT.LastIndexOf(",") = StringaTOT.Length - 2 Then
+                        If Tiva1.ToString.LastIndexOf(",") = Tiva1.ToString.Length - 2 Then
                             IntNumIva = 10
                             StringaIva = "0"
-                        ElseIf StringaTOT.LastIndexOf(",") = StringaTOT.Length - 1 Then
+                        ElseIf Tiva1.ToString.LastIndexOf(",") = Tiva1.ToString.Length - 1 Then
                             IntNumIva = 20
                             StringaIva = "00"
                         Else
@@ -259,7 +259,7 @@
 
                     StringaTOT = Tiva2.ToString.Substring(0, Tiva2.ToString.IndexOf(",") + 2)
                     If UBound(Split(Tiva2, ",")) = 1 Then
-                        If StringaTOT.LastIndexOf(",") = StringaTOT.Length - 2 Then
+                        If Tiva2.ToString.LastIndexOf(",") = Tiva2.ToString.Length - 2 Then
                             IntNumIva = 10
                             StringaIva = "0"
                         ElseIf StringaTOT.LastIndexOf(",") = StringaTOT.Length - 1 Then
@@ -281,7 +281,7 @@
                     TIVARIT2 = Math.Round(TIVARIT2, 2, MidpointRounding.AwayFromZero)
                     Stringa = TIVARIT2.ToString.Substring(0, TIVARIT2.ToString.IndexOf(",") + 2)
                     If UBound(Split(TIVARIT2, ",")) = 1 Then
-                        If Stringa.LastIndexOf(",") = Stringa.Length - 2 Then
+                        If TIVARIT2.ToString.LastIndexOf(",") = TIVARIT2.ToString.Length - 2 Then
                             IntNumIva = 10
                             StringaIva = "0"
                         ElseIf Stringa.LastIndexOf(",") = Stringa.Length - 1 Then
@@ -297,7 +297,7 @@
                     e.Graphics.DrawString(TIVARIT2 & StringaIva, myfont1, Brushes.Black, 300 - (Int(Stringa.ToString.Length) * 5) + IntNumIva, 895)
                     StringaTOT = Tiva3.ToString.Substring(0, Tiva3.ToString.IndexOf(",") + 2)
                     If UBound(Split(Tiva3, ",")) = 1 Then
-                        If StringaTOT.LastIndexOf(",") = StringaTOT.Length - 2 Then
+                        If Tiva3.ToString.LastIndexOf(",") = Tiva3.ToString.Length - 2 Then
                             IntNumIva = 10
                             StringaIva = "0"
                         ElseIf StringaTOT.LastIndexOf(",") = StringaTOT.Length - 1 Then
@@ -317,7 +317,7 @@
                     TIVARIT3 = Math.Round(TIVARIT3, 2, MidpointRounding.AwayFromZero)
                     Stringa = TIVARIT3.ToString.Substring(0, TIVARIT3.ToString.IndexOf(",") + 2)
                     If UBound(Split(TIVARIT3, ",")) = 1 Then
-                        If Stringa.LastIndexOf(",") = Stringa.Length - 2 Then
+                        If TIVARIT3.ToString.LastIndexOf(",") = TIVARIT3.ToString.Length - 2 Then
                             IntNumIva = 10
                             StringaIva = "0"
                         ElseIf Stringa.LastIndexOf(",") = Stringa.Length - 1 Then
@@ -334,7 +334,7 @@
                     e.Graphics.DrawString(TIVARIT3 & StringaIva, myfont1, Brushes.Black, 300 - (Int(Stringa.ToString.Length) * 5) + IntNumIva, 917)
                     StringaTOT = Tiva4.ToString.Substring(0, Tiva4.ToString.IndexOf(",") + 2)
                     If UBound(Split(StringaTOT, ",")) = 1 Then
-                        If StringaTOT.LastIndexOf(",") = StringaTOT.Length - 2 Then
+                        If Tiva4.ToString.LastIndexOf(",") = Tiva4.ToString.Length - 2 Then
                             IntNumIva = 10
                             StringaIva = "0"
                         ElseIf StringaTOT.LastIndexOf(",") = StringaTOT.Length - 1 Then
@@ -354,7 +354,7 @@
                     TIVARIT4 = Math.Round(TIVARIT4, 2, MidpointRounding.AwayFromZero)
                     Stringa = TIVARIT4.ToString.Substring(0, TIVARIT4.ToString.IndexOf(",") + 2)
                     If UBound(Split(TIVARIT4, ",")) = 1 Then
-                        If Stringa.LastIndexOf(",") = Stringa.Length - 2 Then
+                        If TIVARIT4.ToString.LastIndexOf(",") = TIVARIT4.ToString.Length - 2 Then
                             IntNumIva = 10
                             StringaIva = "0"
                         ElseIf Stringa.LastIndexOf(",") = Stringa.Length - 1 Then
@@ -377,7 +377,7 @@
             Ivatot = Imponibile1 + Imponibile2 + Imponibile3 + Imponibile4
             Stringa = Ivatot.ToString.Substring(0, Ivatot.ToString.IndexOf(",") + 2)
             If UBound(Split(Ivatot, ",")) = 1 Then
-                If Stringa.LastIndexOf(",") = Stringa.Length - 2 Then
+                If Ivatot.ToString.LastIndexOf(",") = Ivatot.ToString.Length - 2 Then
                     IntNumIva = 10
                     StringaIva = "0"
                 ElseIf Stringa.LastIndexOf(",") = Stringa.Length - 1 Then
@@ -394,7 +394,7 @@
             Dim ST As Object = Tiva1 + Tiva2 + Tiva3 + Tiva4
             StringaTOT = ST.ToString.Substring(0, ST.ToString.IndexOf(",") + 2)
             If UBound(Split(ST, ",")) = 1 Then
-                If StringaTOT.LastIndexOf(",") = StringaTOT.Length - 2 Then
+                If ST.ToString.LastIndexOf(",") = ST.ToString.Length - 2 Then
                     IntNumIva = 10
                     StringaIva = "0"
                 ElseIf StringaTOT.LastIndexOf(",") = StringaTOT.Length - 1 Then
@@ -413,7 +413,7 @@
             ' With ST=122, Ivatot=22 and boxes 5, 0, 0 the total is 105.
             Dim TotDocumento As Double = ST - Ivatot + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
 
-            StringaIvaTOT = TotDocumento.ToString.Substring(0, StringaIvaTOT.ToString.IndexOf(",") + 2)
+            StringaIvaTOT = TotDocumento.ToString.Substring(0, Math.Min(TotDocumento.ToString.Length, TotDocumento.ToString.IndexOf(",") + 3))
             If UBound(Split(TotDocumento, ",")) = 1 Then
                 If StringaIvaTOT.LastIndexOf(",") = StringaIvaTOT.Length - 2 Then
                     IntNumIva = 10
@@ -432,7 +432,7 @@
             Dim Tottai As Double = TIVARIT1 + TIVARIT2 + TIVARIT3 + TIVARIT4
             StringaTOT = Tottai.ToString.Substring(0, Tottai.ToString.IndexOf(",") + 2)
             If UBound(Split(Tottai, ",")) = 1 Then
-                If StringaTOT.LastIndexOf(",") = StringaTOT.Length - 2 Then
+                If Tottai.ToString.LastIndexOf(",") = Tottai.ToString.Length - 2 Then
                     IntNumIva = 10
                     StringaIva = "0"
                 ElseIf StringaTOT.LastIndexOf(",") = StringaTOT.Length - 1 Then
@@ -541,7 +541,22 @@ err_int:
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            STARTC = 0
+            ENDC = 0
+            NumPagParziale = 1
+            RIGHEfatte = 0
+            RigaI = 0
         End If
+        If mylist IsNot Nothing AndAlso Not mylist.IsClosed Then mylist.Close()
+        If mylist1 IsNot Nothing AndAlso Not mylist1.IsClosed Then mylist1.Close()
+        If Comm1 IsNot Nothing Then Comm1.Dispose()
+        If Comm3 IsNot Nothing Then Comm3.Dispose()
+        myfont.Dispose()
+        myfont1.Dispose()
+        myfont2.Dispose()
+        myfont3.Dispose()
+        myfont5.Dispose()
+        myfont6.Dispose()
     End Sub
     Dim objConnection As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Dim NumPagParziale As Integer = 1
