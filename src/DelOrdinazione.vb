@@ -50,7 +50,9 @@ Partial Public Class DelOrdinazione
     ' With a logo file, the header goes in 7pt bold under the 200x100 logo, 10 units apart from
     ' y=111. Without one it goes in 11pt bold, 25 units apart from y=20.
     If System.IO.File.Exists(strLogo) Then
-      e.Graphics.DrawImage(System.Drawing.Image.FromFile(strLogo), 40, 10, 200, 100)
+      Dim imgLogo As System.Drawing.Image = System.Drawing.Image.FromFile(strLogo)
+      e.Graphics.DrawImage(imgLogo, 40, 10, 200, 100)
+      imgLogo.Dispose()
       stringa = oledbdr01.Item(1).ToString
       e.Graphics.DrawString(stringa, FontStd5, Brushes.Black, 40, 111)
       stringa = oledbdr01.Item(2).ToString + "   N° " + oledbdr01.Item(3).ToString
@@ -121,7 +123,7 @@ Partial Public Class DelOrdinazione
 
     ' Twenty rows per page, and ENDC is exclusive. Example: with 45 rows and NumPagine 3, the
     ' pages print rows 0-19, 20-39 and 40-44.
-    If NumPagParziale = NumPagine Then
+    If NumPagParziale >= NumPagine Then
       STARTC = ENDC
       ENDC = NumeroRighe
 
@@ -170,7 +172,7 @@ Partial Public Class DelOrdinazione
       End If
     Next
     ' The VAT summary and the totals print only on the last page.
-    If NumPagParziale = NumPagine Then
+    If NumPagParziale >= NumPagine Then
       Dim Imponibile1, Imponibile2, Imponibile3, Imponibile4 As Double 'Variabili per calcolo imponibile
       Dim ImposteTot1 As Double, Inamedelfile1 As String
       Dim ImposteTot1n, ImposteTot2n, ImposteTot3n, ImposteTot4n As Double 'Variabili per calcolo imposte
@@ -214,7 +216,7 @@ Partial Public Class DelOrdinazione
           ' "1234,50".
           Inamedelfile1 = Imponibile1.ToString.Substring(0, (Imponibile1.ToString).IndexOf(",") + 2)
           If UBound(Split(Imponibile1, ",")) = 1 Then
-            If Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 2 Then
+            If Imponibile1.ToString.LastIndexOf(",") = Imponibile1.ToString.Length - 2 Then
               senovalore = 10
               senoimp = "0"
             ElseIf Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 1 Then
@@ -237,7 +239,7 @@ Partial Public Class DelOrdinazione
           e.Graphics.DrawString(ImposteTot1n & ",00", FontStd2, Brushes.Black, 300 - (Int(ImposteTot1n.ToString.Length) * 5) + senovalore, 873)
           Inamedelfile1 = Imponibile2.ToString.Substring(0, (Imponibile2.ToString).IndexOf(",") + 2)
           If UBound(Split(Imponibile2, ",")) = 1 Then
-            If Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 2 Then
+            If Imponibile2.ToString.LastIndexOf(",") = Imponibile2.ToString.Length - 2 Then
               senovalore = 10
               senoimp = "0"
             ElseIf Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 1 Then
@@ -261,7 +263,7 @@ Partial Public Class DelOrdinazione
           ImposteTot2n = Math.Round(ImposteTot2n, 2, MidpointRounding.AwayFromZero)
           Inamedelfile1 = ImposteTot2n.ToString.Substring(0, (ImposteTot2n.ToString).IndexOf(",") + 2)
           If UBound(Split(ImposteTot2n, ",")) = 1 Then
-            If Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 2 Then
+            If ImposteTot2n.ToString.LastIndexOf(",") = ImposteTot2n.ToString.Length - 2 Then
               senovalore = 10
               senoimp = "0"
             ElseIf Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 1 Then
@@ -278,7 +280,7 @@ Partial Public Class DelOrdinazione
 
           Inamedelfile1 = Imponibile3.ToString.Substring(0, (Imponibile3.ToString).IndexOf(",") + 2)
           If UBound(Split(Imponibile3, ",")) = 1 Then
-            If Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 2 Then
+            If Imponibile3.ToString.LastIndexOf(",") = Imponibile3.ToString.Length - 2 Then
               senovalore = 10
               senoimp = "0"
             ElseIf Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 1 Then
@@ -298,7 +300,7 @@ Partial Public Class DelOrdinazione
           ImposteTot3n = Math.Round(ImposteTot3n, 2, MidpointRounding.AwayFromZero)
           Inamedelfile1 = ImposteTot3n.ToString.Substring(0, (ImposteTot3n.ToString).IndexOf(",") + 2)
           If UBound(Split(ImposteTot3n, ",")) = 1 Then
-            If Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 2 Then
+            If ImposteTot3n.ToString.LastIndexOf(",") = ImposteTot3n.ToString.Length - 2 Then
               senovalore = 10
               senoimp = "0"
             ElseIf Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 1 Then
@@ -314,7 +316,7 @@ Partial Public Class DelOrdinazione
           e.Graphics.DrawString(ImposteTot3n & senoimp, FontStd2, Brushes.Black, 300 - (Int(Inamedelfile1.ToString.Length) * 5) + senovalore, 917)
           Inamedelfile1 = Imponibile4.ToString.Substring(0, (Imponibile4.ToString).IndexOf(",") + 2)
           If UBound(Split(Inamedelfile1, ",")) = 1 Then
-            If Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 2 Then
+            If Imponibile4.ToString.LastIndexOf(",") = Imponibile4.ToString.Length - 2 Then
               senovalore = 10
               senoimp = "0"
             ElseIf Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 1 Then
@@ -333,7 +335,7 @@ Partial Public Class DelOrdinazione
           ImposteTot4n = Math.Round(ImposteTot4n, 2, MidpointRounding.AwayFromZero)
           Inamedelfile1 = ImposteTot4n.ToString.Substring(0, (ImposteTot4n.ToString).IndexOf(",") + 2)
           If UBound(Split(ImposteTot4n, ",")) = 1 Then
-            If Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 2 Then
+            If ImposteTot4n.ToString.LastIndexOf(",") = ImposteTot4n.ToString.Length - 2 Then
               senovalore = 10
               senoimp = "0"
             ElseIf Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 1 Then
@@ -357,7 +359,7 @@ Partial Public Class DelOrdinazione
       ImposteTot1 = Imposta1 + Imposta2 + Imposta3 + Imposta4
       Inamedelfile1 = ImposteTot1.ToString.Substring(0, (ImposteTot1.ToString).IndexOf(",") + 2)
       If UBound(Split(ImposteTot1, ",")) = 1 Then
-        If Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 2 Then
+        If ImposteTot1.ToString.LastIndexOf(",") = ImposteTot1.ToString.Length - 2 Then
           senovalore = 10
           senoimp = "0"
         ElseIf Inamedelfile1.LastIndexOf(",") = Inamedelfile1.Length - 1 Then
@@ -376,7 +378,7 @@ Partial Public Class DelOrdinazione
       STAMP8 = Imponibile1 + Imponibile2 + Imponibile3 + Imponibile4
       TOTIMPSTRf = STAMP8.ToString.Substring(0, (STAMP8.ToString).IndexOf(",") + 2)
       If UBound(Split(STAMP8, ",")) = 1 Then
-        If TOTIMPSTRf.LastIndexOf(",") = TOTIMPSTRf.Length - 2 Then
+        If STAMP8.ToString.LastIndexOf(",") = STAMP8.ToString.Length - 2 Then
           senovalore = 10
           senoimp = "0"
         ElseIf TOTIMPSTRf.LastIndexOf(",") = TOTIMPSTRf.Length - 1 Then
@@ -393,13 +395,13 @@ Partial Public Class DelOrdinazione
       e.Graphics.DrawString(STAMP8 & senoimp, FontStd2, Brushes.Black, 90 - (Int(TOTIMPSTRf.ToString.Length) * 5) + senovalore, 807)
 
 
-      ' Multiplying by 1 turns the three extra-charge texts into numbers. Empty or non-numeric
-      ' text jumps to L2. Example: 1220 - 220 + 10 + 5 + 0 = 1015.
-      STAMP9 = STAMP8 - ImposteTot1 + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
+      ' Multiplying by 1 turns the three extra-charge texts into numbers. An empty text counts
+      ' as zero; non-numeric text jumps to L2. Example: 1220 - 220 + 10 + 5 + 0 = 1015.
+      STAMP9 = STAMP8 - ImposteTot1 + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
 
       TOTSTRf = STAMP9.ToString.Substring(0, (STAMP9.ToString).IndexOf(",") + 2)
       If UBound(Split(STAMP9, ",")) = 1 Then
-        If TOTSTRf.LastIndexOf(",") = TOTSTRf.Length - 2 Then
+        If STAMP9.ToString.LastIndexOf(",") = STAMP9.ToString.Length - 2 Then
           senovalore = 10
           senoimp = "0"
         ElseIf TOTSTRf.LastIndexOf(",") = TOTSTRf.Length - 1 Then
@@ -419,7 +421,7 @@ Partial Public Class DelOrdinazione
       STAMP10 = ImposteTot1n + ImposteTot2n + ImposteTot3n + ImposteTot4n
       TOTIMPSTRf = STAMP10.ToString.Substring(0, (STAMP10.ToString).IndexOf(",") + 2)
       If UBound(Split(STAMP10, ",")) = 1 Then
-        If TOTIMPSTRf.LastIndexOf(",") = TOTIMPSTRf.Length - 2 Then
+        If STAMP10.ToString.LastIndexOf(",") = STAMP10.ToString.Length - 2 Then
           senovalore = 10
           senoimp = "0"
         ElseIf TOTIMPSTRf.LastIndexOf(",") = TOTIMPSTRf.Length - 1 Then
@@ -517,6 +519,7 @@ Partial Public Class DelOrdinazione
       NumPagParziale += 1
 
     End If
+    FontStd.Dispose() : FontStd1.Dispose() : FontStd2.Dispose() : FontStd3.Dispose() : FontStd4.Dispose() : FontStd5.Dispose()
 
     ' Keeps the normal path out of the error handler.
     Exit Sub
@@ -528,6 +531,8 @@ L2:
       MsgBox("Unexpected error" + Err.Number.ToString + " in Form " + Me.Name.ToString + ControlChars.NewLine + "Contattare il Fornitore del Software per segnalare l'errore.")
       File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString + "/" + DateTime.Now.Month.ToString + "/" & DateTime.Now.Year.ToString + " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - " & "Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - " & "Descrizione Tecnica: " & Err.Description & ControlChars.NewLine)
     End If
+    If oledbdr01 IsNot Nothing AndAlso Not oledbdr01.IsClosed Then oledbdr01.Close()
+    FontStd.Dispose() : FontStd1.Dispose() : FontStd2.Dispose() : FontStd3.Dispose() : FontStd4.Dispose() : FontStd5.Dispose()
 
   End Sub
 
