@@ -58,7 +58,9 @@ Partial Public Class DelRicevutaFiscale
         ' With a logo, the letterhead is 7 pt text stacked 10 units apart under the 200 x 100
         ' image. Without one, it is 11 pt text 25 apart from the top.
         If File.Exists(NomeFileImg) Then
-            e.Graphics.DrawImage(Image.FromFile(NomeFileImg), 40, 10, 200, 100)
+            Dim imgLogo As Image = Image.FromFile(NomeFileImg)
+            e.Graphics.DrawImage(imgLogo, 40, 10, 200, 100)
+            imgLogo.Dispose()
 
             strTxt = objReader(1).ToString
             e.Graphics.DrawString(strTxt, fntb7, Brushes.Black, 40, 111)
@@ -147,7 +149,7 @@ Partial Public Class DelRicevutaFiscale
         ' STARTC picks up where the previous page ended, so ENDC must be 0 before the first page.
         ' Every page but the last takes exactly RigheAssegnatePerPagina slots, and the last one
         ' ends at NumeroRighe.
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             STARTC = ENDC
             ENDC = NumeroRighe
         Else
@@ -190,9 +192,9 @@ Partial Public Class DelRicevutaFiscale
                     RIGHEfatte += 1
                 Else
 
-                    ' Int floors the division, so a 50-character description gives Int(1.39) + 1 =
+                    ' Int floors the division, so a 50-character description gives Int(1.43) + 1 =
                     ' 2 chunks: 35 characters, then the remaining 15.
-                    Dim ContaRighe As Integer = Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 36) + 1
+                    Dim ContaRighe As Integer = Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 35) + 1
                     Dim caratteri As Integer = 0
                     For j As Integer = 0 To ContaRighe - 1
                         If DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length > (j + 1) * 35 Then
@@ -241,7 +243,7 @@ Partial Public Class DelRicevutaFiscale
             RigaI += 1
         Next
 
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             Dim TotImp20 As Double = 0
             Dim TotImp10 As Double = 0
             Dim TotImp4 As Double = 0
@@ -284,15 +286,14 @@ Partial Public Class DelRicevutaFiscale
                 If j = DataGridView1.RowCount - 1 Then
                     ' Keeps everything up to one digit after the comma ("123,456" gives "123,4")
                     ' and is used only to measure width. With no comma, IndexOf is -1 and only the
-                    ' first character is kept. Because the truncated text always ends one digit
-                    ' after the comma, the first branch below applies whenever a comma is present.
+                    ' first character is kept. The padding checks below read the full text.
                     StrTot7ACapo = TotImp20.ToString.Substring(0, TotImp20.ToString.IndexOf(",") + 2)
 
                     If Split(TotImp20, ",").GetUpperBound(0) = 1 Then
-                        If Not StrTot7ACapo.LastIndexOf(",") <> StrTot7ACapo.Length - 2 Then
+                        If Not TotImp20.ToString.LastIndexOf(",") <> TotImp20.ToString.Length - 2 Then
                             MARG = 10
                             SpaceInt = "0"
-                        ElseIf Not StrTot7ACapo.LastIndexOf(",") <> StrTot7ACapo.Length - 1 Then
+                        ElseIf Not TotImp20.ToString.LastIndexOf(",") <> TotImp20.ToString.Length - 1 Then
                             MARG = 20
                             SpaceInt = "00"
                         Else
@@ -315,7 +316,7 @@ Partial Public Class DelRicevutaFiscale
 
                     StrTot22ACapo = TotImp10.ToString.Substring(0, TotImp10.ToString.IndexOf(",") + 2)
                     If Split(TotImp10, ",").GetUpperBound(0) = 1 Then
-                        If Not StrTot22ACapo.LastIndexOf(",") <> StrTot22ACapo.Length - 2 Then
+                        If Not TotImp10.ToString.LastIndexOf(",") <> TotImp10.ToString.Length - 2 Then
                             MARG = 10
                             SpaceInt = "0"
                         ElseIf Not StrTot22ACapo.LastIndexOf(",") <> StrTot22ACapo.Length - 1 Then
@@ -337,7 +338,7 @@ Partial Public Class DelRicevutaFiscale
                     Tot22ACapo = Math.Round(Tot22ACapo, 2, MidpointRounding.AwayFromZero)
                     Dim StrTot22 As String = Tot22ACapo.ToString.Substring(0, Tot22ACapo.ToString.IndexOf(",") + 2)
                     If Split(Tot22ACapo, ",").GetUpperBound(0) = 1 Then
-                        If Not StrTot22.LastIndexOf(",") <> StrTot22.Length - 2 Then
+                        If Not Tot22ACapo.ToString.LastIndexOf(",") <> Tot22ACapo.ToString.Length - 2 Then
                             MARG = 10
                             SpaceInt = "0"
                         ElseIf Not StrTot22.LastIndexOf(",") <> StrTot22.Length - 1 Then
@@ -354,7 +355,7 @@ Partial Public Class DelRicevutaFiscale
 
                     StrTot7Bis = TotImp4.ToString.Substring(0, TotImp4.ToString.IndexOf(",") + 2)
                     If Split(TotImp4, ",").GetUpperBound(0) = 1 Then
-                        If Not StrTot7Bis.LastIndexOf(",") <> StrTot7Bis.Length - 2 Then
+                        If Not TotImp4.ToString.LastIndexOf(",") <> TotImp4.ToString.Length - 2 Then
                             MARG = 10
                             SpaceInt = "0"
                         ElseIf Not StrTot7Bis.LastIndexOf(",") <> StrTot7Bis.Length - 1 Then
@@ -373,7 +374,7 @@ Partial Public Class DelRicevutaFiscale
                     Tot7Bis = Math.Round(Tot7Bis, 2, MidpointRounding.AwayFromZero)
                     StrTot7Ter = Tot7Bis.ToString.Substring(0, Tot7Bis.ToString.IndexOf(",") + 2)
                     If Split(Tot7Bis, ",").GetUpperBound(0) = 1 Then
-                        If Not StrTot7Ter.LastIndexOf(",") <> StrTot7Ter.Length - 2 Then
+                        If Not Tot7Bis.ToString.LastIndexOf(",") <> Tot7Bis.ToString.Length - 2 Then
                             MARG = 10
                             SpaceInt = "0"
                         ElseIf Not StrTot7Ter.LastIndexOf(",") <> StrTot7Ter.Length - 1 Then
@@ -390,7 +391,7 @@ Partial Public Class DelRicevutaFiscale
 
                     StrTot22Ter = TotImp105.ToString.Substring(0, TotImp105.ToString.IndexOf(",") + 2)
                     If Split(StrTot22Ter, ",").GetUpperBound(0) = 1 Then
-                        If Not StrTot22Ter.LastIndexOf(",") <> StrTot22Ter.Length - 2 Then
+                        If Not TotImp105.ToString.LastIndexOf(",") <> TotImp105.ToString.Length - 2 Then
                             MARG = 10
                             SpaceInt = "0"
                         ElseIf Not StrTot22Ter.LastIndexOf(",") <> StrTot22Ter.Length - 1 Then
@@ -409,7 +410,7 @@ Partial Public Class DelRicevutaFiscale
                     Tot22Bis = Math.Round(Tot22Bis, 2, MidpointRounding.AwayFromZero)
                     StrTot22Quat = Tot22Bis.ToString.Substring(0, Tot22Bis.ToString.IndexOf(",") + 2)
                     If Split(Tot22Bis, ",").GetUpperBound(0) = 1 Then
-                        If Not StrTot22Quat.LastIndexOf(",") <> StrTot22Quat.Length - 2 Then
+                        If Not Tot22Bis.ToString.LastIndexOf(",") <> Tot22Bis.ToString.Length - 2 Then
                             MARG = 10
                             SpaceInt = "0"
                         ElseIf Not StrTot22Quat.LastIndexOf(",") <> StrTot22Quat.Length - 1 Then
@@ -433,7 +434,7 @@ Partial Public Class DelRicevutaFiscale
 
             Dim StrImp As String = TotIva.ToString.Substring(0, TotIva.ToString.IndexOf(",") + 2)
             If Split(TotIva, ",").GetUpperBound(0) = 1 Then
-                If Not StrImp.LastIndexOf(",") <> StrImp.Length - 2 Then
+                If Not TotIva.ToString.LastIndexOf(",") <> TotIva.ToString.Length - 2 Then
                     MARG = 10
                     SpaceInt = "0"
                 ElseIf Not StrImp.LastIndexOf(",") <> StrImp.Length - 1 Then
@@ -453,7 +454,7 @@ Partial Public Class DelRicevutaFiscale
 
             StrTot = Tot.ToString.Substring(0, Tot.ToString.IndexOf(",") + 2)
             If Split(Tot, ",").GetUpperBound(0) = 1 Then
-                If Not StrTot.LastIndexOf(",") <> StrTot.Length - 2 Then
+                If Not Tot.ToString.LastIndexOf(",") <> Tot.ToString.Length - 2 Then
                     MARG = 10
                     SpaceInt = "0"
                 ElseIf Not StrTot.LastIndexOf(",") <> StrTot.Length - 1 Then
@@ -468,10 +469,11 @@ Partial Public Class DelRicevutaFiscale
             End If
             e.Graphics.DrawString(Tot & SpaceInt, fnt10, Brushes.Black, 90 - Int(StrTot.ToString.Length) * 5 + MARG, 807)
 
-            ' Multiplying the text by 1 forces numeric conversion. An empty or non-numeric charge
-            ' box raises an error and jumps to L2. Example: 200 - 20 + 5 + 0 + 2,5 = 187,5.
-            Dim StrTot22Bis1 As Double = Tot - TotIva + TextBox15.Text * 1 + TextBox16.Text * 1 + TextBox17.Text * 1
-            StrTotDoc = StrTot22Bis1.ToString.Substring(0, StrTotDoc.ToString.IndexOf(",") + 2)
+            ' Multiplying the text by 1 forces numeric conversion. An empty charge box counts as
+            ' zero; a non-numeric one raises an error and jumps to L2. Example: 200 - 20 + 5 + 0 +
+            ' 2,5 = 187,5.
+            Dim StrTot22Bis1 As Double = Tot - TotIva + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            StrTotDoc = StrTot22Bis1.ToString
             If Split(StrTot22Bis1, ",").GetUpperBound(0) = 1 Then
                 If Not StrTotDoc.LastIndexOf(",") <> StrTotDoc.Length - 2 Then
                     MARG = 10
@@ -495,7 +497,7 @@ Partial Public Class DelRicevutaFiscale
 
             Dim StrTotIva As String = TOTMIVA.ToString.Substring(0, TOTMIVA.ToString.IndexOf(",") + 2)
             If Split(TOTMIVA, ",").GetUpperBound(0) = 1 Then
-                If Not StrTotIva.LastIndexOf(",") <> StrTotIva.Length - 2 Then
+                If Not TOTMIVA.ToString.LastIndexOf(",") <> TOTMIVA.ToString.Length - 2 Then
                     MARG = 10
                     SpaceInt = "0"
                 ElseIf Not StrTotIva.LastIndexOf(",") <> StrTotIva.Length - 1 Then
@@ -576,6 +578,7 @@ Partial Public Class DelRicevutaFiscale
             STARTC = 0
             ENDC = 0
             NumPagParziale = 1
+            RigaI = 0
             NumeroRighe = 0
 
             For i = 0 To DataGridView1.Rows.Count - 1
@@ -594,6 +597,12 @@ Partial Public Class DelRicevutaFiscale
             e.HasMorePages = True
             NumPagParziale += 1
         End If
+        fnt9.Dispose()
+        fnt10.Dispose()
+        fntb11.Dispose()
+        fntb10.Dispose()
+        fntb16.Dispose()
+        fntb7.Dispose()
         ' Keeps the normal path out of the error handler.
         Exit Sub
 L2:
@@ -602,7 +611,20 @@ L2:
             ' Err.Erl is 0 unless the failing statement carries a line number label. Time parts
             ' are written without zero padding.
             File.AppendAllText(System.Windows.Forms.Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            e.Cancel = True
+            e.HasMorePages = False
+            STARTC = 0
+            ENDC = 0
+            NumPagParziale = 1
+            RIGHEfatte = 0
         End If
+        If objReader IsNot Nothing AndAlso Not objReader.IsClosed Then objReader.Close()
+        fnt9.Dispose()
+        fnt10.Dispose()
+        fntb11.Dispose()
+        fntb10.Dispose()
+        fntb16.Dispose()
+        fntb7.Dispose()
 
 
     End Sub
