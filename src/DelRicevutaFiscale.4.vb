@@ -53,7 +53,9 @@ Partial Public Class DelRicevutaFiscale
         ' Otherwise they start at the top in an 11-point bold font.
         ImageDaScrivere = mioreader.Item(10)
         If File.Exists(ImageDaScrivere) Then
-            e.Graphics.DrawImage(Image.FromFile(ImageDaScrivere), 40, 10, 200, 100)
+            Dim ImmagineLogo As Image = Image.FromFile(ImageDaScrivere)
+            e.Graphics.DrawImage(ImmagineLogo, 40, 10, 200, 100)
+            ImmagineLogo.Dispose()
             Stringa2 = mioreader.Item(1).ToString
             e.Graphics.DrawString(Stringa2, myCarattere, Brushes.Black, 40, 111)
             Stringa2 = mioreader.Item(2).ToString & "   N° " & mioreader.Item(3).ToString
@@ -131,7 +133,7 @@ Partial Public Class DelRicevutaFiscale
 
         ' Picks this page's window of grid rows. Each earlier page moves it forward by 20, and the
         ' last page ends at NumeroRighe. With 45 rows the pages cover 0-19, 20-39 and 40-44.
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             STARTC = ENDC
             ENDC = NumeroRighe
         Else
@@ -183,7 +185,7 @@ Partial Public Class DelRicevutaFiscale
             End If
         Next
 
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
 
             Dim TOTIVA1 As Double = 0
             Dim TOTIVA2 As Double = 0
@@ -244,7 +246,7 @@ Partial Public Class DelRicevutaFiscale
                     ' only the first character is kept.
                     TOTIVA1C = TOTIVA1.ToString.Substring(0, TOTIVA1.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTIVA1, ",")) = 1 Then
-                        If TOTIVA1C.LastIndexOf(",") = TOTIVA1C.Length - 2 Then
+                        If TOTIVA1.ToString.LastIndexOf(",") = TOTIVA1.ToString.Length - 2 Then
                             Offset = 10
                             trattini = "0"
                         ElseIf TOTIVA1C.LastIndexOf(",") = TOTIVA1C.Length - 1 Then
@@ -270,7 +272,7 @@ Partial Public Class DelRicevutaFiscale
 
                     TOTIVA2C = TOTIVA2.ToString.Substring(0, TOTIVA2.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTIVA2, ",")) = 1 Then
-                        If TOTIVA2C.LastIndexOf(",") = TOTIVA2C.Length - 2 Then
+                        If TOTIVA2.ToString.LastIndexOf(",") = TOTIVA2.ToString.Length - 2 Then
                             Offset = 10
                             trattini = "0"
                         ElseIf TOTIVA2C.LastIndexOf(",") = TOTIVA2C.Length - 1 Then
@@ -291,7 +293,7 @@ Partial Public Class DelRicevutaFiscale
                     ' a rate of 22 give 180 / 100 * 22 = 39,6.
                     TOTIVA2CN = (TOTIVA2 - TOTIVA2SC) / 100 * FIVA2
                     TOTIVA2CN = System.Math.Round(TOTIVA2CN, 2, MidpointRounding.AwayFromZero)
-                    Dim TOTIVA2CN_Str As String = TOTIVA2CN.ToString.Substring(0, TOTIVA2CN.ToString.IndexOf(",") + 2)
+                    Dim TOTIVA2CN_Str As String = TOTIVA2CN.ToString
                     If UBound(Split(TOTIVA2CN, ",")) = 1 Then
                         If TOTIVA2CN_Str.LastIndexOf(",") = TOTIVA2CN_Str.Length - 2 Then
                             Offset = 10
@@ -310,7 +312,7 @@ Partial Public Class DelRicevutaFiscale
 
                     TOTIVA3C = TOTIVA3.ToString.Substring(0, TOTIVA3.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTIVA3, ",")) = 1 Then
-                        If TOTIVA3C.LastIndexOf(",") = TOTIVA3C.Length - 2 Then
+                        If TOTIVA3.ToString.LastIndexOf(",") = TOTIVA3.ToString.Length - 2 Then
                             Offset = 10
                             trattini = "0"
                         ElseIf TOTIVA3C.LastIndexOf(",") = TOTIVA3C.Length - 1 Then
@@ -330,7 +332,7 @@ Partial Public Class DelRicevutaFiscale
                     TOTIVA3CN = System.Math.Round(TOTIVA3CN, 2, MidpointRounding.AwayFromZero)
                     Dim TOTIVA3CN_Str As String = TOTIVA3CN.ToString.Substring(0, TOTIVA3CN.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTIVA3CN, ",")) = 1 Then
-                        If TOTIVA3CN_Str.LastIndexOf(",") = TOTIVA3CN_Str.Length - 2 Then
+                        If TOTIVA3CN.ToString.LastIndexOf(",") = TOTIVA3CN.ToString.Length - 2 Then
                             Offset = 10
                             trattini = "0"
                         ElseIf TOTIVA3CN_Str.LastIndexOf(",") = TOTIVA3CN_Str.Length - 1 Then
@@ -348,7 +350,7 @@ Partial Public Class DelRicevutaFiscale
 
                     TOTIVA4C = TOTIVA4.ToString.Substring(0, TOTIVA4.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTIVA4C, ",")) = 1 Then
-                        If TOTIVA4C.LastIndexOf(",") = TOTIVA4C.Length - 2 Then
+                        If TOTIVA4.ToString.LastIndexOf(",") = TOTIVA4.ToString.Length - 2 Then
                             Offset = 10
                             trattini = "0"
                         ElseIf TOTIVA4C.LastIndexOf(",") = TOTIVA4C.Length - 1 Then
@@ -368,7 +370,7 @@ Partial Public Class DelRicevutaFiscale
                     TOTIVA4CN = System.Math.Round(TOTIVA4CN, 2, MidpointRounding.AwayFromZero)
                     Dim TOTIVA4CN_Str As String = TOTIVA4CN.ToString.Substring(0, TOTIVA4CN.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTIVA4CN, ",")) = 1 Then
-                        If TOTIVA4CN_Str.LastIndexOf(",") = TOTIVA4CN_Str.Length - 2 Then
+                        If TOTIVA4CN.ToString.LastIndexOf(",") = TOTIVA4CN.ToString.Length - 2 Then
                             Offset = 10
                             trattini = "0"
                         ElseIf TOTIVA4CN_Str.LastIndexOf(",") = TOTIVA4CN_Str.Length - 1 Then
@@ -393,7 +395,7 @@ Partial Public Class DelRicevutaFiscale
 
             TOTIVA5C = TOTIVASC.ToString.Substring(0, TOTIVASC.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTIVASC, ",")) = 1 Then
-                If TOTIVA5C.LastIndexOf(",") = TOTIVA5C.Length - 2 Then
+                If TOTIVASC.ToString.LastIndexOf(",") = TOTIVASC.ToString.Length - 2 Then
                     Offset = 10
                     trattini = "0"
                 ElseIf TOTIVA5C.LastIndexOf(",") = TOTIVA5C.Length - 1 Then
@@ -409,7 +411,7 @@ Partial Public Class DelRicevutaFiscale
             e.Graphics.DrawString(TOTIVASC & trattini, MiaFontGrande, Brushes.Black, 250 - Int(TOTIVA5C.ToString.Length) * 5 + Offset, 807)
 
             TOTALEIMPONIBILE = (TOTIVA1 + TOTIVA2 + TOTIVA3 + TOTIVA4)
-            NumeroFattura = TOTALEIMPONIBILE.ToString.Substring(0, TOTALEIMPONIBILE.ToString.IndexOf(",") + 2)
+            NumeroFattura = TOTALEIMPONIBILE.ToString
             If UBound(Split(TOTALEIMPONIBILE, ",")) = 1 Then
                 If NumeroFattura.LastIndexOf(",") = NumeroFattura.Length - 2 Then
                     Offset = 10
@@ -426,10 +428,11 @@ Partial Public Class DelRicevutaFiscale
             End If
             e.Graphics.DrawString(TOTALEIMPONIBILE & trattini, MiaFontGrande, Brushes.Black, 90 - Int(NumeroFattura.ToString.Length) * 5 + Offset, 807)
 
-            ' Multiplying by 1 forces the text boxes to numbers. Empty or non-numeric text raises
-            ' an error and jumps to the handler. For example, 500 - 20 + 10 + 0 + 5 = 495.
-            TOTALEFATTURA = TOTALEIMPONIBILE - TOTIVASC + TextBox15.Text * 1 + TextBox16.Text * 1 + TextBox17.Text * 1
-            NumeroFatturaSC = TOTALEFATTURA.ToString.Substring(0, NumeroFatturaSC.ToString.IndexOf(",") + 2)
+            ' Multiplying by 1 forces the text boxes to numbers. Empty text counts as zero;
+            ' non-numeric text raises an error and jumps to the handler. For example, 500 - 20 +
+            ' 10 + 0 + 5 = 495.
+            TOTALEFATTURA = TOTALEIMPONIBILE - TOTIVASC + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            NumeroFatturaSC = TOTALEFATTURA.ToString
             If UBound(Split(TOTALEFATTURA, ",")) = 1 Then
                 If NumeroFatturaSC.LastIndexOf(",") = NumeroFatturaSC.Length - 2 Then
                     Offset = 10
@@ -451,7 +454,7 @@ Partial Public Class DelRicevutaFiscale
 
             TOTIVA3CASSA = TOTALEIVA.ToString.Substring(0, TOTALEIVA.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEIVA, ",")) = 1 Then
-                If TOTIVA3CASSA.LastIndexOf(",") = TOTIVA3CASSA.Length - 2 Then
+                If TOTALEIVA.ToString.LastIndexOf(",") = TOTALEIVA.ToString.Length - 2 Then
                     Offset = 10
                     trattini = "0"
                 ElseIf TOTIVA3CASSA.LastIndexOf(",") = TOTIVA3CASSA.Length - 1 Then
@@ -548,6 +551,11 @@ Partial Public Class DelRicevutaFiscale
 ' log entry for real errors only.
 ErroreTrovato:
         If Err.Number <> 0 Then
+            If mioreader IsNot Nothing AndAlso Not mioreader.IsClosed Then mioreader.Close()
+            STARTC = 0
+            ENDC = 0
+            NumPagParziale = 1
+            RIGHEfatte = 0
             MsgBox("Unexpected error" + Err.Number.ToString + " in Form " + Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
 
             ' The log file sits in the application's startup folder. AppendAllText creates it if
@@ -558,5 +566,6 @@ ErroreTrovato:
 
             File.AppendAllText(FileLog, Stringa_Nuova)
         End If
+        MiaFont.Dispose() : MiaFontGrande.Dispose() : MiaFontPiccola.Dispose() : MiaFontMediaGrossetto.Dispose() : MiaFontGrandeGrossetto.Dispose() : myCarattere.Dispose()
     End Sub
 End Class
