@@ -151,9 +151,8 @@ Partial Public Class DelRicevutaFiscale
                 riga = objReader2(0).ToString
                 ComboBox6.Items.Add(riga)
             Next
-
-            objReader2.Close()
         End If
+        objReader2.Close()
     End Sub
 
     Private Sub riempicombofatture()
@@ -167,6 +166,7 @@ Partial Public Class DelRicevutaFiscale
         Dim objCommand As New OleDbCommand
         Dim Sql As String
         Dim riga As Integer
+        Dim objreader3 As OleDbDataReader = Nothing
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         objCommand.Connection = objConnection
         ' Counting over a DISTINCT subquery gives the number of separate years; the list query
@@ -182,7 +182,7 @@ Partial Public Class DelRicevutaFiscale
         If riga <> 0 Then
             Sql = "SELECT Anno FROM (SELECT DISTINCT Anno FROM RicevuteFiscali)"
             Dim objCommand3 As New OleDbCommand(Sql, objConnection)
-            Dim objreader3 As OleDbDataReader = objCommand3.ExecuteReader()
+            objreader3 = objCommand3.ExecuteReader()
             For I = 0 To riga - 1
                 objreader3.Read()
                 ComboBox1.Items.Add(objreader3(0))
@@ -200,6 +200,7 @@ Partial Public Class DelRicevutaFiscale
         End If
 errore:
         If Err.Number <> 0 Then
+            If objreader3 IsNot Nothing AndAlso Not objreader3.IsClosed Then objreader3.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.", , )
             ' Err.Erl is 0 here because no statement carries a numeric line label; the day, month,
             ' hour and minute are written without zero padding.
@@ -209,6 +210,7 @@ errore:
 
     Private Sub riempicodici()
         On Error GoTo errore
+        Dim objReader2 As OleDbDataReader = Nothing
         ' Clearing first keeps a repeated call from duplicating codes.
         ComboBox5.Items.Clear()
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
@@ -224,7 +226,7 @@ errore:
         If numero > 0 Then
             Sql = "SELECT CodInterno FROM Materiale"
             Dim objCommand2 As New OleDbCommand(Sql, objConnection)
-            Dim objReader2 As OleDbDataReader = objCommand2.ExecuteReader()
+            objReader2 = objCommand2.ExecuteReader()
             For I = 0 To numero - 1 Step 1
                 objReader2.Read()
                 ComboBox5.Items.Add(objReader2(0))
@@ -233,6 +235,7 @@ errore:
         End If
 errore:
         If Err.Number <> 0 Then
+            If objReader2 IsNot Nothing AndAlso Not objReader2.IsClosed Then objReader2.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.", , )
             File.AppendAllText(Application.StartupPath & "\Error.log", System.DateTime.Now.Day.ToString & "/" & System.DateTime.Now.Month.ToString & "/" & System.DateTime.Now.Year.ToString & " Ora:" & System.DateTime.Now.Hour & ":" & System.DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
         End If
@@ -258,6 +261,7 @@ errore:
 
     Private Sub riempiMisura()
         On Error GoTo errhand
+        Dim objrs As OleDbDataReader = Nothing
         ComboBox2.Items.Clear()
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim Stringa0 As String = "SELECT count(*) FROM Misura "
@@ -270,7 +274,7 @@ errore:
         If CONTA > 0 Then
             Dim Stringa As String = "SELECT Nome FROM Misura "
             Dim mycmd As New OleDbCommand(Stringa, objConnection)
-            Dim objrs As OleDbDataReader = mycmd.ExecuteReader
+            objrs = mycmd.ExecuteReader
             For X1 As Integer = 0 To CInt(CONTA - 1)
                 objrs.Read()
                 ComboBox2.Items.Add(objrs.Item(0))
@@ -281,12 +285,14 @@ errore:
 
 errhand:
         If Err.Number() <> 0 Then
+            If objrs IsNot Nothing AndAlso Not objrs.IsClosed Then objrs.Close()
             MsgBox("Unexpected error" & Err.Number().ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
     End Sub
     Private Sub riempiPagamento()
         On Error GoTo errhand
+        Dim objrs As OleDbDataReader = Nothing
         ComboBox4.Items.Clear()
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim Stringa0 As String = "SELECT count(*) FROM Pagamento "
@@ -299,7 +305,7 @@ errhand:
         If CONTA > 0 Then
             Dim Stringa As String = "SELECT Nome FROM Pagamento "
             Dim mycmd As New OleDbCommand(Stringa, objConnection)
-            Dim objrs As OleDbDataReader = mycmd.ExecuteReader
+            objrs = mycmd.ExecuteReader
             For X1 As Integer = 0 To CInt(CONTA - 1)
                 objrs.Read()
                 ComboBox4.Items.Add(objrs.Item(0))
@@ -310,6 +316,7 @@ errhand:
 
 errhand:
         If Err.Number() <> 0 Then
+            If objrs IsNot Nothing AndAlso Not objrs.IsClosed Then objrs.Close()
             MsgBox("Unexpected error" & Err.Number().ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
