@@ -16,6 +16,11 @@ Public Class GestArtIva
         Call riempi()
 
     End Sub
+
+    Private Sub GestArtIva_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        objConnection.Close()
+        objConnection.Dispose()
+    End Sub
     Private Sub riempi()
         On Error GoTo errorHandler
         DataGridView1.Rows.Clear()
@@ -39,8 +44,8 @@ Public Class GestArtIva
         If n > 0 Then
             DataGridView1.Rows.Add(n)
         Else
-            ' With an empty table, Save New is enabled at once.
-            Button3.Enabled = True
+            ' With an empty table, Save New is enabled as soon as a key is typed.
+            Button3.Enabled = TextBox2.Text <> ""
         End If
         For n1 = 0 To n - 1
             objReader1.Read()
@@ -51,6 +56,7 @@ Public Class GestArtIva
 ' logged.
 errorHandler:
         If Err.Number <> 0 Then
+            objConnection.Close()
             MsgBox("Unexpected error" & Str$(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine _
                    & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" &
