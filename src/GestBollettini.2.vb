@@ -130,6 +130,7 @@ Partial Public Class GestBollettini
         On Error GoTo errore
         ComboBox2.Items.Clear()
         Dim NumClienti As Integer = 0
+        Dim dtrF As OleDbDataReader = Nothing
         'Apre la connessione
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim strsql As Object = "SELECT count(*) FROM Anagrafica"
@@ -142,7 +143,7 @@ Partial Public Class GestBollettini
         If NumClienti > 0 Then
             strsql = "SELECT ID,RagioneSociale,Cognome,Nome,CodiceFiscale,piva FROM Anagrafica ORDER BY RagioneSociale, Cognome, Nome"
             Dim cm As New OleDbCommand(strsql, objConnection)
-            Dim dtrF As OleDbDataReader = cm.ExecuteReader()
+            dtrF = cm.ExecuteReader()
             ' The loop trusts the count: if fewer rows come back, reading a column after a failed
             ' Read raises an error and the handler runs, leaving the combo partly filled.
             For i As Integer = 0 To NumClienti - 1
@@ -162,6 +163,7 @@ Partial Public Class GestBollettini
         End If
 errore:
         If Err.Number Then
+            If dtrF IsNot Nothing AndAlso Not dtrF.IsClosed Then dtrF.Close()
             MsgBox("Unexpected error" & Str$(Err.Number) & " in Form " & Me.Name.ToString() & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             Dim oggi As Date = Date.Now
             ' Day, month, hour and minute are not zero-padded, so 9:05 is logged as "9:5". Erl is
@@ -178,6 +180,7 @@ errore:
         On Error GoTo errore
         ComboBox1.Items.Clear()
         Dim NumServizi As Integer = 0
+        Dim dtrF As OleDbDataReader = Nothing
         'Apre la connessione
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim strsql As Object = "SELECT count(*) FROM Servizi"
@@ -189,7 +192,7 @@ errore:
         If NumServizi > 0 Then
             strsql = "SELECT ID,Codice,Descrizione FROM Servizi ORDER BY Descrizione"
             Dim cm As New OleDbCommand(strsql, objConnection)
-            Dim dtrF As OleDbDataReader = cm.ExecuteReader()
+            dtrF = cm.ExecuteReader()
             For i As Integer = 0 To NumServizi - 1
                 dtrF.Read()
                 ' Items read "Descrizione (Codice)", sorted by Descrizione, which is the order
@@ -201,6 +204,7 @@ errore:
         End If
 errore:
         If Err.Number Then
+            If dtrF IsNot Nothing AndAlso Not dtrF.IsClosed Then dtrF.Close()
             MsgBox("Unexpected error" & Str$(Err.Number) & " in Form " & Me.Name.ToString() & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             Dim oggi As Date = Date.Now
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", oggi.Day.ToString & "/" & oggi.Month.ToString & "/" & oggi.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
