@@ -97,6 +97,7 @@ Partial Public Class GestBollettini
                 ' Stop is checked only between clients, so a slip that has been started is
                 ' completed first.
                 If GeneraStop = 1 Then
+                    objReader4.Close()
                     Timer1.Stop()
                     BackgroundWorker1.WorkerSupportsCancellation = True
                     BackgroundWorker1.CancelAsync()
@@ -173,7 +174,8 @@ Partial Public Class GestBollettini
                         objReader5.Read()
                         GeneraProgresso += 1
                         If objConnectionT1.State = ConnectionState.Closed Then objConnectionT1.Open()
-                        ' A failing service is skipped silently. ErrImp becomes 1 once any service
+                        ' A failing service is taken off the slip again and listed in the error
+                        ' file. ErrImp becomes 1 once any service
                         ' succeeds, and only then are the client and payee rows written, once per
                         ' slip.
                         Try
@@ -187,7 +189,13 @@ Partial Public Class GestBollettini
                             ErrImp = 1
 
                         Catch ex As Exception
-
+                            If objConnectionT1.State = ConnectionState.Closed Then objConnectionT1.Open()
+                            SQL = "UPDATE ServiziCliente SET IDBollettino=0 WHERE ID=" & objReader5.Item(0)
+                            Dim tmpReply3 = CType(New OleDbCommand(SQL, objConnectionT1).ExecuteScalar(), OleDbDataAdapter)
+                            If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+                            SQL = "DELETE FROM ContenutoBollettini WHERE IDBollettino=" & ultimoCODBAR & " AND IDServizio=" & objReader5.Item(0)
+                            tmpReply3 = CType(New OleDbCommand(SQL, objConnection).ExecuteScalar(), OleDbDataAdapter)
+                            TextBolErr &= "Servizio ID:" & objReader5.Item(0) & " non inserito nel bollettino per Cliente ID:" & IDClienteTemp & " (" & ex.Message & ")" & vbCrLf
                         End Try
                     Next
                     If ErrImp = 1 Then
@@ -205,6 +213,11 @@ Partial Public Class GestBollettini
                         If objConnectionT1.State = ConnectionState.Closed Then objConnectionT1.Open()
                         AssegnaIntestazione(ultimoCODBAR)
                         ErrImp = 0
+                    Else
+                        If objConnectionT1.State = ConnectionState.Closed Then objConnectionT1.Open()
+                        SQL = "DELETE FROM Bollettini WHERE ID=" & ultimoCODBAR
+                        tmpReply = CType(New OleDbCommand(SQL, objConnectionT1).ExecuteScalar(), OleDbDataAdapter)
+                        TextBolErr &= "Bollettino non generato per Cliente ID:" & IDClienteTemp & vbCrLf
                     End If
                 Else
                     ' A client with no matching services gets no slip and is listed in the error
