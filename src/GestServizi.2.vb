@@ -36,16 +36,19 @@ Partial Public Class GestServizi
                 CodiceFiscale = drC(2)
                 strSQL = "SELECT * FROM DatiSian2 WHERE CUAA='" & CodiceFiscale.Replace("'", "''") & "' and Anno=" & NumericUpDown5.Value & ""
                 Dim Coms As New OleDb.OleDbCommand(strSQL, objConnection)
-                Dim drF As OleDb.OleDbDataReader
-                drF = Coms.ExecuteReader
-                drF.Read()
-                ' With CheckBox9 checked, a numeric column 3 in DatiSian2 for that CUAA and
-                ' NumericUpDown5's year replaces the Anagrafica value.
-                If IsNumeric(drF(3)) = True Then
-                    Valore = drF(3)
-                End If
-                drF.Close()
-                Coms.Dispose()
+                Dim drF As OleDb.OleDbDataReader = Nothing
+                Try
+                    drF = Coms.ExecuteReader
+                    drF.Read()
+                    ' With CheckBox9 checked, a numeric column 3 in DatiSian2 for that CUAA and
+                    ' NumericUpDown5's year replaces the Anagrafica value.
+                    If IsNumeric(drF(3)) = True Then
+                        Valore = drF(3)
+                    End If
+                Finally
+                    If drF IsNot Nothing Then drF.Close()
+                    Coms.Dispose()
+                End Try
             End If
         Catch ex As Exception
         End Try
@@ -172,19 +175,26 @@ Partial Public Class GestServizi
     ''' </summary>
     Private Sub RicavaNomeFoglio()
         Dim xlApp As New Excel.Application()
-        Dim xlWorkBook As Excel.Workbook
-        xlWorkBook = xlApp.Workbooks.Open(TextBox25.Text)
-        Dim xlWorksheet As Excel.Worksheet
-        For Each xlWorksheet In xlWorkBook.Worksheets
-            Foglio = xlWorksheet.Name.ToString
+        Dim xlWorkBooks As Excel.Workbooks = Nothing
+        Dim xlWorkBook As Excel.Workbook = Nothing
+        Dim xlWorksheet As Excel.Worksheet = Nothing
+        Try
+            xlWorkBooks = xlApp.Workbooks
+            xlWorkBook = xlWorkBooks.Open(TextBox25.Text)
+            For Each xlWorksheet In xlWorkBook.Worksheets
+                Foglio = xlWorksheet.Name.ToString
+                Exit For
+            Next
+        Finally
             ' Closes the workbooks and quits Excel before releasing the COM objects, so no Excel
             ' instance stays open.
-            xlApp.Workbooks.Close()
+            If xlWorkBooks IsNot Nothing Then xlWorkBooks.Close()
             xlApp.Quit()
-            Exit For
-        Next
-        releaseObject(xlApp)
-        releaseObject(xlWorkBook)
+            releaseObject(xlWorksheet)
+            releaseObject(xlWorkBook)
+            releaseObject(xlWorkBooks)
+            releaseObject(xlApp)
+        End Try
     End Sub
     Private Sub releaseObject(ByVal obj As Object)
         Try
