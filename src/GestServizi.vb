@@ -124,12 +124,13 @@ Partial Public Class GestServizi
                 DataGridView1.Rows(i).Cells(3).Value = rs.Item(3).ToString
                 DataGridView1.Rows(i).Cells(4).Value = rs.Item(4).ToString
             Next
-            rs.Close()
         End If
+        rs.Close()
         Exit Sub
 ' Any error jumps here. The user is told to contact the supplier and a line is appended to
 ' Error.log in the startup folder.
 ChkErr:
+        If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
         MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
         File.AppendAllText(Application.StartupPath + "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " + Err.Number.ToString + " Line:" + Err.Erl.ToString + " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description + vbNewLine)
     End Sub
@@ -137,7 +138,7 @@ ChkErr:
 #End Region
 
     Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
-        If DataGridView1.CurrentRow.Index <> DataGridView1.RowCount Then
+        If Not DataGridView1.CurrentRow.IsNewRow Then
             Button3.Enabled = False
             TextBox1.Text = DataGridView1.CurrentRow.Cells(1).Value.ToString()
             TextBox20.Text = TextBox1.Text
