@@ -60,7 +60,9 @@ Partial Public Class InsDDT
         ' header in 7 pt below it. If not, the header alone is drawn in 11 pt bold from the top.
         Dim pathandfilename As String = DatRead(10)
         If IO.File.Exists(pathandfilename) Then
-            e.Graphics.DrawImage(Image.FromFile(pathandfilename), 40, 10, 200, 100)
+            Dim logoImg As Image = Image.FromFile(pathandfilename)
+            e.Graphics.DrawImage(logoImg, 40, 10, 200, 100)
+            logoImg.Dispose()
             dato2 = DatRead(1).ToString
             e.Graphics.DrawString(dato2, dittaPrintFont, Brushes.Black, 40, 111)  'Nome 
             dato2 = DatRead(2).ToString & "   N° " & DatRead(3).ToString
@@ -120,7 +122,7 @@ Partial Public Class InsDDT
         e.Graphics.DrawString(dato2, printFont, Brushes.Black, 40, 240) 'Data Inizio
 
         ' **********************INIZIOCICLOPRODOTTI********'
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             ' Each page continues from where the last one ended. The last page stops at
             ' NumeroRighe instead of after 20 more rows.
             STARTC = ENDC 'Start Counter
@@ -166,7 +168,7 @@ Partial Public Class InsDDT
         ' ********************************************************'
         ' ************ RIEPILOGO SECONDA PAGINA DDT   ************'
         ' ********************************************************'
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
 
             Dim M05Tot As Double = 0
             Dim M04Tot As Double = 0
@@ -335,10 +337,10 @@ Partial Public Class InsDDT
                 dato2 = ",00"
             End If
             e.Graphics.DrawString(mydate & dato2, DatidittaFont, Brushes.Black, 90 - (Int(ImpTot.ToString.Length) * 5) + riga, 807)  'VALORE PRODOTTO
-            ' Multiplying by 1 turns each box's text into a number. A blank or non-numeric box
-            ' raises an error, handled at L6.
-            ImpEsc = mydate - SumImponibili + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
-            ImpEscStr = ImpEsc.ToString.Substring(0, ImpEscStr.ToString.IndexOf(",") + 2)
+            ' Multiplying by 1 turns each box's text into a number. A blank box counts as zero; a
+            ' non-numeric box raises an error, handled at L6.
+            ImpEsc = mydate - SumImponibili + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            ImpEscStr = ImpEsc.ToString.Substring(0, ImpEsc.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(ImpEsc), ",")) = 1 Then
                 riga = 20
                 dato2 = ""
@@ -431,7 +433,11 @@ L6:     If Err.Number <> 0 Then
             MsgBox("Unexpected error" & (Err.Number.ToString & " in Form " & Me.Name.ToString() & vbNewLine & "Contattare il Fornitori del Software per segnalare l'errore."))
             ' Each error adds one line to Error.log in the program folder.
             IO.File.AppendAllText(Application.StartupPath() & "\Error.log", (Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf))
+            If DatRead IsNot Nothing AndAlso Not DatRead.IsClosed Then
+                DatRead.Close()
+            End If
         End If
+        printFont.Dispose() : DatidittaFont.Dispose() : NroFattFont.Dispose() : NroDDTFont.Dispose() : DirittaLogoFont.Dispose() : dittaPrintFont.Dispose()
 
     End Sub
 
@@ -521,6 +527,7 @@ L6:     If Err.Number <> 0 Then
         End If
 ErrorHandler:
         If Err.Number <> 0 Then
+            If myreader IsNot Nothing AndAlso Not myreader.IsClosed Then myreader.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
