@@ -295,7 +295,7 @@ errorhandler:
         End If
         ' The upper bound of 100.01 allows values up to 100 at two decimals: 100,00 enables the
         ' button and 100,01 does not.
-        If CDbl(TextBox14.Text) > 0 And CDbl(TextBox14.Text) < 100.01 Then
+        If imponibile > 0 And imponibile < 100.01 Then
             Button9.Enabled = True
         Else
             Button9.Enabled = False
