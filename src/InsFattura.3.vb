@@ -53,7 +53,9 @@ Partial Public Class InsFattura
         ' 10-unit steps. Without a logo, it goes in 11pt bold from y=20 with 25-unit steps. Both
         ' branches print the same fields in the same order.
         If System.IO.File.Exists(PathLogo) = True Then
-            e.Graphics.DrawImage(System.Drawing.Image.FromFile(PathLogo), 40, 10, 200, 100)
+            Dim logo As System.Drawing.Image = System.Drawing.Image.FromFile(PathLogo)
+            e.Graphics.DrawImage(logo, 40, 10, 200, 100)
+            logo.Dispose()
             riga1 = reader(1).ToString
             e.Graphics.DrawString(riga1, font5, System.Drawing.Brushes.Black, 40, 111)
 
@@ -156,7 +158,6 @@ Partial Public Class InsFattura
             e.Graphics.DrawString(riga1, font1, System.Drawing.Brushes.Black, 210 - riga1.Length * 5, 175)
 
         End If
-        e.Graphics.DrawString(riga1, font1, System.Drawing.Brushes.Black, 210 - riga1.Length * 5, 175)
         'Numero Fattura
         riga1 = TextBox2.Text
         e.Graphics.DrawString(riga1, font1, System.Drawing.Brushes.Black, 280, 175)
@@ -205,7 +206,7 @@ Partial Public Class InsFattura
             If RIGHEfatte - 1 < NumeroRighe - 1 Then
 
                 'Scrive Codice se a zeri non lo stampa
-                If Me.DataGridView1.Rows(RigaI).Cells(1).Value <> "0" Then
+                If Me.DataGridView1.Rows(Riga).Cells(1).Value <> "0" Then
                     e.Graphics.DrawString(Me.DataGridView1.Rows(Riga).Cells(0).Value & " " & Me.DataGridView1.Rows(Riga).Cells(1).Value, font1, System.Drawing.Brushes.Black, 460 - Int(Me.DataGridView1.Rows(Riga).Cells(1).Value.ToString.Length * 5), (280 + Riga * 25) - (((NumPagParziale - 1) * 20 * 25)))
                 End If
 
@@ -220,13 +221,13 @@ Partial Public Class InsFattura
                 Else
                     ValoreIVA = 0 : ValoreC = ",00"
                 End If
-                If Me.DataGridView1.Rows(RigaI).Cells(4).Value <> "0,00" Then e.Graphics.DrawString(Me.DataGridView1.Rows(Riga).Cells(4).Value & ValoreC, font1, System.Drawing.Brushes.Black, 580 - Int(Me.DataGridView1.Rows(Riga).Cells(4).Value.ToString.Length * 5) + ValoreIVA, (280 + Riga * 25) - (((NumPagParziale - 1) * 20 * 25)))
+                If Me.DataGridView1.Rows(Riga).Cells(4).Value <> "0,00" Then e.Graphics.DrawString(Me.DataGridView1.Rows(Riga).Cells(4).Value & ValoreC, font1, System.Drawing.Brushes.Black, 580 - Int(Me.DataGridView1.Rows(Riga).Cells(4).Value.ToString.Length * 5) + ValoreIVA, (280 + Riga * 25) - (((NumPagParziale - 1) * 20 * 25)))
                 If UBound(Split(Me.DataGridView1.Rows(Riga).Cells(5).Value.ToString, ",")) = 1 Then
                     ValoreIVA = 20 : ValoreC = ""
                 Else
                     ValoreIVA = 0 : ValoreC = ",00"
                 End If
-                If Me.DataGridView1.Rows(RigaI).Cells(5).Value <> "0,00" Then e.Graphics.DrawString(Me.DataGridView1.Rows(Riga).Cells(5).Value & ValoreC, font1, System.Drawing.Brushes.Black, 700 - Int(Me.DataGridView1.Rows(Riga).Cells(5).Value.ToString.Length * 5) + ValoreIVA, (280 + Riga * 25) - (((NumPagParziale - 1) * 20 * 25)))
+                If Me.DataGridView1.Rows(Riga).Cells(5).Value <> "0,00" Then e.Graphics.DrawString(Me.DataGridView1.Rows(Riga).Cells(5).Value & ValoreC, font1, System.Drawing.Brushes.Black, 700 - Int(Me.DataGridView1.Rows(Riga).Cells(5).Value.ToString.Length * 5) + ValoreIVA, (280 + Riga * 25) - (((NumPagParziale - 1) * 20 * 25)))
                 ' Holds one past the last row drawn, across pages.
                 RIGHEfatte = Riga + 1
             End If
@@ -290,12 +291,12 @@ Partial Public Class InsFattura
                     ' shift that compensates for it.
                     Nstringa1 = NBase1.ToString.Substring(0, NBase1.ToString.IndexOf(",") + 2)
                     If UBound(Split(NBase1, ",")) = 1 Then
-                        If Nstringa1.LastIndexOf(",") = Nstringa1.Length - 2 Then
+                        If NBase1.ToString.LastIndexOf(",") = NBase1.ToString.Length - 2 Then
                             ValoreIVA = 10 : ValoreC = "0"
                         ElseIf Nstringa1.LastIndexOf(",") = Nstringa1.Length - 1 Then
                             ValoreIVA = 20 : ValoreC = "00"
                         Else
-                            ValoreC = ""
+                            ValoreIVA = 10 : ValoreC = ""
                         End If
                     Else
                         ValoreIVA = 0 : ValoreC = ",00"
@@ -307,12 +308,12 @@ Partial Public Class InsFattura
 
                     Nstringa2 = NBase2.ToString.Substring(0, NBase2.ToString.IndexOf(",") + 2)
                     If UBound(Split(NBase2, ",")) = 1 Then
-                        If Nstringa2.LastIndexOf(",") = Nstringa2.Length - 2 Then
+                        If NBase2.ToString.LastIndexOf(",") = NBase2.ToString.Length - 2 Then
                             ValoreIVA = 10 : ValoreC = "0"
                         ElseIf Nstringa2.LastIndexOf(",") = Nstringa2.Length - 1 Then
                             ValoreIVA = 20 : ValoreC = "00"
                         Else
-                            ValoreC = ""
+                            ValoreIVA = 10 : ValoreC = ""
                         End If
                     Else
                         ValoreIVA = 0 : ValoreC = ",00"
@@ -328,12 +329,12 @@ Partial Public Class InsFattura
                     NstringaArr = ValoreIVA2.ToString.Substring(0, ValoreIVA2.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(ValoreIVA2, ",")) = 1 Then
-                        If NstringaArr.LastIndexOf(",") = NstringaArr.Length - 2 Then
+                        If ValoreIVA2.ToString.LastIndexOf(",") = ValoreIVA2.ToString.Length - 2 Then
                             ValoreIVA = 10 : ValoreC = "0"
                         ElseIf NstringaArr.LastIndexOf(",") = NstringaArr.Length - 1 Then
                             ValoreIVA = 20 : ValoreC = "00"
                         Else
-                            ValoreC = ""
+                            ValoreIVA = 10 : ValoreC = ""
                         End If
                     Else
                         ValoreIVA = 0 : ValoreC = ",00"
@@ -342,12 +343,12 @@ Partial Public Class InsFattura
 
                     Nstringa3 = NBase3.ToString.Substring(0, NBase3.ToString.IndexOf(",") + 2)
                     If UBound(Split(NBase3, ",")) = 1 Then
-                        If Nstringa3.LastIndexOf(",") = Nstringa3.Length - 2 Then
+                        If NBase3.ToString.LastIndexOf(",") = NBase3.ToString.Length - 2 Then
                             ValoreIVA = 10 : ValoreC = "0"
                         ElseIf Nstringa3.LastIndexOf(",") = Nstringa3.Length - 1 Then
                             ValoreIVA = 20 : ValoreC = "00"
                         Else
-                            ValoreC = ""
+                            ValoreIVA = 10 : ValoreC = ""
                         End If
                     Else
                         ValoreIVA = 0 : ValoreC = ",00"
@@ -358,12 +359,12 @@ Partial Public Class InsFattura
                     ValoreIVA3 = Math.Round(ValoreIVA3, 2, MidpointRounding.AwayFromZero)
                     NstringaArr = ValoreIVA3.ToString.Substring(0, ValoreIVA3.ToString.IndexOf(",") + 2)
                     If UBound(Split(ValoreIVA3, ",")) = 1 Then
-                        If NstringaArr.LastIndexOf(",") = NstringaArr.Length - 2 Then
+                        If ValoreIVA3.ToString.LastIndexOf(",") = ValoreIVA3.ToString.Length - 2 Then
                             ValoreIVA = 10 : ValoreC = "0"
                         ElseIf NstringaArr.LastIndexOf(",") = NstringaArr.Length - 1 Then
                             ValoreIVA = 20 : ValoreC = "00"
                         Else
-                            ValoreC = ""
+                            ValoreIVA = 10 : ValoreC = ""
                         End If
                     Else
                         ValoreIVA = 0 : ValoreC = ",00"
@@ -372,12 +373,12 @@ Partial Public Class InsFattura
 
                     Nstringa4 = NBase4.ToString.Substring(0, NBase4.ToString.IndexOf(",") + 2)
                     If UBound(Split(Nstringa4, ",")) = 1 Then
-                        If Nstringa4.LastIndexOf(",") = Nstringa4.Length - 2 Then
+                        If NBase4.ToString.LastIndexOf(",") = NBase4.ToString.Length - 2 Then
                             ValoreIVA = 10 : ValoreC = "0"
                         ElseIf Nstringa4.LastIndexOf(",") = Nstringa4.Length - 1 Then
                             ValoreIVA = 20 : ValoreC = "00"
                         Else
-                            ValoreC = ""
+                            ValoreIVA = 10 : ValoreC = ""
                         End If
                     Else
                         ValoreIVA = 0 : ValoreC = ",00"
@@ -388,12 +389,12 @@ Partial Public Class InsFattura
                     ValoreIVA4 = Math.Round(ValoreIVA4, 2, MidpointRounding.AwayFromZero)
                     NstringaArr = ValoreIVA4.ToString.Substring(0, ValoreIVA4.ToString.IndexOf(",") + 2)
                     If UBound(Split(ValoreIVA4, ",")) = 1 Then
-                        If NstringaArr.LastIndexOf(",") = NstringaArr.Length - 2 Then
+                        If ValoreIVA4.ToString.LastIndexOf(",") = ValoreIVA4.ToString.Length - 2 Then
                             ValoreIVA = 10 : ValoreC = "0"
                         ElseIf NstringaArr.LastIndexOf(",") = NstringaArr.Length - 1 Then
                             ValoreIVA = 20 : ValoreC = "00"
                         Else
-                            ValoreC = ""
+                            ValoreIVA = 10 : ValoreC = ""
                         End If
                     Else
                         ValoreIVA = 0 : ValoreC = ",00"
@@ -412,12 +413,12 @@ Partial Public Class InsFattura
 
             Nstringa4 = NTotImp.ToString.Substring(0, NTotImp.ToString.IndexOf(",") + 2)
             If UBound(Split(NTotImp, ",")) = 1 Then
-                If Nstringa4.LastIndexOf(",") = Nstringa4.Length - 2 Then
+                If NTotImp.ToString.LastIndexOf(",") = NTotImp.ToString.Length - 2 Then
                     ValoreIVA = 10 : ValoreC = "0"
                 ElseIf Nstringa4.LastIndexOf(",") = Nstringa4.Length - 1 Then
                     ValoreIVA = 20 : ValoreC = "00"
                 Else
-                    ValoreC = ""
+                    ValoreIVA = 10 : ValoreC = ""
                 End If
             Else
                 ValoreIVA = 0 : ValoreC = ",00"
@@ -427,12 +428,12 @@ Partial Public Class InsFattura
             ValoreC3 = NBase1 + NBase2 + NBase3 + NBase4
             Nstringa3 = ValoreC3.ToString.Substring(0, ValoreC3.ToString.IndexOf(",") + 2)
             If UBound(Split(ValoreC3, ",")) = 1 Then
-                If Nstringa3.LastIndexOf(",") = Nstringa3.Length - 2 Then
+                If ValoreC3.ToString.LastIndexOf(",") = ValoreC3.ToString.Length - 2 Then
                     ValoreIVA = 10 : ValoreC = "0"
                 ElseIf Nstringa3.LastIndexOf(",") = Nstringa3.Length - 1 Then
                     ValoreIVA = 20 : ValoreC = "00"
                 Else
-                    ValoreC = ""
+                    ValoreIVA = 10 : ValoreC = ""
                 End If
             Else
                 ValoreIVA = 0 : ValoreC = ",00"
@@ -440,15 +441,15 @@ Partial Public Class InsFattura
             e.Graphics.DrawString(ValoreC3 & ValoreC, font1, System.Drawing.Brushes.Black, 90 - Int(Nstringa3.ToString.Length * 5) + ValoreIVA, 807)
 
             'Da Dare 19-02-2018
-            NTotalePagar = (ValoreC3 - NTotImp) + (CDbl(TextBox15.Text) * 1) + (CDbl(TextBox16.Text) * 1) + (CDbl(TextBox17.Text) * 1)
-            ValoreT = NTotalePagar.ToString.Substring(0, ValoreT.ToString.IndexOf(",") + 2)
+            NTotalePagar = (ValoreC3 - NTotImp) + If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1)
+            ValoreT = NTotalePagar.ToString.Substring(0, NTotalePagar.ToString.IndexOf(",") + 2)
             If UBound(Split(NTotalePagar, ",")) = 1 Then
-                If ValoreT.LastIndexOf(",") = ValoreT.Length - 2 Then
+                If NTotalePagar.ToString.LastIndexOf(",") = NTotalePagar.ToString.Length - 2 Then
                     ValoreIVA = 10 : ValoreC = "0"
                 ElseIf ValoreT.LastIndexOf(",") = ValoreT.Length - 1 Then
                     ValoreIVA = 20 : ValoreC = "00"
                 Else
-                    ValoreC = ""
+                    ValoreIVA = 15 : ValoreC = ""
                 End If
             Else
                 ValoreIVA = 0 : ValoreC = ",00"
@@ -459,12 +460,12 @@ Partial Public Class InsFattura
             NTotalePagar1 = ValoreIVA1 + ValoreIVA2 + ValoreIVA3 + ValoreIVA4
             Nstringa = NTotalePagar1.ToString.Substring(0, NTotalePagar1.ToString.IndexOf(",") + 2)
             If UBound(Split(NTotalePagar1, ",")) = 1 Then
-                If Nstringa.LastIndexOf(",") = Nstringa.Length - 2 Then
+                If NTotalePagar1.ToString.LastIndexOf(",") = NTotalePagar1.ToString.Length - 2 Then
                     ValoreIVA = 10 : ValoreC = "0"
                 ElseIf Nstringa.LastIndexOf(",") = Nstringa.Length - 1 Then
                     ValoreIVA = 20 : ValoreC = "00"
                 Else
-                    ValoreC = ""
+                    ValoreIVA = 10 : ValoreC = ""
                 End If
             Else
                 ValoreIVA = 0 : ValoreC = ",00"
@@ -531,7 +532,7 @@ Partial Public Class InsFattura
             ENDC = 0
             NumPagParziale = 1
             NumeroRighe = Me.DataGridView1.Rows.Count
-            NumPagine = Int(1 + (Me.DataGridView1.Rows.Count / 20 - 0.01))
+            NumPagine = Math.Max(1, Int(1 + (Me.DataGridView1.Rows.Count / 20 - 0.01)))
             RIGHEfatte = 0
             RigaI = 0
         Else
@@ -547,6 +548,13 @@ L2:
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
+        If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
+        font.Dispose()
+        font1.Dispose()
+        font2.Dispose()
+        font3.Dispose()
+        font4.Dispose()
+        font5.Dispose()
     End Sub
 
 End Class
