@@ -155,7 +155,9 @@ Partial Public Class InsFattura
         Dim myConnection As New MySql.Data.MySqlClient.MySqlConnection("Data Source=" & Principale.TextBoxDominioFatture.Text & ";Database=" & Principale.TextBoxDataBaseFatture.Text & ";User=" & Principale.TextBoxUserFatture.Text & ";Password=" & Principale.TextBoxPassFatture.Text & ";Connect Timeout=30;")
 
         ' Any failure from here on jumps to SalvFattONLineErr and skips every later step. Rows
-        ' already inserted stay in the database, because no transaction wraps these commands.
+        ' already inserted are rolled back there: the transaction wrapping these commands is left
+        ' uncommitted, and closing the connection rolls it back.
+        Dim tr As MySqlTransaction = Nothing
         On Error GoTo SalvFattONLineErr
         If myConnection.State = ConnectionState.Closed Then 'open connessionedb
             myConnection.Open()
@@ -163,6 +165,7 @@ Partial Public Class InsFattura
         If myConnection.State = ConnectionState.Closed Then 'open connessionedb
             myConnection.Open()
         End If
+        tr = myConnection.BeginTransaction()
 
         Dim query As String
         ' A non-numeric invoice number makes this conversion raise and sends control to the error
@@ -294,15 +297,14 @@ Partial Public Class InsFattura
 
         Next
 
-        ' IDDoc is the highest ID for this Circuito, not IDC. The two match only while nothing
-        ' else inserts into Fatture for the same Circuito in between.
+        ' IDDoc takes IDC, the ID of the header saved above.
         query = "SELECT max(ID) FROM Fatture WHERE Circuito=@Circuito"
         Dim IDDoc As Integer
         Dim cmd2 = New MySqlCommand(query, myConnection)
         cmd2.Parameters.AddWithValue("@Circuito", Principale.TextBoxCircuitoFatture.Text)
         Dim reader2 As MySqlDataReader = cmd2.ExecuteReader()
         reader2.Read()
-        IDDoc = reader2(0)
+        IDDoc = IDC
 
         reader2.Close()
 
@@ -352,6 +354,7 @@ Partial Public Class InsFattura
             mycommand.ExecuteScalar()
         End If
 
+        tr.Commit()
         If myConnection.State = ConnectionState.Open Then
             myConnection.Close()
         End If
@@ -367,6 +370,7 @@ SalvFattONLineErr:
             System.IO.File.AppendAllText(Application.StartupPath + "\Error.log", DateTime.Now.Day.ToString + "/" + DateTime.Now.Month.ToString + "/" + DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
 
         End If
+        myConnection.Close()
 
     End Sub
     ''' <summary>
@@ -405,6 +409,7 @@ SalvFattONLineErr:
         Catch ex As Exception
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath + "\Error.log", DateTime.Now.Day.ToString + "/" + DateTime.Now.Month.ToString + "/" + DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            myConnection.Close()
         End Try
 
     End Sub
