@@ -51,7 +51,9 @@ Partial Public Class InsFattura
         ' With a logo, the issuer header is drawn in 7pt under the image at 10-unit steps. Without
         ' one, it is drawn in 11pt bold from y=20 at 25-unit steps.
         If File.Exists(PercorsoLogo) = True Then
-            e.Graphics.DrawImage(Image.FromFile(PercorsoLogo), 40, 10, 200, 100)
+            Dim ImgLogo As Image = Image.FromFile(PercorsoLogo)
+            e.Graphics.DrawImage(ImgLogo, 40, 10, 200, 100)
+            ImgLogo.Dispose()
             NomeCaption = SqlRead8(1).ToString
             e.Graphics.DrawString(NomeCaption, prFont7, Brushes.Black, 40, 111)
             NomeCaption = SqlRead8(2).ToString & "   N° " & SqlRead8(3).ToString
@@ -203,7 +205,7 @@ Partial Public Class InsFattura
                     End If
                     RIGHEfatte += 1
                 Else
-                    Dim NumRigheDescr As Integer = CInt(Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 36) + 1)
+                    Dim NumRigheDescr As Integer = CInt(Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 35) + 1)
                     Dim LungRiga As Integer = 0
                     For w = 0 To NumRigheDescr - 1
                         If DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length > (w + 1) * 35 Then
@@ -301,7 +303,7 @@ Partial Public Class InsFattura
                     ' by 10. A value with no comma gets ",00".
                     MyString = IVA1f.ToString.Substring(0, IVA1f.ToString.IndexOf(",") + 2)
                     If UBound(Split(IVA1f, ",")) = 1 Then
-                        If MyString.LastIndexOf(",") = MyString.Length - 2 Then
+                        If IVA1f.ToString.LastIndexOf(",") = IVA1f.ToString.Length - 2 Then
                             h = 10
                             [decimal] = "0"
                         Else
@@ -309,6 +311,7 @@ Partial Public Class InsFattura
                                 h = 20
                                 [decimal] = "00"
                             Else
+                                h = 10
                                 [decimal] = ""
                             End If
                         End If
@@ -331,7 +334,7 @@ Partial Public Class InsFattura
                     'IVA% 2
                     MyString1 = IVA2f.ToString.Substring(0, IVA2f.ToString.IndexOf(",") + 2)
                     If UBound(Split(IVA2f, ",")) = 1 Then
-                        If MyString1.LastIndexOf(",") = MyString1.Length - 2 Then
+                        If IVA2f.ToString.LastIndexOf(",") = IVA2f.ToString.Length - 2 Then
                             h = 10
                             [decimal] = "0"
                         Else
@@ -339,6 +342,7 @@ Partial Public Class InsFattura
                                 h = 20
                                 [decimal] = "00"
                             Else
+                                h = 10
                                 [decimal] = ""
                             End If
                         End If
@@ -355,7 +359,7 @@ Partial Public Class InsFattura
                     ImpIva2 = Math.Round(ImpIva2, 2, MidpointRounding.AwayFromZero)
                     stringa1 = ImpIva2.ToString.Substring(0, ImpIva2.ToString.IndexOf(",") + 2)
                     If UBound(Split(ImpIva2, ",")) = 1 Then
-                        If stringa1.LastIndexOf(",") = stringa1.Length - 2 Then
+                        If ImpIva2.ToString.LastIndexOf(",") = ImpIva2.ToString.Length - 2 Then
                             h = 10
                             [decimal] = "0"
                         Else
@@ -363,6 +367,7 @@ Partial Public Class InsFattura
                                 h = 20
                                 [decimal] = "00"
                             Else
+                                h = 10
                                 [decimal] = ""
                             End If
                         End If
@@ -375,7 +380,7 @@ Partial Public Class InsFattura
                     ' IVA % 3
                     MyString2 = IVA3f.ToString.Substring(0, IVA3f.ToString.IndexOf(",") + 2)
                     If UBound(Split(IVA3f, ",")) = 1 Then
-                        If MyString2.LastIndexOf(",") = MyString2.Length - 2 Then
+                        If IVA3f.ToString.LastIndexOf(",") = IVA3f.ToString.Length - 2 Then
                             h = 10
                             [decimal] = "0"
                         Else
@@ -383,6 +388,7 @@ Partial Public Class InsFattura
                                 h = 20
                                 [decimal] = "00"
                             Else
+                                h = 10
                                 [decimal] = ""
                             End If
                         End If
@@ -397,7 +403,7 @@ Partial Public Class InsFattura
                     ImpIva3 = Math.Round(ImpIva3, 2, MidpointRounding.AwayFromZero)
                     stringa2 = ImpIva3.ToString.Substring(0, ImpIva3.ToString.IndexOf(",") + 2)
                     If UBound(Split(ImpIva3, ",")) = 1 Then
-                        If stringa2.LastIndexOf(",") = stringa2.Length - 2 Then
+                        If ImpIva3.ToString.LastIndexOf(",") = ImpIva3.ToString.Length - 2 Then
                             h = 10
                             [decimal] = "0"
                         Else
@@ -405,6 +411,7 @@ Partial Public Class InsFattura
                                 h = 20
                                 [decimal] = "00"
                             Else
+                                h = 10
                                 [decimal] = ""
                             End If
                         End If
@@ -415,7 +422,7 @@ Partial Public Class InsFattura
                     e.Graphics.DrawString(ImpIva3 & [decimal], prFont, Brushes.Black, 300 - (Int(stringa2.ToString.Length) * 5) + h, 873 + 22 + 22)
                     MyString3 = IVA4f.ToString.Substring(0, IVA4f.ToString.IndexOf(",") + 2)
                     If UBound(Split(MyString3, ",")) = 1 Then
-                        If MyString3.LastIndexOf(",") = MyString3.Length - 2 Then
+                        If IVA4f.ToString.LastIndexOf(",") = IVA4f.ToString.Length - 2 Then
                             h = 10
                             [decimal] = "0"
                         Else
@@ -423,6 +430,7 @@ Partial Public Class InsFattura
                                 h = 20
                                 [decimal] = "00"
                             Else
+                                h = 10
                                 [decimal] = ""
                             End If
                         End If
@@ -436,7 +444,7 @@ Partial Public Class InsFattura
                     ImpIva4 = Math.Round(ImpIva4, 2, MidpointRounding.AwayFromZero)
                     MyString4 = ImpIva4.ToString.Substring(0, ImpIva4.ToString.IndexOf(",") + 2)
                     If UBound(Split(ImpIva4, ",")) = 1 Then
-                        If MyString4.LastIndexOf(",") = MyString4.Length - 2 Then
+                        If ImpIva4.ToString.LastIndexOf(",") = ImpIva4.ToString.Length - 2 Then
                             h = 10
                             [decimal] = "0"
                         Else
@@ -444,6 +452,7 @@ Partial Public Class InsFattura
                                 h = 20
                                 [decimal] = "00"
                             Else
+                                h = 10
                                 [decimal] = ""
                             End If
                         End If
@@ -460,7 +469,7 @@ Partial Public Class InsFattura
             '******************************************CALCOLI TOTALE FATTURA*************************************
             MyString5 = TotIva.ToString.Substring(0, TotIva.ToString.IndexOf(",") + 2)
             If UBound(Split(TotIva, ",")) = 1 Then
-                If MyString5.LastIndexOf(",") = MyString5.Length - 2 Then
+                If TotIva.ToString.LastIndexOf(",") = TotIva.ToString.Length - 2 Then
                     h = 10
                     [decimal] = "0"
                 Else
@@ -468,6 +477,7 @@ Partial Public Class InsFattura
                         h = 20
                         [decimal] = "00"
                     Else
+                        h = 10
                         [decimal] = ""
                     End If
                 End If
@@ -479,7 +489,7 @@ Partial Public Class InsFattura
             Dim SommaTOTI As Object = IVA1f + IVA2f + IVA3f + IVA4f
             TotPr = SommaTOTI.ToString.Substring(0, SommaTOTI.ToString.IndexOf(",") + 2)
             If UBound(Split(SommaTOTI, ",")) = 1 Then
-                If TotPr.LastIndexOf(",") = TotPr.Length - 2 Then
+                If SommaTOTI.ToString.LastIndexOf(",") = SommaTOTI.ToString.Length - 2 Then
                     h = 10
                     [decimal] = "0"
                 Else
@@ -487,6 +497,7 @@ Partial Public Class InsFattura
                         h = 20
                         [decimal] = "00"
                     Else
+                        h = 10
                         [decimal] = ""
                     End If
                 End If
@@ -496,13 +507,13 @@ Partial Public Class InsFattura
             End If
 
             e.Graphics.DrawString(SommaTOTI & [decimal], prFont, Brushes.Black, 90 - (Int(TotPr.ToString.Length) * 5) + h, 873 - 66)
-            ' Total = amounts minus VAT, plus stamp duty (TextBox15), TextBox16 and TextBox17. If
-            ' any of these boxes is empty or not numeric, CDbl throws and control jumps to L2. For
-            ' example, 122 - 22 + 2 + 0 + 0 = 102.
-            Dim TotTotale As Double = SommaTOTI - TotIva + (CDbl(TextBox15.Text) * 1) + (CDbl(TextBox16.Text) * 1) + (CDbl(TextBox17.Text) * 1)
-            TotFatt = TotTotale.ToString.Substring(0, TotFatt.ToString.IndexOf(",") + 2)
+            ' Total = amounts minus VAT, plus stamp duty (TextBox15), TextBox16 and TextBox17. An
+            ' empty box counts as zero; if one is not numeric, CDbl throws and control jumps to L2.
+            ' For example, 122 - 22 + 2 + 0 + 0 = 102.
+            Dim TotTotale As Double = SommaTOTI - TotIva + If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1)
+            TotFatt = TotTotale.ToString.Substring(0, TotTotale.ToString.IndexOf(",") + 2)
             If UBound(Split(TotTotale, ",")) = 1 Then
-                If TotFatt.LastIndexOf(",") = TotFatt.Length - 2 Then
+                If TotTotale.ToString.LastIndexOf(",") = TotTotale.ToString.Length - 2 Then
                     h = 10
                     [decimal] = "0"
                 Else
@@ -510,6 +521,7 @@ Partial Public Class InsFattura
                         h = 20
                         [decimal] = "00"
                     Else
+                        h = 15
                         [decimal] = ""
                     End If
                 End If
@@ -521,7 +533,7 @@ Partial Public Class InsFattura
             Dim Sommap As Double = ImpIva1 + ImpIva2 + ImpIva3 + ImpIva4
             MyString6 = Sommap.ToString.Substring(0, Sommap.ToString.IndexOf(",") + 2)
             If UBound(Split(Sommap, ",")) = 1 Then
-                If MyString6.LastIndexOf(",") = MyString6.Length - 2 Then
+                If Sommap.ToString.LastIndexOf(",") = Sommap.ToString.Length - 2 Then
                     h = 10
                     [decimal] = "0"
                 Else
@@ -529,6 +541,7 @@ Partial Public Class InsFattura
                         h = 20
                         [decimal] = "00"
                     Else
+                        h = 10
                         [decimal] = ""
                     End If
                 End If
@@ -615,7 +628,7 @@ Partial Public Class InsFattura
                 NumeroRighe += (Int(DataGridView1.Rows(ii).Cells(3).Value.ToString.Length / 35) + 1)
             Next ii
             'CONTEGGIO PAGINE TOTALI
-            NumPagine = Int(1 + NumeroRighe / RigheAssegnatePerPagina - 0.01)
+            NumPagine = Math.Max(1, Int(1 + NumeroRighe / RigheAssegnatePerPagina - 0.01))
             RIGHEfatte = 0
             RigaI = 0
         Else
@@ -626,6 +639,7 @@ Partial Public Class InsFattura
         End If
         GoTo L2
 L2:
+        If SqlRead8 IsNot Nothing AndAlso Not SqlRead8.IsClosed Then SqlRead8.Close()
         ' The error is shown to the user and appended as one line to Error.log in the
         ' application's startup folder.
         If Err.Number <> 0 Then
@@ -634,6 +648,12 @@ L2:
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString &
                                 " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
+        prFont8.Dispose()
+        prFont.Dispose()
+        prFontN.Dispose()
+        prFontD.Dispose()
+        prFontDN.Dispose()
+        prFont7.Dispose()
     End Sub
     Dim NumPagParziale As Integer = 1
     Dim NumPagine As Integer
@@ -693,6 +713,7 @@ L2:
 
         Exit Sub
 errorhandler:
+        If Rdr IsNot Nothing AndAlso Not Rdr.IsClosed Then Rdr.Close()
         MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & _
                "Contattare il Fornitore del Software per segnalare l'errore.")
         File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & _
@@ -780,7 +801,7 @@ errorhandler:
 
         DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value = (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value)
 
-        If Int(TextBox14.Text) <> 0 Then
+        If (1 * TextBox14.Text) <> 0 Then
 
             Dim tot_prezzo As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(9).Value
             Dim sconto As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value
