@@ -295,7 +295,7 @@ Partial Public Class InsFatturaR
                     ' added instead.
                     Dim ImponibileIVA1Str As String = Imp1.ToString.Substring(0, (Imp1.ToString.IndexOf(",") + 2))
                     If UBound(Split(Imp1, ",")) = 1 Then
-                        If ImponibileIVA1Str.LastIndexOf(",") = ImponibileIVA1Str.Length - 2 Then
+                        If Imp1.ToString.LastIndexOf(",") = Imp1.ToString.Length - 2 Then
                             IndiceRiga = 10
                             strStatus = "0"
                         ElseIf ImponibileIVA1Str.LastIndexOf(",") = ImponibileIVA1Str.Length - 1 Then
@@ -322,7 +322,7 @@ Partial Public Class InsFatturaR
 
                     Dim ImponibileIVA2Str As String = Imp2.ToString.Substring(0, (Imp2.ToString.IndexOf(",") + 2))
                     If UBound(Split(Imp2, ",")) = 1 Then
-                        If ImponibileIVA2Str.LastIndexOf(",") = ImponibileIVA2Str.Length - 2 Then
+                        If Imp2.ToString.LastIndexOf(",") = Imp2.ToString.Length - 2 Then
                             IndiceRiga = 10
                             strStatus = "0"
                         ElseIf ImponibileIVA2Str.LastIndexOf(",") = ImponibileIVA2Str.Length - 1 Then
@@ -346,7 +346,7 @@ Partial Public Class InsFatturaR
                     Iva2 = Math.Round(Iva2, 2, MidpointRounding.AwayFromZero)
                     Dim Imposta2Str As String = Iva2.ToString.Substring(0, (Iva2.ToString.IndexOf(",") + 2))
                     If UBound(Split(Iva2, ",")) = 1 Then
-                        If Imposta2Str.LastIndexOf(",") = Imposta2Str.Length - 2 Then
+                        If Iva2.ToString.LastIndexOf(",") = Iva2.ToString.Length - 2 Then
                             IndiceRiga = 10
                             strStatus = "0"
                         ElseIf Imposta2Str.LastIndexOf(",") = Imposta2Str.Length - 1 Then
@@ -364,7 +364,7 @@ Partial Public Class InsFatturaR
 
                     Dim ImponibileIVA3Str As String = Imp3.ToString.Substring(0, (Imp3.ToString.IndexOf(",") + 2))
                     If UBound(Split(Imp3, ",")) = 1 Then
-                        If ImponibileIVA3Str.LastIndexOf(",") = ImponibileIVA3Str.Length - 2 Then
+                        If Imp3.ToString.LastIndexOf(",") = Imp3.ToString.Length - 2 Then
                             IndiceRiga = 10
                             strStatus = "0"
                         ElseIf ImponibileIVA3Str.LastIndexOf(",") = ImponibileIVA3Str.Length - 1 Then
@@ -385,7 +385,7 @@ Partial Public Class InsFatturaR
                     Iva3 = Math.Round(Iva3, 2, MidpointRounding.AwayFromZero)
                     Dim Imposta3Str As String = Iva3.ToString().Substring(0, (Iva3.ToString.IndexOf(",") + 2))
                     If UBound(Split(Iva3, ",")) = 1 Then
-                        If Imposta3Str.LastIndexOf(",") = Imposta3Str.Length - 2 Then
+                        If Iva3.ToString.LastIndexOf(",") = Iva3.ToString.Length - 2 Then
                             IndiceRiga = 10
                             strStatus = "0"
                         ElseIf Imposta3Str.LastIndexOf(",") = Imposta3Str.Length - 1 Then
@@ -403,7 +403,7 @@ Partial Public Class InsFatturaR
 
                     Dim ImponibileIVA4Str As String = Imp4.ToString.Substring(0, (Imp4.ToString.IndexOf(",") + 2))
                     If UBound(Split(ImponibileIVA4Str, ",")) = 1 Then
-                        If ImponibileIVA4Str.LastIndexOf(",") = ImponibileIVA4Str.Length - 2 Then
+                        If Imp4.ToString.LastIndexOf(",") = Imp4.ToString.Length - 2 Then
                             IndiceRiga = 10
                             strStatus = "0"
                         ElseIf ImponibileIVA4Str.LastIndexOf(",") = ImponibileIVA4Str.Length - 1 Then
@@ -424,7 +424,7 @@ Partial Public Class InsFatturaR
                     Iva4 = Math.Round(Iva4, 2, MidpointRounding.AwayFromZero)
                     Dim Imposta4Str As String = Iva4.ToString.Substring(0, (Iva4.ToString.IndexOf(",") + 2))
                     If UBound(Split(Iva4, ",")) = 1 Then
-                        If Imposta4Str.LastIndexOf(",") = Imposta4Str.Length - 2 Then
+                        If Iva4.ToString.LastIndexOf(",") = Iva4.ToString.Length - 2 Then
                             IndiceRiga = 10
                             strStatus = "0"
                         ElseIf Imposta4Str.LastIndexOf(",") = Imposta4Str.Length - 1 Then
@@ -451,7 +451,7 @@ Partial Public Class InsFatturaR
             TotaleDoc = ScontoT.ToString.Substring(0, (ScontoT.ToString.IndexOf(",") + 2))
 
             If UBound(Split(ScontoT, ",")) = 1 Then
-                If TotaleDoc.LastIndexOf(",") = TotaleDoc.Length - 2 Then
+                If ScontoT.ToString.LastIndexOf(",") = ScontoT.ToString.Length - 2 Then
                     IndiceRiga = 10
                     strStatus = "0"
                 ElseIf TotaleDoc.LastIndexOf(",") = TotaleDoc.Length - 1 Then
@@ -471,7 +471,7 @@ Partial Public Class InsFatturaR
 
             iva = Totale.ToString.Substring(0, (Totale.ToString.IndexOf(",") + 2))
             If UBound(Split(Totale, ",")) = 1 Then
-                If iva.LastIndexOf(",") = iva.Length - 2 Then
+                If Totale.ToString.LastIndexOf(",") = Totale.ToString.Length - 2 Then
                     IndiceRiga = 10
                     strStatus = "0"
                 ElseIf iva.LastIndexOf(",") = iva.Length - 1 Then
@@ -495,7 +495,7 @@ Partial Public Class InsFatturaR
 
             Dim SCStr As String = ScontoT.ToString.Substring(0, (ScontoT.ToString.IndexOf(",") + 2))
             If UBound(Split(ScontoT, ",")) = 1 Then
-                If SCStr.LastIndexOf(",") = SCStr.Length - 2 Then
+                If ScontoT.ToString.LastIndexOf(",") = ScontoT.ToString.Length - 2 Then
                     IndiceRiga = 10
                     strStatus = "0"
                 ElseIf SCStr.LastIndexOf(",") = SCStr.Length - 1 Then
@@ -516,7 +516,7 @@ Partial Public Class InsFatturaR
 
             Dim TOTAL As String = Iva1.ToString.Substring(0, (Iva1.ToString.IndexOf(",") + 2))
             If UBound(Split(Iva1, ",")) = 1 Then
-                If TOTAL.LastIndexOf(",") = TOTAL.Length - 2 Then
+                If Iva1.ToString.LastIndexOf(",") = Iva1.ToString.Length - 2 Then
                     IndiceRiga = 10
                     strStatus = "0"
                 ElseIf TOTAL.LastIndexOf(",") = TOTAL.Length - 1 Then
@@ -616,8 +616,8 @@ Partial Public Class InsFatturaR
             Next
 
             ' The 0.01 keeps an exact multiple from adding a page: 40 rows at 20 per page give
-            ' Int(2.99) = 2, while 41 rows give Int(3.04) = 3. An empty grid gives 0 pages.
-            NumPagine = Int(1 + (NumeroRighe / RigheAssegnatePerPagina - 0.01))
+            ' Int(2.99) = 2, while 41 rows give Int(3.04) = 3. An empty grid still gives 1 page.
+            NumPagine = Math.Max(1, Int(1 + (NumeroRighe / RigheAssegnatePerPagina - 0.01)))
 
 
             RIGHEfatte = 0
@@ -635,10 +635,23 @@ L2:
         ' Err.Number is zero when the page completed, so nothing is shown. Otherwise the error is
         ' shown and appended to Error.log in the startup folder.
         If Err.Number Then
+            STARTC = 0
+            ENDC = 0
+            NumPagParziale = 1
+            RIGHEfatte = 0
+            RigaI = 0
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             Dim erfile As String = Application.StartupPath & "\Error.log"
             File.AppendAllText(erfile, DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
+
+        If Rd IsNot Nothing AndAlso Not Rd.IsClosed Then Rd.Close()
+        font.Dispose()
+        font2.Dispose()
+        FontGrassetto.Dispose()
+        Fontgrassetto2.Dispose()
+        Fontgrassetto3.Dispose()
+        Fontgrassetto4.Dispose()
 
     End Sub
 
