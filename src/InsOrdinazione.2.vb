@@ -134,6 +134,8 @@ Partial Public Class InsOrdinazione
         Dim indice As Integer = 0
         Dim px As Object
         Dim var As Double
+        Dim rigavecchia(9) As Object
+        Dim salvato As Boolean = False
         ' The row's rate is matched against the four configured rates, and the first match wins.
         ' When none matches, indice stays 0 and the first summary line is reduced.
         Select Case DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(6).Value.ToString
@@ -153,6 +155,10 @@ Partial Public Class InsOrdinazione
         ' The row's old taxable, discount and taxed amounts are subtracted from its rate line and
         ' from the grand totals before the row is rewritten below. Moving this after the rewrite
         ' would subtract the new values instead.
+        For k As Integer = 0 To 9
+            rigavecchia(k) = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(k).Value
+        Next
+        salvato = True
         DataGridView2.Rows(indice).Cells(0).Value = Math.Round(DataGridView2.Rows(indice).Cells(0).Value - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value, 2, MidpointRounding.AwayFromZero)
         DataGridView2.Rows(indice).Cells(2).Value = Math.Round(DataGridView2.Rows(indice).Cells(2).Value - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value, 2, MidpointRounding.AwayFromZero)
         DataGridView2.Rows(indice).Cells(3).Value = Math.Round(DataGridView2.Rows(indice).Cells(3).Value - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value, 2, MidpointRounding.AwayFromZero)
@@ -199,9 +205,9 @@ Partial Public Class InsOrdinazione
 
         Dim varfinale As Double = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value
 
-        ' Int drops the fraction, so a discount below 1, such as 0,50, takes the per-unit branch
+        ' Any nonzero discount, including one below 1 such as 0,50, takes the first branch
         ' below.
-        If Int(TextBox14.Text) <> 0 Then
+        If CDbl(TextBox14.Text) <> 0 Then
             Dim varpre As Double = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value
             Dim varsaton As Double = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value
             Dim varq As Double = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value
@@ -218,21 +224,25 @@ Partial Public Class InsOrdinazione
             DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value = ambo
         Else
             Double.TryParse(TextBox12.Text, var)
-            ' Text built here, such as "10,00", converts back to 10 only where the current culture
-            ' uses a comma as the decimal separator.
-            Dim varpre00 As Double = ((Math.Round(var, 3, MidpointRounding.AwayFromZero).ToString) & px)
+            ' The price is taken as a number rounded to three decimals.
+            Dim varpre00 As Double = Math.Round(var, 3, MidpointRounding.AwayFromZero)
             ' Per unit this computes round(price + price × rate/100 − discount, 2), then
             ' multiplies by quantity. Example: price 10, rate 22, discount 0 and qty 3 give 12,20
             ' × 3 = 36,60.
             DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value = Math.Round(Math.Round((varpre00 + (DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value * (DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(6).Value / 100))) - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value, 2, MidpointRounding.AwayFromZero)
         End If
 ' Normal completion also reaches this label, with Err.Number 0, and shows nothing. An error jumps
-' here and skips the remaining steps, so the totals above may already be reduced while the row is
-' only partly rewritten.
+' here and skips the remaining steps; the row saved above is then put back, so that the caller
+' adds its old figures back to the totals it had reduced.
 TrapError:
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            If salvato Then
+                For k As Integer = 0 To 9
+                    DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(k).Value = rigavecchia(k)
+                Next
+            End If
         End If
     End Sub
 
