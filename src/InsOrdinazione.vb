@@ -52,7 +52,9 @@ Partial Public Class InsOrdinazione
         ' With a logo, the company details go beneath it in small 7pt text every 10 units. Without
         ' one, they fill the logo area in 11pt bold every 25 units.
         If File.Exists(PathImage) Then
-            e.Graphics.DrawImage(Bitmap.FromFile(PathImage), 40, 10, 200, 100)
+            Dim LogoImg As Image = Bitmap.FromFile(PathImage)
+            e.Graphics.DrawImage(LogoImg, 40, 10, 200, 100)
+            LogoImg.Dispose()
             MyString = myReaderDatiOrdinazione.Item(1).ToString()
             e.Graphics.DrawString(MyString, ResidualFont, Brushes.Black, 40, 111)
             MyString = myReaderDatiOrdinazione.Item(2).ToString & "   N° " & myReaderDatiOrdinazione.Item(3).ToString
@@ -115,7 +117,7 @@ Partial Public Class InsOrdinazione
         End If
 
         'Stampa delle righe dell'ordinazione
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             ' Each page resumes at the row where the previous page stopped. Inner pages take 20
             ' rows and the last page takes the rest. Example: with 45 rows over 3 pages, the
             ' ranges are 0-19, 20-39 and 40-44.
@@ -164,7 +166,7 @@ Partial Public Class InsOrdinazione
 
 
         'Footer
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             ' The rate breakdown and totals appear only on the last page.
             Dim ImpImponibilePiena As Double = 0              'Importo Imponibile IVA Piena
             Dim ImpImponibileRidotta10 As Double = 0          'Importo Imponibile IVA Ridotta al 10%
@@ -207,11 +209,11 @@ Partial Public Class InsOrdinazione
                 ' matches the grid's current row count.
                 If NumRiga = ENDC - 1 Then
                     ' Cuts the amount to one digit after the comma. Example: "123,456" becomes
-                    ' "123,4". The padding choice below is made on this shortened text. Example:
+                    ' "123,4". The padding choice below is made on the full amount. Example:
                     ' 12,5 gets "0" appended and a shift of 10, printing "12,50".
                     TotImponibileS = ImpImponibilePiena.ToString().Substring(0, ImpImponibilePiena.ToString().IndexOf(",") + 2)
                     If UBound(Split(ImpImponibilePiena, ",")) = 1 Then
-                        If TotImponibileS.LastIndexOf(",") = TotImponibileS.Length - 2 Then
+                        If ImpImponibilePiena.ToString().LastIndexOf(",") = ImpImponibilePiena.ToString().Length - 2 Then
                             ImportoLng = 10
                             aLng = "0"
                         Else
@@ -236,7 +238,7 @@ Partial Public Class InsOrdinazione
 
                     TotImponibileS = ImpImponibileRidotta10.ToString().Substring(0, ImpImponibileRidotta10.ToString().IndexOf(",") + 2)
                     If UBound(Split(ImpImponibileRidotta10, ",")) = 1 Then
-                        If TotImponibileS.LastIndexOf(",") = TotImponibileS.Length - 2 Then
+                        If ImpImponibileRidotta10.ToString().LastIndexOf(",") = ImpImponibileRidotta10.ToString().Length - 2 Then
                             ImportoLng = 10
                             aLng = "0"
                         Else
@@ -262,7 +264,7 @@ Partial Public Class InsOrdinazione
                     ImpIvaRidotta10 = Math.Round(ImpIvaRidotta10, 2, MidpointRounding.AwayFromZero)
                     TotImponibileS = ImpIvaRidotta10.ToString().Substring(0, ImpIvaRidotta10.ToString().IndexOf(",") + 2)
                     If UBound(Split(ImpIvaRidotta10, ",")) = 1 Then
-                        If TotImponibileS.LastIndexOf(",") = TotImponibileS.Length - 2 Then
+                        If ImpIvaRidotta10.ToString().LastIndexOf(",") = ImpIvaRidotta10.ToString().Length - 2 Then
                             ImportoLng = 10
                             aLng = "0"
                         Else
@@ -281,7 +283,7 @@ Partial Public Class InsOrdinazione
 
                     TotImponibileS = ImpImponibileRidotta4.ToString().Substring(0, ImpImponibileRidotta4.ToString().IndexOf(",") + 2)
                     If UBound(Split(ImpImponibileRidotta4, ",")) = 1 Then
-                        If TotImponibileS.LastIndexOf(",") = TotImponibileS.Length - 2 Then
+                        If ImpImponibileRidotta4.ToString().LastIndexOf(",") = ImpImponibileRidotta4.ToString().Length - 2 Then
                             ImportoLng = 10
                             aLng = "0"
                         Else
@@ -302,7 +304,7 @@ Partial Public Class InsOrdinazione
                     ImpIvaRidotta4 = Math.Round(ImpIvaRidotta4, 2, MidpointRounding.AwayFromZero)
                     ImpIvaTotaleS = ImpIvaRidotta4.ToString().Substring(0, ImpIvaRidotta4.ToString().IndexOf(",") + 2)
                     If UBound(Split(ImpIvaRidotta4, ",")) = 1 Then
-                        If ImpIvaTotaleS.LastIndexOf(",") = ImpIvaTotaleS.Length - 2 Then
+                        If ImpIvaRidotta4.ToString().LastIndexOf(",") = ImpIvaRidotta4.ToString().Length - 2 Then
                             ImportoLng = 10
                             aLng = "0"
                         Else
@@ -322,7 +324,7 @@ Partial Public Class InsOrdinazione
 
                     TotImponibileS = ImpImponibileEsente.ToString().Substring(0, ImpImponibileEsente.ToString().IndexOf(",") + 2)
                     If UBound(Split(TotImponibileS, ",")) = 1 Then
-                        If TotImponibileS.LastIndexOf(",") = TotImponibileS.Length - 2 Then
+                        If ImpImponibileEsente.ToString().LastIndexOf(",") = ImpImponibileEsente.ToString().Length - 2 Then
                             ImportoLng = 10
                             aLng = "0"
                         Else
@@ -337,13 +339,13 @@ Partial Public Class InsOrdinazione
                         ImportoLng = 0
                         aLng = ",00"
                     End If
-                    e.Graphics.DrawString(Principale.IVA3.Text & "%", Arial10, Brushes.Black, 90, 939)
+                    e.Graphics.DrawString(Principale.IVA4.Text & "%", Arial10, Brushes.Black, 90, 939)
                     e.Graphics.DrawString(ImpImponibileEsente & aLng, Arial10, Brushes.Black, 210 - (Int(TotImponibileS.ToString().Length) * 5) + ImportoLng, 939)
                     ImpIvaEsente = (ImpImponibileEsente - ImpIvaEsenteD) / 100 * Principale.IVA4.Text
                     ImpIvaEsente = Math.Round(ImpIvaEsente, 2, MidpointRounding.AwayFromZero)
                     ImpIvaTotaleS = ImpIvaEsente.ToString().Substring(0, ImpIvaEsente.ToString().IndexOf(",") + 2)
                     If UBound(Split(ImpIvaEsente, ",")) = 1 Then
-                        If ImpIvaTotaleS.LastIndexOf(",") = ImpIvaTotaleS.Length - 2 Then
+                        If ImpIvaEsente.ToString().LastIndexOf(",") = ImpIvaEsente.ToString().Length - 2 Then
                             ImportoLng = 10
                             aLng = "0"
                         Else
@@ -368,7 +370,7 @@ Partial Public Class InsOrdinazione
 
             ImpIvaTotaleS = ImpIvaTotaleD.ToString().Substring(0, ImpIvaTotaleD.ToString().IndexOf(",") + 2)
             If UBound(Split(ImpIvaTotaleD, ",")) = 1 Then
-                If ImpIvaTotaleS.LastIndexOf(",") = ImpIvaTotaleS.Length - 2 Then
+                If ImpIvaTotaleD.ToString().LastIndexOf(",") = ImpIvaTotaleD.ToString().Length - 2 Then
                     ImportoLng = 10
                     aLng = "0"
                 Else
@@ -391,7 +393,7 @@ Partial Public Class InsOrdinazione
 
             TotImponibileS = imponibile.ToString().Substring(0, imponibile.ToString().IndexOf(",") + 2)
             If UBound(Split(imponibile, ",")) = 1 Then
-                If TotImponibileS.LastIndexOf(",") = TotImponibileS.Length - 2 Then
+                If imponibile.ToString().LastIndexOf(",") = imponibile.ToString().Length - 2 Then
                     ImportoLng = 10
                     aLng = "0"
                 Else
@@ -410,10 +412,10 @@ Partial Public Class InsOrdinazione
 
             Dim DaPagare As Double
             ' Amount due is taxable minus row VAT plus the three expense fields. The "* 1"
-            ' converts their text to numbers, so empty or non-numeric text raises an error that
-            ' jumps to ErrHandler.
-            DaPagare = imponibile - ImpIvaTotaleD + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
-            TotSuperMessaggio = DaPagare.ToString().Substring(0, TotSuperMessaggio.ToString().IndexOf(",") + 2)
+            ' converts their text to numbers; empty text counts as zero, and non-numeric text
+            ' raises an error that jumps to ErrHandler.
+            DaPagare = imponibile - ImpIvaTotaleD + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            TotSuperMessaggio = DaPagare.ToString()
             If UBound(Split(DaPagare, ",")) = 1 Then
                 If TotSuperMessaggio.LastIndexOf(",") = TotSuperMessaggio.Length - 2 Then
                     ImportoLng = 10
@@ -439,7 +441,7 @@ Partial Public Class InsOrdinazione
 
             TotImponibileS = TotDaPagareIva.ToString().Substring(0, TotDaPagareIva.ToString().IndexOf(",") + 2)
             If UBound(Split(TotDaPagareIva, ",")) = 1 Then
-                If TotImponibileS.LastIndexOf(",") = TotImponibileS.Length - 2 Then
+                If TotDaPagareIva.ToString().LastIndexOf(",") = TotDaPagareIva.ToString().Length - 2 Then
                     ImportoLng = 10
                     aLng = "0"
                 Else
@@ -556,6 +558,16 @@ ErrHandler:
             ' day/month/year without zero padding.
             File.AppendAllText(Application.StartupPath() & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & ControlChars.NewLine)
         End If
+
+        If myReaderDatiOrdinazione IsNot Nothing AndAlso Not myReaderDatiOrdinazione.IsClosed Then
+            myReaderDatiOrdinazione.Close()
+        End If
+        Arial8.Dispose()
+        Arial10.Dispose()
+        Arial11bold.Dispose()
+        SingleDoc.Dispose()
+        TitleFont.Dispose()
+        ResidualFont.Dispose()
 
     End Sub
 
