@@ -52,7 +52,9 @@ Partial Public Class InsRicevutaFiscale
         ' With a logo, the header moves below it in 7 pt. Without one, it is printed in 11 pt bold
         ' in the logo area.
         If System.IO.File.Exists(Logo) = True Then
-            e.Graphics.DrawImage(System.Drawing.Image.FromFile(Logo), 40, 10, 200, 100)
+            Dim ImgLogo As System.Drawing.Image = System.Drawing.Image.FromFile(Logo)
+            e.Graphics.DrawImage(ImgLogo, 40, 10, 200, 100)
+            ImgLogo.Dispose()
             Testo = Reader(1).ToString 'Denominazione Azienda
             e.Graphics.DrawString(Testo, Fattura_certificato, Brushes.Black, 40, 111)
             Testo = Reader(2).ToString & "   N° " & Reader(3).ToString 'Sede e numero Azienda
@@ -232,9 +234,9 @@ Partial Public Class InsRicevutaFiscale
                     'CALCOLO IMPONIBILE NETTO 
 
                     'IVA 1
-                    ImpStringa1 = Imponibile1.ToString.Substring(0, Imponibile1.ToString.IndexOf(",") + 2)
-                    ' When the amount has a comma, the cut above always ends one digit after it,
-                    ' so this first branch is taken and a 0 is appended: 12,5 prints as 12,50.
+                    ImpStringa1 = Imponibile1.ToString.Substring(0, Math.Min(Imponibile1.ToString.Length, Imponibile1.ToString.IndexOf(",") + 3))
+                    ' When the amount has one digit after the comma, this first branch is taken
+                    ' and a 0 is appended: 12,5 prints as 12,50. With two digits nothing is added.
                     ' Without a comma, ",00" is appended instead.
                     If UBound(Split(Imponibile1, ",")) = 1 Then
                         If ImpStringa1.LastIndexOf(",") = ImpStringa1.Length - 2 Then
@@ -260,7 +262,7 @@ Partial Public Class InsRicevutaFiscale
                     'Calcolo  IVA 2
                     ImpStringa2 = Imponibile2.ToString.Substring(0, Imponibile2.ToString.IndexOf(",") + 2)
                     If UBound(Split(Imponibile2, ",")) = 1 Then
-                        If ImpStringa2.LastIndexOf(",") = ImpStringa2.Length - 2 Then
+                        If Imponibile2.ToString.LastIndexOf(",") = Imponibile2.ToString.Length - 2 Then
                             h = 10 : SegnoDecimale = "0"
                         ElseIf ImpStringa2.LastIndexOf(",") = ImpStringa2.Length - 1 Then
                             h = 20 : SegnoDecimale = "00"
@@ -277,7 +279,7 @@ Partial Public Class InsRicevutaFiscale
                     ' rounded to cents with halves away from zero. For example, 200 taxable with
                     ' 20 discount at rate 22 gives 180 / 100 * 22 = 39,6.
                     importoimposta2 = Math.Round(importoimposta2, 2, MidpointRounding.AwayFromZero)
-                    Dim ImpStringa22 As String = importoimposta2.ToString.Substring(0, importoimposta2.ToString.IndexOf(",") + 2)
+                    Dim ImpStringa22 As String = importoimposta2.ToString.Substring(0, Math.Min(importoimposta2.ToString.Length, importoimposta2.ToString.IndexOf(",") + 3))
                     If UBound(Split(importoimposta2, ",")) = 1 Then
                         If ImpStringa22.LastIndexOf(",") = ImpStringa22.Length - 2 Then
                             h = 10 : SegnoDecimale = "0"
@@ -293,7 +295,7 @@ Partial Public Class InsRicevutaFiscale
                     'Calcolo  IVA 3
                     ImpStringa3 = Imponibile3.ToString.Substring(0, Imponibile3.ToString.IndexOf(",") + 2)
                     If UBound(Split(Imponibile3, ",")) = 1 Then
-                        If ImpStringa3.LastIndexOf(",") = ImpStringa3.Length - 2 Then
+                        If Imponibile3.ToString.LastIndexOf(",") = Imponibile3.ToString.Length - 2 Then
                             h = 10 : SegnoDecimale = "0"
                         ElseIf ImpStringa3.LastIndexOf(",") = ImpStringa3.Length - 1 Then
                             h = 20 : SegnoDecimale = "00"
@@ -309,7 +311,7 @@ Partial Public Class InsRicevutaFiscale
                     importoimposta3 = Math.Round(importoimposta3, 2, MidpointRounding.AwayFromZero)
                     Dim ImpStringa33 As String = importoimposta3.ToString.Substring(0, importoimposta3.ToString.IndexOf(",") + 2)
                     If UBound(Split(importoimposta3, ",")) = 1 Then
-                        If ImpStringa33.LastIndexOf(",") = ImpStringa33.Length - 2 Then
+                        If importoimposta3.ToString.LastIndexOf(",") = importoimposta3.ToString.Length - 2 Then
                             h = 10 : SegnoDecimale = "0"
                         ElseIf ImpStringa33.LastIndexOf(",") = ImpStringa33.Length - 1 Then
                             h = 20 : SegnoDecimale = "00"
@@ -324,7 +326,7 @@ Partial Public Class InsRicevutaFiscale
                     ' Testing the cut string gives the same result as testing the amount, since
                     ' the cut keeps the first comma.
                     If UBound(Split(ImpStringa4, ",")) = 1 Then
-                        If ImpStringa4.LastIndexOf(",") = ImpStringa4.Length - 2 Then
+                        If Imponibile4.ToString.LastIndexOf(",") = Imponibile4.ToString.Length - 2 Then
                             h = 10 : SegnoDecimale = "0"
                         ElseIf ImpStringa4.LastIndexOf(",") = ImpStringa4.Length - 1 Then
                             h = 20 : SegnoDecimale = "00"
@@ -340,7 +342,7 @@ Partial Public Class InsRicevutaFiscale
                     importoimposta4 = Math.Round(importoimposta4, 2, MidpointRounding.AwayFromZero)
                     Dim ImpStringa44 As String = importoimposta4.ToString.Substring(0, importoimposta4.ToString.IndexOf(",") + 2)
                     If UBound(Split(importoimposta4, ",")) = 1 Then
-                        If ImpStringa44.LastIndexOf(",") = ImpStringa44.Length - 2 Then
+                        If importoimposta4.ToString.LastIndexOf(",") = importoimposta4.ToString.Length - 2 Then
                             h = 10 : SegnoDecimale = "0"
                         ElseIf ImpStringa44.LastIndexOf(",") = ImpStringa44.Length - 1 Then
                             h = 20 : SegnoDecimale = "00"
@@ -357,7 +359,7 @@ Partial Public Class InsRicevutaFiscale
             SommaPreTaglio = SommaTagli1 + SommaTagli2 + SommaTagli3 + SommaTagli4
             SmTaglio = SommaPreTaglio.ToString.Substring(0, SommaPreTaglio.ToString.IndexOf(",") + 2)
             If UBound(Split(SommaPreTaglio, ",")) = 1 Then
-                If SmTaglio.LastIndexOf(",") = SmTaglio.Length - 2 Then
+                If SommaPreTaglio.ToString.LastIndexOf(",") = SommaPreTaglio.ToString.Length - 2 Then
                     h = 10 : SegnoDecimale = "0"
                 ElseIf SmTaglio.LastIndexOf(",") = SmTaglio.Length - 1 Then
                     h = 20 : SegnoDecimale = "00"
@@ -370,7 +372,7 @@ Partial Public Class InsRicevutaFiscale
             SommaImpStringa = Imponibile1 + Imponibile2 + Imponibile3 + Imponibile4
             SvTaglio = SommaImpStringa.ToString.Substring(0, SommaImpStringa.ToString.IndexOf(",") + 2)
             If UBound(Split(SommaImpStringa, ",")) = 1 Then
-                If SvTaglio.LastIndexOf(",") = SvTaglio.Length - 2 Then
+                If SommaImpStringa.ToString.LastIndexOf(",") = SommaImpStringa.ToString.Length - 2 Then
                     h = 10 : SegnoDecimale = "0"
                 ElseIf SvTaglio.LastIndexOf(",") = SvTaglio.Length - 1 Then
                     h = 20 : SegnoDecimale = "00"
@@ -381,10 +383,10 @@ Partial Public Class InsRicevutaFiscale
             End If
             e.Graphics.DrawString(CStr(SommaImpStringa & SegnoDecimale), FontClientePrincipale, Brushes.Black, 90 - Int(SvTaglio.ToString.Length) * 5 + h, 807)
             ' "* 1" turns the text of TextBox15-17 into a number using the current culture. An
-            ' empty or non-numeric box raises an error, and the page ends in the handler below.
-            Dim SommaNetta As Double = SommaImpStringa - SommaPreTaglio + TextBox15.Text * 1 + TextBox16.Text * 1 + TextBox17.Text * 1 'Visualizzo l'imponibile netto
+            ' empty box counts as zero; a non-numeric box raises an error, and the page ends in the handler below.
+            Dim SommaNetta As Double = SommaImpStringa - SommaPreTaglio + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1) 'Visualizzo l'imponibile netto
 
-            NettoTaglio = SommaNetta.ToString.Substring(0, NettoTaglio.ToString.IndexOf(",") + 2)
+            NettoTaglio = SommaNetta.ToString.Substring(0, Math.Min(SommaNetta.ToString.Length, SommaNetta.ToString.IndexOf(",") + 3))
             If UBound(Split(SommaNetta, ",")) = 1 Then
                 If NettoTaglio.LastIndexOf(",") = NettoTaglio.Length - 2 Then
                     h = 10 : SegnoDecimale = "0"
@@ -400,7 +402,7 @@ Partial Public Class InsRicevutaFiscale
             Dim SommaTotale As Double = importoimposta1 + importoimposta2 + importoimposta3 + importoimposta4
             SmTaglio = SommaTotale.ToString.Substring(0, SommaTotale.ToString.IndexOf(",") + 2)
             If UBound(Split(SommaTotale, ",")) = 1 Then
-                If SmTaglio.LastIndexOf(",") = SmTaglio.Length - 2 Then
+                If SommaTotale.ToString.LastIndexOf(",") = SommaTotale.ToString.Length - 2 Then
                     h = 10 : SegnoDecimale = "0"
                 ElseIf SmTaglio.LastIndexOf(",") = SmTaglio.Length - 1 Then
                     h = 20 : SegnoDecimale = "00"
@@ -457,14 +459,15 @@ Partial Public Class InsRicevutaFiscale
             STARTC = 0
             ENDC = 0
             NumPagParziale = 1
+            RigaI = 0
             NumeroRighe = 0
             For i = 0 To DataGridView1.Rows.Count - 1
                 NumeroRighe += Int(DataGridView1.Rows(i).Cells(3).Value.ToString.Length / 35) + 1
             Next
             ' Int(1 + lines / per page - 0.01) rounds up: 40 lines at 20 per page give Int(2.99) =
             ' 2 pages, and 41 give Int(3.04) = 3. The 0.01 offset gives this ceiling only while
-            ' RigheAssegnatePerPagina stays under 100. Zero lines give 0 pages.
-            NumPagine = Int(1 + ((NumeroRighe / RigheAssegnatePerPagina) - 0.01))
+            ' RigheAssegnatePerPagina stays under 100. Zero lines still give 1 page.
+            NumPagine = Math.Max(1, Int(1 + ((NumeroRighe / RigheAssegnatePerPagina) - 0.01)))
             RIGHEfatte = 0
         Else
             ' STARTC and ENDC are kept for the next call, which continues from ENDC.
@@ -473,10 +476,12 @@ Partial Public Class InsRicevutaFiscale
         End If
 
 
+        FontStringa.Dispose() : FontStringa2.Dispose() : FontAzienda.Dispose() : FontClientePrincipale.Dispose() : FontNumeroFattura.Dispose() : Fattura_certificato.Dispose()
         ' Keeps the normal path out of the handler.
         Exit Sub
 
 L2:
+        If Reader IsNot Nothing AndAlso Not Reader.IsClosed Then Reader.Close()
         If Err.Number <> 0 Then
 
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -485,6 +490,7 @@ L2:
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", "" & DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - " & "Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
 
         End If
+        FontStringa.Dispose() : FontStringa2.Dispose() : FontAzienda.Dispose() : FontClientePrincipale.Dispose() : FontNumeroFattura.Dispose() : Fattura_certificato.Dispose()
     End Sub
 
 End Class
