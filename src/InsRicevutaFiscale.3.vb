@@ -47,7 +47,9 @@ Partial Public Class InsRicevutaFiscale
         ' With a logo, the header moves under the image in a 7-point font; without one, it starts
         ' at the top in a larger bold font.
         If System.IO.File.Exists(PathImage) = True Then
-            e.Graphics.DrawImage(System.Drawing.Image.FromFile(PathImage), 40, 10, 200, 100)
+            Dim logo As System.Drawing.Image = System.Drawing.Image.FromFile(PathImage)
+            e.Graphics.DrawImage(logo, 40, 10, 200, 100)
+            logo.Dispose()
 
             Riga = flag2(1).ToString
             e.Graphics.DrawString(Riga, newFont5, System.Drawing.Brushes.Black, 40, 111)
@@ -117,7 +119,7 @@ Partial Public Class InsRicevutaFiscale
         ' Rows are printed 20 per page. STARTC and ENDC keep their values between PrintPage calls,
         ' so each call continues from where the previous page stopped. On the last page the window
         ' ends at NumeroRighe. With 45 rows the pages cover rows 0–19, 20–39, then 40–44.
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             STARTC = ENDC
             ENDC = NumeroRighe
         Else
@@ -166,7 +168,7 @@ Partial Public Class InsRicevutaFiscale
 
         Next
 
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             Dim vATT1 As Double = 0
             Dim vATT2 As Double = 0
             Dim vATT3 As Double = 0
@@ -224,13 +226,14 @@ Partial Public Class InsRicevutaFiscale
                     ' the first character and ",00" is appended instead.
                     vATTsuIVE1 = vATT1.ToString.Substring(0, vATT1.ToString.IndexOf(",") + 2)
                     If UBound(Split(CStr(vATT1), ",")) = 1 Then
-                        If vATTsuIVE1.LastIndexOf(",") = vATTsuIVE1.Length - 2 Then
+                        If CStr(vATT1).LastIndexOf(",") = CStr(vATT1).Length - 2 Then
                             NumSpaces = 10
                             DecimalPlace = "0"
                         ElseIf vATTsuIVE1.LastIndexOf(",") = vATTsuIVE1.Length - 1 Then
                             NumSpaces = 20
                             DecimalPlace = "00"
                         Else
+                            NumSpaces = 10
                             DecimalPlace = ""
                         End If
                     Else
@@ -247,13 +250,14 @@ Partial Public Class InsRicevutaFiscale
                     e.Graphics.DrawString(vTOTriportoNOnimponibile & ",00", newFont1, System.Drawing.Brushes.Black, 300 - Int(vTOTriportoNOnimponibile.ToString.Length * 5) + NumSpaces, 873)
                     vATTsuIVE2 = vATT2.ToString.Substring(0, vATT2.ToString.IndexOf(",") + 2)
                     If UBound(Split(CStr(vATT2), ",")) = 1 Then
-                        If vATTsuIVE2.LastIndexOf(",") = vATTsuIVE2.Length - 2 Then
+                        If CStr(vATT2).LastIndexOf(",") = CStr(vATT2).Length - 2 Then
                             NumSpaces = 10
                             DecimalPlace = "0"
                         ElseIf vATTsuIVE2.LastIndexOf(",") = vATTsuIVE2.Length - 1 Then
                             NumSpaces = 20
                             DecimalPlace = "00"
                         Else
+                            NumSpaces = 10
                             DecimalPlace = ""
                         End If
                     Else
@@ -269,13 +273,14 @@ Partial Public Class InsRicevutaFiscale
                     vIvaSuAtt2 = Math.Round(vIvaSuAtt2, 2, MidpointRounding.AwayFromZero)
                     vTOTNonImponibile70 = vIvaSuAtt2.ToString.Substring(0, vIvaSuAtt2.ToString.IndexOf(",") + 2)
                     If UBound(Split(CStr(vIvaSuAtt2), ",")) = 1 Then
-                        If vTOTNonImponibile70.LastIndexOf(",") = vTOTNonImponibile70.Length - 2 Then
+                        If CStr(vIvaSuAtt2).LastIndexOf(",") = CStr(vIvaSuAtt2).Length - 2 Then
                             NumSpaces = 10
                             DecimalPlace = "0"
                         ElseIf vTOTNonImponibile70.LastIndexOf(",") = vTOTNonImponibile70.Length - 1 Then
                             NumSpaces = 20
                             DecimalPlace = "00"
                         Else
+                            NumSpaces = 10
                             DecimalPlace = ""
                         End If
                     Else
@@ -286,13 +291,14 @@ Partial Public Class InsRicevutaFiscale
 
                     vATTsuIVE3 = vATT3.ToString.Substring(0, vATT3.ToString.IndexOf(",") + 2)
                     If UBound(Split(CStr(vATT3), ",")) = 1 Then
-                        If vATTsuIVE3.LastIndexOf(",") = vATTsuIVE3.Length - 2 Then
+                        If CStr(vATT3).LastIndexOf(",") = CStr(vATT3).Length - 2 Then
                             NumSpaces = 10
                             DecimalPlace = "0"
                         ElseIf vATTsuIVE3.LastIndexOf(",") = vATTsuIVE3.Length - 1 Then
                             NumSpaces = 20
                             DecimalPlace = "00"
                         Else
+                            NumSpaces = 10
                             DecimalPlace = ""
                         End If
                     Else
@@ -305,13 +311,14 @@ Partial Public Class InsRicevutaFiscale
                     vIvaSuAtt3 = Math.Round(vIvaSuAtt3, 2, MidpointRounding.AwayFromZero)
                     vTOTImponibile = vIvaSuAtt3.ToString.Substring(0, vIvaSuAtt3.ToString.IndexOf(",") + 2)
                     If UBound(Split(CStr(vIvaSuAtt3), ",")) = 1 Then
-                        If vTOTImponibile.LastIndexOf(",") = vTOTImponibile.Length - 2 Then
+                        If CStr(vIvaSuAtt3).LastIndexOf(",") = CStr(vIvaSuAtt3).Length - 2 Then
                             NumSpaces = 10
                             DecimalPlace = "0"
                         ElseIf vTOTImponibile.LastIndexOf(",") = vTOTImponibile.Length - 1 Then
                             NumSpaces = 20
                             DecimalPlace = "00"
                         Else
+                            NumSpaces = 10
                             DecimalPlace = ""
                         End If
                     Else
@@ -322,13 +329,14 @@ Partial Public Class InsRicevutaFiscale
 
                     vATTsuIVE4 = vATT4.ToString.Substring(0, vATT4.ToString.IndexOf(",") + 2)
                     If UBound(Split(vATTsuIVE4, ",")) = 1 Then
-                        If vATTsuIVE4.LastIndexOf(",") = vATTsuIVE4.Length - 2 Then
+                        If CStr(vATT4).LastIndexOf(",") = CStr(vATT4).Length - 2 Then
                             NumSpaces = 10
                             DecimalPlace = "0"
                         ElseIf vATTsuIVE4.LastIndexOf(",") = vATTsuIVE4.Length - 1 Then
                             NumSpaces = 20
                             DecimalPlace = "00"
                         Else
+                            NumSpaces = 10
                             DecimalPlace = ""
                         End If
                     Else
@@ -341,13 +349,14 @@ Partial Public Class InsRicevutaFiscale
                     vIvaSuAtt4 = Math.Round(vIvaSuAtt4, 2, MidpointRounding.AwayFromZero)
                     VtotTotale = vIvaSuAtt4.ToString.Substring(0, vIvaSuAtt4.ToString.IndexOf(",") + 2)
                     If UBound(Split(CStr(vIvaSuAtt4), ",")) = 1 Then
-                        If VtotTotale.LastIndexOf(",") = VtotTotale.Length - 2 Then
+                        If CStr(vIvaSuAtt4).LastIndexOf(",") = CStr(vIvaSuAtt4).Length - 2 Then
                             NumSpaces = 10
                             DecimalPlace = "0"
                         ElseIf VtotTotale.LastIndexOf(",") = VtotTotale.Length - 1 Then
                             NumSpaces = 20
                             DecimalPlace = "00"
                         Else
+                            NumSpaces = 10
                             DecimalPlace = ""
                         End If
                     Else
@@ -362,13 +371,14 @@ Partial Public Class InsRicevutaFiscale
             vTOTIvaSuNiveSP = vIVA1 + vIVA2 + vIVA3 + vIVA4
             vTOTIva = vTOTIvaSuNiveSP.ToString.Substring(0, vTOTIvaSuNiveSP.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(vTOTIvaSuNiveSP), ",")) = 1 Then
-                If vTOTIva.LastIndexOf(",") = vTOTIva.Length - 2 Then
+                If CStr(vTOTIvaSuNiveSP).LastIndexOf(",") = CStr(vTOTIvaSuNiveSP).Length - 2 Then
                     NumSpaces = 10
                     DecimalPlace = "0"
                 ElseIf vTOTIva.LastIndexOf(",") = vTOTIva.Length - 1 Then
                     NumSpaces = 20
                     DecimalPlace = "00"
                 Else
+                    NumSpaces = 10
                     DecimalPlace = ""
                 End If
             Else
@@ -379,13 +389,14 @@ Partial Public Class InsRicevutaFiscale
             VtotT = vATT1 + vATT2 + vATT3 + vATT4
             ViVaSuTotimponibile = VtotT.ToString.Substring(0, VtotT.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(VtotT), ",")) = 1 Then
-                If ViVaSuTotimponibile.LastIndexOf(",") = ViVaSuTotimponibile.Length - 2 Then
+                If CStr(VtotT).LastIndexOf(",") = CStr(VtotT).Length - 2 Then
                     NumSpaces = 10
                     DecimalPlace = "0"
                 ElseIf ViVaSuTotimponibile.LastIndexOf(",") = ViVaSuTotimponibile.Length - 1 Then
                     NumSpaces = 20
                     DecimalPlace = "00"
                 Else
+                    NumSpaces = 10
                     DecimalPlace = ""
                 End If
             Else
@@ -395,18 +406,20 @@ Partial Public Class InsRicevutaFiscale
             e.Graphics.DrawString(VtotT & DecimalPlace, newFont1, System.Drawing.Brushes.Black, 90 - Int(ViVaSuTotimponibile.ToString.Length * 5) + NumSpaces, 807)
 
             ' Multiplying the text by 1 makes Visual Basic convert the three charge boxes to
-            ' numbers. Text that cannot be converted raises an error and control passes to L2. For
-            ' example, a total of 122, VAT of 22 and charges of 2, 0 and 0 give 102.
-            VtotT2 = VtotT - vTOTIvaSuNiveSP + TextBox15.Text * 1 + TextBox16.Text * 1 + TextBox17.Text * 1
-            ViVaSuTotimponibile2 = VtotT2.ToString.Substring(0, ViVaSuTotimponibile2.ToString.IndexOf(",") + 2)
+            ' numbers. An empty box counts as zero; other text that cannot be converted raises an
+            ' error and control passes to L2. For example, a total of 122, VAT of 22 and charges of
+            ' 2, 0 and 0 give 102.
+            VtotT2 = VtotT - vTOTIvaSuNiveSP + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            ViVaSuTotimponibile2 = VtotT2.ToString.Substring(0, VtotT2.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(VtotT2), ",")) = 1 Then
-                If ViVaSuTotimponibile2.LastIndexOf(",") = ViVaSuTotimponibile2.Length - 2 Then
+                If CStr(VtotT2).LastIndexOf(",") = CStr(VtotT2).Length - 2 Then
                     NumSpaces = 10
                     DecimalPlace = "0"
                 ElseIf ViVaSuTotimponibile2.LastIndexOf(",") = ViVaSuTotimponibile2.Length - 1 Then
                     NumSpaces = 20
                     DecimalPlace = "00"
                 Else
+                    NumSpaces = 15
                     DecimalPlace = ""
                 End If
             Else
@@ -420,13 +433,14 @@ Partial Public Class InsRicevutaFiscale
             VtotT3 = vTOTriportoNOnimponibile + vIvaSuAtt2 + vIvaSuAtt3 + vIvaSuAtt4
             vTOTNonimponibile = VtotT3.ToString.Substring(0, VtotT3.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(VtotT3), ",")) = 1 Then
-                If vTOTNonimponibile.LastIndexOf(",") = vTOTNonimponibile.Length - 2 Then
+                If CStr(VtotT3).LastIndexOf(",") = CStr(VtotT3).Length - 2 Then
                     NumSpaces = 10
                     DecimalPlace = "0"
                 ElseIf vTOTNonimponibile.LastIndexOf(",") = vTOTNonimponibile.Length - 1 Then
                     NumSpaces = 20
                     DecimalPlace = "00"
                 Else
+                    NumSpaces = 10
                     DecimalPlace = ""
                 End If
             Else
@@ -494,8 +508,9 @@ Partial Public Class InsRicevutaFiscale
             End If
             e.Graphics.DrawString(TextBox17.Text & DecimalPlace, newFont1, System.Drawing.Brushes.Black, 430, 840)
 
-            ' These counters are reset only after the last page, so a later print of the same form
-            ' starts again from page 1 and uses the grid's current row count.
+            ' These counters are reset after the last page, and also when an error ends the print,
+            ' so a later print of the same form starts again from page 1 and uses the grid's
+            ' current row count.
             e.HasMorePages = False
             STARTC = 0 : ENDC = 0 : NumPagParziale = 1
             NumeroRighe = DataGridView1.Rows.Count ' calcolo il numero delle righe
@@ -511,6 +526,11 @@ L2:
         ' The normal path also reaches this label; Err.Number is zero then, so nothing is shown or
         ' logged.
         If Err.Number Then
+            If flag2 IsNot Nothing AndAlso Not flag2.IsClosed Then flag2.Close()
+            STARTC = 0 : ENDC = 0 : NumPagParziale = 1
+            NumeroRighe = DataGridView1.Rows.Count
+            NumPagine = Int(1 + (DataGridView1.Rows.Count / 20 - 0.01))
+            RIGHEfatte = 0
             MsgBox("Unexpected error" & Err.Number.ToString &
             " in Form " & Me.Name.ToString & vbCrLf &
             "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -521,6 +541,7 @@ L2:
               (Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString) _
               & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - " & "Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - " & "Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
+        newFont.Dispose() : newFont1.Dispose() : newFont2.Dispose() : newFont3.Dispose() : newFont4.Dispose() : newFont5.Dispose()
     End Sub
 
 
