@@ -27,6 +27,7 @@ Partial Public Class InsRicevutaFiscale
 
     Private Sub riempicodici()
         On Error GoTo err_riempicodici
+        Dim objDR1 As OleDbDataReader = Nothing
         ComboBox5.Items.Clear()
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -40,7 +41,7 @@ Partial Public Class InsRicevutaFiscale
         If CONTA > 0 Then
             sql = "SELECT CodInterno FROM Materiale"
             Dim objCMD1 As New OleDbCommand(sql, objConnection)
-            Dim objDR1 As OleDbDataReader = objCMD1.ExecuteReader
+            objDR1 = objCMD1.ExecuteReader
             For i As Integer = 0 To CONTA - 1
                 objDR1.Read()
                 ComboBox5.Items.Add(objDR1(0))
@@ -51,6 +52,7 @@ Partial Public Class InsRicevutaFiscale
 ' Normal completion also reaches this label; Err.Number is 0 then, so nothing is shown or logged.
 err_riempicodici:
         If Err.Number <> Nothing Then
+            If objDR1 IsNot Nothing AndAlso Not objDR1.IsClosed Then objDR1.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath + "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
         End If
@@ -65,6 +67,7 @@ err_riempicodici:
     End Sub
     Private Sub riempicomboclienti()
         On Error GoTo err_riempicomboclienti
+        Dim objDR1 As OleDbDataReader = Nothing
         ComboBox1.Items.Clear()
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -79,7 +82,7 @@ err_riempicodici:
         If conta > 0 Then
             sql = "SELECT ID,RagioneSociale,Cognome,Nome FROM Anagrafica ORDER BY RagioneSociale, Cognome, Nome"
             Dim objCMD1 As New OleDbCommand(sql, objConnection)
-            Dim objDR1 As OleDbDataReader = objCMD1.ExecuteReader
+            objDR1 = objCMD1.ExecuteReader
             For i As Integer = 0 To conta - 1
                 objDR1.Read()
                 ' A company name is shown first with the person in brackets; without one, only
@@ -98,6 +101,7 @@ err_riempicodici:
 
 err_riempicomboclienti:
         If Err.Number <> Nothing Then
+            If objDR1 IsNot Nothing AndAlso Not objDR1.IsClosed Then objDR1.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath + "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
         End If
@@ -150,6 +154,7 @@ err_riempicomboclienti:
         End If
 err_riempidaticlienti:
         If Err.Number <> Nothing Then
+            If objDRs IsNot Nothing AndAlso Not objDRs.IsClosed Then objDRs.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath + "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
         End If
@@ -168,6 +173,7 @@ err_riempidaticlienti:
                 ' on its page: 20 rows gives Int(1.99) = 1 page, 21 rows gives Int(2.04) = 2.
                 NumPagine = Int(1 + ((Me.DataGridView1.Rows.Count) / 20 - 0.01))
             End If
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New PrintPreviewDialog
             PrintPreviewDialog1.Document = PrintDocument2
             ' An empty printer name on the main form leaves the document's default printer in
@@ -206,6 +212,7 @@ err_riempidaticlienti:
                 ' 0.01) = 3 pages.
                 NumPagine = Int(1 + ((NumeroRighe) / (RigheAssegnatePerPagina) - 0.01))
             End If
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New PrintPreviewDialog
             PrintPreviewDialog1.Document = PrintDocument1
             If My.Forms.Principale.TextBox8.Text <> "" Then
