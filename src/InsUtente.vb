@@ -7,7 +7,10 @@ Public Class InsUtente
     Private objConnection2 As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\Database.mdb;Persist Security Info=False")
 
     Private Sub InsUtente_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-
+        objConnection.Close()
+        objConnection.Dispose()
+        objConnection2.Close()
+        objConnection2.Dispose()
     End Sub
 
     Private Sub InsUtente_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -110,7 +113,7 @@ Ex: If Err.Number Then
                     Dim sqlData31 As OleDbDataAdapter = opCmd.ExecuteScalar
                 Else
                 End If
-                If ComboBox1.Text = "Amministratore" Then
+                If ComboBox1.Text = "Amministratore" AndAlso resultCount2 = 0 Then
                     sql = "SELECT * FROM Utente WHERE (Nome=? AND [Password]=?)"
                     Dim sqlCmd22 As New OleDbCommand(sql, objConnection)
                     sqlCmd22.Parameters.AddWithValue("@Nome", TextBox1.Text)
