@@ -197,6 +197,7 @@ ErrorHandler:
 ErrorHandler:
         ' Error handling code.
         If Err.Number <> 0 Then
+            If myreader IsNot Nothing AndAlso Not myreader.IsClosed Then myreader.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath & "\Error.log",
              DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString &
@@ -217,6 +218,7 @@ ErrorHandler:
             ' rows give Int(1.99) = 1 and 21 rows give Int(2.04) = 2.
             NumPagine = Int(1 + ((DataGridView1.Rows.Count / 20) - 0.01))
         End If
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog
         PrintPreviewDialog1.Document = PrintDocument1
         ' The main form's printer name is used only when filled. Otherwise the system default
