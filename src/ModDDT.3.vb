@@ -66,6 +66,7 @@ Partial Public Class ModDDT
             ' The logo covers y 10 to 110, so the issuer lines start at 111 and step 10 units in
             ' the small bold font.
             e.Graphics.DrawImage(myImage1, 40, 10, 200, 100)
+            myImage1.Dispose()
             StringaDaStampare1 = og.Item(1).ToString
             e.Graphics.DrawString(StringaDaStampare1, f8, Brushes.Black, 40, 111)
             StringaDaStampare1 = og.Item(2).ToString & "   N° " & og.Item(3).ToString
@@ -133,7 +134,7 @@ Partial Public Class ModDDT
         ' Pages hold 20 rows each. STARTC picks up where the previous page's ENDC stopped, and
         ' only the last page clamps ENDC to NumeroRighe. With 45 rows, page 1 covers rows 0-19,
         ' page 2 covers 20-39 and page 3 covers 40-44.
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             STARTC = ENDC
             ENDC = NumeroRighe
         Else
@@ -185,7 +186,7 @@ Partial Public Class ModDDT
 
         Next
 
-        If NumPagParziale = NumPagine Then 'se è l'ultima pagina stampo anche il piè di pagina col totale
+        If NumPagParziale >= NumPagine Then 'se è l'ultima pagina stampo anche il piè di pagina col totale
             Dim Esenteiva, iva4, iva10, iva20, imponibileEsente, imponibile4, imponibile10, imponibile20, imponibile, toteco, imposta, imposta4, imposta10, imposta20 As Double
             Dim esenteivaS, iva4S, iva10S, iva20S As String
             imposta = 0.0
@@ -339,10 +340,10 @@ Partial Public Class ModDDT
             End If
             e.Graphics.DrawString(totimponibile & StringaDaStampare1, Printfont10, Brushes.Black, 90 - (Int(toteco1.ToString.Length) * 5) + Spazio, 807) 'imponibile nel subtotale
             ' Multiplying by 1.0 converts the shipping, packing and other cost text boxes to
-            ' numbers. An empty or non-numeric box raises a conversion error that jumps to L6 and
-            ' leaves the footer unfinished.
-            toteco = totimponibile - imponibile + (1.0 * TextBox15.Text) + (1.0 * TextBox16.Text) + (1.0 * TextBox17.Text)
-            aliqua = toteco.ToString.Substring(0, aliqua.ToString.IndexOf(",") + 2)
+            ' numbers. An empty box counts as zero; a non-numeric box raises a conversion error
+            ' that jumps to L6 and leaves the footer unfinished.
+            toteco = totimponibile - imponibile + If(TextBox15.Text = "", 0, 1.0 * TextBox15.Text) + If(TextBox16.Text = "", 0, 1.0 * TextBox16.Text) + If(TextBox17.Text = "", 0, 1.0 * TextBox17.Text)
+            aliqua = toteco.ToString.Substring(0, toteco.ToString.IndexOf(",") + 2)
             If UBound(Split(toteco, ",")) = 1 Then
                 Spazio = 20
                 StringaDaStampare1 = ""
@@ -433,6 +434,13 @@ L6:
                vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " " & "Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
+        If og IsNot Nothing Then og.Close()
+        Printfont.Dispose()
+        Printfont10.Dispose()
+        Printfont11Bold.Dispose()
+        Printfont9.Dispose()
+        Printfont16BoldItalic.Dispose()
+        f8.Dispose()
     End Sub
 
     ''' <summary>
