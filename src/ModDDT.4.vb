@@ -9,9 +9,11 @@ Partial Public Class ModDDT
     ''' then the ComboBox3 handler hides the exemption fields when a taxed rate is chosen.
     ''' </summary>
     Dim ARTIVA As Object
+    Dim rigaInserita As Boolean
 
     Private Sub riempiMisura()
         On Error GoTo errHandler
+        Dim myReaderle As OleDbDataReader
         ComboBox2.Items.Clear()
 
         ' State 0 is Closed, so an open connection is reused and left open afterwards.
@@ -39,7 +41,6 @@ Partial Public Class ModDDT
             Dim cmdle As OleDbCommand
             cmdle = New OleDbCommand(strsql, objConnection)
 
-            Dim myReaderle As OleDbDataReader
             myReaderle = cmdle.ExecuteReader()
 
             ' The earlier count sets how many rows are read. A count of zero skips the query and
@@ -52,6 +53,7 @@ Partial Public Class ModDDT
             myReaderle.Close()
         End If
 errHandler:
+        If Not myReaderle Is Nothing AndAlso Not myReaderle.IsClosed Then myReaderle.Close()
         ' Any error in this routine jumps here. It shows a message and appends a line to Error.log
         ' in the startup folder, stamped day/month/year and hour:minute.
         If Err.Number <> 0 Then
@@ -161,11 +163,11 @@ errHandler:
         End If
     End Sub
     Private Sub TextBox12_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox12.Leave
-        If TextBox14.Text = "" Then
-            TextBox14.Text = "0,00"
+        If TextBox12.Text = "" Then
+            TextBox12.Text = "0,00"
         End If
-        If UBound(Split(TextBox14.Text, ",")) > 1 Then
-            TextBox14.Text = "0,00"
+        If UBound(Split(TextBox12.Text, ",")) > 1 Then
+            TextBox12.Text = "0,00"
             MsgBox("Cifra NON corretta")
         End If
     End Sub
@@ -242,7 +244,7 @@ errHandler:
     Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         On Error Resume Next
         Dim prezzo As Double = TextBox14.Text
-        Dim quantita As Double = TextBox12.Text
+        Dim quantita As Double = (TextBox12.Text * 1) * TextBox10.Text
         If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" Then
             If prezzo <= quantita Then
                 Button5.Enabled = True
@@ -259,7 +261,7 @@ errHandler:
     Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
         On Error Resume Next
         Dim prezzo As Double = TextBox14.Text
-        Dim quantita As Double = TextBox12.Text
+        Dim quantita As Double = (TextBox12.Text * 1) * TextBox10.Text
         If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" Then
             If prezzo <= quantita Then
                 Button5.Enabled = True
@@ -300,7 +302,7 @@ errHandler:
 
         ' The insert must come first, because aggiornatotali reads the last row of DataGridView1.
         inserisciriga()
-        aggiornatotali()
+        If rigaInserita Then aggiornatotali()
 
     End Sub
     Private Sub aggiornatotali()
@@ -333,7 +335,9 @@ errHandler:
         End If
     End Sub
     Private Sub inserisciriga()
+        Dim righe As Integer = DataGridView1.Rows.Count
         On Error GoTo errHandler
+        rigaInserita = False
         ' Adds one row; every write below targets the last row, which is this new one.
         DataGridView1.Rows.Add(1)
         Dim segno As Object
@@ -370,9 +374,8 @@ errHandler:
         DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value
         Dim TotaleRigaNetto As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value - DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value
 
-        ' Int truncates, so a discount below 1 (for example 0,50) takes the Else branch, not this
-        ' one.
-        If Int(TextBox14.Text) <> 0 Then
+        ' Any discount other than zero, also one below 1 (for example 0,50), takes this branch.
+        If (1 * TextBox14.Text) <> 0 Then
 
             Dim RPrUnINettoscontato As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value
             Dim RPrTotINettoscontato As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value
@@ -398,13 +401,15 @@ errHandler:
             Dim lordototale = Math.Round(((RPrUnINettoscontato + ((RPrUnINettoscontato - (RPrTotINettoscontato) / RQta) * RIVA / 100))) * RQta - RPrTotINettoscontato, 2, MidpointRounding.AwayFromZero)
             DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(8).Value = lordototale
         Else
-            ' Here the discount is taken off once per unit before multiplying by quantity.
-            ' Example: unit 10, rate 10, discount 0,50, qty 2 gives round(10 + 1 - 0,5) * 2 = 21.
+            ' Here the discount is zero, so the gross unit price is rounded and multiplied by quantity.
+            ' Example: unit 10, rate 10, qty 2 gives round(10 + 1) * 2 = 22.
             DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(8).Value = Math.Round(DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value + (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value * (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value / 100)) - DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value
         End If
+        rigaInserita = True
 
 errHandler:
         If Err.Number <> 0 Then
+            If DataGridView1.Rows.Count > righe Then DataGridView1.Rows.RemoveAt(DataGridView1.Rows.Count - 1)
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
