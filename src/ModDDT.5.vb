@@ -390,6 +390,7 @@ Err_Handler:
 Err_Handler:
 
         If Err.Number <> 0 Then
+            If dr1 IsNot Nothing AndAlso Not dr1.IsClosed Then dr1.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " " & "Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " " & "Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -468,15 +469,14 @@ Err_Handler:
 
                 DataGridView1.Rows(i).Cells(7).Value = dr2(7) 'sconto
                 prezzo = dr2(4) * dr2(5) - dr2(7) + (dr2(4) * dr2(5) - dr2(7)) * dr2(6)
-                ' Int floors the discount, so a discount of 0.50 counts as zero here and takes the
-                ' other branch.
-                If Int(DataGridView1.Rows(i).Cells(7).Value) <> 0 Then
+                ' Any discount other than zero, also one of 0.50, takes this branch.
+                If DataGridView1.Rows(i).Cells(7).Value <> 0 Then
                     Dim prezzounitarionetto As Double = DataGridView1.Rows(i).Cells(4).Value
                     Dim scontograntotale As Double = DataGridView1.Rows(i).Cells(7).Value
                     Dim quantita As Double = DataGridView1.Rows(i).Cells(1).Value
                     Dim variabile0 As Double
                     Dim iva As Object = DataGridView1.Rows(i).Cells(6).Value
-                    If iva = 0 Then
+                    If iva.ToString() = "Esente" Then
                         variabile0 = 0
                     ElseIf iva = 4 Then
                         variabile0 = 4
@@ -505,9 +505,9 @@ Err_Handler:
                             variabile = 20
                     End Select
 
-                    ' The discount is subtracted from the gross unit price, and the result is
-                    ' rounded before it is multiplied by quantity. The product is not rounded
-                    ' again. For example, 10.00 at 4% with quantity 3 gives 10.40 × 3 = 31.20.
+                    ' The discount is zero here. The gross unit price is rounded before it is
+                    ' multiplied by quantity, and the product is not rounded again. For example,
+                    ' 10.00 at 4% with quantity 3 gives 10.40 × 3 = 31.20.
                     DataGridView1.Rows(i).Cells(8).Value = Math.Round(DataGridView1.Rows(i).Cells(4).Value + DataGridView1.Rows(i).Cells(4).Value * (variabile / 100) - DataGridView1.Rows(i).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(i).Cells(1).Value
                 End If
 
