@@ -57,6 +57,7 @@ Partial Public Class ModDDT
         riga.Close()
         Exit Sub
 errorhandler:
+        If riga IsNot Nothing AndAlso Not riga.IsClosed Then riga.Close()
         MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
         Dim loggo As String
         loggo = System.DateTime.Now.Day.ToString & "/" & System.DateTime.Now.Month.ToString & "/" & System.DateTime.Now.Year.ToString & " Ora:" & System.DateTime.Now.Hour & ":" & System.DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl() & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine
@@ -120,7 +121,7 @@ errorhandler:
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim IVA As Integer
         Dim pro As Double
-        pro = TextBox12.Text
+        If Not Double.TryParse(TextBox12.Text, pro) Then Exit Sub
         Select Case ComboBox3.Text
             Case "Esente"
                 IVA = 0
@@ -225,8 +226,8 @@ errorhandler:
         ' converted by late binding, so they must read as numbers.
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value * DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value
         Prezzo_totale = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value
-        ' Int drops the decimals, so a surcharge below 1, such as 0,50, takes the Else branch.
-        If Int(TextBox14.Text) <> 0 Then
+        ' Any surcharge other than zero, also one below 1 such as 0,50, takes this branch.
+        If (1 * TextBox14.Text) <> 0 Then
             Dim p As Double
             Dim maggiorazioneNETTO As Double
             Dim QUANTITA As Double
@@ -252,8 +253,7 @@ errorhandler:
             DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value = maggioratoivato
         Else
             ' Without a surcharge the gross unit price is rounded first and then multiplied: price
-            ' 10, rate 20, quantity 3 gives 12,00 · 3 = 36. Here Cells(7) is taken off per unit,
-            ' not off the whole line.
+            ' 10, rate 20, quantity 3 gives 12,00 · 3 = 36.
             DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value = Math.Round((DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value + (DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value * (DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(6).Value / 100))) - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value
         End If
         Exit Sub
