@@ -52,13 +52,15 @@ Partial Public Class ModFattura
 
         rd1.Read()
         ' Column 10 holds a path to the letterhead image.
-        Dim IMMAGINE As String = rd1(10)
+        Dim IMMAGINE As String = rd1(10).ToString
         Dim INTESTAZIONE As String
 
         ' With a readable logo, company details go under it in a small font. Without one, the same
         ' details are printed larger at the top.
         If (System.IO.File.Exists(IMMAGINE)) Then
-            e.Graphics.DrawImage(Image.FromFile(IMMAGINE), 40, 10, 200, 100)
+            Dim logo As Image = Image.FromFile(IMMAGINE)
+            e.Graphics.DrawImage(logo, 40, 10, 200, 100)
+            logo.Dispose()
 
             INTESTAZIONE = rd1(1).ToString 'Nome Ragione Sociale
             e.Graphics.DrawString(INTESTAZIONE, fontNome, Brushes.Black, 40, 111)
@@ -299,7 +301,7 @@ Partial Public Class ModFattura
                 ' page. On the last page that is the final row, so all sums are complete.
                 If i = ENDC - 1 Then
                     'se dopo il punto c'è 1 zero devo impostare lo spostamento di 10 pixel altrimenti devo impostare lo spostamento di 20 pixel
-                    Uni1 = FIVA1imponibile.ToString.Substring(0, FIVA1imponibile.ToString.IndexOf(",") + 2) 'Totale Imponibile FIva 1
+                    Uni1 = Microsoft.VisualBasic.Left(FIVA1imponibile.ToString, FIVA1imponibile.ToString.IndexOf(",") + 3) 'Totale Imponibile FIva 1
                     If UBound(Split(FIVA1imponibile, ",")) = 1 Then
                         If Uni1.LastIndexOf(",") = Uni1.Length - 2 Then
                             rari = 10
@@ -324,7 +326,7 @@ Partial Public Class ModFattura
                     Aliquota1Iva = "0,00"
                     e.Graphics.DrawString((Aliquota1Iva & ",00"), font2, Brushes.Black, 300 - (Int(Aliquota1Iva.ToString.Length) * 5) + rari, 873)
 
-                    Uni2 = FIVA2imponibile.ToString.Substring(0, FIVA2imponibile.ToString.IndexOf(",") + 2) 'Totale Imponibile Fiva 2
+                    Uni2 = Microsoft.VisualBasic.Left(FIVA2imponibile.ToString, FIVA2imponibile.ToString.IndexOf(",") + 3) 'Totale Imponibile Fiva 2
                     If UBound(Split(FIVA2imponibile, ",")) = 1 Then
                         If Uni2.LastIndexOf(",") = Uni2.Length - 2 Then
                             rari = 10
@@ -348,7 +350,7 @@ Partial Public Class ModFattura
                     ' Rounds to cents with halves going up in magnitude. Example: 2,345 becomes
                     ' 2,35.
                     Aliquota2Iva = Math.Round(Aliquota2Iva, 2, MidpointRounding.AwayFromZero)
-                    Uni3 = Aliquota2Iva.ToString.Substring(0, Aliquota2Iva.ToString.IndexOf(",") + 2) 'Totale Iva Fiva 2
+                    Uni3 = Microsoft.VisualBasic.Left(Aliquota2Iva.ToString, Aliquota2Iva.ToString.IndexOf(",") + 3) 'Totale Iva Fiva 2
                     If UBound(Split(Aliquota2Iva, ",")) = 1 Then
                         If Uni3.LastIndexOf(",") = Uni3.Length - 2 Then
                             rari = 10
@@ -365,7 +367,7 @@ Partial Public Class ModFattura
                     End If
                     e.Graphics.DrawString((Aliquota2Iva & Pari), font2, Brushes.Black, 300 - (Int(Uni3.ToString.Length) * 5) + rari, 895)
 
-                    Uni4 = FIVA3imponibile.ToString.Substring(0, FIVA3imponibile.ToString.IndexOf(",") + 2) 'Totale Imponibile Fiva 3
+                    Uni4 = Microsoft.VisualBasic.Left(FIVA3imponibile.ToString, FIVA3imponibile.ToString.IndexOf(",") + 3) 'Totale Imponibile Fiva 3
                     If UBound(Split(FIVA3imponibile, ",")) = 1 Then
                         If Uni4.LastIndexOf(",") = Uni4.Length - 2 Then
                             rari = 10
@@ -384,7 +386,7 @@ Partial Public Class ModFattura
                     e.Graphics.DrawString((FIVA3imponibile & Pari), font2, Brushes.Black, 210 - (Int(Uni4.ToString.Length) * 5) + rari, 917)
                     Aliquota3Iva = (FIVA3imponibile - FIIvaTotale3) / 100 * FIVA3
                     Aliquota3Iva = Math.Round(Aliquota3Iva, 2, MidpointRounding.AwayFromZero)
-                    Uni5 = Aliquota3Iva.ToString.Substring(0, Aliquota3Iva.ToString.IndexOf(",") + 2) 'Totale Iva Fiva 3
+                    Uni5 = Microsoft.VisualBasic.Left(Aliquota3Iva.ToString, Aliquota3Iva.ToString.IndexOf(",") + 3) 'Totale Iva Fiva 3
                     If UBound(Split(Aliquota3Iva, ",")) = 1 Then
                         If Uni5.LastIndexOf(",") = Uni5.Length - 2 Then
                             rari = 10
@@ -401,7 +403,7 @@ Partial Public Class ModFattura
                     End If
                     e.Graphics.DrawString((Aliquota3Iva & Pari), font2, Brushes.Black, 300 - (Int(Uni5.ToString.Length) * 5) + rari, 917)
 
-                    Uni = FIVA4imponibile.ToString.Substring(0, FIVA4imponibile.ToString.IndexOf(",") + 2) 'Totale Imponibile Fiva 4
+                    Uni = Microsoft.VisualBasic.Left(FIVA4imponibile.ToString, FIVA4imponibile.ToString.IndexOf(",") + 3) 'Totale Imponibile Fiva 4
                     If UBound(Split(Uni, ",")) = 1 Then
                         If Uni.LastIndexOf(",") = Uni.Length - 2 Then
                             rari = 10
@@ -420,7 +422,7 @@ Partial Public Class ModFattura
                     e.Graphics.DrawString((FIVA4imponibile & Pari), font2, Brushes.Black, 210 - (Int(Uni.ToString.Length) * 5) + rari, 939)
                     Aliquota4Iva = (FIVA4imponibile - FIIvaTotale4) / 100 * FIVA4
                     Aliquota4Iva = Math.Round(Aliquota4Iva, 2, MidpointRounding.AwayFromZero)
-                    Uni1 = Aliquota4Iva.ToString.Substring(0, Aliquota4Iva.ToString.IndexOf(",") + 2) 'Totale Iva Fiva 4
+                    Uni1 = Microsoft.VisualBasic.Left(Aliquota4Iva.ToString, Aliquota4Iva.ToString.IndexOf(",") + 3) 'Totale Iva Fiva 4
                     If UBound(Split(Aliquota4Iva, ",")) = 1 Then
                         If Uni1.LastIndexOf(",") = Uni1.Length - 2 Then
                             rari = 10
@@ -441,7 +443,7 @@ Partial Public Class ModFattura
             ' Replaces the running total from the loop with the sum of the four rate buckets, so
             ' rows with other rates are left out.
             FIIvaTotale = FIIvaTotale1 + FIIvaTotale2 + FIIvaTotale3 + FIIvaTotale4
-            Uni4 = FIIvaTotale.ToString.Substring(0, FIIvaTotale.ToString.IndexOf(",") + 2)
+            Uni4 = Microsoft.VisualBasic.Left(FIIvaTotale.ToString, FIIvaTotale.ToString.IndexOf(",") + 3)
             If UBound(Split(FIIvaTotale, ",")) = 1 Then
                 If Uni4.LastIndexOf(",") = Uni4.Length - 2 Then
                     rari = 10
@@ -459,7 +461,7 @@ Partial Public Class ModFattura
             e.Graphics.DrawString((FIIvaTotale & Pari), font2, Brushes.Black, 250 - (Int(Uni4.ToString.Length) * 5) + rari, 807)
 
             Tot2 = FIVA1imponibile + FIVA2imponibile + FIVA3imponibile + FIVA4imponibile
-            Imp1 = Tot2.ToString.Substring(0, Tot2.ToString.IndexOf(",") + 2)
+            Imp1 = Microsoft.VisualBasic.Left(Tot2.ToString, Tot2.ToString.IndexOf(",") + 3)
             If UBound(Split(Tot2, ",")) = 1 Then
                 If Imp1.LastIndexOf(",") = Imp1.Length - 2 Then
                     rari = 10
@@ -478,7 +480,7 @@ Partial Public Class ModFattura
 
             '****** DDT *******
             ImpDDT = (Tot2 - FIIvaTotale) + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
-            Imp2 = ImpDDT.ToString.Substring(0, Imp2.ToString.IndexOf(",") + 2)
+            Imp2 = Microsoft.VisualBasic.Left(ImpDDT.ToString, ImpDDT.ToString.IndexOf(",") + 3)
             If UBound(Split(ImpDDT, ",")) = 1 Then
                 If Imp2.LastIndexOf(",") = Imp2.Length - 2 Then
                     rari = 10
@@ -496,7 +498,7 @@ Partial Public Class ModFattura
             e.Graphics.DrawString((ImpDDT & Pari), font2, Brushes.Black, 700 - (Int(ImpDDT.ToString.Length) * 5) + rari, 807)
 
             Tot2 = Aliquota1Iva + Aliquota2Iva + Aliquota3Iva + Aliquota4Iva
-            Imp1 = Tot2.ToString.Substring(0, Tot2.ToString.IndexOf(",") + 2)
+            Imp1 = Microsoft.VisualBasic.Left(Tot2.ToString, Tot2.ToString.IndexOf(",") + 3)
             If UBound(Split(Tot2, ",")) = 1 Then
                 If Imp1.LastIndexOf(",") = Imp1.Length - 2 Then
                     rari = 10
@@ -591,8 +593,8 @@ Partial Public Class ModFattura
             NumPagParziale = 1
             NumeroRighe = DataGridView1.Rows.Count
             ' Page count for the next print run. Example: 40 rows gives Int(2.99) = 2 and 41 rows
-            ' gives Int(3.04) = 3. Zero rows gives 0.
-            NumPagine = Int(1 + ((DataGridView1.Rows.Count / 20) - 0.01))
+            ' gives Int(3.04) = 3. Zero rows gives 1.
+            NumPagine = Math.Max(1, Int(1 + ((DataGridView1.Rows.Count / 20) - 0.01)))
             RIGHEfatte = 0
         Else
             ' Asks the print system for another page. This handler runs again with the next page
@@ -609,5 +611,13 @@ FINE:
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", (Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - " & "Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf))
         End If
+        If rd IsNot Nothing AndAlso Not rd.IsClosed Then rd.Close()
+        If rd1 IsNot Nothing AndAlso Not rd1.IsClosed Then rd1.Close()
+        font1.Dispose()
+        font2.Dispose()
+        fontPiva.Dispose()
+        font3.Dispose()
+        font4.Dispose()
+        fontNome.Dispose()
     End Sub
 End Class
