@@ -65,10 +65,12 @@ Partial Public Class ModFattura
         objDataReader2.Read()
         ' If the logo file exists, a compact 7pt header is drawn under the logo. Otherwise a
         ' larger 11pt header starts at the top of the page instead.
-        Dim LogoImage As String = objDataReader2.Item(10)
+        Dim LogoImage As String = objDataReader2.Item(10).ToString
 
         If System.IO.File.Exists(LogoImage) Then
-            e.Graphics.DrawImage(Bitmap.FromFile(LogoImage), 40, 10, 200, 100)
+            Dim LogoBmp As Image = Bitmap.FromFile(LogoImage)
+            e.Graphics.DrawImage(LogoBmp, 40, 10, 200, 100)
+            LogoBmp.Dispose()
             RagSociale = objDataReader2.Item(1).ToString
             e.Graphics.DrawString(RagSociale, ft_8_B, Brushes.Black, 40, 111)
             RagSociale = objDataReader2.Item(2).ToString & "   N° " & objDataReader2.Item(3).ToString
@@ -214,8 +216,8 @@ Partial Public Class ModFattura
                 Else
                     Dim RigheTestoLungo As Integer
                     ' A long description is cut into 35-character chunks. For example, 80
-                    ' characters gives Int(2.22)+1=3 lines: 0-34, 35-69 and 70-79.
-                    RigheTestoLungo = Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 36) + 1
+                    ' characters gives Int(2.29)+1=3 lines: 0-34, 35-69 and 70-79.
+                    RigheTestoLungo = Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 35) + 1
                     Dim amount As Integer = 0
                     For H As Integer = 0 To RigheTestoLungo - 1
                         If DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length > (H + 1) * 35 Then
@@ -308,7 +310,7 @@ Partial Public Class ModFattura
                     ' This string is used only to measure width and assumes "," is the culture's
                     ' decimal separator. Double.ToString drops trailing zeros, e.g. 12.5 gives
                     ' "12,5", padded below to "12,50".
-                    FIVA1_TOT_STR = FIVA1_TOT.ToString.Substring(0, FIVA1_TOT.ToString.IndexOf(",") + 2)
+                    FIVA1_TOT_STR = DueDecimali(FIVA1_TOT.ToString)
                     ' With one decimal, "0" is appended and the text shifts 10. With the comma
                     ' last, "00" is appended and it shifts 20. With no comma, ",00" is appended.
                     If UBound(Split(FIVA1_TOT, ",")) = 1 Then
@@ -331,7 +333,7 @@ Partial Public Class ModFattura
                     e.Graphics.DrawString(TOT_Scorporo1 & ",00", ft_12, Brushes.Black, 300 - Int(TOT_Scorporo1.ToString.Length) * 5 + Aggiustamento, 873)
 
 
-                    FIVA2_TOT_STR = FIVA2_TOT.ToString.Substring(0, FIVA2_TOT.ToString.IndexOf(",") + 2)
+                    FIVA2_TOT_STR = DueDecimali(FIVA2_TOT.ToString)
                     If UBound(Split(FIVA2_TOT, ",")) = 1 Then
                         If FIVA2_TOT_STR.LastIndexOf(",") = FIVA2_TOT_STR.Length - 2 Then
                             Aggiustamento = 10 : Div = "0"
@@ -351,7 +353,7 @@ Partial Public Class ModFattura
                     ' The VAT per rate is (total - cell 7 sum) / 100 * rate, rounded half away
                     ' from zero to cents, e.g. (122-0)/100*22 = 26,84.
                     TOT_Scorporo2 = Round(TOT_Scorporo2, 2, MidpointRounding.AwayFromZero)
-                    TOT_Scorporo2_STR = TOT_Scorporo2.ToString.Substring(0, TOT_Scorporo2.ToString.IndexOf(",") + 2)
+                    TOT_Scorporo2_STR = DueDecimali(TOT_Scorporo2.ToString)
                     If UBound(Split(TOT_Scorporo2, ",")) = 1 Then
                         If TOT_Scorporo2_STR.LastIndexOf(",") = TOT_Scorporo2_STR.Length - 2 Then
                             Aggiustamento = 10 : Div = "0"
@@ -365,7 +367,7 @@ Partial Public Class ModFattura
                     End If
                     e.Graphics.DrawString(TOT_Scorporo2 & Div, ft_12, Brushes.Black, 300 - Int(TOT_Scorporo2_STR.ToString.Length) * 5 + Aggiustamento, 895)
 
-                    FIVA3_TOT_STR = FIVA3_TOT.ToString.Substring(0, FIVA3_TOT.ToString.IndexOf(",") + 2)
+                    FIVA3_TOT_STR = DueDecimali(FIVA3_TOT.ToString)
                     If UBound(Split(FIVA3_TOT, ",")) = 1 Then
                         If FIVA3_TOT_STR.LastIndexOf(",") = FIVA3_TOT_STR.Length - 2 Then
                             Aggiustamento = 10 : Div = "0"
@@ -382,7 +384,7 @@ Partial Public Class ModFattura
                     'Scorporo
                     TOT_Scorporo3 = (FIVA3_TOT - IMP_IVA3) / 100 * FIVA3
                     TOT_Scorporo3 = Round(TOT_Scorporo3, 2, MidpointRounding.AwayFromZero)
-                    TOT_Scorporo3_STR = TOT_Scorporo3.ToString.Substring(0, TOT_Scorporo3.ToString.IndexOf(",") + 2)
+                    TOT_Scorporo3_STR = DueDecimali(TOT_Scorporo3.ToString)
                     If UBound(Split(TOT_Scorporo3, ",")) = 1 Then
                         If TOT_Scorporo3_STR.LastIndexOf(",") = TOT_Scorporo3_STR.Length - 2 Then
                             Aggiustamento = 10 : Div = "0"
@@ -396,7 +398,7 @@ Partial Public Class ModFattura
                     End If
                     e.Graphics.DrawString(TOT_Scorporo3 & Div, ft_12, Brushes.Black, 300 - Int(TOT_Scorporo3_STR.ToString.Length) * 5 + Aggiustamento, 917)
 
-                    FIVA4_TOT_STR = FIVA4_TOT.ToString.Substring(0, FIVA4_TOT.ToString.IndexOf(",") + 2)
+                    FIVA4_TOT_STR = DueDecimali(FIVA4_TOT.ToString)
                     If UBound(Split(FIVA4_TOT_STR, ",")) = 1 Then
                         If FIVA4_TOT_STR.LastIndexOf(",") = FIVA4_TOT_STR.Length - 2 Then
                             Aggiustamento = 10 : Div = "0"
@@ -413,7 +415,7 @@ Partial Public Class ModFattura
                     'Scorporo
                     TOT_Scorporo4 = (FIVA4_TOT - IMP_IVA4) / 100 * FIVA4
                     TOT_Scorporo4 = Round(TOT_Scorporo4, 2, MidpointRounding.AwayFromZero)
-                    TOT_Scorporo4_STR = TOT_Scorporo4.ToString.Substring(0, TOT_Scorporo4.ToString.IndexOf(",") + 2)
+                    TOT_Scorporo4_STR = DueDecimali(TOT_Scorporo4.ToString)
                     If UBound(Split(TOT_Scorporo4, ",")) = 1 Then
                         If TOT_Scorporo4_STR.LastIndexOf(",") = TOT_Scorporo4_STR.Length - 2 Then
                             Aggiustamento = 10 : Div = "0"
@@ -433,7 +435,7 @@ Partial Public Class ModFattura
             IMP_IVA_TOT = IMP_IVA1 + IMP_IVA2 + IMP_IVA3 + IMP_IVA4
             ' IMP_IVA_TOT is recomputed from the four rate buckets only, so rows with any other
             ' rate are left out of the printed figure.
-            IMP_IVA_TOT_STR = IMP_IVA_TOT.ToString.Substring(0, IMP_IVA_TOT.ToString.IndexOf(",") + 2)
+            IMP_IVA_TOT_STR = DueDecimali(IMP_IVA_TOT.ToString)
             If UBound(Split(IMP_IVA_TOT, ",")) = 1 Then
                 If IMP_IVA_TOT_STR.LastIndexOf(",") = IMP_IVA_TOT_STR.Length - 2 Then
                     Aggiustamento = 10 : Div = "0"
@@ -449,7 +451,7 @@ Partial Public Class ModFattura
 
             ' Declared as Object, so the string calls below are late-bound on a boxed Double.
             TOT_Fattura = FIVA1_TOT + FIVA2_TOT + FIVA3_TOT + FIVA4_TOT
-            TOT_Fattura_STR = TOT_Fattura.ToString.Substring(0, TOT_Fattura.ToString.IndexOf(",") + 2)
+            TOT_Fattura_STR = DueDecimali(TOT_Fattura.ToString)
             If UBound(Split(TOT_Fattura, ",")) = 1 Then
                 If TOT_Fattura_STR.LastIndexOf(",") = TOT_Fattura_STR.Length - 2 Then
                     Aggiustamento = 10 : Div = "0"
@@ -464,10 +466,10 @@ Partial Public Class ModFattura
             e.Graphics.DrawString(TOT_Fattura & Div, ft_12, Brushes.Black, 90 - Int(TOT_Fattura_STR.ToString.Length) * 5 + Aggiustamento, 807)
 
 
-            ' Multiplying by 1 forces the text boxes to convert to numbers. An empty or
-            ' non-numeric box raises and goes to L2.
-            Imponibile_TOT = TOT_Fattura - IMP_IVA_TOT + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
-            Imponibile_TOT_STR = Imponibile_TOT.ToString.Substring(0, Imponibile_TOT_STR.ToString.IndexOf(",") + 2)
+            ' Multiplying by 1 forces the text boxes to convert to numbers. An empty box counts
+            ' as zero; a non-numeric box raises and goes to L2.
+            Imponibile_TOT = TOT_Fattura - IMP_IVA_TOT + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            Imponibile_TOT_STR = DueDecimali(Imponibile_TOT.ToString)
             If UBound(Split(Imponibile_TOT, ",")) = 1 Then
                 If Imponibile_TOT_STR.LastIndexOf(",") = Imponibile_TOT_STR.Length - 2 Then
                     Aggiustamento = 10 : Div = "0"
@@ -482,7 +484,7 @@ Partial Public Class ModFattura
             e.Graphics.DrawString(Imponibile_TOT & Div, ft_12, Brushes.Black, 700 - Int(Imponibile_TOT.ToString.Length) * 5 + Aggiustamento, 807)
 
             TOT_IVA = TOT_Scorporo1 + TOT_Scorporo2 + TOT_Scorporo3 + TOT_Scorporo4
-            TOT_IVA_STR = TOT_IVA.ToString.Substring(0, TOT_IVA.ToString.IndexOf(",") + 2)
+            TOT_IVA_STR = DueDecimali(TOT_IVA.ToString)
             If UBound(Split(TOT_IVA, ",")) = 1 Then
                 If TOT_IVA_STR.LastIndexOf(",") = TOT_IVA_STR.Length - 2 Then
                     Aggiustamento = 10 : Div = "0"
@@ -557,7 +559,7 @@ Partial Public Class ModFattura
             Next
             ' The pages are Int(1 + lines/perPage - 0.01), so an exact multiple adds no extra
             ' page: 40 lines at 20 per page gives 2, and 41 gives 3.
-            NumPagine = Int(1 + (NumeroRighe / RigheAssegnatePerPagina - 0.01))
+            NumPagine = Math.Max(1, Int(1 + (NumeroRighe / RigheAssegnatePerPagina - 0.01)))
             RIGHEfatte = 0
             RigaI = 0
         Else
@@ -578,6 +580,14 @@ L2:
             ' zero-padded, so 9:07 is written 9:7.
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
         End If
+        If objDataReader1 IsNot Nothing AndAlso Not objDataReader1.IsClosed Then objDataReader1.Close()
+        If objDataReader2 IsNot Nothing AndAlso Not objDataReader2.IsClosed Then objDataReader2.Close()
+        ft_14.Dispose()
+        ft_12.Dispose()
+        ft_12_B.Dispose()
+        ft_10.Dispose()
+        ft_20_B.Dispose()
+        ft_8_B.Dispose()
     End Sub
     Dim NumPagParziale As Integer = 1
     Dim RigaI As Integer
@@ -645,11 +655,12 @@ L2:
     ''' </summary>
     Private Sub RiempicomboIVA(ByVal IDF As Integer)
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+        Dim rs As OleDbDataReader = Nothing
         Try
             Dim sql As String = "SELECT iva1,iva2,iva3,iva4 FROM IvaFatture WHERE IDfattura=?"
             Dim objcmd As New OleDbCommand(sql, objConnection)
             objcmd.Parameters.AddWithValue("?", IDF)
-            Dim rs As OleDbDataReader = objcmd.ExecuteReader()
+            rs = objcmd.ExecuteReader()
             rs.Read()
             FIVA1 = rs.Item(0)
             FIVA2 = rs.Item(1)
@@ -657,6 +668,7 @@ L2:
             FIVA4 = rs.Item(3)
             rs.Close()
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             FIVA1 = Principale.IVA1.Text
             FIVA2 = Principale.IVA2.Text
             FIVA3 = Principale.IVA3.Text
@@ -786,7 +798,7 @@ L2:
                     DataGridView1.Rows(k).Cells(6).Value = aliquota
                 End If
                 DataGridView1.Rows(k).Cells(7).Value = RigheRD(7)
-                If Int(sconto) <> 0 Then
+                If sconto <> 0 Then
                     DataGridView1.Rows(k).Cells(8).Value = Math.Round(((prezzo + (prezzo - sconto / quantita) * aliquota / 100) * quantita) - sconto, 2, MidpointRounding.AwayFromZero)
                 Else
                     DataGridView1.Rows(k).Cells(8).Value = Math.Round(prezzo + (prezzo * (aliquota / 100)) - sconto, 2, MidpointRounding.AwayFromZero) * quantita
@@ -816,8 +828,14 @@ L2:
         End If
 FINE:
         If Err.Number <> 0 Then
+            If FatturaRD IsNot Nothing AndAlso Not FatturaRD.IsClosed Then FatturaRD.Close()
             MsgBox("Unexpected error" + Err.Number.ToString + " in Form " + Me.Name.ToString + Chr(13) + Chr(10) + "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath() + "\Error.log", DateTime.Now.Day.ToString + "/" + DateTime.Now.Month.ToString + "/" + DateTime.Now.Year.ToString + " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " + Me.Name.ToString + " - Descrizione Tecnica: " + Err.Description + vbNewLine)
         End If
     End Sub
+
+    Private Function DueDecimali(ByVal Valore As String) As String
+        If Valore.IndexOf(",") < 0 Then Return Valore.Substring(0, 1)
+        Return Valore.Substring(0, Min(Valore.Length, Valore.IndexOf(",") + 3))
+    End Function
 End Class
