@@ -203,7 +203,7 @@ Partial Public Class ModFatturaR
                     ' Line count for a wrapped description: 72 characters gives Int(2) + 1 = 3
                     ' lines of 35, 35 and 2 characters.
                     Dim numacap As Integer =
-                    Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 36) + 1
+                    Int((DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length - 1) / 35) + 1
                     Dim piede2 As Integer = 0
                     For jj = 0 To numacap - 1
                         ' A full 35-character chunk is printed only when text continues past it;
@@ -328,7 +328,7 @@ Partial Public Class ModFatturaR
                     Sab1 = VV.ToString.Substring(0, VV.ToString.IndexOf(",") + 2)
                     If UBound(Split(VV, ",")) = 1 Then
 
-                        If Sab1.LastIndexOf(",") = Sab1.Length - 2 Then
+                        If VV.ToString.LastIndexOf(",") = VV.ToString.Length - 2 Then
                             X = 10
                             Stamp3 = "0"
                         ElseIf Sab1.LastIndexOf(",") = Sab1.Length - 1 Then
@@ -358,7 +358,7 @@ Partial Public Class ModFatturaR
 
                     Sab = VA.ToString.Substring(0, VA.ToString.IndexOf(",") + 2)
                     If UBound(Split(VA, ",")) = 1 Then
-                        If Sab.LastIndexOf(",") = Sab.Length - 2 Then
+                        If VA.ToString.LastIndexOf(",") = VA.ToString.Length - 2 Then
                             X = 10
                             Stamp3 = "0"
                         ElseIf Sab.LastIndexOf(",") = Sab.Length - 1 Then
@@ -387,7 +387,7 @@ Partial Public Class ModFatturaR
                     Str1 = IMP2.ToString.Substring(0, IMP2.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(IMP2, ",")) = 1 Then
-                        If Str1.LastIndexOf(",") = Str1.Length - 2 Then
+                        If IMP2.ToString.LastIndexOf(",") = IMP2.ToString.Length - 2 Then
                             X = 10
                             Stamp3 = "0"
                         ElseIf Str1.LastIndexOf(",") = Str1.Length - 1 Then
@@ -408,7 +408,7 @@ Partial Public Class ModFatturaR
 
                     Str2 = VE.ToString.Substring(0, VE.ToString.IndexOf(",") + 2)
                     If UBound(Split(VE, ",")) = 1 Then
-                        If Str2.LastIndexOf(",") = Str2.Length - 2 Then
+                        If VE.ToString.LastIndexOf(",") = VE.ToString.Length - 2 Then
                             X = 10
                             Stamp3 = "0"
                         ElseIf Str2.LastIndexOf(",") = Str2.Length - 1 Then
@@ -434,7 +434,7 @@ Partial Public Class ModFatturaR
                     Str3 = IMP3.ToString.Substring(0, IMP3.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(IMP3, ",")) = 1 Then
-                        If Str3.LastIndexOf(",") = Str3.Length - 2 Then
+                        If IMP3.ToString.LastIndexOf(",") = IMP3.ToString.Length - 2 Then
                             X = 10
                             Stamp3 = "0"
                         ElseIf Str3.LastIndexOf(",") = Str3.Length - 1 Then
@@ -456,7 +456,7 @@ Partial Public Class ModFatturaR
                     Str4 = VI.ToString.Substring(0, VI.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(Str4, ",")) = 1 Then
-                        If Str4.LastIndexOf(",") = Str4.Length - 2 Then
+                        If VI.ToString.LastIndexOf(",") = VI.ToString.Length - 2 Then
                             X = 10
                             Stamp3 = "0"
                         ElseIf Str4.LastIndexOf(",") = Str4.Length - 1 Then
@@ -483,7 +483,7 @@ Partial Public Class ModFatturaR
 
                     Str5 = IMP4.ToString.Substring(0, IMP4.ToString.IndexOf(",") + 2)
                     If UBound(Split(IMP4, ",")) = 1 Then
-                        If Str5.LastIndexOf(",") = Str5.Length - 2 Then
+                        If IMP4.ToString.LastIndexOf(",") = IMP4.ToString.Length - 2 Then
                             X = 10
                             Stamp3 = "0"
                         ElseIf Str5.LastIndexOf(",") = Str5.Length - 1 Then
@@ -511,7 +511,7 @@ Partial Public Class ModFatturaR
 
             Str6 = TM.ToString.Substring(0, TM.ToString.IndexOf(",") + 2)
             If UBound(Split(TM, ",")) = 1 Then
-                If Str6.LastIndexOf(",") = Str6.Length - 2 Then
+                If TM.ToString.LastIndexOf(",") = TM.ToString.Length - 2 Then
                     X = 10
                     Stamp3 = "0"
                 ElseIf Str6.LastIndexOf(",") = Str6.Length - 1 Then
@@ -534,7 +534,7 @@ Partial Public Class ModFatturaR
             RT = VV + VA + VE + VI
             Str7 = RT.ToString.Substring(0, RT.ToString.IndexOf(",") + 2)
             If UBound(Split(RT, ",")) = 1 Then
-                If Str7.LastIndexOf(",") = Str7.Length - 2 Then
+                If RT.ToString.LastIndexOf(",") = RT.ToString.Length - 2 Then
                     X = 10
                     Stamp3 = "0"
                 ElseIf Str7.LastIndexOf(",") = Str7.Length - 1 Then
@@ -559,7 +559,7 @@ Partial Public Class ModFatturaR
             RT1 = RT - TM + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
             Str8 = RT1.ToString.Substring(0, RT1.ToString.IndexOf(",") + 2)
             If UBound(Split(RT1, ",")) = 1 Then
-                If Str8.LastIndexOf(",") = Str8.Length - 2 Then
+                If RT1.ToString.LastIndexOf(",") = RT1.ToString.Length - 2 Then
                     X = 10
                     Stamp3 = "0"
                 ElseIf Str8.LastIndexOf(",") = Str8.Length - 1 Then
@@ -583,7 +583,7 @@ Partial Public Class ModFatturaR
             RT2 = IMP1 + IMP2 + IMP3 + IMP4
             Stamp1 = RT2.ToString.Substring(0, RT2.ToString.IndexOf(",") + 2)
             If UBound(Split(RT2, ",")) = 1 Then
-                If Stamp1.LastIndexOf(",") = Stamp1.Length - 2 Then
+                If RT2.ToString.LastIndexOf(",") = RT2.ToString.Length - 2 Then
                     X = 10
                     Stamp3 = "0"
                 ElseIf Stamp1.LastIndexOf(",") = Stamp1.Length - 1 Then
@@ -703,6 +703,8 @@ Partial Public Class ModFatturaR
         GoTo Stop_Err
 
 L2:
+        If rsfa IsNot Nothing AndAlso Not rsfa.IsClosed Then rsfa.Close()
+        If rFT IsNot Nothing AndAlso Not rFT.IsClosed Then rFT.Close()
         ' After an error HasMorePages stays at its default False, so printing stops on this page
         ' and the page counters are not reset.
         If Err.Number Then
@@ -725,6 +727,8 @@ L2:
         End If
 
 Stop_Err:
+        Carattere.Dispose() : Carattere2.Dispose() : Carattere3.Dispose()
+        Carattere4.Dispose() : Carattere5.Dispose() : Carattere6.Dispose()
     End Sub
 
 End Class
