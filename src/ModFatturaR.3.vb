@@ -268,8 +268,9 @@ Err_Handler:
         On Error Resume Next
         Dim importoriga As Double = CDbl(TextBox14.Text)
         Dim uncosto As Double = CDbl(TextBox12.Text)
+        Dim costoriga As Double = (uncosto * CDbl(TextBox10.Text)) * 1
         'TASTO INSERISCI
-        If Me.TextBox10.Text <> "" And Me.TextBox11.Text <> "" And Me.TextBox12.Text <> "" And Me.TextBox14.Text <> "" And Me.ComboBox2.Text <> "" And Me.ComboBox3.Text <> "" And (importoriga <= uncosto Or uncosto < 0) Then
+        If Me.TextBox10.Text <> "" And Me.TextBox11.Text <> "" And Me.TextBox12.Text <> "" And Me.TextBox14.Text <> "" And Me.ComboBox2.Text <> "" And Me.ComboBox3.Text <> "" And (importoriga <= costoriga Or costoriga < 0) Then
             Me.Button5.Enabled = True
         Else
             Me.Button5.Enabled = False
@@ -303,10 +304,14 @@ Err_Handler:
         End If
         ' inserisciriga has to run first, because aggiornatotali and sistemadecimali both work on
         ' the last grid row. Totals are added while the cells still hold numbers, and only then
-        ' does padding write them back as text.
+        ' does padding write them back as text. A line that fails is taken off again by
+        ' inserisciriga, and then nothing is added to the totals.
+        Dim righe As Integer = DataGridView1.Rows.Count
         inserisciriga()
-        aggiornatotali()
-        sistemadecimali()
+        If DataGridView1.Rows.Count > righe Then
+            aggiornatotali()
+            sistemadecimali()
+        End If
         Me.Button2.Visible = False
     End Sub
     ''' <summary>
@@ -421,19 +426,19 @@ Err_Handler:
         Dim posiva As Integer = 0
         Dim selectIVA As String = ComboBox3.Text
         Select Case selectIVA
-            ' ComboBox3 text is compared with integer rates, so it has to convert to a number.
+            ' ComboBox3 text is compared with the integer rates written as text.
             ' posiva picks DataGridView2 row 0 to 3. Text that matches none of FIVA1 to FIVA4
             ' leaves posiva at 0, and the amounts then go to row 0.
-            Case FIVA1
+            Case CStr(FIVA1)
                 posiva = 0
                 Dim tmpIVA As String = FIVA1
-            Case FIVA2
+            Case CStr(FIVA2)
                 posiva = 1
                 Dim tmpIVA As String = FIVA2
-            Case FIVA3
+            Case CStr(FIVA3)
                 posiva = 2
                 Dim tmpIVA As String = FIVA3
-            Case FIVA4
+            Case CStr(FIVA4)
                 posiva = 3
                 Dim tmpIVA As String = FIVA4
         End Select
