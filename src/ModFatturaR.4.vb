@@ -10,6 +10,7 @@ Partial Public Class ModFatturaR
     '---------------------------------
     Private Sub inserisciriga()
 
+        Dim righe As Integer = DataGridView1.Rows.Count
         On Error GoTo Errore1
         DataGridView1.Rows.Add(1)
         Dim a As Object
@@ -46,9 +47,8 @@ Partial Public Class ModFatturaR
         DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value = (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value)
         Dim imponibile As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value - DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value
 
-        ' Only the integer part of the discount is tested, so a discount below 1 (e.g. 0,50) takes
-        ' the Else branch.
-        If Int(TextBox14.Text) <> 0 Then
+        ' Any discount other than zero, also one below 1 (e.g. 0,50), takes this branch.
+        If (1 * TextBox14.Text) <> 0 Then
 
             Dim tot_prezzo As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(9).Value
             Dim sconto As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value
@@ -66,16 +66,16 @@ Partial Public Class ModFatturaR
             DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(8).Value = prezTOT
         Else
             Double.TryParse(TextBox12.Text, prez)
-            prez = Math.Round(prez, 3, MidpointRounding.AwayFromZero).ToString & a
-            ' Here cell 7 is subtracted from each unit's gross price before multiplying by
-            ' quantity. Example: price 10, rate 22, discount 0, qty 3 gives round(10 + 2,2) * 3 =
-            ' 36,6.
+            prez = Math.Round(prez, 3, MidpointRounding.AwayFromZero)
+            ' Here the discount is zero, so the unit's gross price is multiplied by quantity.
+            ' Example: price 10, rate 22, qty 3 gives round(10 + 2,2) * 3 = 36,6.
             DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(8).Value = Math.Round(Math.Round(prez + (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(9).Value * (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value / 100)) - DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value, 2, MidpointRounding.AwayFromZero)
         End If
 
 Errore1:
         ' The label is reached on the normal path too, so the log is written only when Err is set.
         If Err.Number <> 0 Then
+            If DataGridView1.Rows.Count > righe Then DataGridView1.Rows.RemoveAt(DataGridView1.Rows.Count - 1)
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
         End If
@@ -185,7 +185,15 @@ Errore1:
     '---------------------------------
     Private Sub controlloartiva()
         ' The first line with rate "0" sets ARTIVA and shows the exemption controls, then stops.
-        ' With no lines the loop does not run and the previous state stays.
+        ' With no lines the controls are reset as when no line is exempt.
+        If DataGridView1.RowCount = 0 Then
+            ARTIVA = 0
+            ComboBox6.Enabled = True
+            ComboBox6.Visible = False
+            TextBox13.Visible = False
+            Label17.Visible = False
+            Label18.Visible = False
+        End If
         For i As Integer = 0 To DataGridView1.RowCount - 1
             If DataGridView1.Rows(i).Cells(6).Value = "0" Then
                 ARTIVA = 1
@@ -301,6 +309,7 @@ Errore1:
         reader.Close()
 Errore1:
         If Err.Number <> 0 Then
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
         End If
