@@ -118,6 +118,7 @@ Partial Public Class ModFatturaR
         myDataReader3.Read()
 
         Dim ESISTE1 = myDataReader3(0)
+        myDataReader3.Close()
 
 
         If ESISTE1 = 1 And CheckBox2.Checked = True Then
@@ -209,15 +210,13 @@ Partial Public Class ModFatturaR
             TextBox22.Text = TextBox22.Text.Replace("''", "'")
             TextBox18.Text = TextBox18.Text.Replace("''", "'")
         End If
-        'CANCELLA CONTENUTO FATTURA PRIMA DI REINSERIRLO
-        sql = "DELETE FROM ContenutoFatturaR WHERE Fattura=" & IDFATTURA & ""
-        adapter = New System.Data.OleDb.OleDbCommand(sql, objConnection).ExecuteScalar()
-
-
         'AGGIORNA TABELLA CONTENUTO FATTURE
+        ' Every line's INSERT is built before the old lines are deleted, so a line that cannot be
+        ' read (an empty cell) stops the save while the stored lines are still there.
         Dim DESCRIZIONE, CODICE, UNITA, PREZZOU, QUANTITA, IVA, PREZTOT As String
         Dim SCONTO As Double
         Dim TMPSCONTO As String
+        Dim righe As New List(Of String)
 
         For i = 0 To DataGridView1.RowCount - 1
             DESCRIZIONE = DataGridView1.Rows(i).Cells(3).Value
@@ -238,6 +237,12 @@ Partial Public Class ModFatturaR
             TMPSCONTO = Replace(TMPSCONTO, "'", "''")
             PREZTOT = Replace(PREZTOT, "'", "''")
             sql = "INSERT INTO ContenutoFatturaR (Fattura,Descrizione,Un,Quantità,PrezzoUni,AliquotaIVA,Sconto,CODICE,Prez3) VALUES (" & IDFATTURA & ",'" & DESCRIZIONE & "','" & UNITA & "','" & QUANTITA & "','" & PREZZOU & "','" & SCONTO & "','" & TMPSCONTO & "','" & CODICE & "','" & PREZTOT & "')"
+            righe.Add(sql)
+        Next
+        'CANCELLA CONTENUTO FATTURA PRIMA DI REINSERIRLO
+        sql = "DELETE FROM ContenutoFatturaR WHERE Fattura=" & IDFATTURA & ""
+        adapter = New System.Data.OleDb.OleDbCommand(sql, objConnection).ExecuteScalar()
+        For Each sql In righe
             adapter = New System.Data.OleDb.OleDbCommand(sql, objConnection).ExecuteScalar()
         Next
         'REGISTRAZIONE FATTURA
@@ -252,6 +257,7 @@ Partial Public Class ModFatturaR
         myDataReader3.Close()
 Err:
         If Err.Number <> 0 Then
+            If myDataReader IsNot Nothing AndAlso Not myDataReader.IsClosed Then myDataReader.Close()
             MsgBox("Unexpected error" + Err.Number.ToString + " in Form " + Me.Name.ToString + vbCrLf + "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
 
@@ -265,8 +271,8 @@ Err:
     End Sub
 
     Private Sub TextBox15_MouseClick(sender As Object, e As MouseEventArgs) Handles TextBox15.MouseClick
-        If TextBox12.Text = "0,00" Then
-            TextBox12.Text = ""
+        If TextBox15.Text = "0,00" Then
+            TextBox15.Text = ""
         End If
     End Sub
 
@@ -277,8 +283,8 @@ Err:
     End Sub
 
     Private Sub TextBox16_MouseClick(sender As Object, e As MouseEventArgs) Handles TextBox16.MouseClick
-        If TextBox12.Text = "0,00" Then
-            TextBox12.Text = ""
+        If TextBox16.Text = "0,00" Then
+            TextBox16.Text = ""
         End If
     End Sub
 
@@ -289,8 +295,8 @@ Err:
     End Sub
 
     Private Sub TextBox17_MouseClick(sender As Object, e As MouseEventArgs) Handles TextBox17.MouseClick
-        If TextBox12.Text = "0,00" Then
-            TextBox12.Text = ""
+        If TextBox17.Text = "0,00" Then
+            TextBox17.Text = ""
         End If
     End Sub
 
@@ -437,12 +443,13 @@ Err:
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
         End If
+        Dim myDataReaderiva As OleDb.OleDbDataReader = Nothing
         Try
 
 
             Dim sqliva As Object = "SELECT iva1,iva2,iva3,iva4 FROM IvaFattureR WHERE IDfattura=" & IDF & ""
             Dim commandiva As OleDb.OleDbCommand = New OleDb.OleDbCommand(sqliva, objConnection)
-            Dim myDataReaderiva As OleDb.OleDbDataReader = commandiva.ExecuteReader()
+            myDataReaderiva = commandiva.ExecuteReader()
             myDataReaderiva.Read()
             DataGridView2.Rows(0).Cells(1).Value = myDataReaderiva(0) & "%"
             DataGridView2.Rows(1).Cells(1).Value = myDataReaderiva(1) & "%"
@@ -452,6 +459,7 @@ Err:
             myDataReaderiva.Close()
 
         Catch ex As Exception
+            If myDataReaderiva IsNot Nothing Then myDataReaderiva.Close()
 
             DataGridView2.Rows(0).Cells(1).Value = FIVA1 & "%"
             DataGridView2.Rows(1).Cells(1).Value = FIVA2 & "%"
