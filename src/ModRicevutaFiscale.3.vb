@@ -21,9 +21,11 @@ Partial Public Class ModRicevutaFiscale
     Private Sub inserisciriga()
         On Error GoTo Fine
         Dim virgo As Object
-        ' The row is added before its cells are filled, so an error further down, such as CDbl on
-        ' an empty discount, leaves a partly filled row in the grid.
+        Dim aggiunta As Boolean = False
+        ' The row is added before its cells are filled; if an error occurs further down, such as
+        ' CDbl on an empty discount, the partly filled row is removed at Fine.
         DataGridView1.Rows.Add(1)
+        aggiunta = True
         ' Exactly one comma means the text already has decimals; otherwise ",00" is appended, so
         ' "12" shows as "12,00" and "12,5" stays as it is.
         If UBound(Split(TextBox12.Text, ",")) = 1 Then
@@ -61,9 +63,8 @@ Partial Public Class ModRicevutaFiscale
         ' Quantity times the two-decimal price, before discount and VAT: 3 * 2,50 = 7,5.
         DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value
         Dim staCellulainiziale As Double = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value - DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value
-        ' Int keeps only the whole part, so a discount such as 0,50 takes the second branch, not
-        ' this one.
-        If Int(TextBox14.Text) <> 0 Then
+        ' Any discount other than zero, also one such as 0,50, takes this branch.
+        If (1 * TextBox14.Text) <> 0 Then
             ' dove ....' calcolo quando presente in Rows
             Dim Arrov = CDbl(DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(9).Value)
             Dim Arrot = CDbl(DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value)
@@ -80,10 +81,9 @@ Partial Public Class ModRicevutaFiscale
         Else
             ' dove ....' calcolo quando NON presente in Rows
             Double.TryParse(TextBox12.Text, sleutel)
-            sleutel = Math.Round(sleutel, 3, MidpointRounding.AwayFromZero).ToString & virgo
-            ' In this branch the discount comes off one unit after VAT, and the result is
-            ' multiplied by the quantity: price 10, rate 22, discount 0,5, qty 2 gives (10 + 2,2 -
-            ' 0,5) * 2 = 23,4.
+            sleutel = Math.Round(sleutel, 3, MidpointRounding.AwayFromZero)
+            ' In this branch the discount is zero, so the unit price plus VAT is multiplied by the
+            ' quantity: price 10, rate 22, qty 2 gives (10 + 2,2) * 2 = 24,4.
             DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(8).Value = Math.Round(Math.Round(sleutel + (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(9).Value * (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value / 100)) - DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value, 2, MidpointRounding.AwayFromZero)
         End If
 ' Reached both after normal completion and after an error; only a non-zero Err.Number shows the
@@ -91,6 +91,7 @@ Partial Public Class ModRicevutaFiscale
 Fine:
 
         If Err.Number Then
+            If aggiunta Then DataGridView1.Rows.RemoveAt(DataGridView1.Rows.Count - 1)
             MsgBox("Unexpected error" + Err.Number.ToString + " in Form " + Me.Name.ToString + vbCrLf + "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath + "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " + Me.Name.ToString + " - Descrizione Tecnica: " + Err.Description + vbCrLf)
         End If
@@ -289,6 +290,7 @@ Fine:
 
 Fine:
         If Err.Number Then
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             MsgBox("Unexpected error" + Err.Number.ToString + " in Form " + Me.Name.ToString + vbCrLf + "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath + "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " + Me.Name.ToString + " - Descrizione Tecnica: " + Err.Description + vbCrLf)
         End If
