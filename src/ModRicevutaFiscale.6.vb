@@ -56,7 +56,9 @@ Partial Public Class ModRicevutaFiscale
         ' With a logo on disk, the letterhead goes in small print under the image. Without one, it
         ' goes in a larger font at the top.
         If System.IO.File.Exists(path) = True Then
-            e.Graphics.DrawImage(Image.FromFile(path), 40, 10, 200, 100)
+            Dim logo As Image = Image.FromFile(path)
+            e.Graphics.DrawImage(logo, 40, 10, 200, 100)
+            logo.Dispose()
             sPagamento = myReader(1).ToString
             e.Graphics.DrawString(sPagamento, myFont7_Bold, Brushes.Black, 40, 111)
             sPagamento = myReader(2).ToString & "   N° " & myReader(3).ToString
@@ -243,11 +245,11 @@ Partial Public Class ModRicevutaFiscale
                 'Aggiunto il 1-7-2015
                 If i = ENDC - 1 Then
                     'Imponibili 'sistemato x stampamiser 9/7/2017
-                    sImpCar1 = Imp1.ToString.Substring(0, Imp1.ToString.IndexOf(",") + 2)
+                    sImpCar1 = TagliaDueDecimali(Imp1.ToString)
                     ' Reached when i equals ENDC − 1, so the per-rate sums include every row up to
                     ' that one. The padding choice is read from sImpCar1, which is the amount cut
-                    ' to one decimal: "123,45" becomes "123,4". With no comma, IndexOf returns −1
-                    ' and only the first character is kept.
+                    ' to two decimals: "123,456" becomes "123,45". With no comma, the whole
+                    ' amount is kept.
                     If (UBound(Split(Imp1, ","))) = 1 Then
                         If sImpCar1.LastIndexOf(",") = sImpCar1.Length - 2 Then
                             Spazio = 10 : sDecimali = "0"
@@ -273,7 +275,7 @@ Partial Public Class ModRicevutaFiscale
                                           Brushes.Black, 300 - (Int(Vi1.ToString.Length) * 5) + Spazio, 873)
 
                     'Imponibili 2  - 'sistemato x stampamiser 9/7/2017
-                    sImpCar2 = Imp2.ToString.Substring(0, Imp2.ToString.IndexOf(",") + 2)
+                    sImpCar2 = TagliaDueDecimali(Imp2.ToString)
                     If (UBound(Split(Imp2, ","))) = 1 Then
                         If sImpCar2.LastIndexOf(",") = sImpCar2.Length - 2 Then
                             Spazio = 10 : sDecimali = "0"
@@ -295,7 +297,7 @@ Partial Public Class ModRicevutaFiscale
                     Vi2 = (Imp2 - Imposta2) / 100 * FIVA2
                     'Aggiunto per arrotondamento...15/01/2021
                     Vi2 = Math.Round(Vi2, 2, MidpointRounding.AwayFromZero)
-                    sImposta2 = Vi2.ToString.Substring(0, Vi2.ToString.IndexOf(",") + 2)
+                    sImposta2 = TagliaDueDecimali(Vi2.ToString)
                     If (UBound(Split(Vi2, ","))) = 1 Then
                         If sImposta2.LastIndexOf(",") = sImposta2.Length - 2 Then
                             Spazio = 10 : sDecimali = "0"
@@ -311,7 +313,7 @@ Partial Public Class ModRicevutaFiscale
                     e.Graphics.DrawString(Vi2 & sDecimali, myFont10,
                         Brushes.Black, 300 - (Int(sImposta2.ToString.Length) * 5) + Spazio, 895)
                     'Imponibili 3 Dovrebbe andare Bene cosi....'sistemato x stampamiser 9/7/2017
-                    sImpCar3 = Imp3.ToString.Substring(0, Imp3.ToString.IndexOf(",") + 2)
+                    sImpCar3 = TagliaDueDecimali(Imp3.ToString)
                     If (UBound(Split(Imp3, ","))) = 1 Then
                         If sImpCar3.LastIndexOf(",") = sImpCar3.Length - 2 Then
                             Spazio = 10 : sDecimali = "0"
@@ -333,7 +335,7 @@ Partial Public Class ModRicevutaFiscale
                     'Aggiunto per arrotondamento...15/01/2021
                     Vi3 = Math.Round(Vi3, 2, MidpointRounding.AwayFromZero)
 
-                    sImposta3 = Vi3.ToString.Substring(0, Vi3.ToString.IndexOf(",") + 2)
+                    sImposta3 = TagliaDueDecimali(Vi3.ToString)
                     If (UBound(Split(Vi3, ","))) = 1 Then
                         If sImposta3.LastIndexOf(",") = sImposta3.Length - 2 Then
                             Spazio = 10 : sDecimali = "0"
@@ -349,7 +351,7 @@ Partial Public Class ModRicevutaFiscale
                     e.Graphics.DrawString(Vi3 & sDecimali, myFont10,
                         Brushes.Black, 300 - (Int(sImposta3.ToString.Length) * 5) + Spazio, 917)
                     'serve per la stampamiser
-                    sImpCar4 = Imp4.ToString.Substring(0, Imp4.ToString.IndexOf(",") + 2)
+                    sImpCar4 = TagliaDueDecimali(Imp4.ToString)
                     '2 3 4 Righe di imponibili  - sistemato x stampamiser 9/7/2017
                     If (UBound(Split(sImpCar4, ","))) = 1 Then
                         If sImpCar4.LastIndexOf(",") = sImpCar4.Length - 2 Then
@@ -372,7 +374,7 @@ Partial Public Class ModRicevutaFiscale
                     'Aggiunto per arrotondamento...15/01/2021
                     Vi4 = Math.Round(Vi4, 2, MidpointRounding.AwayFromZero)
 
-                    sImposta4 = Vi4.ToString.Substring(0, Vi4.ToString.IndexOf(",") + 2)
+                    sImposta4 = TagliaDueDecimali(Vi4.ToString)
                     If (UBound(Split(Vi4, ","))) = 1 Then
                         If sImposta4.LastIndexOf(",") = sImposta4.Length - 2 Then
                             Spazio = 10 : sDecimali = "0"
@@ -392,7 +394,7 @@ Partial Public Class ModRicevutaFiscale
             Next
             'stampio le varie iva 
             ImpTot = Imposta + Imposta2 + Imposta3 + Imposta4
-            sImpTotale = ImpTot.ToString.Substring(0, ImpTot.ToString.IndexOf(",") + 2)
+            sImpTotale = TagliaDueDecimali(ImpTot.ToString)
             If (UBound(Split(ImpTot, ","))) = 1 Then
                 If sImpTotale.LastIndexOf(",") = sImpTotale.Length - 2 Then
                     Spazio = 10 : sDecimali = "0"
@@ -410,7 +412,7 @@ Partial Public Class ModRicevutaFiscale
 
             'stampio il totale imponibilami serve per  il resto    
             Dim TotImponibile As Object = Imp1 + Imp2 + Imp3 + Imp4
-            sImpVi1_2 = TotImponibile.ToString.Substring(0, TotImponibile.ToString.IndexOf(",") + 2)
+            sImpVi1_2 = TagliaDueDecimali(TotImponibile.ToString)
             If (UBound(Split(TotImponibile, ","))) = 1 Then
                 If sImpVi1_2.LastIndexOf(",") = sImpVi1_2.Length - 2 Then
                     Spazio = 10 : sDecimali = "0"
@@ -432,7 +434,7 @@ Partial Public Class ModRicevutaFiscale
             ' numbers, such as 0.
             Dim ContaResto As Double = (TotImponibile - ImpTot) + (CDbl(TextBox15.Text) * 1) + (CDbl(TextBox16.Text) * 1) + (CDbl(TextBox17.Text) * 1)
             'stampa ok...
-            sIVFtotale = ContaResto.ToString.Substring(0, sIVFtotale.ToString.IndexOf(",") + 2)
+            sIVFtotale = TagliaDueDecimali(ContaResto.ToString)
             If (UBound(Split(ContaResto, ","))) = 1 Then
                 If sIVFtotale.LastIndexOf(",") = sIVFtotale.Length - 2 Then
                     Spazio = 10 : sDecimali = "0"
@@ -452,7 +454,7 @@ Partial Public Class ModRicevutaFiscale
             Dim IvaTot As Double
             ' Vi1 is always 0, so this is the tax for rates 2 to 4.
             IvaTot = Vi1 + Vi2 + Vi3 + Vi4
-            sImposta1 = IvaTot.ToString.Substring(0, IvaTot.ToString.IndexOf(",") + 2)
+            sImposta1 = TagliaDueDecimali(IvaTot.ToString)
             If (UBound(Split(IvaTot, ","))) = 1 Then
                 If sImposta1.LastIndexOf(",") = sImposta1.Length - 2 Then
                     Spazio = 10 : sDecimali = "0"
@@ -554,6 +556,7 @@ Partial Public Class ModRicevutaFiscale
 
 ' Also reached on normal completion. Err.Number is 0 then, so nothing is reported.
 ErrorAvviso:
+        If myReader IsNot Nothing AndAlso Not myReader.IsClosed Then myReader.Close()
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             ' Appends to Error.log in the program folder and creates the file if it is absent. If
@@ -562,6 +565,19 @@ ErrorAvviso:
 
         End If
 
+        myFont8.Dispose()
+        myFont10.Dispose()
+        myFont11.Dispose()
+        myFont10_Normal.Dispose()
+        myFont16_Bold.Dispose()
+        myFont7_Bold.Dispose()
+
     End Sub
+
+    Private Function TagliaDueDecimali(ByVal valore As String) As String
+        Dim virgola As Integer = valore.IndexOf(",")
+        If virgola < 0 Then Return valore
+        Return valore.Substring(0, Math.Min(valore.Length, virgola + 3))
+    End Function
 
 End Class
