@@ -15,6 +15,10 @@ Exit Sub
 L0:     MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.") : IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
     End Sub
 
+    Private Sub ModificaUtente_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        objConnection.Close()
+    End Sub
+
     Private Sub riempicombobox()
         On Error GoTo L0
 
@@ -126,7 +130,7 @@ L0:     MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.
         Dim username As String = dbreader(0)
         dbreader.Close()
 
-        If username = ComboBox2.Text Then
+        If username = ComboBox2.Text And TextBox3.Text = TextBox4.Text Then
             strsql = "UPDATE Utente2 SET Nome=? WHERE ID=1"
             objCommand = New OleDbCommand(strsql, objConnection)
             objCommand.Parameters.AddWithValue("@Nome", TextBox1.Text)
@@ -177,9 +181,11 @@ L0:     MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.
         objCommand.Parameters.AddWithValue("@Utente", username)
         objAdapter = objCommand.ExecuteScalar()
         TextBox8.Text = "Dati Modificati"
+        objConnection.Close()
 
         Exit Sub
 L0:     MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.") : IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+        objConnection.Close()
     End Sub
 
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
