@@ -12,6 +12,10 @@ Public Class NumerazioniDateContabilità
 
     End Sub
 
+    Private Sub NumerazioniDateContabilità_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        objConnection.Close()
+    End Sub
+
     Private Sub NumerazioniDateContabilità_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         controllomoduloPLUS()
         riempicombonumerazione()
@@ -39,6 +43,7 @@ Public Class NumerazioniDateContabilità
             ' be set before ricerca runs.
             Documento = "Fatture"
             ClienteDocumento = "ClienteFattura"
+            IDM = 0
             ricerca()
         End If
     End Sub
@@ -47,6 +52,7 @@ Public Class NumerazioniDateContabilità
         If RadioButton2.Checked = True Then
             Documento = "DDT"
             ClienteDocumento = "ClienteDDT"
+            IDM = 0
             ricerca()
         End If
     End Sub
@@ -309,8 +315,10 @@ Public Class NumerazioniDateContabilità
         Dim myReader25 As OleDbDataReader = myCommand25.ExecuteReader
         myReader25.Read()
         If myReader25(0) > 0 Then
+            myReader25.Close()
             Return True
         Else
+            myReader25.Close()
             Return False
         End If
     End Function
