@@ -154,12 +154,14 @@ Partial Public Class AnagraficaClienti
         e.Graphics.DrawString(objDataReader(24).ToString, FontTitoletto, Brushes.Black, 220, 340)
         e.Graphics.DrawString(objDataReader(18).ToString & "   -   " & objDataReader(19).ToString, FontTitoletto, Brushes.Black, 400, 338)
         objDataReader.Close()
+        FontTitoletto.Dispose()
     End Sub
 
     ' Place and date of signature on the last page of a mandate.
     Private Sub StampaLuogoData(e As System.Drawing.Printing.PrintPageEventArgs)
         Dim FontTitoletto As New Font("Arial", 10)
         e.Graphics.DrawString(TextBoxLuogo.Text & ", " & DateTimePickerMandato.Value.ToShortDateString, FontTitoletto, Brushes.Black, 100, 950)
+        FontTitoletto.Dispose()
     End Sub
 
     ' Counters as PrintDocument1_PrintPage keeps them: back to the first customer after the last page.
@@ -251,6 +253,7 @@ Partial Public Class AnagraficaClienti
             NumPagine = Int(DataGridView1.RowCount * PaginePerCliente)
             riga = 0
             PaginaPari = 0
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New PrintPreviewDialog()
             PrintPreviewDialog1.Document = Documento
             If Principale.TextBox8.Text <> "" Then

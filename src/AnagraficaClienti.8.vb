@@ -220,6 +220,7 @@ errHandler:
                     NumPagine = Int(DataGridView1.RowCount * 3)
                     riga = 0
 
+                    If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
                     PrintPreviewDialog1 = New PrintPreviewDialog()
                     PrintPreviewDialog1.Document = PrintDocument1A
                     ' An empty printer name keeps the document's default printer.
@@ -253,6 +254,7 @@ errHandler:
                     NumPagine = Int(DataGridView1.RowCount * 2)
                     riga = 0
 
+                    If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
                     PrintPreviewDialog1 = New PrintPreviewDialog()
                     PrintPreviewDialog1.Document = PrintDocument1
                     If Principale.TextBox8.Text <> "" Then
@@ -281,6 +283,7 @@ errHandler:
                     NumPagine = Int(DataGridView1.RowCount * 2)
                     riga = 0
 
+                    If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
                     PrintPreviewDialog1 = New PrintPreviewDialog()
                     PrintPreviewDialog1.Document = PrintDocument1B
                     If Principale.TextBox8.Text <> "" Then
@@ -310,6 +313,7 @@ errHandler:
                     NumPagine = Int(DataGridView1.RowCount * 6)
                     riga = 0
 
+                    If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
                     PrintPreviewDialog1 = New PrintPreviewDialog()
                     PrintPreviewDialog1.Document = PrintDocument4
                     If Principale.TextBox8.Text <> "" Then
@@ -405,6 +409,8 @@ errHandler:
                 PaginaPari = 0
             End If
         End If
+        FontTitoletto.Dispose()
+        FontLogo.Dispose()
         If Err.Number = 0 Then
             Exit Sub
         Else

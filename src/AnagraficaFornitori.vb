@@ -56,12 +56,14 @@
         If RadioButton3.Checked = True Then criterioricerca = "Nome"
         If RadioButton4.Checked = True Then criterioricerca = "Piva"
 
+        Dim condizione As String = criterioricerca & " LIKE ?"
         If TextBox1.Text = "*Mostra Tutti*" Then
             testoricerca = ""
+            condizione = "(" & condizione & " OR " & criterioricerca & " IS NULL)"
         Else
             testoricerca = TextBox1.Text
         End If
-        querypreventivi = "SELECT Count(*) FROM Fornitori WHERE " & criterioricerca & " LIKE ?"
+        querypreventivi = "SELECT Count(*) FROM Fornitori WHERE " & condizione
         Dim commandpreventivi As New OleDb.OleDbCommand(querypreventivi, objConnection)
         commandpreventivi.Parameters.AddWithValue("?", "%" & testoricerca & "%")
         Dim readerpreventivi As OleDb.OleDbDataReader = commandpreventivi.ExecuteReader()
@@ -84,7 +86,7 @@
         End If
 
         If elementitrovati > 0 Then
-            querypreventivi = "SELECT * FROM Fornitori WHERE " & criterioricerca & " LIKE ? ORDER BY " & criterioricerca & ""
+            querypreventivi = "SELECT * FROM Fornitori WHERE " & condizione & " ORDER BY " & criterioricerca & ""
             Dim commandpreventivi2 As New OleDb.OleDbCommand(querypreventivi, objConnection)
             commandpreventivi2.Parameters.AddWithValue("?", "%" & testoricerca & "%")
             Dim readerpreventivi2 As OleDb.OleDbDataReader = commandpreventivi2.ExecuteReader()

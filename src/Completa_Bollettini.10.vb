@@ -246,6 +246,7 @@ Partial Public Class Completa_Bollettini
 
     Private Sub Button24_Click(sender As Object, e As EventArgs) Handles Button24.Click
         If Not BollettinoSelezionato() Then Exit Sub
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog()
         PrintPreviewDialog1.Document = PrintDocument2
         If Principale.TextBox8.Text <> "" Then

@@ -458,6 +458,7 @@ Partial Public Class GestBollettini
             MsgBox("L'elenco è vuoto!!!", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog()
         PrintPreviewDialog1.Document = Documento
         If Principale.TextBox8.Text <> "" Then

@@ -47,8 +47,8 @@ Public Class ImportDB
         On Error GoTo L0
         OpenFileDialog1.InitialDirectory = "C:\"
         OpenFileDialog1.Filter = "Text Files (*.mdb)|*.mdb"
-        OpenFileDialog1.ShowDialog()
-        If OpenFileDialog1.CheckFileExists = True And (OpenFileDialog1.FileName.Contains("Database") Or OpenFileDialog1.FileName.Contains("database")) Then
+        Dim FileChoice As System.Windows.Forms.DialogResult = OpenFileDialog1.ShowDialog()
+        If FileChoice = System.Windows.Forms.DialogResult.OK AndAlso OpenFileDialog1.CheckFileExists = True And (OpenFileDialog1.FileName.Contains("Database") Or OpenFileDialog1.FileName.Contains("database")) Then
             If MsgBox("ATTENZIONE !!!" & Chr(13) & "Importando questi dati si sovrascriveranno i dati attualmente in uso." & Chr(13) & "PROCEDERE?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 If OpenFileDialog1.FileName <> Principale.TextBox5.Text Then
                     If File.Exists(Principale.TextBox5.Text) Then

@@ -312,6 +312,7 @@ L0:
         End If
         ' A new dialog is made each time, replacing the one created in the designer, and is bound
         ' to PrintDocument1.
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog()
         PrintPreviewDialog1.Document = PrintDocument1
         ' An empty printer name leaves the default printer in use.
@@ -413,7 +414,7 @@ L0:
         End If
         ' Page p covers rows (p-1)*31 to p*31-1, and the last page stops at NumeroRighe. With 40
         ' rows, page 1 draws rows 0 to 30 and page 2 draws rows 31 to 39.
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             STARTC = ENDC
             ENDC = NumeroRighe
         Else
@@ -477,7 +478,7 @@ L0:
 
         Next
 
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             For i1 = 0 To DataGridView1.RowCount - 1
 
 
@@ -518,6 +519,7 @@ L2:
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString + vbCrLf + "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath + "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString + " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
+        font0.Dispose() : font1.Dispose() : font1I.Dispose() : font2.Dispose() : font3.Dispose() : font8.Dispose()
     End Sub
 
 End Class

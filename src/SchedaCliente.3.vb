@@ -36,7 +36,7 @@ Partial Public Class SchedaCliente
         ' The string is parsed with the current culture, so "01/M/YYYY" gives the first day of the
         ' month only where the day comes first.
         DateTimePicker2.Value = "01/" & DateTime.Today.Month & "/" & DateTime.Today.Year
-        DateTimePicker3.Value = DateTime.Today.AddMonths(1).AddDays(-DateTime.DaysInMonth(DateTime.Today.Year, DateTime.Today.Month)).Date
+        DateTimePicker3.Value = New DateTime(DateTime.Today.Year, DateTime.Today.Month, DateTime.DaysInMonth(DateTime.Today.Year, DateTime.Today.Month))
         ModuloFidelity()
         riempicampianagrafica()
         cotrolloprivacy()
@@ -419,6 +419,7 @@ Partial Public Class SchedaCliente
         End If
 
         Dim strSQL As String = "SELECT count(*) FROM Scadenzario WHERE Cliente = " & ID & ""
+        Dim reader1 As OleDb.OleDbDataReader = Nothing
         Dim cmd0 As New OleDb.OleDbCommand(strSQL, objConnection)
         Dim reader0 As OleDb.OleDbDataReader = cmd0.ExecuteReader()
         reader0.Read()
@@ -430,7 +431,7 @@ Partial Public Class SchedaCliente
             ' together.
             strSQL = "SELECT * FROM Scadenzario WHERE  Cliente = " & ID & " ORDER BY Fatto, Datainserimento ASC"
             Dim Idccommand As New OleDb.OleDbCommand(strSQL, objConnection)
-            Dim reader1 As OleDb.OleDbDataReader = Idccommand.ExecuteReader()
+            reader1 = Idccommand.ExecuteReader()
             For i = 0 To paz - 1
                 reader1.Read()
 
@@ -464,6 +465,7 @@ Partial Public Class SchedaCliente
 
         End If
 errore:
+        If reader1 IsNot Nothing AndAlso Not reader1.IsClosed Then reader1.Close()
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & Chr(13) & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)

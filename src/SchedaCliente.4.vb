@@ -407,7 +407,8 @@ Partial Public Class SchedaCliente
             comando3 = New OleDb.OleDbCommand(StrSql, objConnection)
             Dim objReader3 As OleDb.OleDbDataReader
             objReader3 = comando3.ExecuteReader
-
+            Dim objReader2, objReader4, objReader8, objReader7, objReader1 As OleDb.OleDbDataReader
+            Try
             For i As Integer = 0 To CONTA - 1
                 objReader3.Read()
                 DataGridView1.Item(0, i).Value = objReader3(0)
@@ -415,7 +416,6 @@ Partial Public Class SchedaCliente
                     StrSql = "SELECT Descrizione,Prezzo FROM ServiziOLD WHERE ID=" & objReader3(3) & ""
                     Dim comando2 As OleDb.OleDbCommand
                     comando2 = New OleDb.OleDbCommand(StrSql, objConnection)
-                    Dim objReader2 As OleDb.OleDbDataReader
                     Dim Letto2 As Boolean
                     objReader2 = comando2.ExecuteReader
                     Letto2 = objReader2.Read
@@ -444,7 +444,6 @@ Partial Public Class SchedaCliente
                         StrSql = "SELECT Modo,Prezzo,Sconto FROM Pacchetti WHERE ID=" & objReader3(6) & ""
                         Dim comando4 As OleDb.OleDbCommand
                         comando4 = New OleDb.OleDbCommand(StrSql, objConnection)
-                        Dim objReader4 As OleDb.OleDbDataReader
                         Dim Letto4 As Boolean
                         objReader4 = comando4.ExecuteReader
                         Letto4 = objReader4.Read
@@ -467,7 +466,6 @@ Partial Public Class SchedaCliente
                     StrSql = "SELECT CampoA3,CampoV2 FROM Table20 WHERE Codice='" & objReader3(4).ToString & "'"
                     Dim comando8 As OleDb.OleDbCommand
                     comando8 = New OleDb.OleDbCommand(StrSql, objConnection)
-                    Dim objReader8 As OleDb.OleDbDataReader
                     Dim Letto8 As Boolean
                     objReader8 = comando8.ExecuteReader
                     Letto8 = objReader8.Read
@@ -483,7 +481,6 @@ Partial Public Class SchedaCliente
                         StrSql = "SELECT Modo,Prezzo,Sconto FROM Pacchetti WHERE ID=" & objReader3(6) & ""
                         Dim comando7 As OleDb.OleDbCommand
                         comando7 = New OleDb.OleDbCommand(StrSql, objConnection)
-                        Dim objReader7 As OleDb.OleDbDataReader
                         Dim Letto7 As Boolean
                         objReader7 = comando7.ExecuteReader
                         Letto7 = objReader7.Read
@@ -509,7 +506,6 @@ Partial Public Class SchedaCliente
                 StrSql = "SELECT Cognome, Nome FROM Dipendenti WHERE ID=" & objReader3(5) & ""
                 Dim comando1 As OleDb.OleDbCommand
                 comando1 = New OleDb.OleDbCommand(StrSql, objConnection)
-                Dim objReader1 As OleDb.OleDbDataReader
 
                 objReader1 = comando1.ExecuteReader
 
@@ -525,7 +521,12 @@ Partial Public Class SchedaCliente
                 End If
 
             Next i
-            objReader3.Close()
+            Finally
+                objReader3.Close()
+                For Each r As OleDb.OleDbDataReader In {objReader2, objReader4, objReader8, objReader7, objReader1}
+                    If r IsNot Nothing AndAlso Not r.IsClosed Then r.Close()
+                Next
+            End Try
         End If
     End Sub
 

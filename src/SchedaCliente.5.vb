@@ -20,6 +20,7 @@ Partial Public Class SchedaCliente
 
         NumericUpDownIntAgru.Value = 10
 
+        Dim Rdr As OleDbDataReader = Nothing
         Try
 
 
@@ -31,7 +32,7 @@ Partial Public Class SchedaCliente
 
             sql = "SELECT * FROM FattoriBiologico WHERE IDCliente=" & ID
             Dim cmd As OleDbCommand = New OleDbCommand(sql, objConnection)
-            Dim Rdr As OleDbDataReader = cmd.ExecuteReader
+            Rdr = cmd.ExecuteReader
             Rdr.Read()
             NumericUpDownOlivo.Value = Rdr.Item(2)
             NumericUpDownAgrumi.Value = Rdr.Item(4)
@@ -45,7 +46,7 @@ Partial Public Class SchedaCliente
 
             Rdr.Close()
         Catch ex As Exception
-
+            If Rdr IsNot Nothing AndAlso Not Rdr.IsClosed Then Rdr.Close()
         End Try
 
     End Sub
@@ -171,20 +172,20 @@ Partial Public Class SchedaCliente
     Private Sub salvanuono()
         On Error GoTo trappola
         Dim stringasql As String
+        Dim Escapati As Boolean = False
         Dim array(3) As String
         array(0) = ""
         array(1) = ""
         array(2) = ""
         array(3) = ""
 
-        TextBox26.Text = TextBox26.Text.Replace("'", "''")
         Dim i As Integer = 0
         While i < 4
             If TextBox26.Text.Length - 250 * i > 250 Then
 
-                array(i) = TextBox26.Text.Substring(250 * i, 250)
+                array(i) = TextBox26.Text.Substring(250 * i, 250).Replace("'", "''")
             Else
-                array(i) = TextBox26.Text.Substring(250 * i, TextBox26.Text.Length - 250 * i)
+                array(i) = TextBox26.Text.Substring(250 * i, TextBox26.Text.Length - 250 * i).Replace("'", "''")
                 Exit While
 
 
@@ -193,8 +194,6 @@ Partial Public Class SchedaCliente
             i = i + 1
 
         End While
-
-        TextBox26.Text = TextBox26.Text.Replace("''", "'")
 
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -206,6 +205,7 @@ Partial Public Class SchedaCliente
         TextBox11.Text = TextBox11.Text.Replace("'", "''")
         TextBox10.Text = TextBox10.Text.Replace("'", "''")
         TextBox4.Text = TextBox4.Text.Replace("'", "''")
+        Escapati = True
         Dim datotouno = DateTimePicker4.Value.Date
         Dim dato1 = datotouno.Month & "/" & datotouno.Day & "/" & datotouno.Year
         Dim dato2 = Replace(ComboBox2.Text, ":00", "")
@@ -224,6 +224,7 @@ Partial Public Class SchedaCliente
         TextBox11.Text = TextBox11.Text.Replace("''", "'")
         TextBox10.Text = TextBox10.Text.Replace("''", "'")
         TextBox4.Text = TextBox4.Text.Replace("''", "'")
+        Escapati = False
 
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -247,6 +248,15 @@ Partial Public Class SchedaCliente
 
         Exit Sub
 trappola:
+        If Escapati Then
+            TextBox16.Text = TextBox16.Text.Replace("''", "'")
+            TextBox15.Text = TextBox15.Text.Replace("''", "'")
+            TextBox14.Text = TextBox14.Text.Replace("''", "'")
+            TextBox11.Text = TextBox11.Text.Replace("''", "'")
+            TextBox10.Text = TextBox10.Text.Replace("''", "'")
+            TextBox4.Text = TextBox4.Text.Replace("''", "'")
+            Escapati = False
+        End If
         If Err.Number <> 0 Then
 
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -268,6 +278,7 @@ trappola:
     Private Sub duplica()
         On Error GoTo trappola
         Dim stringasql As String
+        Dim Escapati As Boolean = False
         Dim array(3) As String
         array(0) = ""
         array(1) = ""
@@ -275,15 +286,14 @@ trappola:
         array(3) = ""
         Dim fatto As String
         Dim datafatto As String
-        TextBox26.Text = TextBox26.Text.Replace("'", "''")
         Dim i As Integer = 0
 
         While i < 4
             If TextBox26.Text.Length - 250 * i > 250 Then
 
-                array(i) = TextBox26.Text.Substring(250 * i, 250)
+                array(i) = TextBox26.Text.Substring(250 * i, 250).Replace("'", "''")
             Else
-                array(i) = TextBox26.Text.Substring(250 * i, TextBox26.Text.Length - 250 * i)
+                array(i) = TextBox26.Text.Substring(250 * i, TextBox26.Text.Length - 250 * i).Replace("'", "''")
                 Exit While
 
             End If
@@ -291,8 +301,6 @@ trappola:
             i = i + 1
 
         End While
-
-        TextBox26.Text = TextBox26.Text.Replace("''", "'")
 
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -316,6 +324,7 @@ trappola:
         TextBox11.Text = TextBox11.Text.Replace("'", "''")
         TextBox10.Text = TextBox10.Text.Replace("'", "''")
         TextBox4.Text = TextBox4.Text.Replace("'", "''")
+        Escapati = True
 
         Dim datotouno = DateTimePicker4.Value.Date
         Dim dato1 = datotouno.Month & "/" & datotouno.Day & "/" & datotouno.Year
@@ -334,6 +343,7 @@ trappola:
         TextBox11.Text = TextBox11.Text.Replace("''", "'")
         TextBox10.Text = TextBox10.Text.Replace("''", "'")
         TextBox4.Text = TextBox4.Text.Replace("''", "'")
+        Escapati = False
 
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -358,6 +368,15 @@ trappola:
         MsgBox("Il contatto è stato duplicato.")
         Exit Sub
 trappola:
+        If Escapati Then
+            TextBox16.Text = TextBox16.Text.Replace("''", "'")
+            TextBox15.Text = TextBox15.Text.Replace("''", "'")
+            TextBox14.Text = TextBox14.Text.Replace("''", "'")
+            TextBox11.Text = TextBox11.Text.Replace("''", "'")
+            TextBox10.Text = TextBox10.Text.Replace("''", "'")
+            TextBox4.Text = TextBox4.Text.Replace("''", "'")
+            Escapati = False
+        End If
 
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")

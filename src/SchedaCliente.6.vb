@@ -122,7 +122,7 @@ Partial Public Class SchedaCliente
         ' becomes "9:5".
         databtt2.SelectCommand.Parameters.AddWithValue("@Data", CStr(Now.Date))
         databtt2.SelectCommand.Parameters.AddWithValue("@Ora", Now.Hour & ":" & Now.Minute)
-        databtt2.SelectCommand.Parameters.AddWithValue("@Testo", "Modificato il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text)
+        databtt2.SelectCommand.Parameters.AddWithValue("@Testo", "Modificato il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " Del " & DateTimePicker5.Value.Date & " Ore:" & ComboBox2.Text)
         databtt2.SelectCommand.Parameters.AddWithValue("@Utente", a)
         databtt2.SelectCommand.ExecuteScalar()
 
@@ -255,11 +255,11 @@ errore:
 
 
         Dim orario As Object
-        ' This rebuilds the combo item text. If no item matches, Text stays empty and the value is
-        ' set directly.
+        ' This rebuilds the combo item text. If no item matches, Text keeps the previous value and
+        ' the value is set directly.
         orario = dr(2).ToString & ":00"
         ComboBox2.SelectedItem = orario.ToString
-        If ComboBox2.Text = "" Then ComboBox2.Text = orario.ToString
+        If ComboBox2.Text <> orario.ToString Then ComboBox2.Text = orario.ToString
 
         TextBox16.Text = dr(3).ToString        'inserisce il valore del campo nella text
         TextBox15.Text = dr(4).ToString        'inserisce il valore del campo nella text
@@ -304,6 +304,7 @@ errore:
 
         Exit Sub
 errore:
+        If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Convert.ToString(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             Dim sqlato As String = Application.StartupPath & "\Error.log"

@@ -453,6 +453,7 @@ Partial Public Class SchedaCliente
              "i propri dati di intestazione!" & vbCr & vbCr &
              "La stampa non riporterà l'intestazione.", MsgBoxStyle.Exclamation)
 
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog()
 
         PrintPreviewDialog1.Document = PrintDocument1

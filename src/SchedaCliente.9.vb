@@ -178,6 +178,7 @@ ErrHand:
     End Sub
 
     Private Sub Button30_Click(sender As Object, e As EventArgs) Handles Button30.Click
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog()
         PrintPreviewDialog1.Document = PrintDocument3
         If Principale.TextBox8.Text <> "" Then
@@ -213,6 +214,7 @@ ErrHand:
         e.Graphics.DrawString(Residenza(1), Font1, System.Drawing.Brushes.Black, 160, 200)
         e.Graphics.DrawString(Residenza(2), Font1, System.Drawing.Brushes.Black, 660, 200)
         e.Graphics.DrawString(Me.TextBox39.Text, Font1, System.Drawing.Brushes.Black, 105, 225)
+        Font1.Dispose()
     End Sub
 
     ''' <summary>
@@ -552,6 +554,7 @@ ErrHand:
 
     Private Sub Button24_Click(sender As Object, e As EventArgs) Handles Button24.Click
         If Not BollettinoSelezionato() Then Exit Sub
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog()
         PrintPreviewDialog1.Document = PrintDocument2
         If Principale.TextBox8.Text <> "" Then
@@ -580,6 +583,7 @@ ErrHand:
         e.Graphics.DrawString(TextBox41.Text & " " & TextBox42.Text & " - " & TextBox43.Text & " " & TextBox3.Text, Font1, Brushes.Black, 60, 245)
         If Dr.Item(7).ToString = "SI" Then e.Graphics.DrawImage(ArcImg.TimbroPagato.Image, 500, 150, 200, 100)
         Dr.Close()
+        Font1.Dispose()
     End Sub
 #End Region
 

@@ -427,6 +427,7 @@ Partial Public Class SchedaLavoro
                 ' Int(2.04) = 2, 40 rows give Int(2.99) = 2.
                 NumPagine = Int(1 + ((DataGridView1.Rows.Count / 20) - 0.01))
             End If
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New PrintPreviewDialog
             PrintPreviewDialog1.Document = PrintDocument1
             ' Printing twice gives the two copies offered in the question; the preview dialog is

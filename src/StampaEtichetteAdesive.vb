@@ -23,6 +23,7 @@ Public Class StampaEtichetteAdesive
             Exit Sub
         End If
         Prossimo = 0
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog()
         PrintPreviewDialog1.Document = PrintDocument1
         If Principale.TextBox8.Text <> "" Then

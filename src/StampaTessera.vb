@@ -18,6 +18,7 @@
             MsgBox("Il codice della tessera deve essere di 13 cifre.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog()
         PrintPreviewDialog1.Document = PrintDocument1
         If Principale.TextBox8.Text <> "" Then

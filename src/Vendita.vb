@@ -291,7 +291,9 @@ Partial Public Class Vendita
             LogoM = (dtrd.Item(11))
 
             If File.Exists(LogoM) Then
-                e.Graphics.DrawImage(Image.FromFile(LogoM), 40, 10, 200, 100)
+                Dim logoImg As Image = Image.FromFile(LogoM)
+                e.Graphics.DrawImage(logoImg, 40, 10, 200, 100)
+                logoImg.Dispose()
             End If
 
             stringa = dtrd.Item(2).ToString
@@ -443,6 +445,8 @@ FINE:
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
         End If
+        If dtrd4 IsNot Nothing AndAlso Not dtrd4.IsClosed Then dtrd4.Close()
+        drawFont.Dispose() : drawFontheader.Dispose() : drawFontheaderBold.Dispose() : drawFontCaption.Dispose() : drawFontCaptionBold.Dispose() : drawFontheaderBoldSmall.Dispose() : drawFontLarge.Dispose()
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
@@ -450,6 +454,7 @@ FINE:
         If DataGridView2.RowCount > 0 Then
             NumeroRighe = 1
             NumPagine = Int(1.04)
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New PrintPreviewDialog
             PrintPreviewDialog1.Document = PrintDocument1
 
