@@ -178,7 +178,7 @@ L0:
             Dim aliquota As Double = dr2(6).ToString
             aliquota = Math.Round(aliquota * 100, 2)
             Dim lordo As Double
-            If Int(sconto) <> 0 Then
+            If sconto <> 0 Then
                 lordo = Math.Round((prezzo + (prezzo - sconto / quantita) * aliquota / 100) * quantita - sconto, 2, MidpointRounding.AwayFromZero)
             Else
                 lordo = Math.Round(prezzo + prezzo * aliquota / 100 - sconto, 2, MidpointRounding.AwayFromZero) * quantita
@@ -203,6 +203,7 @@ L0:
         dr3.Close()
 L0:
         If Err.Number <> 0 Then
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -220,6 +221,7 @@ L0:
         STARTC = 0
         ENDC = 0
         RIGHEfatte = 0
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog
         PrintPreviewDialog1.Document = PrintDocument1
         If My.Forms.Principale.TextBox8.Text <> "" Then PrintPreviewDialog1.Document.PrinterSettings.PrinterName = My.Forms.Principale.TextBox8.Text

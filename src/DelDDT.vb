@@ -103,7 +103,9 @@ Partial Public Class DelDDT
         ' With a logo, the company lines go below it in a small bold font. Without one, they start
         ' at the top in a larger font.
         If System.IO.File.Exists(NomeLogo) Then
-            e.Graphics.DrawImage(Image.FromFile(NomeLogo), 40, 10, 200, 100)
+            Dim ImgLogo As Image = Image.FromFile(NomeLogo)
+            e.Graphics.DrawImage(ImgLogo, 40, 10, 200, 100)
+            ImgLogo.Dispose()
 
             testo = Dr(1).ToString
             e.Graphics.DrawString(testo, FontGiganteMinoreNero, Brushes.Black, 40, 111)
@@ -179,7 +181,7 @@ Partial Public Class DelDDT
 
         ' STARTC takes the previous page's ENDC, so ENDC must be 0 before the first page. Inner
         ' pages advance by 20 rows, and the last page ends at NumeroRighe.
-        If Me.NumPagParziale = Me.NumPagine Then
+        If Me.NumPagParziale >= Me.NumPagine Then
             STARTC = ENDC
             ENDC = NumeroRighe
         Else
@@ -229,7 +231,7 @@ Partial Public Class DelDDT
             End If
         Next
 
-        If Me.NumPagParziale = Me.NumPagine Then
+        If Me.NumPagParziale >= Me.NumPagine Then
 
 
             AliquotaZeroPercento = 0
@@ -420,12 +422,12 @@ Partial Public Class DelDDT
 
             e.Graphics.DrawString(pippo11 & Bollo, FontNormaleGrande, Brushes.Black, 90 - Int(Tot2.ToString.Length) * 5 + lunghezzaBollo, 807)
 
-            ' Multiplying by 1 converts the text to a number, so an empty or non-numeric surcharge
-            ' box raises an error and jumps to L6. Example: 1000 in column 5, 200 in column 7 and
-            ' surcharges of 10, 5 and 0 give 815.
-            Tot3 = pippo11 - totaleEsenteUgualeZeroPercento + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1) ' aggiunto il 2024
+            ' Multiplying by 1 converts the text to a number. An empty surcharge box counts as zero;
+            ' a non-numeric one raises an error and jumps to L6. Example: 1000 in column 5, 200 in
+            ' column 7 and surcharges of 10, 5 and 0 give 815.
+            Tot3 = pippo11 - totaleEsenteUgualeZeroPercento + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1) ' aggiunto il 2024
 
-            pippo = Tot3.ToString.Substring(0, pippo.ToString.IndexOf(",") + 2)
+            pippo = Tot3.ToString.Substring(0, Tot3.ToString.IndexOf(",") + 2)
             If UBound(Split(Tot3, ",")) = 1 Then
                 lunghezzaBollo = 20
                 Bollo = ""
@@ -515,7 +517,9 @@ L6:
             ' Appends one line per error to Error.log in the application's startup folder,
             ' creating the file if it is missing.
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            If Dr IsNot Nothing AndAlso Not Dr.IsClosed Then Dr.Close()
         End If
+        FontNormale.Dispose() : FontNormaleGrande.Dispose() : FontNormaleGrande2.Dispose() : FontGrande.Dispose() : fontGiganteNero.Dispose() : FontGiganteMinoreNero.Dispose()
     End Sub
 
     Private Sub ComboBox3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
@@ -600,6 +604,7 @@ L6:
         myreader.Close()
 ErrorHandler:
         If Err.Number <> 0 Then
+            If myreader IsNot Nothing AndAlso Not myreader.IsClosed Then myreader.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If

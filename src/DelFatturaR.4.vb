@@ -141,10 +141,11 @@ FINE:
     ''' main form.
     ''' </summary>
     Private Sub RiempicomboIVA(ByVal IDF As Integer)
+        Dim rs As OleDb.OleDbDataReader = Nothing
         Try
             Dim objcmd As New OleDb.OleDbCommand("SELECT iva1,iva2,iva3,iva4 FROM IvaFattureR WHERE IDfattura=?", objConnection)
             objcmd.Parameters.AddWithValue("?", IDF)
-            Dim rs As OleDb.OleDbDataReader = objcmd.ExecuteReader()
+            rs = objcmd.ExecuteReader()
             rs.Read()
             FIVA1 = rs.Item(0)
             FIVA2 = rs.Item(1)
@@ -152,6 +153,7 @@ FINE:
             FIVA4 = rs.Item(3)
             rs.Close()
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             FIVA1 = Principale.IVA1.Text
             FIVA2 = Principale.IVA2.Text
             FIVA3 = Principale.IVA3.Text
@@ -227,7 +229,7 @@ FINE:
             DataGridView1.Rows(i).Cells(6).Value = aliquota.ToString
             DataGridView1.Rows(i).Cells(7).Value = Format(sconto, "0.00")
             Dim totale As Double
-            If Int(sconto) <> 0 Then
+            If sconto <> 0 Then
                 totale = Math.Round(((prezzo + (prezzo - sconto / quantita) * aliquota / 100) * quantita) - sconto, 2, MidpointRounding.AwayFromZero)
             Else
                 totale = Math.Round(Math.Round(prezzo + (prezzo * (aliquota / 100)) - sconto, 2, MidpointRounding.AwayFromZero) * quantita, 2, MidpointRounding.AwayFromZero)
@@ -259,6 +261,7 @@ FINE:
         Label18.Visible = esente
 FINE:
         If Err.Number <> 0 Then
+            If Rd IsNot Nothing AndAlso Not Rd.IsClosed Then Rd.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -278,6 +281,7 @@ FINE:
                 NumeroRighe = DataGridView1.Rows.Count
                 NumPagine = Int(1 + (((DataGridView1.Rows.Count) / 20) - 0.01))
             End If
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
             PrintPreviewDialog1.Document = Me.PrintDocument2
         Else
@@ -300,6 +304,7 @@ FINE:
                 End If
                 NumPagine = Int(1 + ((CDbl(NumeroRighe) / CDbl(RigheAssegnatePerPagina)) - 0.01))
             End If
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
             PrintPreviewDialog1.Document = Me.PrintDocument1
         End If

@@ -234,7 +234,7 @@ FINE:
             Dim qta As Double = riga.Cells(1).Value
             Dim iva As Integer = riga.Cells(6).Value
             riga.Cells(5).Value = qta * riga.Cells(4).Value
-            If Int(sconto) <> 0 Then
+            If sconto <> 0 Then
                 riga.Cells(8).Value = Math.Round((prezzo + (prezzo - (sconto / qta)) * iva / 100) * qta - sconto, 2, MidpointRounding.AwayFromZero)
             Else
                 riga.Cells(8).Value = Math.Round(Math.Round(prezzo + prezzo * iva / 100 - sconto, 2, MidpointRounding.AwayFromZero) * qta, 2, MidpointRounding.AwayFromZero)
@@ -356,6 +356,7 @@ FINE:
             NumeroRighe = DataGridView1.Rows.Count
             NumPagine = Int(1 + (((DataGridView1.Rows.Count) / 20) - 0.01))
         End If
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
         PrintPreviewDialog1.Document = Me.PrintDocument1
         If Not My.Forms.Principale.TextBox8.Text = "" Then

@@ -162,6 +162,7 @@ Gestore:
                 ' adding a page: 20 rows gives Int(1.99) = 1 page, 21 rows gives Int(2.04) = 2.
                 NumPagine = Int(1 + (((DataGridView1.Rows.Count) / 20) - 0.01))
             End If
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
             PrintPreviewDialog1.Document = Me.PrintDocument2
             ' An empty printer name on the main form leaves the document's default printer in
@@ -198,6 +199,7 @@ Gestore:
                 ' Int(3.13) = 3 pages.
                 NumPagine = Int(1 + ((CDbl(NumeroRighe) / CDbl(RigheAssegnatePerPagina)) - 0.01))
             End If
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
             PrintPreviewDialog1.Document = Me.PrintDocument1
             If Not My.Forms.Principale.TextBox8.Text = "" Then

@@ -177,7 +177,7 @@ FINE:
             Dim qta As Double = riga.Cells(1).Value
             Dim iva As Integer = riga.Cells(6).Value
             riga.Cells(5).Value = qta * riga.Cells(4).Value
-            If Int(sconto) <> 0 Then
+            If sconto <> 0 Then
                 riga.Cells(8).Value = Math.Round((prezzo + (prezzo - (sconto / qta)) * iva / 100) * qta - sconto, 2, MidpointRounding.AwayFromZero)
             Else
                 riga.Cells(8).Value = Math.Round(Math.Round(prezzo + prezzo * iva / 100 - sconto, 2, MidpointRounding.AwayFromZero) * qta, 2, MidpointRounding.AwayFromZero)
@@ -228,6 +228,7 @@ FINE:
         controlloartiva()
 FINE:
         If Err.Number <> 0 Then
+            If Rd IsNot Nothing AndAlso Not Rd.IsClosed Then Rd.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -365,6 +366,7 @@ FINE:
         riempicombofatture()
 FINE:
         If Err.Number <> 0 Then
+            If Rd IsNot Nothing AndAlso Not Rd.IsClosed Then Rd.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If

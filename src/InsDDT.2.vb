@@ -249,6 +249,7 @@ errorhandler:
         STARTC = 0
         ENDC = 0
         RIGHEfatte = 0
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog
         PrintPreviewDialog1.Document = PrintDocument1
         If My.Forms.Principale.TextBox8.Text <> "" Then PrintPreviewDialog1.Document.PrinterSettings.PrinterName = My.Forms.Principale.TextBox8.Text
@@ -460,7 +461,7 @@ Fine:
         riga.Cells(7).Value = (TextBox14.Text * 1) & segno
         riga.Cells(5).Value = riga.Cells(1).Value * riga.Cells(4).Value
         Dim RIVA As Integer = riga.Cells(6).Value
-        If Int(TextBox14.Text) <> 0 Then
+        If (1 * TextBox14.Text) <> 0 Then
             Dim PrUn As Double = riga.Cells(4).Value
             Dim Sconto As Double = riga.Cells(7).Value
             Dim RQta As Double = riga.Cells(1).Value

@@ -155,6 +155,7 @@ FINE:
         End If
 FINE:
         If Err.Number <> 0 Then
+            If Rdr IsNot Nothing AndAlso Not Rdr.IsClosed Then Rdr.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -296,6 +297,7 @@ FINE:
         reader.Close()
 Fine:
         If Err.Number <> 0 Then
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -358,7 +360,7 @@ Fine:
         If UBound(Split(TextBox14.Text, ",")) = 1 Then decimali = "" Else decimali = ",00"
         DataGridView1.Rows(k).Cells(7).Value = CDbl(TextBox14.Text) * 1 & decimali
         DataGridView1.Rows(k).Cells(5).Value = DataGridView1.Rows(k).Cells(1).Value * DataGridView1.Rows(k).Cells(4).Value
-        If Int(TextBox14.Text) <> 0 Then
+        If CDbl(TextBox14.Text) <> 0 Then
             Dim prezzo As Double = DataGridView1.Rows(k).Cells(9).Value
             Dim sconto As Double = DataGridView1.Rows(k).Cells(7).Value
             Dim quantita As Double = DataGridView1.Rows(k).Cells(1).Value
@@ -678,6 +680,7 @@ FINE:
             NumeroRighe = DataGridView1.Rows.Count
             NumPagine = Int(1 + (((DataGridView1.Rows.Count) / 20) - 0.01))
         End If
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
         PrintPreviewDialog1.Document = Me.PrintDocument1
         If Not My.Forms.Principale.TextBox8.Text = "" Then

@@ -227,6 +227,7 @@ FINE:
         reader.Close()
 Fine:
         If Err.Number <> 0 Then
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -353,7 +354,7 @@ Fine:
         Dim sconto As Double = riga.Cells(7).Value
         Dim qta As Double = riga.Cells(1).Value
         Dim aliquota As Integer = riga.Cells(6).Value
-        If Int(TextBox14.Text) <> 0 Then
+        If (1 * TextBox14.Text) <> 0 Then
             riga.Cells(8).Value = Math.Round((prezzo + (prezzo - (sconto / qta)) * aliquota / 100) * qta - sconto, 2, MidpointRounding.AwayFromZero)
         Else
             riga.Cells(8).Value = Math.Round(Math.Round(prezzo + prezzo * aliquota / 100 - sconto, 2, MidpointRounding.AwayFromZero) * qta, 2, MidpointRounding.AwayFromZero)

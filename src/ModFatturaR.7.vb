@@ -342,9 +342,8 @@ L0:
 
         Dim ALD As Double = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value
 
-        ' Only the integer part of the discount is tested, so a discount such as 0,50 takes the
-        ' Else branch.
-        If Int(TextBox14.Text) <> 0 Then
+        ' The whole discount is tested, so a discount such as 0,50 also takes this branch.
+        If (1 * TextBox14.Text) <> 0 Then
             Dim przt As Double = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(9).Value
             Dim impd As Double = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value
             Dim qnta As Double = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value
@@ -359,10 +358,9 @@ L0:
         Else
             Dim ART1 As Double
             Double.TryParse(TextBox12.Text, ART1)
-            ART1 = (("" & Math.Round(ART1, 3, MidpointRounding.AwayFromZero).ToString + add + ""))
-            ' Here the discount is taken off each unit after VAT and then multiplied by the
-            ' quantity. For example, price 10, rate 22, discount 0,50 and quantity 2 give (10 +
-            ' 2,2 − 0,5) × 2 = 23,40.
+            ART1 = Math.Round(ART1, 3, MidpointRounding.AwayFromZero)
+            ' Here the discount is zero, so the unit price plus VAT is multiplied by the
+            ' quantity. For example, price 10, rate 22 and quantity 2 give (10 + 2,2) × 2 = 24,40.
             DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value = Math.Round(Math.Round(ART1 + (DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(9).Value * (DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(6).Value / 100)) - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value, 2, MidpointRounding.AwayFromZero)
         End If
 
@@ -387,6 +385,7 @@ L0:
                 NumeroRighe = DataGridView1.Rows.Count
                 NumPagine = Int(1 + (((DataGridView1.Rows.Count) / 20) - 0.01))
             End If
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
             PrintPreviewDialog1.Document = Me.PrintDocument2
         Else
@@ -409,6 +408,7 @@ L0:
                 End If
                 NumPagine = Int(1 + ((CDbl(NumeroRighe) / CDbl(RigheAssegnatePerPagina)) - 0.01))
             End If
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
             PrintPreviewDialog1.Document = Me.PrintDocument1
         End If

@@ -184,11 +184,11 @@ Partial Public Class ModFatturaR
                 ' equals NumeroRighe, so every row has been summed by then.
                 If k = ENDC - 1 Then
                     ' This keeps the text up to one digit past the comma, e.g. "12,345" becomes
-                    ' "12,3". One digit after the comma pads "0" and shifts 10; a trailing comma
-                    ' pads "00" and shifts 20; no comma appends ",00".
+                    ' "12,3". One digit after the comma in the full value pads "0" and shifts 10; a
+                    ' trailing comma pads "00" and shifts 20; no comma appends ",00".
                     Imp1 = IVATot1.ToString.Substring(0, IVATot1.ToString.IndexOf(",") + 2)
                     If UBound(Split(IVATot1, ",")) = 1 Then
-                        If Imp1.LastIndexOf(",") = Imp1.Length - 2 Then
+                        If IVATot1.ToString.LastIndexOf(",") = IVATot1.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf Imp1.LastIndexOf(",") = Imp1.Length - 1 Then
@@ -211,7 +211,7 @@ Partial Public Class ModFatturaR
 
                     Imp2 = iva2.ToString.Substring(0, iva2.ToString.IndexOf(",") + 2)
                     If UBound(Split(iva2, ",")) = 1 Then
-                        If Imp2.LastIndexOf(",") = Imp2.Length - 2 Then
+                        If iva2.ToString.LastIndexOf(",") = iva2.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf Imp2.LastIndexOf(",") = Imp2.Length - 1 Then
@@ -233,7 +233,7 @@ Partial Public Class ModFatturaR
                     ImpTot2 = Math.Round(ImpTot2, 2, MidpointRounding.AwayFromZero)
                     ImTot2 = ImpTot2.ToString.Substring(0, ImpTot2.ToString.IndexOf(",") + 2)
                     If UBound(Split(ImpTot2, ",")) = 1 Then
-                        If ImTot2.LastIndexOf(",") = ImTot2.Length - 2 Then
+                        If ImpTot2.ToString.LastIndexOf(",") = ImpTot2.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf ImTot2.LastIndexOf(",") = ImTot2.Length - 1 Then
@@ -250,7 +250,7 @@ Partial Public Class ModFatturaR
 
                     Imp3 = iva3.ToString.Substring(0, iva3.ToString.IndexOf(",") + 2)
                     If UBound(Split(iva3, ",")) = 1 Then
-                        If Imp3.LastIndexOf(",") = Imp3.Length - 2 Then
+                        If iva3.ToString.LastIndexOf(",") = iva3.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf Imp3.LastIndexOf(",") = Imp3.Length - 1 Then
@@ -269,7 +269,7 @@ Partial Public Class ModFatturaR
                     ImpTot3 = Math.Round(ImpTot3, 2, MidpointRounding.AwayFromZero)
                     Dim ImTot3 As String = ImpTot3.ToString.Substring(0, ImpTot3.ToString.IndexOf(",") + 2)
                     If UBound(Split(ImpTot3, ",")) = 1 Then
-                        If ImTot3.LastIndexOf(",") = ImTot3.Length - 2 Then
+                        If ImpTot3.ToString.LastIndexOf(",") = ImpTot3.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf ImTot3.LastIndexOf(",") = ImTot3.Length - 1 Then
@@ -285,7 +285,7 @@ Partial Public Class ModFatturaR
                     e.Graphics.DrawString(ImpTot3 & TestoRiga, Font10, Brushes.Black, 300 - Int(ImTot3.ToString.Length) * 5 + a, 917)
                     Imp4 = iva4.ToString.Substring(0, iva4.ToString.IndexOf(",") + 2)
                     If UBound(Split(Imp4, ",")) = 1 Then
-                        If Imp4.LastIndexOf(",") = Imp4.Length - 2 Then
+                        If iva4.ToString.LastIndexOf(",") = iva4.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf Imp4.LastIndexOf(",") = Imp4.Length - 1 Then
@@ -304,7 +304,7 @@ Partial Public Class ModFatturaR
                     ImpTot4 = Math.Round(ImpTot4, 2, MidpointRounding.AwayFromZero)
                     ImTot4 = ImpTot4.ToString.Substring(0, ImpTot4.ToString.IndexOf(",") + 2)
                     If UBound(Split(ImpTot4, ",")) = 1 Then
-                        If ImTot4.LastIndexOf(",") = ImTot4.Length - 2 Then
+                        If ImpTot4.ToString.LastIndexOf(",") = ImpTot4.ToString.Length - 2 Then
                             a = 10
                             TestoRiga = "0"
                         ElseIf ImTot4.LastIndexOf(",") = ImTot4.Length - 1 Then
@@ -323,7 +323,7 @@ Partial Public Class ModFatturaR
             ImpTot = ImportoTot1 + ImportoTot2 + ImportoTot3 + ImportoTot4
             ImposteImp4 = ImpTot.ToString.Substring(0, ImpTot.ToString.IndexOf(",") + 2)
             If UBound(Split(ImpTot, ",")) = 1 Then
-                If ImposteImp4.LastIndexOf(",") = ImposteImp4.Length - 2 Then
+                If ImpTot.ToString.LastIndexOf(",") = ImpTot.ToString.Length - 2 Then
                     a = 10
                     TestoRiga = "0"
                 ElseIf ImposteImp4.LastIndexOf(",") = ImposteImp4.Length - 1 Then
@@ -340,7 +340,7 @@ Partial Public Class ModFatturaR
             ImpIvaTot = (IVATot1 + iva2 + iva3 + iva4)
             TotFatt = ImpIvaTot.ToString.Substring(0, ImpIvaTot.ToString.IndexOf(",") + 2)
             If UBound(Split(ImpIvaTot, ",")) = 1 Then
-                If TotFatt.LastIndexOf(",") = TotFatt.Length - 2 Then
+                If ImpIvaTot.ToString.LastIndexOf(",") = ImpIvaTot.ToString.Length - 2 Then
                     a = 10
                     TestoRiga = "0"
                 ElseIf TotFatt.LastIndexOf(",") = TotFatt.Length - 1 Then
@@ -355,10 +355,10 @@ Partial Public Class ModFatturaR
             End If
             e.Graphics.DrawString(ImpIvaTot & TestoRiga, Font10, Brushes.Black, 90 - Int(TotFatt.ToString.Length) * 5 + a, 807)
             'Somma imponibile
-            TOTALE = ((ImpIvaTot) - (ImpTot)) + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
+            TOTALE = ((ImpIvaTot) - (ImpTot)) + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
             TotFattcontributi = TOTALE.ToString.Substring(0, TOTALE.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALE, ",")) = 1 Then
-                If TotFattcontributi.LastIndexOf(",") = TotFattcontributi.Length - 2 Then
+                If TOTALE.ToString.LastIndexOf(",") = TOTALE.ToString.Length - 2 Then
                     a = 10
                     TestoRiga = "0"
                 ElseIf TotFattcontributi.LastIndexOf(",") = TotFattcontributi.Length - 1 Then
@@ -375,7 +375,7 @@ Partial Public Class ModFatturaR
             ImposteTotale = ImpTot1 + ImpTot2 + ImpTot3 + ImpTot4
             ImposteImp3 = ImposteTotale.ToString.Substring(0, ImposteTotale.ToString.IndexOf(",") + 2)
             If UBound(Split(ImposteTotale, ",")) = 1 Then
-                If ImposteImp3.LastIndexOf(",") = ImposteImp3.Length - 2 Then
+                If ImposteTotale.ToString.LastIndexOf(",") = ImposteTotale.ToString.Length - 2 Then
                     a = 10
                     TestoRiga = "0"
                 ElseIf ImposteImp3.LastIndexOf(",") = ImposteImp3.Length - 1 Then
@@ -459,14 +459,15 @@ Partial Public Class ModFatturaR
             NumPagParziale = 1
             NumeroRighe = DataGridView1.Rows.Count
             ' Pages of 20 rows: 40 rows give Int(2,99) = 2, 41 rows give Int(3,04) = 3, and 0 rows
-            ' give 0.
-            NumPagine = CInt(Int(1 + (DataGridView1.Rows.Count / 20 - 0.01)))
+            ' still give 1.
+            NumPagine = Math.Max(1, CInt(Int(1 + (DataGridView1.Rows.Count / 20 - 0.01))))
             RIGHEfatte = 0
         Else
             ' STARTC and ENDC are kept so the next call continues from the next row.
             e.HasMorePages = True
             NumPagParziale = NumPagParziale + 1
         End If
+        FontFormData.Dispose() : Font10.Dispose() : FontIntestaz.Dispose() : Font15.Dispose() : Font20.Dispose() : Font7.Dispose()
         Exit Sub
 VediErrore:
         ' The error is shown to the user and appended to Error.log in the application folder. The
@@ -475,6 +476,9 @@ VediErrore:
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
+        If rs2 IsNot Nothing AndAlso Not rs2.IsClosed Then rs2.Close()
+        If rs3 IsNot Nothing AndAlso Not rs3.IsClosed Then rs3.Close()
+        FontFormData.Dispose() : Font10.Dispose() : FontIntestaz.Dispose() : Font15.Dispose() : Font20.Dispose() : Font7.Dispose()
     End Sub
 
 End Class

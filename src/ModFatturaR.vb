@@ -159,6 +159,7 @@
         controlloradiobutton()
 ErrorHandler:
         If Err.Number <> 0 Then
+            If myreader IsNot Nothing AndAlso Not myreader.IsClosed Then myreader.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -271,7 +272,7 @@ ErrorHandler:
                     DataGridView1.Rows(i).Cells(6).Value = aliquota
                 End If
                 DataGridView1.Rows(i).Cells(7).Value = myDataReader4(7)
-                If Int(sconto) <> 0 Then
+                If sconto <> 0 Then
                     DataGridView1.Rows(i).Cells(8).Value = Math.Round(((prezzo + (prezzo - sconto / quantita) * aliquota / 100) * quantita) - sconto, 2, MidpointRounding.AwayFromZero)
                 Else
                     DataGridView1.Rows(i).Cells(8).Value = Math.Round(prezzo + (prezzo * (aliquota / 100)) - sconto, 2, MidpointRounding.AwayFromZero) * quantita
@@ -302,6 +303,7 @@ ErrorHandler:
 
 Err_Handler:
         If Err.Number <> 0 Then
+            If myDataReader IsNot Nothing AndAlso Not myDataReader.IsClosed Then myDataReader.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If

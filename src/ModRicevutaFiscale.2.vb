@@ -294,10 +294,14 @@ errhand:
         End If
         ' Order matters: aggiornatotali reads the last grid row, so inserisciriga must run first.
         ' sistemadecimali runs last so it pads both the new row and the totals after they have
-        ' been summed.
+        ' been summed. A line that fails is taken off again by inserisciriga, and then nothing is
+        ' added to the totals.
+        Dim righe As Integer = DataGridView1.Rows.Count
         inserisciriga()
-        aggiornatotali()
-        sistemadecimali()
+        If DataGridView1.Rows.Count > righe Then
+            aggiornatotali()
+            sistemadecimali()
+        End If
         Button2.Visible = False
     End Sub
     ''' <summary>

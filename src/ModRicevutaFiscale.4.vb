@@ -442,10 +442,11 @@ ExitHandler:
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
         End If
+        Dim rs As OleDbDataReader = Nothing
         Try
             Dim sql As Object = "SELECT iva1,iva2,iva3,iva4 FROM IvaRicFisc WHERE IDfattura=" & IDF & ""
             Dim objcmd As New OleDbCommand(sql, objConnection)
-            Dim rs As OleDbDataReader = objcmd.ExecuteReader()
+            rs = objcmd.ExecuteReader()
             rs.Read()
             DataGridView2.Rows(0).Cells(1).Value = rs.Item(0) & "%"
             DataGridView2.Rows(1).Cells(1).Value = rs.Item(1) & "%"
@@ -455,6 +456,7 @@ ExitHandler:
 
             rs.Close()
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             DataGridView2.Rows(0).Cells(1).Value = FIVA1 & "%"
             DataGridView2.Rows(1).Cells(1).Value = FIVA2 & "%"
             DataGridView2.Rows(2).Cells(1).Value = FIVA3 & "%"

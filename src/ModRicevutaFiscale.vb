@@ -61,7 +61,9 @@ Partial Public Class ModRicevutaFiscale
         ' With a logo the header shrinks to 7-point text stacked under the image from y 111;
         ' without one it uses 11-point text from y 20 in steps of 25.
         If File.Exists(percorso) Then
-            e.Graphics.DrawImage(Image.FromFile(percorso), 40, 10, 200, 100)
+            Dim logoImg As Image = Image.FromFile(percorso)
+            e.Graphics.DrawImage(logoImg, 40, 10, 200, 100)
+            logoImg.Dispose()
             A = DR.Item(1).ToString
             e.Graphics.DrawString(A, printFont4, Brushes.Black, 40, 111)
             A = DR.Item(2).ToString + "   N° " + DR.Item(3).ToString
@@ -133,7 +135,7 @@ Partial Public Class ModRicevutaFiscale
         ' stops at NumeroRighe. STARTC and ENDC live outside this handler, so they carry from one
         ' PrintPage call to the next. With 45 lines at 20 per page the three pages cover 0-19,
         ' 20-39 and 40-44.
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
 
 
             STARTC = ENDC
@@ -234,7 +236,7 @@ Partial Public Class ModRicevutaFiscale
         Next
 
 
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             Dim FIVA1TOT As Double = 0
             Dim FIVA2TOT As Double = 0
             Dim FIVA3TOT As Double = 0
@@ -286,7 +288,7 @@ Partial Public Class ModRicevutaFiscale
                     xxF = FIVA1TOT.ToString.Substring(0, FIVA1TOT.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(FIVA1TOT, ",")) = 1 Then
-                        If xxF.LastIndexOf(",") = xxF.Length - 2 Then
+                        If FIVA1TOT.ToString.LastIndexOf(",") = FIVA1TOT.ToString.Length - 2 Then
                             RigheComune = 10
                             XYS = "0"
                         ElseIf xxF.LastIndexOf(",") = xxF.Length - 1 Then
@@ -313,7 +315,7 @@ Partial Public Class ModRicevutaFiscale
 
                     If UBound(Split(FIVA2TOT, ",")) = 1 Then
 
-                        If xxS.LastIndexOf(",") = xxS.Length - 2 Then
+                        If FIVA2TOT.ToString.LastIndexOf(",") = FIVA2TOT.ToString.Length - 2 Then
                             RigheComune = 10
                             XYS = "0"
                         ElseIf xxS.LastIndexOf(",") = xxS.Length - 1 Then
@@ -338,7 +340,7 @@ Partial Public Class ModRicevutaFiscale
 
                     If UBound(Split(TOTIVA2, ",")) = 1 Then
 
-                        If XYT.LastIndexOf(",") = XYT.Length - 2 Then
+                        If TOTIVA2.ToString.LastIndexOf(",") = TOTIVA2.ToString.Length - 2 Then
                             RigheComune = 10
                             XYS = "0"
                         ElseIf XYT.LastIndexOf(",") = XYT.Length - 1 Then
@@ -360,7 +362,7 @@ Partial Public Class ModRicevutaFiscale
                     XX3 = FIVA3TOT.ToString.Substring(0, FIVA3TOT.ToString.IndexOf(",") + 2)
                     If UBound(Split(FIVA3TOT, ",")) = 1 Then
 
-                        If XX3.LastIndexOf(",") = XX3.Length - 2 Then
+                        If FIVA3TOT.ToString.LastIndexOf(",") = FIVA3TOT.ToString.Length - 2 Then
                             RigheComune = 10
                             XYS = "0"
                         ElseIf XX3.LastIndexOf(",") = XX3.Length - 1 Then
@@ -383,7 +385,7 @@ Partial Public Class ModRicevutaFiscale
                     XXT3 = TOTIVA3.ToString.Substring(0, TOTIVA3.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTIVA3, ",")) = 1 Then
 
-                        If XXT3.LastIndexOf(",") = XXT3.Length - 2 Then
+                        If TOTIVA3.ToString.LastIndexOf(",") = TOTIVA3.ToString.Length - 2 Then
                             RigheComune = 10
                             XYS = "0"
                         ElseIf XXT3.LastIndexOf(",") = XXT3.Length - 1 Then
@@ -405,7 +407,7 @@ Partial Public Class ModRicevutaFiscale
                     XX4 = FIVA4TOT.ToString.Substring(0, FIVA4TOT.ToString.IndexOf(",") + 2)
                     If UBound(Split(XX4, ",")) = 1 Then
 
-                        If XX4.LastIndexOf(",") = XX4.Length - 2 Then
+                        If FIVA4TOT.ToString.LastIndexOf(",") = FIVA4TOT.ToString.Length - 2 Then
                             RigheComune = 10
                             XYS = "0"
                         ElseIf XX4.LastIndexOf(",") = XX4.Length - 1 Then
@@ -430,7 +432,7 @@ Partial Public Class ModRicevutaFiscale
                     XX4T = TOTIVA4.ToString.Substring(0, TOTIVA4.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTIVA4, ",")) = 1 Then
 
-                        If XX4T.LastIndexOf(",") = XX4T.Length - 2 Then
+                        If TOTIVA4.ToString.LastIndexOf(",") = TOTIVA4.ToString.Length - 2 Then
                             RigheComune = 10
                             XYS = "0"
                         ElseIf XX4T.LastIndexOf(",") = XX4T.Length - 1 Then
@@ -457,7 +459,7 @@ Partial Public Class ModRicevutaFiscale
 
             If UBound(Split(TOTIVA, ",")) = 1 Then
 
-                If XX10.LastIndexOf(",") = XX10.Length - 2 Then
+                If TOTIVA.ToString.LastIndexOf(",") = TOTIVA.ToString.Length - 2 Then
                     RigheComune = 10
                     XYS = "0"
                 ElseIf XX10.LastIndexOf(",") = XX10.Length - 1 Then
@@ -481,7 +483,7 @@ Partial Public Class ModRicevutaFiscale
 
             If UBound(Split(FIVAP, ",")) = 1 Then
 
-                If XXP.LastIndexOf(",") = XXP.Length - 2 Then
+                If FIVAP.ToString.LastIndexOf(",") = FIVAP.ToString.Length - 2 Then
                     RigheComune = 10
                     XYS = "0"
                 ElseIf XXP.LastIndexOf(",") = XXP.Length - 1 Then
@@ -498,15 +500,15 @@ Partial Public Class ModRicevutaFiscale
             End If
             e.Graphics.DrawString(FIVAP & XYS, printFont5, Brushes.Black, 90 - Int(XXP.ToString.Length) * 5 + RigheComune, 807)
             Dim TOTIVAP As Double
-            ' Multiplying the text boxes by 1 turns their text into numbers; an empty or
-            ' non-numeric box raises an error. With 500 in amounts, 100 in the other totals and
-            ' charges of 10, 0 and 5 the result is 500 - 100 + 15 = 415.
-            TOTIVAP = FIVAP - TOTIVA + TextBox15.Text * 1 + TextBox16.Text * 1 + TextBox17.Text * 1
-            xx = TOTIVAP.ToString.Substring(0, xx.ToString.IndexOf(",") + 2)
+            ' Multiplying the text boxes by 1 turns their text into numbers; an empty box counts
+            ' as zero and a non-numeric one raises an error. With 500 in amounts, 100 in the
+            ' other totals and charges of 10, 0 and 5 the result is 500 - 100 + 15 = 415.
+            TOTIVAP = FIVAP - TOTIVA + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            xx = TOTIVAP.ToString.Substring(0, TOTIVAP.ToString.IndexOf(",") + 2)
 
             If UBound(Split(TOTIVAP, ",")) = 1 Then
 
-                If xx.LastIndexOf(",") = xx.Length - 2 Then
+                If TOTIVAP.ToString.LastIndexOf(",") = TOTIVAP.ToString.Length - 2 Then
                     RigheComune = 10
                     XYS = "0"
                 ElseIf xx.LastIndexOf(",") = xx.Length - 1 Then
@@ -531,7 +533,7 @@ Partial Public Class ModRicevutaFiscale
             XXTOTIVA = TOTCOMPL.ToString.Substring(0, TOTCOMPL.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTCOMPL, ",")) = 1 Then
 
-                If XXTOTIVA.LastIndexOf(",") = XXTOTIVA.Length - 2 Then
+                If TOTCOMPL.ToString.LastIndexOf(",") = TOTCOMPL.ToString.Length - 2 Then
                     RigheComune = 10
                     XYS = "0"
                 ElseIf XXTOTIVA.LastIndexOf(",") = XXTOTIVA.Length - 1 Then
@@ -653,6 +655,7 @@ errorhandler:
         ' After an error the page stays partly drawn and HasMorePages keeps its default of False,
         ' so printing stops. The page counters keep whatever values they had reached.
         If Err.Number Then
+            If DR IsNot Nothing AndAlso Not DR.IsClosed Then DR.Close()
 
             MsgBox("Unexpected error" + Err.Number.ToString + " in Form " + Me.Name.ToString + ControlChars.CrLf + "Contattare il Fornitore del Software per segnalare l'errore.")
             Dim logFilePath As String = Application.StartupPath + "\Error.log"
@@ -662,6 +665,7 @@ errorhandler:
             File.AppendAllText(logFilePath, (DateTime.Now.Day.ToString() + "/" + DateTime.Now.Month.ToString() + "/" + DateTime.Now.Year.ToString() + " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " + Me.Name.ToString + " - Descrizione Tecnica: " + Err.Description + ControlChars.CrLf))
 
         End If
+        printFont.Dispose() : printFont5.Dispose() : printFont1.Dispose() : printFont2.Dispose() : printFont3.Dispose() : printFont4.Dispose()
     End Sub
 
 
@@ -769,6 +773,9 @@ errorhandler:
         End If
 Gestore:
         If Err.Number <> 0 Then
+            If objdatareader IsNot Nothing AndAlso Not objdatareader.IsClosed Then objdatareader.Close()
+            If objdatareader4 IsNot Nothing AndAlso Not objdatareader4.IsClosed Then objdatareader4.Close()
+            If objdatareader7 IsNot Nothing AndAlso Not objdatareader7.IsClosed Then objdatareader7.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -869,7 +876,7 @@ Gestore:
             DataGridView1.Rows(k).Cells(7).Value = rd2(6).ToString
             DataGridView1.Rows(k).Cells(9).Value = rd2(7).ToString
             DataGridView1.Rows(k).Cells(5).Value = DataGridView1.Rows(k).Cells(1).Value * DataGridView1.Rows(k).Cells(4).Value
-            If Int(DataGridView1.Rows(k).Cells(7).Value) <> 0 Then
+            If DataGridView1.Rows(k).Cells(7).Value <> 0 Then
                 Dim Arrov = CDbl(DataGridView1.Rows(k).Cells(9).Value)
                 Dim Arrot = CDbl(DataGridView1.Rows(k).Cells(7).Value)
                 Dim Arpre = CDbl(DataGridView1.Rows(k).Cells(1).Value)
@@ -941,6 +948,7 @@ Gestore:
 
 error_handler:
         If Err.Number <> 0 Then
+            If rd20 IsNot Nothing AndAlso Not rd20.IsClosed Then rd20.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Now.Day.ToString & "/" & Now.Month.ToString() & "/" & Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If

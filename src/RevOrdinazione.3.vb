@@ -61,9 +61,8 @@ Partial Public Class RevOrdinazione
         ' culture. For example, 2 * "12,50" gives 25.
         DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value ' inserisce il prezzo x quantita-imponibile unitario
         Dim scontato As Double = CDbl(DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value - DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value)
-        ' Int keeps only the integer part, so a discount such as "0,5" takes the no-discount
-        ' branch below, where it is subtracted from each unit before multiplying.
-        If Int(TextBox14.Text) <> 0 Then
+        ' Any discount other than zero, also one such as "0,5", takes this branch.
+        If CDbl(TextBox14.Text) <> 0 Then
             Dim importoscontato, prezzo, quantita, imponibile As Double
             Dim iva As Integer
             Dim appo As Object
@@ -72,14 +71,14 @@ Partial Public Class RevOrdinazione
             quantita = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value        'quantita
             iva = CInt(DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value)       'aliquota
             importoscontato = Round((Round(prezzo * quantita - imponibile, 2, MidpointRounding.AwayFromZero) * iva) / 100, 2, MidpointRounding.AwayFromZero)
-            ' For a discount of at least 1, the cell holds (price + (price - discount/quantity) *
+            ' For a nonzero discount, the cell holds (price + (price - discount/quantity) *
             ' VAT/100) * quantity - discount, rounded to 2 places. With price 10, quantity 2,
             ' discount 5 and VAT 10: (10 + 7,5 * 0,1) * 2 - 5 = 16,5.
             appo = Round((prezzo + ((prezzo - imponibile / quantita) * iva / 100)) * quantita - imponibile, 2, MidpointRounding.AwayFromZero)   'prezzo unitario+iva arrotondato)*quantita
             DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(8).Value = appo
         Else ' Se non c'è lo sconto
             Double.TryParse(TextBox12.Text, valoreunitario)
-            valoreunitario = Round(valoreunitario, 3, MidpointRounding.AwayFromZero).ToString & decimali
+            valoreunitario = Round(valoreunitario, 3, MidpointRounding.AwayFromZero)
             ' Cell 8 is Round(Round(unit + cell9 * VAT/100 - discount, 2) * quantity, 2). With
             ' unit 10, VAT 10, discount 0 and quantity 3: 11 * 3 = 33.
             DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(8).Value = Round(Round((valoreunitario + (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(9).Value * (DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value / 100))) - DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value, 2, MidpointRounding.AwayFromZero) 'prezzo unitario+iva arrotondato)*quantita
@@ -275,6 +274,7 @@ Partial Public Class RevOrdinazione
         objDataReader.Close()
 100:
         If Err.Number <> 0 Then '
+            If objDataReader IsNot Nothing AndAlso Not objDataReader.IsClosed Then objDataReader.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log",
                 Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)

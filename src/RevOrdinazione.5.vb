@@ -154,10 +154,9 @@ errorHandler:
 
         'gestione decimali colonna fiva/ARTIVA
 
-        If Int(TextBox14.Text) <> 0 Then
+        If (1 * TextBox14.Text) <> 0 Then
 
-            ' Only when the integer part of the discount is non-zero; Int truncates, so a discount
-            ' of 0,50 takes the other branch.
+            ' Any discount other than zero, also one of 0,50, takes this branch.
             Dim appPT5 As Double = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(9).Value
             Dim appTOTR4 As Double = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value
             Dim appQt2 As Double = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value
@@ -174,7 +173,7 @@ errorHandler:
             Dim d2 As Double
             Double.TryParse(TextBox12.Text, d2)
             d2 = Math.Round(d2, 3, MidpointRounding.AwayFromZero).ToString & append5
-            ' Here the discount is taken off each unit before multiplying by quantity: price 10,
+            ' Here the discount is zero; the gross unit price is multiplied by quantity: price 10,
             ' rate 22 and discount 0 give 12,20 × 2 = 24,40.
             DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value = Math.Round(Math.Round(d2 + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(9).Value * (DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(6).Value / 100) - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value, 2, MidpointRounding.AwayFromZero)
 

@@ -134,6 +134,7 @@ FINE:
             NumeroRighe = DataGridView1.Rows.Count
             NumPagine = Int(1 + (((DataGridView1.Rows.Count) / 20) - 0.01))
         End If
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
         PrintPreviewDialog1.Document = Me.PrintDocument1
         If Not My.Forms.Principale.TextBox8.Text = "" Then

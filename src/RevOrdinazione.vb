@@ -56,7 +56,9 @@ Partial Public Class RevOrdinazione
         ' With a logo, the company data is printed below it in 7pt bold with 10-unit spacing.
         ' Without one, the data takes the logo's place in 11pt bold with 25-unit spacing.
         If File.Exists(PathLogoSelezionato) Then
-            e.Graphics.DrawImage(System.Drawing.Image.FromFile(PathLogoSelezionato), 40, 10, 200, 100)
+            Dim logoImg As System.Drawing.Image = System.Drawing.Image.FromFile(PathLogoSelezionato)
+            e.Graphics.DrawImage(logoImg, 40, 10, 200, 100)
+            logoImg.Dispose()
 
             tmpRes = dr.Item(1).ToString()
 
@@ -173,7 +175,7 @@ Partial Public Class RevOrdinazione
         ' previous ENDC to NumeroRighe. With 45 rows over 3 pages the slices are 0-19, 20-39 and
         ' 40-44. STARTC, ENDC and NumPagParziale are form fields, so they carry over from one
         ' PrintPage call to the next.
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             STARTC = ENDC
             ENDC = NumeroRighe
         Else
@@ -226,7 +228,7 @@ Partial Public Class RevOrdinazione
         '*********************
         'calcolo iva, imposta e totale
 
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             Dim StrResult As String
             Dim StringASCENS4 As String
             Dim string1, string2, string3, string4, string5 As String
@@ -286,10 +288,10 @@ Partial Public Class RevOrdinazione
 
                     ' StringaZero is the suffix added to the printed amount, and pointer is an
                     ' extra shift to the right. Both depend on the value's comma count and on
-                    ' where the comma sits in the shortened text. The same pattern repeats for
+                    ' how many decimals the full value has. The same pattern repeats for
                     ' every amount below.
                     If UBound(Split(ImportoIVA1, ",")) = 1 Then
-                        If string1.LastIndexOf(",") = string1.Length - 2 Then
+                        If ImportoIVA1.ToString().LastIndexOf(",") = ImportoIVA1.ToString().Length - 2 Then
                             pointer = 10
                             StringaZero = "0"
                         ElseIf string1.LastIndexOf(",") = string1.Length - 1 Then
@@ -318,7 +320,7 @@ Partial Public Class RevOrdinazione
                     string2 = ImportoIVA2.ToString().Substring(0, ImportoIVA2.ToString().IndexOf(",") + 2)
 
                     If UBound(Split(ImportoIVA2, ",")) = 1 Then
-                        If string2.LastIndexOf(",") = string2.Length - 2 Then
+                        If ImportoIVA2.ToString().LastIndexOf(",") = ImportoIVA2.ToString().Length - 2 Then
                             pointer = 10
                             StringaZero = "0"
                         ElseIf string2.LastIndexOf(",") = string2.Length - 1 Then
@@ -347,7 +349,7 @@ Partial Public Class RevOrdinazione
                     StringSum = ImportoASCENS2.ToString().Substring(0, ImportoASCENS2.ToString().IndexOf(",") + 2)
 
                     If UBound(Split(ImportoASCENS2, ",")) = 1 Then
-                        If StringSum.LastIndexOf(",") = StringSum.Length - 2 Then
+                        If ImportoASCENS2.ToString().LastIndexOf(",") = ImportoASCENS2.ToString().Length - 2 Then
                             pointer = 10
                             StringaZero = "0"
                         ElseIf StringSum.LastIndexOf(",") = StringSum.Length - 1 Then
@@ -366,7 +368,7 @@ Partial Public Class RevOrdinazione
                     string3 = ImportoIVA3.ToString().Substring(0, ImportoIVA3.ToString().IndexOf(",") + 2)
 
                     If UBound(Split(ImportoIVA3, ",")) = 1 Then
-                        If string3.LastIndexOf(",") = string3.Length - 2 Then
+                        If ImportoIVA3.ToString().LastIndexOf(",") = ImportoIVA3.ToString().Length - 2 Then
                             pointer = 10
                             StringaZero = "0"
                         ElseIf string3.LastIndexOf(",") = string3.Length - 1 Then
@@ -392,7 +394,7 @@ Partial Public Class RevOrdinazione
                     StrResult = ImportoASCENS3.ToString().Substring(0, ImportoASCENS3.ToString().IndexOf(",") + 2)
 
                     If UBound(Split(ImportoASCENS3, ",")) = 1 Then
-                        If StrResult.LastIndexOf(",") = StrResult.Length - 2 Then
+                        If ImportoASCENS3.ToString().LastIndexOf(",") = ImportoASCENS3.ToString().Length - 2 Then
                             pointer = 10
                             StringaZero = "0"
                         ElseIf StrResult.LastIndexOf(",") = StrResult.Length - 1 Then
@@ -411,7 +413,7 @@ Partial Public Class RevOrdinazione
                     string4 = ImportoIVA4.ToString().Substring(0, ImportoIVA4.ToString().IndexOf(",") + 2)
 
                     If UBound(Split(string4, ",")) = 1 Then
-                        If string4.LastIndexOf(",") = string4.Length - 2 Then
+                        If ImportoIVA4.ToString().LastIndexOf(",") = ImportoIVA4.ToString().Length - 2 Then
                             pointer = 10
                             StringaZero = "0"
                         ElseIf string4.LastIndexOf(",") = string4.Length - 1 Then
@@ -437,7 +439,7 @@ Partial Public Class RevOrdinazione
                     StringASCENS4 = ImportoASCENS4.ToString().Substring(0, ImportoASCENS4.ToString().IndexOf(",") + 2)
 
                     If UBound(Split(ImportoASCENS4, ",")) = 1 Then
-                        If StringASCENS4.LastIndexOf(",") = StringASCENS4.Length - 2 Then
+                        If ImportoASCENS4.ToString().LastIndexOf(",") = ImportoASCENS4.ToString().Length - 2 Then
                             pointer = 10
                             StringaZero = "0"
                         ElseIf StringASCENS4.LastIndexOf(",") = StringASCENS4.Length - 1 Then
@@ -463,7 +465,7 @@ Partial Public Class RevOrdinazione
             string5 = ImportoImposta1.ToString().Substring(0, ImportoImposta1.ToString().IndexOf(",") + 2)
 
             If UBound(Split(ImportoImposta1, ",")) = 1 Then
-                If string5.LastIndexOf(",") = string5.Length - 2 Then
+                If ImportoImposta1.ToString().LastIndexOf(",") = ImportoImposta1.ToString().Length - 2 Then
                     pointer = 10
                     StringaZero = "0"
                 ElseIf string5.LastIndexOf(",") = string5.Length - 1 Then
@@ -485,7 +487,7 @@ Partial Public Class RevOrdinazione
             StringResult1 = StringSum.ToString().Substring(0, StringSum.ToString().IndexOf(",") + 2)
 
             If UBound(Split(StringSum, ",")) = 1 Then
-                If StringResult1.LastIndexOf(",") = StringResult1.Length - 2 Then
+                If StringSum.ToString().LastIndexOf(",") = StringSum.ToString().Length - 2 Then
                     pointer = 10
                     StringaZero = "0"
                 ElseIf StringResult1.LastIndexOf(",") = StringResult1.Length - 1 Then
@@ -502,15 +504,15 @@ Partial Public Class RevOrdinazione
             e.Graphics.DrawString(StringSum & StringaZero, font10, Brushes.Black, 90 - Int(StringResult1.ToString.Length) * (5) + pointer, 807)
 
             ' This is the column-5 total minus the column-7 total, plus the three extra charges.
-            ' CDbl reads the boxes using the current culture, so an empty or non-numeric box
-            ' raises an error and jumps to Fine before any total below is drawn.
-            TOTASCENS = StringSum - ImportoImposta1 + (CDbl(TextBox15.Text) * 1) + (CDbl(TextBox16.Text) * 1) + (CDbl(TextBox17.Text) * 1)
+            ' CDbl reads the boxes using the current culture; an empty box counts as zero, and a
+            ' non-numeric one raises an error and jumps to Fine before any total below is drawn.
+            TOTASCENS = StringSum - ImportoImposta1 + If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1)
 
             '********
-            StringResult2 = TOTASCENS.ToString().Substring(0, StringResult2.ToString().IndexOf(",") + 2)
+            StringResult2 = TOTASCENS.ToString().Substring(0, TOTASCENS.ToString().IndexOf(",") + 2)
 
             If UBound(Split(TOTASCENS, ",")) = 1 Then
-                If StringResult2.LastIndexOf(",") = StringResult2.Length - 2 Then
+                If TOTASCENS.ToString().LastIndexOf(",") = TOTASCENS.ToString().Length - 2 Then
                     pointer = 10
                     StringaZero = "0"
                 ElseIf StringResult2.LastIndexOf(",") = StringResult2.Length - 1 Then
@@ -533,7 +535,7 @@ Partial Public Class RevOrdinazione
             StringResult1 = StrResult.ToString().Substring(0, StrResult.ToString().IndexOf(",") + 2)
 
             If UBound(Split(StrResult, ",")) = 1 Then
-                If StringResult1.LastIndexOf(",") = StringResult1.Length - 2 Then
+                If StrResult.ToString().LastIndexOf(",") = StrResult.ToString().Length - 2 Then
                     pointer = 10
                     StringaZero = "0"
                 ElseIf StringResult1.LastIndexOf(",") = StringResult1.Length - 1 Then
@@ -637,7 +639,9 @@ Partial Public Class RevOrdinazione
 
 ' Normal completion also reaches this point. Err.Number is then 0 and nothing is reported.
 Fine:
+        font.Dispose() : font10.Dispose() : font10b.Dispose() : font10l.Dispose() : font14.Dispose() : font5.Dispose()
         If Err.Number <> 0 Then
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             MsgBox("Unexpected error" & Err.Number.ToString() & " in Form " & Me.Name.ToString() & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             ' One line is appended to Error.log in the application folder for each error, with the
             ' date as day/month/year and the time as hour:minute.
@@ -748,6 +752,9 @@ Fine:
         End If
 Gestore:
         If Err.Number <> 0 Then
+            If objdatareader IsNot Nothing AndAlso Not objdatareader.IsClosed Then objdatareader.Close()
+            If objdatareader4 IsNot Nothing AndAlso Not objdatareader4.IsClosed Then objdatareader4.Close()
+            If objdatareader7 IsNot Nothing AndAlso Not objdatareader7.IsClosed Then objdatareader7.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -856,7 +863,7 @@ Gestore:
             DataGridView1.Rows(k).Cells(7).Value = rd2(6).ToString
             DataGridView1.Rows(k).Cells(9).Value = rd2(7).ToString
             DataGridView1.Rows(k).Cells(5).Value = DataGridView1.Rows(k).Cells(1).Value * DataGridView1.Rows(k).Cells(4).Value
-            If Int(DataGridView1.Rows(k).Cells(7).Value) <> 0 Then
+            If DataGridView1.Rows(k).Cells(7).Value <> 0 Then
                 Dim Arrov = CDbl(DataGridView1.Rows(k).Cells(9).Value)
                 Dim Arrot = CDbl(DataGridView1.Rows(k).Cells(7).Value)
                 Dim Arpre = CDbl(DataGridView1.Rows(k).Cells(1).Value)
@@ -909,6 +916,7 @@ Gestore:
 
 error_handler:
         If Err.Number <> 0 Then
+            If rd20 IsNot Nothing AndAlso Not rd20.IsClosed Then rd20.Close()
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Now.Day.ToString & "/" & Now.Month.ToString() & "/" & Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If

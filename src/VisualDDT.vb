@@ -86,7 +86,7 @@ L0:
     ''' </summary>
     Private Function totaleriga(ByVal q As Double, ByVal prezzo As Double, ByVal aliquota As Double, ByVal sconto As Double) As Double
         aliquota = Math.Round(aliquota * 100, 2)
-        If Int(sconto) <> 0 Then
+        If sconto <> 0 Then
             Return Math.Round((prezzo + (prezzo - sconto / q) * aliquota / 100) * q - sconto, 2, MidpointRounding.AwayFromZero)
         End If
         Return Math.Round(prezzo + prezzo * aliquota / 100 - sconto, 2, MidpointRounding.AwayFromZero) * q
@@ -159,7 +159,7 @@ L0:
             Dim aliquota As Double = dr2(6).ToString
             aliquota = Math.Round(aliquota * 100, 2)
             Dim lordo As Double
-            If Int(sconto) <> 0 Then
+            If sconto <> 0 Then
                 lordo = Math.Round((prezzo + (prezzo - sconto / quantita) * aliquota / 100) * quantita - sconto, 2, MidpointRounding.AwayFromZero)
             Else
                 lordo = Math.Round(prezzo + prezzo * aliquota / 100 - sconto, 2, MidpointRounding.AwayFromZero) * quantita
@@ -184,6 +184,7 @@ L0:
         dr3.Close()
 L0:
         If Err.Number <> 0 Then
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -201,6 +202,7 @@ L0:
         STARTC = 0
         ENDC = 0
         RIGHEfatte = 0
+        If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
         PrintPreviewDialog1 = New PrintPreviewDialog
         PrintPreviewDialog1.Document = PrintDocument1
         If My.Forms.Principale.TextBox8.Text <> "" Then PrintPreviewDialog1.Document.PrinterSettings.PrinterName = My.Forms.Principale.TextBox8.Text
@@ -247,6 +249,7 @@ L0:
         myreader.Close()
 ErrorHandler:
         If Err.Number <> 0 Then
+            If myreader IsNot Nothing AndAlso Not myreader.IsClosed Then myreader.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
@@ -315,7 +318,9 @@ ErrorHandler:
         ' With a logo, the company lines go below it in a small bold font. Without one, they start
         ' at the top in a larger font.
         If System.IO.File.Exists(NomeLogo) Then
-            e.Graphics.DrawImage(Image.FromFile(NomeLogo), 40, 10, 200, 100)
+            Dim ImgLogo As Image = Image.FromFile(NomeLogo)
+            e.Graphics.DrawImage(ImgLogo, 40, 10, 200, 100)
+            ImgLogo.Dispose()
 
             testo = Dr(1).ToString
             e.Graphics.DrawString(testo, FontGiganteMinoreNero, Brushes.Black, 40, 111)
@@ -391,7 +396,7 @@ ErrorHandler:
 
         ' STARTC takes the previous page's ENDC, so ENDC must be 0 before the first page. Inner
         ' pages advance by 20 rows, and the last page ends at NumeroRighe.
-        If Me.NumPagParziale = Me.NumPagine Then
+        If Me.NumPagParziale >= Me.NumPagine Then
             STARTC = ENDC
             ENDC = NumeroRighe
         Else
@@ -441,7 +446,7 @@ ErrorHandler:
             End If
         Next
 
-        If Me.NumPagParziale = Me.NumPagine Then
+        If Me.NumPagParziale >= Me.NumPagine Then
 
 
             AliquotaZeroPercento = 0
@@ -632,12 +637,12 @@ ErrorHandler:
 
             e.Graphics.DrawString(pippo11 & Bollo, FontNormaleGrande, Brushes.Black, 90 - Int(Tot2.ToString.Length) * 5 + lunghezzaBollo, 807)
 
-            ' Multiplying by 1 converts the text to a number, so an empty or non-numeric surcharge
-            ' box raises an error and jumps to L6. Example: 1000 in column 5, 200 in column 7 and
-            ' surcharges of 10, 5 and 0 give 815.
-            Tot3 = pippo11 - totaleEsenteUgualeZeroPercento + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1) ' aggiunto il 2024
+            ' Multiplying by 1 converts the text to a number. An empty surcharge box counts as zero;
+            ' a non-numeric one raises an error and jumps to L6. Example: 1000 in column 5, 200 in
+            ' column 7 and surcharges of 10, 5 and 0 give 815.
+            Tot3 = pippo11 - totaleEsenteUgualeZeroPercento + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1) ' aggiunto il 2024
 
-            pippo = Tot3.ToString.Substring(0, pippo.ToString.IndexOf(",") + 2)
+            pippo = Tot3.ToString.Substring(0, Tot3.ToString.IndexOf(",") + 2)
             If UBound(Split(Tot3, ",")) = 1 Then
                 lunghezzaBollo = 20
                 Bollo = ""
@@ -727,6 +732,8 @@ L6:
             ' Appends one line per error to Error.log in the application's startup folder,
             ' creating the file if it is missing.
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            If Dr IsNot Nothing AndAlso Not Dr.IsClosed Then Dr.Close()
         End If
+        FontNormale.Dispose() : FontNormaleGrande.Dispose() : FontNormaleGrande2.Dispose() : FontGrande.Dispose() : fontGiganteNero.Dispose() : FontGiganteMinoreNero.Dispose()
     End Sub
 End Class

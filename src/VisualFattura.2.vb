@@ -66,6 +66,7 @@ Partial Public Class VisualFattura
         If System.IO.File.Exists(PercorsoLogo) = True Then
             Dim BackImage As Image = Image.FromFile(PercorsoLogo)
             e.Graphics.DrawImage(BackImage, 40, 10, 200, 100)
+            BackImage.Dispose()
             Stringa = DR2(1).ToString 'Ragione del Distributore
             e.Graphics.DrawString(Stringa, Font7Bold, Brushes.Black, 40, 111)
             Stringa = DR2(2).ToString & "   N° " 'Indirizzo del Distributore + n°
@@ -286,13 +287,13 @@ Partial Public Class VisualFattura
                     'eliminare il resto da 2 decimali e portare l'importo fuori dalla stringa per evitarne la rottura
                     TOTA1 = VarREN23.ToString.Substring(0, VarREN23.ToString.IndexOf(",") + 2)
 
-                    ' Pads a total to two decimals. TOTA1 keeps only one digit after the comma, so
-                    ' a comma there means "0" is appended with a shift of 10 (12,5 becomes 12,50).
-                    ' With no comma, ",00" is appended (12 becomes 12,00). Only a comma counts as
-                    ' the decimal mark here; under a culture that writes a point, every value
-                    ' takes the ",00" branch.
+                    ' Pads a total to two decimals. TOTA1 keeps only one digit after the comma and
+                    ' sets the width; one digit in the full total means "0" is appended with a
+                    ' shift of 10 (12,5 becomes 12,50). With no comma, ",00" is appended (12 becomes
+                    ' 12,00). Only a comma counts as the decimal mark here; under a culture that
+                    ' writes a point, every value takes the ",00" branch.
                     If UBound(Split(VarREN23, ",")) = 1 Then
-                        If TOTA1.LastIndexOf(",") = TOTA1.Length - 2 Then  'Totale con UN decimale
+                        If VarREN23.ToString.LastIndexOf(",") = VarREN23.ToString.Length - 2 Then  'Totale con UN decimale
                             Extra_Spaces = 10
                             Separatori = "0"
                         ElseIf TOTA1.LastIndexOf(",") = TOTA1.Length - 1 Then 'Totale con UN decimale e zero
@@ -321,7 +322,7 @@ Partial Public Class VisualFattura
                     TOTA2 = VarREN20.ToString.Substring(0, VarREN20.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(VarREN20, ",")) = 1 Then
-                        If TOTA2.LastIndexOf(",") = TOTA2.Length - 2 Then  'Totale con UN decimale
+                        If VarREN20.ToString.LastIndexOf(",") = VarREN20.ToString.Length - 2 Then  'Totale con UN decimale
                             Extra_Spaces = 10
                             Separatori = "0"
                         ElseIf TOTA2.LastIndexOf(",") = TOTA2.Length - 1 Then 'Totale con UN decimale e zero
@@ -346,7 +347,7 @@ Partial Public Class VisualFattura
                     IMPT2 = IMP2.ToString.Substring(0, IMP2.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(IMP2, ",")) = 1 Then
-                        If IMPT2.LastIndexOf(",") = IMPT2.Length - 2 Then  'Totale con UN decimale
+                        If IMP2.ToString.LastIndexOf(",") = IMP2.ToString.Length - 2 Then  'Totale con UN decimale
                             Extra_Spaces = 10
                             Separatori = "0"
                         ElseIf IMPT2.LastIndexOf(",") = IMPT2.Length - 1 Then 'Totale con UN decimale e zero
@@ -368,7 +369,7 @@ Partial Public Class VisualFattura
                     TOTA3 = VarREN22.ToString.Substring(0, VarREN22.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(VarREN22, ",")) = 1 Then
-                        If TOTA3.LastIndexOf(",") = TOTA3.Length - 2 Then  'Totale con UN decimale
+                        If VarREN22.ToString.LastIndexOf(",") = VarREN22.ToString.Length - 2 Then  'Totale con UN decimale
                             Extra_Spaces = 10
                             Separatori = "0"
                         ElseIf TOTA3.LastIndexOf(",") = TOTA3.Length - 1 Then 'Totale con UN decimale e zero
@@ -389,7 +390,7 @@ Partial Public Class VisualFattura
                     IMP3 = System.Math.Round((VarREN22 - VarELE22) / 100 * FIVA3, 2, MidpointRounding.AwayFromZero)
                     IMPT3 = IMP3.ToString.Substring(0, IMP3.ToString.IndexOf(",") + 2)
                     If UBound(Split(IMP3, ",")) = 1 Then
-                        If IMPT3.LastIndexOf(",") = IMPT3.Length - 2 Then  'Totale con UN decimale
+                        If IMP3.ToString.LastIndexOf(",") = IMP3.ToString.Length - 2 Then  'Totale con UN decimale
                             Extra_Spaces = 10
                             Separatori = "0"
                         ElseIf IMPT3.LastIndexOf(",") = IMPT3.Length - 1 Then 'Totale con UN decimale e zero
@@ -410,7 +411,7 @@ Partial Public Class VisualFattura
                     TOTA4 = VarREN19.ToString.Substring(0, VarREN19.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(TOTA4, ",")) = 1 Then
-                        If TOTA4.LastIndexOf(",") = TOTA4.Length - 2 Then  'Totale con UN decimale
+                        If VarREN19.ToString.LastIndexOf(",") = VarREN19.ToString.Length - 2 Then  'Totale con UN decimale
                             Extra_Spaces = 10
                             Separatori = "0"
                         ElseIf TOTA4.LastIndexOf(",") = TOTA4.Length - 1 Then 'Totale con UN decimale e zero
@@ -433,7 +434,7 @@ Partial Public Class VisualFattura
                     IMPT4 = IMP4.ToString.Substring(0, IMP4.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(IMP4, ",")) = 1 Then
-                        If IMPT4.LastIndexOf(",") = IMPT4.Length - 2 Then  'Totale con UN decimale
+                        If IMP4.ToString.LastIndexOf(",") = IMP4.ToString.Length - 2 Then  'Totale con UN decimale
                             Extra_Spaces = 10
                             Separatori = "0"
                         ElseIf IMPT4.LastIndexOf(",") = IMPT4.Length - 1 Then 'Totale con UN decimale e zero
@@ -458,7 +459,7 @@ Partial Public Class VisualFattura
             ' TOTALE_IMPONIBILE is the sum of the four per-rate cell-7 totals, drawn at y 807.
             TOTA5 = TOTALE_IMPONIBILE.ToString.Substring(0, TOTALE_IMPONIBILE.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALE_IMPONIBILE, ",")) = 1 Then
-                If TOTA5.LastIndexOf(",") = TOTA5.Length - 2 Then  'Totale con UN decimale
+                If TOTALE_IMPONIBILE.ToString.LastIndexOf(",") = TOTALE_IMPONIBILE.ToString.Length - 2 Then  'Totale con UN decimale
                     Extra_Spaces = 10
                     Separatori = "0"
                 ElseIf TOTA5.LastIndexOf(",") = TOTA5.Length - 1 Then 'Totale con UN decimale e zero
@@ -477,7 +478,7 @@ Partial Public Class VisualFattura
             Mytotale = VarREN23 + VarREN20 + VarREN22 + VarREN19
             VarIMPIVA242 = Mytotale.ToString.Substring(0, Mytotale.ToString.IndexOf(",") + 2)
             If UBound(Split(Mytotale, ",")) = 1 Then
-                If VarIMPIVA242.LastIndexOf(",") = VarIMPIVA242.Length - 2 Then  'Totale con UN decimale
+                If Mytotale.ToString.LastIndexOf(",") = Mytotale.ToString.Length - 2 Then  'Totale con UN decimale
                     Extra_Spaces = 10
                     Separatori = "0"
                 ElseIf VarIMPIVA242.LastIndexOf(",") = VarIMPIVA242.Length - 1 Then 'Totale con UN decimale e zero
@@ -493,14 +494,14 @@ Partial Public Class VisualFattura
 
             e.Graphics.DrawString(Mytotale & Separatori, Font10, Brushes.Black, 90 - (Int(VarIMPIVA242.ToString.Length) * 5) + Extra_Spaces, 807)
             'Spese Accessorie
-            Dim mytotale2 As Double = Mytotale - TOTALE_IMPONIBILE + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
-            VarIMPIVA241 = mytotale2.ToString.Substring(0, VarIMPIVA241.ToString.IndexOf(",") + 2)
+            Dim mytotale2 As Double = Mytotale - TOTALE_IMPONIBILE + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            VarIMPIVA241 = mytotale2.ToString.Substring(0, mytotale2.ToString.IndexOf(",") + 2)
 
             ' mytotale2 is Mytotale minus TOTALE_IMPONIBILE plus the three extra charges. The "*
-            ' 1" converts their text to numbers, so an empty or non-numeric box raises an error
-            ' that jumps to CHIUDI.
+            ' 1" converts their text to numbers; an empty box counts as zero, and a non-numeric
+            ' box raises an error that jumps to CHIUDI.
             If UBound(Split(mytotale2, ",")) = 1 Then
-                If VarIMPIVA241.LastIndexOf(",") = VarIMPIVA241.Length - 2 Then  'Totale con UN decimale
+                If mytotale2.ToString.LastIndexOf(",") = mytotale2.ToString.Length - 2 Then  'Totale con UN decimale
                     Extra_Spaces = 10
                     Separatori = "0"
                 ElseIf VarIMPIVA241.LastIndexOf(",") = VarIMPIVA241.Length - 1 Then 'Totale con UN decimale e zero
@@ -521,7 +522,7 @@ Partial Public Class VisualFattura
             ' The VAT total is VarIM1 + IMP2 + IMP3 + IMP4, drawn at y 840.
             VarIMPIVA242 = mytotale3.ToString.Substring(0, mytotale3.ToString.IndexOf(",") + 2)
             If UBound(Split(mytotale3, ",")) = 1 Then
-                If VarIMPIVA242.LastIndexOf(",") = VarIMPIVA242.Length - 2 Then  'Totale con UN decimale
+                If mytotale3.ToString.LastIndexOf(",") = mytotale3.ToString.Length - 2 Then  'Totale con UN decimale
                     Extra_Spaces = 10
                     Separatori = "0"
                 ElseIf VarIMPIVA242.LastIndexOf(",") = VarIMPIVA242.Length - 1 Then 'Totale con UN decimale e zero
@@ -616,8 +617,8 @@ Partial Public Class VisualFattura
             NumPagParziale = 1
             NumeroRighe = DataGridView1.Rows.Count
             ' Page count rounds rows/20 up. For example, 40 rows give Int(2.99) = 2 pages, 41 rows
-            ' give Int(3.04) = 3, and 0 rows give 0.
-            NumPagine = Int(1 + ((DataGridView1.Rows.Count / 20) - 0.01))
+            ' give Int(3.04) = 3, and 0 rows still give 1.
+            NumPagine = Math.Max(1, Int(1 + ((DataGridView1.Rows.Count / 20) - 0.01)))
             RIGHEfatte = 0
         Else
             ' The row window in STARTC/ENDC carries over to the next call.
@@ -634,6 +635,9 @@ CHIUDI:
             ' are written without zero padding.
             System.IO.File.AppendAllText(Application.StartupPath & "\" & "Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
+        If DR IsNot Nothing AndAlso Not DR.IsClosed Then DR.Close()
+        If DR2 IsNot Nothing AndAlso Not DR2.IsClosed Then DR2.Close()
+        Font.Dispose() : Font10.Dispose() : Font11.Dispose() : Font12Bold.Dispose() : Font22Bold.Dispose() : Font7Bold.Dispose()
 
 
     End Sub

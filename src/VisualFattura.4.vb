@@ -65,10 +65,11 @@ Partial Public Class VisualFattura
     ''' main form.
     ''' </summary>
     Private Sub RiempicomboIVA(ByVal IDF As Integer)
+        Dim rs As OleDbDataReader = Nothing
         Try
             Dim objcmd As New OleDbCommand("SELECT iva1,iva2,iva3,iva4 FROM IvaFatture WHERE IDfattura=?", objConnection)
             objcmd.Parameters.AddWithValue("?", IDF)
-            Dim rs As OleDbDataReader = objcmd.ExecuteReader()
+            rs = objcmd.ExecuteReader()
             rs.Read()
             FIVA1 = rs.Item(0)
             FIVA2 = rs.Item(1)
@@ -76,6 +77,7 @@ Partial Public Class VisualFattura
             FIVA4 = rs.Item(3)
             rs.Close()
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             FIVA1 = Principale.IVA1.Text
             FIVA2 = Principale.IVA2.Text
             FIVA3 = Principale.IVA3.Text
@@ -89,7 +91,7 @@ Partial Public Class VisualFattura
     ''' </summary>
     Private Function totaleriga(ByVal q As Double, ByVal prezzo As Double, ByVal aliquota As Double, ByVal sconto As Double) As Double
         aliquota = Math.Round(aliquota * 100, 2)
-        If Int(sconto) <> 0 Then
+        If sconto <> 0 Then
             Return Math.Round((prezzo + (prezzo - sconto / q) * aliquota / 100) * q - sconto, 2, MidpointRounding.AwayFromZero)
         End If
         Return Math.Round(Math.Round(prezzo + prezzo * aliquota / 100 - sconto, 2, MidpointRounding.AwayFromZero) * q, 2, MidpointRounding.AwayFromZero)
@@ -246,6 +248,7 @@ FINE:
                 NumeroRighe = DataGridView1.Rows.Count
                 NumPagine = Int(1 + (((DataGridView1.Rows.Count) / 20) - 0.01))
             End If
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
             PrintPreviewDialog1.Document = Me.PrintDocument2
             If Not My.Forms.Principale.TextBox8.Text = "" Then
@@ -272,6 +275,7 @@ FINE:
                 End If
                 NumPagine = Int(1 + ((CDbl(NumeroRighe) / CDbl(RigheAssegnatePerPagina)) - 0.01))
             End If
+            If PrintPreviewDialog1 IsNot Nothing Then PrintPreviewDialog1.Dispose()
             PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
             PrintPreviewDialog1.Document = Me.PrintDocument1
             If Not My.Forms.Principale.TextBox8.Text = "" Then

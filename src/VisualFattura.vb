@@ -52,7 +52,9 @@ Partial Public Class VisualFattura
         ' With a logo file on disk, the header is drawn in 7pt under the 200x100 logo. Without
         ' one, it is drawn in 11pt at the top of the page.
         If File.Exists(imgfile) Then
-            e.Graphics.DrawImage(System.Drawing.Image.FromFile(imgfile), 40, 10, 200, 100)
+            Dim ImgLogo As System.Drawing.Image = System.Drawing.Image.FromFile(imgfile)
+            e.Graphics.DrawImage(ImgLogo, 40, 10, 200, 100)
+            ImgLogo.Dispose()
 
             Testo = CStr(objReade2r.Item(1).ToString)
             e.Graphics.DrawString(Testo, Arial7B, Brushes.Black, 40, 111)
@@ -316,7 +318,7 @@ Partial Public Class VisualFattura
                     ' one decimal digit, and its length sets the x offset.
                     Ta = CStr(TotIva1.ToString.Substring(0, TotIva1.ToString.IndexOf(",") + 2))
                     If UBound(Split(CStr(TotIva1), ",")) = 1 Then
-                        If Ta.LastIndexOf(",") = Ta.Length - 2 Then
+                        If TotIva1.ToString.LastIndexOf(",") = TotIva1.ToString.Length - 2 Then
                             FlagIva = 10
                             Testo2 = "0"
 
@@ -341,7 +343,7 @@ Partial Public Class VisualFattura
                     e.Graphics.DrawString(ACALC1 & ",00", Arial10, Brushes.Black, 300 - Int(ACALC1.ToString.Length) * 5 + FlagIva, 873)
                     Ti = CStr(TotIva2.ToString.Substring(0, TotIva2.ToString.IndexOf(",") + 2))
                     If UBound(Split(TotIva2, ",")) = 1 Then
-                        If Ti.LastIndexOf(",") = Ti.Length - 2 Then
+                        If TotIva2.ToString.LastIndexOf(",") = TotIva2.ToString.Length - 2 Then
                             FlagIva = 10
                             Testo2 = "0"
 
@@ -365,7 +367,7 @@ Partial Public Class VisualFattura
                     ACALC2 = Math.Round(ACALC2, 2, MidpointRounding.AwayFromZero)
                     Ti = CStr(ACALC2.ToString.Substring(0, ACALC2.ToString.IndexOf(",") + 2))
                     If UBound(Split(ACALC2, ",")) = 1 Then
-                        If Ti.LastIndexOf(",") = Ti.Length - 2 Then
+                        If ACALC2.ToString.LastIndexOf(",") = ACALC2.ToString.Length - 2 Then
                             FlagIva = 10
                             Testo2 = "0"
 
@@ -384,7 +386,7 @@ Partial Public Class VisualFattura
                     Dim Ta1 As String
                     Ta1 = CStr(TotIva3.ToString.Substring(0, TotIva3.ToString.IndexOf(",") + 2))
                     If UBound(Split(TotIva3, ",")) = 1 Then
-                        If Ta1.LastIndexOf(",") = Ta1.Length - 2 Then
+                        If TotIva3.ToString.LastIndexOf(",") = TotIva3.ToString.Length - 2 Then
                             FlagIva = 10
                             Testo2 = "0"
 
@@ -405,7 +407,7 @@ Partial Public Class VisualFattura
                     ACALC3 = Math.Round(ACALC3, 2, MidpointRounding.AwayFromZero)
                     Ti = CStr(ACALC3.ToString.Substring(0, ACALC3.ToString.IndexOf(",") + 2))
                     If UBound(Split(ACALC3, ",")) = 1 Then
-                        If Ti.LastIndexOf(",") = Ti.Length - 2 Then
+                        If ACALC3.ToString.LastIndexOf(",") = ACALC3.ToString.Length - 2 Then
                             FlagIva = 10
                             Testo2 = "0"
 
@@ -424,7 +426,7 @@ Partial Public Class VisualFattura
                     Dim Ta2 As String
                     Ta2 = CStr(TotIva4.ToString.Substring(0, TotIva4.ToString.IndexOf(",") + 2))
                     If UBound(Split(Ta2, ",")) = 1 Then
-                        If Ta2.LastIndexOf(",") = Ta2.Length - 2 Then
+                        If TotIva4.ToString.LastIndexOf(",") = TotIva4.ToString.Length - 2 Then
                             FlagIva = 10
                             Testo2 = "0"
 
@@ -445,7 +447,7 @@ Partial Public Class VisualFattura
                     ACALC4 = Math.Round(ACALC4, 2, MidpointRounding.AwayFromZero)
                     Ti = CStr(ACALC4.ToString.Substring(0, ACALC4.ToString.IndexOf(",") + 2))
                     If UBound(Split(ACALC4, ",")) = 1 Then
-                        If Ti.LastIndexOf(",") = Ti.Length - 2 Then
+                        If ACALC4.ToString.LastIndexOf(",") = ACALC4.ToString.Length - 2 Then
                             FlagIva = 10
                             Testo2 = "0"
 
@@ -472,7 +474,7 @@ Partial Public Class VisualFattura
             ' "0" appended and moves 10 px right. No comma gets ",00".
             Op = CStr(TOTV.ToString.Substring(0, TOTV.ToString.IndexOf(",") + 2))
             If UBound(Split(TOTV, ",")) = 1 Then
-                If Op.LastIndexOf(",") = Op.Length - 2 Then
+                If TOTV.ToString.LastIndexOf(",") = TOTV.ToString.Length - 2 Then
                     FlagIva = 10
                     Testo2 = "0"
 
@@ -492,7 +494,7 @@ Partial Public Class VisualFattura
             tfattura = TotIva1 + TotIva2 + TotIva3 + TotIva4
             Op = CStr(tfattura.ToString.Substring(0, tfattura.ToString.IndexOf(",") + 2))
             If UBound(Split(tfattura, ",")) = 1 Then
-                If Op.LastIndexOf(",") = Op.Length - 2 Then
+                If tfattura.ToString.LastIndexOf(",") = tfattura.ToString.Length - 2 Then
                     FlagIva = 10
                     Testo2 = "0"
 
@@ -510,12 +512,12 @@ Partial Public Class VisualFattura
             e.Graphics.DrawString(tfattura & Testo2, Arial10, Brushes.Black, 90 - Int(Op.ToString.Length) * 5 + FlagIva, 807)
 
             Dim TOTAP As Double
-            ' Multiplying by 1 forces the three withholding text boxes to numbers. Empty or
-            ' non-numeric text raises, and the handler takes over.
-            TOTAP = (tfattura - TOTV) + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
-            OpAP = TOTAP.ToString.Substring(0, OpAP.ToString.IndexOf(",") + 2)
+            ' Multiplying by 1 forces the three withholding text boxes to numbers. Empty text
+            ' counts as zero; non-numeric text raises, and the handler takes over.
+            TOTAP = (tfattura - TOTV) + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            OpAP = TOTAP.ToString.Substring(0, TOTAP.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTAP, ",")) = 1 Then
-                If OpAP.LastIndexOf(",") = OpAP.Length - 2 Then
+                If TOTAP.ToString.LastIndexOf(",") = TOTAP.ToString.Length - 2 Then
                     FlagIva = 10
                     Testo2 = "0"
 
@@ -535,7 +537,7 @@ Partial Public Class VisualFattura
             ITOTALE = ACALC1 + ACALC2 + ACALC3 + ACALC4
             Op = ITOTALE.ToString.Substring(0, ITOTALE.ToString.IndexOf(",") + 2)
             If UBound(Split(ITOTALE, ",")) = 1 Then
-                If Op.LastIndexOf(",") = Op.Length - 2 Then
+                If ITOTALE.ToString.LastIndexOf(",") = ITOTALE.ToString.Length - 2 Then
                     FlagIva = 10
                     Testo2 = "0"
 
@@ -637,7 +639,7 @@ Partial Public Class VisualFattura
             Next
             ' The 0.01 keeps an exact multiple from adding an empty page. With 20 lines per page,
             ' 40 lines gives Int(1.99)+1 = 2 pages and 45 lines gives Int(2.24)+1 = 3.
-            NumPagine = Int((NumeroRighe / RigheAssegnatePerPagina) - 0.01) + 1
+            NumPagine = Math.Max(1, Int((NumeroRighe / RigheAssegnatePerPagina) - 0.01) + 1)
             RIGHEfatte = 0
             RigaI = 0
         Else
@@ -664,6 +666,9 @@ L2:
             ' Appends to Error.log next to the executable and creates the file if it is missing.
             System.IO.File.AppendAllText(LogFile, Riga)
         End If
+        If objReader IsNot Nothing AndAlso Not objReader.IsClosed Then objReader.Close()
+        If objReade2r IsNot Nothing AndAlso Not objReade2r.IsClosed Then objReade2r.Close()
+        FONTBOLD.Dispose() : Arial10.Dispose() : Arial11B.Dispose() : Arial10B.Dispose() : ArialD.Dispose() : Arial7B.Dispose()
 
     End Sub
 

@@ -234,9 +234,9 @@ Partial Public Class VisualFatturaR
                 Else
                     origine2 = ORIGINE
                     ' Sets how many 35-character chunks the description is split into. For a
-                    ' 50-character description, Int(50/36)+1 = 2 chunks: characters 0–34, then the
+                    ' 50-character description, Int(50/35)+1 = 2 chunks: characters 0–34, then the
                     ' remaining 15.
-                    Dim righespezzate As Integer = Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 36) + 1
+                    Dim righespezzate As Integer = Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 35) + 1
                     Dim lunghezza As Integer = 0
 
                     ' Every chunk except the last moves down one line. Quantity, price and the
@@ -353,7 +353,7 @@ Partial Public Class VisualFatturaR
                     MyString7 = AIVA.ToString.Substring(0, AIVA.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(AIVA, ",")) = 1 Then
-                        If (MyString7.LastIndexOf(",") = MyString7.Length - 2) Then
+                        If (AIVA.ToString.LastIndexOf(",") = AIVA.ToString.Length - 2) Then
                             SPAZIO = 10
                             DEC = "0"
                         ElseIf (MyString7.LastIndexOf(",") = MyString7.Length - 1) Then
@@ -384,7 +384,7 @@ Partial Public Class VisualFatturaR
                     MyString7 = BIVA.ToString.Substring(0, BIVA.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(BIVA, ",")) = 1 Then
-                        If (MyString7.LastIndexOf(",") = MyString7.Length - 2) Then
+                        If (BIVA.ToString.LastIndexOf(",") = BIVA.ToString.Length - 2) Then
                             SPAZIO = 10
                             DEC = "0"
                         ElseIf (MyString7.LastIndexOf(",") = MyString7.Length - 1) Then
@@ -413,7 +413,7 @@ Partial Public Class VisualFatturaR
                     MyString8 = IMPOSTAIVA2.ToString.Substring(0, IMPOSTAIVA2.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(IMPOSTAIVA2, ",")) = 1 Then
-                        If (MyString8.LastIndexOf(",") = MyString8.Length - 2) Then
+                        If (IMPOSTAIVA2.ToString.LastIndexOf(",") = IMPOSTAIVA2.ToString.Length - 2) Then
                             SPAZIO = 10
                             DEC = "0"
                         ElseIf (MyString8.LastIndexOf(",") = MyString8.Length - 1) Then
@@ -433,7 +433,7 @@ Partial Public Class VisualFatturaR
                     MyString8 = CIVA.ToString.Substring(0, CIVA.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(CIVA, ",")) = 1 Then
-                        If (MyString8.LastIndexOf(",") = MyString8.Length - 2) Then
+                        If (CIVA.ToString.LastIndexOf(",") = CIVA.ToString.Length - 2) Then
                             SPAZIO = 10
                             DEC = "0"
                         ElseIf (MyString8.LastIndexOf(",") = MyString8.Length - 1) Then
@@ -459,7 +459,7 @@ Partial Public Class VisualFatturaR
                     MyString9 = IMPOSTAIVA3.ToString.Substring(0, IMPOSTAIVA3.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(IMPOSTAIVA3, ",")) = 1 Then
-                        If (MyString9.LastIndexOf(",") = MyString9.Length - 2) Then
+                        If (IMPOSTAIVA3.ToString.LastIndexOf(",") = IMPOSTAIVA3.ToString.Length - 2) Then
                             SPAZIO = 10
                             DEC = "0"
                         ElseIf (MyString9.LastIndexOf(",") = MyString9.Length - 1) Then
@@ -480,7 +480,7 @@ Partial Public Class VisualFatturaR
                     MyString8 = DIVA.ToString.Substring(0, DIVA.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(MyString8, ",")) = 1 Then
-                        If (MyString8.LastIndexOf(",") = MyString8.Length - 2) Then
+                        If (DIVA.ToString.LastIndexOf(",") = DIVA.ToString.Length - 2) Then
                             SPAZIO = 10
                             DEC = "0"
                         ElseIf (MyString8.LastIndexOf(",") = MyString8.Length - 1) Then
@@ -505,7 +505,7 @@ Partial Public Class VisualFatturaR
                     MyString10 = IMPOSTAIVA4.ToString.Substring(0, IMPOSTAIVA4.ToString.IndexOf(",") + 2)
 
                     If UBound(Split(IMPOSTAIVA4, ",")) = 1 Then
-                        If (MyString10.LastIndexOf(",") = MyString10.Length - 2) Then
+                        If (IMPOSTAIVA4.ToString.LastIndexOf(",") = IMPOSTAIVA4.ToString.Length - 2) Then
                             SPAZIO = 10
                             DEC = "0"
                         ElseIf (MyString10.LastIndexOf(",") = MyString10.Length - 1) Then
@@ -536,7 +536,7 @@ Partial Public Class VisualFatturaR
             MyString11 = IMPONIBILE.ToString.Substring(0, IMPONIBILE.ToString.IndexOf(",") + 2)
 
             If UBound(Split(IMPONIBILE, ",")) = 1 Then
-                If (MyString11.LastIndexOf(",") = MyString11.Length - 2) Then
+                If (IMPONIBILE.ToString.LastIndexOf(",") = IMPONIBILE.ToString.Length - 2) Then
                     SPAZIO = 10
                     DEC = "0"
                 ElseIf (MyString11.LastIndexOf(",") = MyString11.Length - 1) Then
@@ -560,7 +560,7 @@ Partial Public Class VisualFatturaR
             MyString12 = TOTFATTURA.ToString.Substring(0, TOTFATTURA.ToString.IndexOf(",") + 2)
 
             If UBound(Split(TOTFATTURA, ",")) = 1 Then
-                If (MyString12.LastIndexOf(",") = MyString12.Length - 2) Then
+                If (TOTFATTURA.ToString.LastIndexOf(",") = TOTFATTURA.ToString.Length - 2) Then
                     SPAZIO = 10
                     DEC = "0"
                 ElseIf (MyString12.LastIndexOf(",") = MyString12.Length - 1) Then
@@ -577,16 +577,16 @@ Partial Public Class VisualFatturaR
             e.Graphics.DrawString(TOTFATTURA & DEC, myfont10, Brushes.Black, 90 - Int(MyString12.ToString.Length) * 5 + SPAZIO, 807)
 
 
-            ' Multiplying by 1 converts the text boxes to numbers using the current culture.
-            ' Non-numeric text raises an error and goes to L2.
-            Dim TOTFat As Double = TOTFATTURA - IMPONIBILE + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
+            ' Multiplying by 1 converts the text boxes to numbers using the current culture. An
+            ' empty box counts as zero; non-numeric text raises an error and goes to L2.
+            Dim TOTFat As Double = TOTFATTURA - IMPONIBILE + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
 
             Dim MyString As String = ""
 
             MyString = TOTFat.ToString.Substring(0, TOTFat.ToString.IndexOf(",") + 2)
 
             If UBound(Split(TOTFat, ",")) = 1 Then
-                If (MyString.LastIndexOf(",") = MyString.Length - 2) Then
+                If (TOTFat.ToString.LastIndexOf(",") = TOTFat.ToString.Length - 2) Then
                     SPAZIO = 10
                     DEC = "0"
                 ElseIf (MyString.LastIndexOf(",") = MyString.Length - 1) Then
@@ -613,7 +613,7 @@ Partial Public Class VisualFatturaR
             MyString4 = TOTIMPOSTA.ToString.Substring(0, TOTIMPOSTA.ToString.IndexOf(",") + 2)
 
             If UBound(Split(TOTIMPOSTA, ",")) = 1 Then
-                If (MyString4.LastIndexOf(",") = MyString4.Length - 2) Then
+                If (TOTIMPOSTA.ToString.LastIndexOf(",") = TOTIMPOSTA.ToString.Length - 2) Then
                     SPAZIO = 10
                     DEC = "0"
                 ElseIf (MyString4.LastIndexOf(",") = MyString4.Length - 1) Then
@@ -721,7 +721,7 @@ Partial Public Class VisualFatturaR
             ' Gives the page count, with the 0.01 keeping exact multiples from adding a page. At
             ' 20 lines per page, 40 lines give Int(2.99) = 2 pages and 41 lines give Int(3.04) =
             ' 3.
-            NumPagine = Int(1 + NumeroRighe / RigheAssegnatePerPagina - 0.01)
+            NumPagine = Math.Max(1, Int(1 + NumeroRighe / RigheAssegnatePerPagina - 0.01))
 
             ' FINE CALCOLO
 
@@ -748,8 +748,10 @@ L2:     If Err.Number <> 0 Then
                                "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute &
                                " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
 
+            If drd2 IsNot Nothing AndAlso Not drd2.IsClosed Then drd2.Close()
         End If
 e2:
+        myfont8.Dispose() : myfont10.Dispose() : myfont11.Dispose() : myfont14.Dispose() : myfont16.Dispose() : myfont7b.Dispose()
     End Sub
 
 End Class

@@ -247,7 +247,7 @@ Partial Public Class VisualFatturaR
                     ' to one digit after the comma. With no comma, IndexOf returns -1 and only the
                     ' first character is kept.
                     ImponibileFIVA1B = ImponibileFIVA1.ToString().Substring(0, ImponibileFIVA1.ToString().IndexOf(",") + 2)
-                    If UBound(Split(ImponibileFIVA1, ","), 1) = 1 AndAlso ImponibileFIVA1B.LastIndexOf(",") = ImponibileFIVA1B.Length - 2 Then
+                    If UBound(Split(ImponibileFIVA1, ","), 1) = 1 AndAlso ImponibileFIVA1.ToString().LastIndexOf(",") = ImponibileFIVA1.ToString().Length - 2 Then
                         GxC = 10
                         DCF = "0"
                     ElseIf UBound(Split(ImponibileFIVA1, ","), 1) = 1 AndAlso ImponibileFIVA1B.LastIndexOf(",") = ImponibileFIVA1B.Length - 1 Then
@@ -272,7 +272,7 @@ Partial Public Class VisualFatturaR
 
 
                     ImponibileFIVA2B = ImponibileFIVA2.ToString().Substring(0, ImponibileFIVA2.ToString().IndexOf(",") + 2)
-                    If UBound(Split(ImponibileFIVA2, ","), 1) = 1 AndAlso ImponibileFIVA2B.LastIndexOf(",") = ImponibileFIVA2B.Length - 2 Then
+                    If UBound(Split(ImponibileFIVA2, ","), 1) = 1 AndAlso ImponibileFIVA2.ToString().LastIndexOf(",") = ImponibileFIVA2.ToString().Length - 2 Then
                         GxC = 10
                         DCF = "0"
                     ElseIf UBound(Split(ImponibileFIVA2, ","), 1) = 1 AndAlso ImponibileFIVA2B.LastIndexOf(",") = ImponibileFIVA2B.Length - 1 Then
@@ -295,7 +295,7 @@ Partial Public Class VisualFatturaR
                     ' 0.12.
                     ScontoFIVA2 = Math.Round(ScontoFIVA2, 2, MidpointRounding.AwayFromZero)
                     ImponibileFIVA2B2 = ScontoFIVA2.ToString().Substring(0, ScontoFIVA2.ToString().IndexOf(",") + 2)
-                    If UBound(Split(ScontoFIVA2, ","), 1) = 1 AndAlso ImponibileFIVA2B2.LastIndexOf(",") = ImponibileFIVA2B2.Length - 2 Then
+                    If UBound(Split(ScontoFIVA2, ","), 1) = 1 AndAlso ScontoFIVA2.ToString().LastIndexOf(",") = ScontoFIVA2.ToString().Length - 2 Then
                         GxC = 10
                         DCF = "0"
                     ElseIf UBound(Split(ScontoFIVA2, ","), 1) = 1 AndAlso ImponibileFIVA2B2.LastIndexOf(",") = ImponibileFIVA2B2.Length - 1 Then
@@ -312,7 +312,7 @@ Partial Public Class VisualFatturaR
 
 
                     ImponibileFIVA3B = ImponibileFIVA3.ToString().Substring(0, ImponibileFIVA3.ToString().IndexOf(",") + 2)
-                    If UBound(Split(ImponibileFIVA3, ","), 1) = 1 AndAlso ImponibileFIVA3B.LastIndexOf(",") = ImponibileFIVA3B.Length - 2 Then
+                    If UBound(Split(ImponibileFIVA3, ","), 1) = 1 AndAlso ImponibileFIVA3.ToString().LastIndexOf(",") = ImponibileFIVA3.ToString().Length - 2 Then
                         GxC = 10
                         DCF = "0"
                     ElseIf UBound(Split(ImponibileFIVA3, ","), 1) = 1 AndAlso ImponibileFIVA3B.LastIndexOf(",") = ImponibileFIVA3B.Length - 1 Then
@@ -332,7 +332,7 @@ Partial Public Class VisualFatturaR
                     ScontoFIVA3 = (ImponibileFIVA3 - Scontonew3) / 100 * (FIVA3)
                     ScontoFIVA3 = Math.Round(ScontoFIVA3, 2, MidpointRounding.AwayFromZero)
                     ImponibileFIVA3B3 = ScontoFIVA3.ToString().Substring(0, ScontoFIVA3.ToString().IndexOf(",") + 2)
-                    If UBound(Split(ScontoFIVA3, ","), 1) = 1 AndAlso ImponibileFIVA3B3.LastIndexOf(",") = ImponibileFIVA3B3.Length - 2 Then
+                    If UBound(Split(ScontoFIVA3, ","), 1) = 1 AndAlso ScontoFIVA3.ToString().LastIndexOf(",") = ScontoFIVA3.ToString().Length - 2 Then
                         GxC = 10
                         DCF = "0"
                     ElseIf UBound(Split(ScontoFIVA3, ","), 1) = 1 AndAlso ImponibileFIVA3B3.LastIndexOf(",") = ImponibileFIVA3B3.Length - 1 Then
@@ -348,7 +348,7 @@ Partial Public Class VisualFatturaR
                     e.Graphics.DrawString(ScontoFIVA3 & DCF, Descr, Brushes.Black, 300 - Int(ImponibileFIVA3B3.ToString().Length) * 5 + GxC, 917)
 
                     ImponibileFIVA4B = ImponibileFIVA4.ToString().Substring(0, ImponibileFIVA4.ToString().IndexOf(",") + 2)
-                    If UBound(Split(ImponibileFIVA4B, ","), 1) = 1 AndAlso ImponibileFIVA4B.LastIndexOf(",") = ImponibileFIVA4B.Length - 2 Then
+                    If UBound(Split(ImponibileFIVA4B, ","), 1) = 1 AndAlso ImponibileFIVA4.ToString().LastIndexOf(",") = ImponibileFIVA4.ToString().Length - 2 Then
                         GxC = 10
                         DCF = "0"
                     ElseIf UBound(Split(ImponibileFIVA4B, ","), 1) = 1 AndAlso ImponibileFIVA4B.LastIndexOf(",") = ImponibileFIVA4B.Length - 1 Then
@@ -368,7 +368,7 @@ Partial Public Class VisualFatturaR
                     ScontoFIVA4 = (ImponibileFIVA4 - Scontonew4) / 100 * FIVA4
                     ScontoFIVA4 = Math.Round(ScontoFIVA4, 2, MidpointRounding.AwayFromZero)
                     ImponibileFIVA4B4 = ScontoFIVA4.ToString().Substring(0, ScontoFIVA4.ToString().IndexOf(",") + 2)
-                    If UBound(Split(ScontoFIVA4, ","), 1) = 1 AndAlso ImponibileFIVA4B4.LastIndexOf(",") = ImponibileFIVA4B4.Length - 2 Then
+                    If UBound(Split(ScontoFIVA4, ","), 1) = 1 AndAlso ScontoFIVA4.ToString().LastIndexOf(",") = ScontoFIVA4.ToString().Length - 2 Then
                         GxC = 10
                         DCF = "0"
                     ElseIf UBound(Split(ScontoFIVA4, ","), 1) = 1 AndAlso ImponibileFIVA4B4.LastIndexOf(",") = ImponibileFIVA4B4.Length - 1 Then
@@ -389,7 +389,7 @@ Partial Public Class VisualFatturaR
 
             ImponibileFIVA1B1 = ImponibileTotale.ToString().Substring(0, ImponibileTotale.ToString().IndexOf(",") + 2)
 
-            If UBound(Split(ImponibileTotale, ","), 1) = 1 AndAlso ImponibileFIVA1B1.LastIndexOf(",") = ImponibileFIVA1B1.Length - 2 Then
+            If UBound(Split(ImponibileTotale, ","), 1) = 1 AndAlso ImponibileTotale.ToString().LastIndexOf(",") = ImponibileTotale.ToString().Length - 2 Then
                 GxC = 10
                 DCF = "0"
             ElseIf UBound(Split(ImponibileTotale, ","), 1) = 1 AndAlso ImponibileFIVA1B1.LastIndexOf(",") = ImponibileFIVA1B1.Length - 1 Then
@@ -408,7 +408,7 @@ Partial Public Class VisualFatturaR
             Dim Totalef As Object = ImponibileFIVA1 + ImponibileFIVA2 + ImponibileFIVA3 + ImponibileFIVA4
             ImponibileFIVA1B11 = Totalef.ToString().Substring(0, Totalef.ToString().IndexOf(",") + 2)
             TOTALE = ImponibileFIVA1B11
-            If UBound(Split(Totalef, ","), 1) = 1 AndAlso ImponibileFIVA1B11.LastIndexOf(",") = ImponibileFIVA1B11.Length - 2 Then
+            If UBound(Split(Totalef, ","), 1) = 1 AndAlso Totalef.ToString().LastIndexOf(",") = Totalef.ToString().Length - 2 Then
                 GxC = 10
                 DCF = "0"
             ElseIf UBound(Split(Totalef, ","), 1) = 1 AndAlso ImponibileFIVA1B11.LastIndexOf(",") = ImponibileFIVA1B11.Length - 1 Then
@@ -424,13 +424,13 @@ Partial Public Class VisualFatturaR
             e.Graphics.DrawString(Totalef & DCF, Descr, Brushes.Black, 90 - Int(ImponibileFIVA1B11.ToString().Length) * 5 + GxC, 807)
 
 
-            ' Multiplying by 1 converts the three text boxes to numbers. Empty or non-numeric text
-            ' raises a conversion error and goes to L2.
-            Dim TotaleS As Double = Totalef - ImponibileTotale + TextBox15.Text * 1 + TextBox16.Text * 1 + TextBox17.Text * 1
+            ' Multiplying by 1 converts the three text boxes to numbers. Empty text counts as zero;
+            ' non-numeric text raises a conversion error and goes to L2.
+            Dim TotaleS As Double = Totalef - ImponibileTotale + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
 
 
-            TOTALEB = TotaleS.ToString().Substring(0, TOTALEB.ToString().IndexOf(",") + 2)
-            If UBound(Split(TotaleS, ","), 1) = 1 AndAlso TOTALEB.LastIndexOf(",") = TOTALEB.Length - 2 Then
+            TOTALEB = TotaleS.ToString().Substring(0, TotaleS.ToString().IndexOf(",") + 2)
+            If UBound(Split(TotaleS, ","), 1) = 1 AndAlso TotaleS.ToString().LastIndexOf(",") = TotaleS.ToString().Length - 2 Then
                 GxC = 10
                 DCF = "0"
             ElseIf UBound(Split(TotaleS, ","), 1) = 1 AndAlso TOTALEB.LastIndexOf(",") = TOTALEB.Length - 1 Then
@@ -449,7 +449,7 @@ Partial Public Class VisualFatturaR
             Dim ScontoFIVA3BB As Double = ScontoFIVA1 + ScontoFIVA2 + ScontoFIVA3 + ScontoFIVA4
 
             ImponibileFIVA4B44 = ScontoFIVA3BB.ToString().Substring(0, ScontoFIVA3BB.ToString().IndexOf(",") + 2)
-            If UBound(Split(ScontoFIVA3BB, ","), 1) = 1 AndAlso ImponibileFIVA4B44.LastIndexOf(",") = ImponibileFIVA4B44.Length - 2 Then
+            If UBound(Split(ScontoFIVA3BB, ","), 1) = 1 AndAlso ScontoFIVA3BB.ToString().LastIndexOf(",") = ScontoFIVA3BB.ToString().Length - 2 Then
                 GxC = 10
                 DCF = "0"
             ElseIf UBound(Split(ScontoFIVA3BB, ","), 1) = 1 AndAlso ImponibileFIVA4B44.LastIndexOf(",") = ImponibileFIVA4B44.Length - 1 Then
@@ -538,8 +538,8 @@ Partial Public Class VisualFatturaR
             NumeroRighe = DataGridView1.Rows.Count
             ' Pages = Int(1 + rows/20 - 0.01). The 0.01 stops exact multiples of 20 from adding a
             ' page. For example, 40 rows gives Int(2.99) = 2, 41 rows gives Int(3.04) = 3, and 0
-            ' rows gives 0.
-            NumPagine = Int(1 + ((DataGridView1.Rows.Count) / 20 - 0.01))
+            ' rows still gives 1.
+            NumPagine = Math.Max(1, Int(1 + ((DataGridView1.Rows.Count) / 20 - 0.01)))
             RIGHEfatte = 0
 
         Else
@@ -548,6 +548,7 @@ Partial Public Class VisualFatturaR
             e.HasMorePages = True
             NumPagParziale = NumPagParziale + 1
         End If
+        Piccolo.Dispose() : Descr.Dispose() : Cli.Dispose() : Da.Dispose() : Tit.Dispose() : LT7.Dispose()
         Exit Sub
 
 ' The error handler shows the error number to the user and appends one line to Error.log in the
@@ -556,6 +557,9 @@ L2:     If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString() & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.", MsgBoxStyle.OkOnly + MsgBoxStyle.DefaultButton1, Nothing)
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString() & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
+        If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
+        If reader1 IsNot Nothing AndAlso Not reader1.IsClosed Then reader1.Close()
+        Piccolo.Dispose() : Descr.Dispose() : Cli.Dispose() : Da.Dispose() : Tit.Dispose() : LT7.Dispose()
 
     End Sub
 

@@ -46,7 +46,9 @@ Partial Public Class VisualOrdinazione
         ' When the logo file exists, the company text goes in small bold type under the logo.
         ' Otherwise it is printed larger, starting at the top of the page.
         If File.Exists(sLogo) Then
-            e.Graphics.DrawImage(Image.FromFile(sLogo), 40, 10, 200, 100)
+            Dim logoImg As Image = Image.FromFile(sLogo)
+            e.Graphics.DrawImage(logoImg, 40, 10, 200, 100)
+            logoImg.Dispose()
             testo = reader1.Item(1).ToString 'ragione sociale
             e.Graphics.DrawString(testo, prFontSMALL, Brushes.Black, 40, 111)
             testo = reader1.Item(2).ToString & "   " & "N° " & reader1.Item(3).ToString 'via n°
@@ -118,7 +120,7 @@ Partial Public Class VisualOrdinazione
         End If
 
         'stampa corpo
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             STARTC = ENDC
             ENDC = NumeroRighe
         Else
@@ -149,7 +151,7 @@ Partial Public Class VisualOrdinazione
             End If
         Next
 
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             'dati castellettone
             Dim TOTALEANIVA1, TOTALEANIVA2, TOTALEANIVA3, TOTALEANIVA4 As Double 'solo totale righe presenti nel castellettone
             TOTALEANIVA1 = 0 : TOTALEANIVA2 = 0 : TOTALEANIVA3 = 0 : TOTALEANIVA4 = 0
@@ -188,11 +190,11 @@ Partial Public Class VisualOrdinazione
                 ' final row, after every bucket is complete.
                 If i = ENDC - 1 Then 'alla fine della pagina
                     ' This keeps the integer part and one decimal digit, for example 1234,56
-                    ' becomes "1234,5". It is used only to measure width and choose the padding. A
+                    ' becomes "1234,5". It sets the width; the padding reads the full amount. A
                     ' value with no comma has IndexOf = -1, so only its first character is kept.
                     TOTALEFIVA1 = TOTALEANIVA1.ToString.Substring(0, TOTALEANIVA1.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTALEANIVA1, ",")) = 1 Then
-                        If TOTALEFIVA1.LastIndexOf(",") = TOTALEFIVA1.Length - 2 Then
+                        If TOTALEANIVA1.ToString.LastIndexOf(",") = TOTALEANIVA1.ToString.Length - 2 Then
                             SPAZIO = 10
                             SUFFISSO = "0"
                         ElseIf TOTALEFIVA1.LastIndexOf(",") = TOTALEFIVA1.Length - 1 Then
@@ -216,7 +218,7 @@ Partial Public Class VisualOrdinazione
 
                     TOTALEFIVA2 = TOTALEANIVA2.ToString.Substring(0, TOTALEANIVA2.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTALEANIVA2, ",")) = 1 Then
-                        If TOTALEFIVA2.LastIndexOf(",") = TOTALEFIVA2.Length - 2 Then
+                        If TOTALEANIVA2.ToString.LastIndexOf(",") = TOTALEANIVA2.ToString.Length - 2 Then
                             SPAZIO = 10
                             SUFFISSO = "0"
                         ElseIf TOTALEFIVA2.LastIndexOf(",") = TOTALEFIVA2.Length - 1 Then
@@ -237,7 +239,7 @@ Partial Public Class VisualOrdinazione
                     APPOIVA2 = ((TOTALEANIVA2 - IMPOSTAIVA2) / 100) * FIVA2 : APPOIVA2 = Math.Round(APPOIVA2, 2, MidpointRounding.AwayFromZero)
                     APPO2 = APPOIVA2.ToString.Substring(0, APPOIVA2.ToString.IndexOf(",") + 2)
                     If UBound(Split(APPOIVA2, ",")) = 1 Then
-                        If APPO2.LastIndexOf(",") = APPO2.Length - 2 Then
+                        If APPOIVA2.ToString.LastIndexOf(",") = APPOIVA2.ToString.Length - 2 Then
                             SPAZIO = 10
                             SUFFISSO = "0"
                         ElseIf APPO2.LastIndexOf(",") = APPO2.Length - 1 Then
@@ -253,7 +255,7 @@ Partial Public Class VisualOrdinazione
 
                     TOTALEFIVA3 = TOTALEANIVA3.ToString.Substring(0, TOTALEANIVA3.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTALEANIVA3, ",")) = 1 Then
-                        If TOTALEFIVA3.LastIndexOf(",") = TOTALEFIVA3.Length - 2 Then
+                        If TOTALEANIVA3.ToString.LastIndexOf(",") = TOTALEANIVA3.ToString.Length - 2 Then
                             SPAZIO = 10
                             SUFFISSO = "0"
                         ElseIf TOTALEFIVA3.LastIndexOf(",") = TOTALEFIVA3.Length - 1 Then
@@ -271,7 +273,7 @@ Partial Public Class VisualOrdinazione
                     APPOIVA3 = ((TOTALEANIVA3 - IMPOSTAIVA3) / 100) * FIVA3 : APPOIVA3 = Math.Round(APPOIVA3, 2, MidpointRounding.AwayFromZero)
                     APPO3 = APPOIVA3.ToString.Substring(0, APPOIVA3.ToString.IndexOf(",") + 2)
                     If UBound(Split(APPOIVA3, ",")) = 1 Then
-                        If APPO3.LastIndexOf(",") = APPO3.Length - 2 Then
+                        If APPOIVA3.ToString.LastIndexOf(",") = APPOIVA3.ToString.Length - 2 Then
                             SPAZIO = 10
                             SUFFISSO = "0"
                         ElseIf APPO3.LastIndexOf(",") = APPO3.Length - 1 Then
@@ -287,7 +289,7 @@ Partial Public Class VisualOrdinazione
 
                     TOTALEFIVA4 = TOTALEANIVA4.ToString.Substring(0, TOTALEANIVA4.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTALEFIVA4, ",")) = 1 Then
-                        If TOTALEFIVA4.LastIndexOf(",") = TOTALEFIVA4.Length - 2 Then
+                        If TOTALEANIVA4.ToString.LastIndexOf(",") = TOTALEANIVA4.ToString.Length - 2 Then
                             SPAZIO = 10
                             SUFFISSO = "0"
                         ElseIf TOTALEFIVA4.LastIndexOf(",") = TOTALEFIVA4.Length - 1 Then
@@ -305,7 +307,7 @@ Partial Public Class VisualOrdinazione
                     APPOIVA4 = ((TOTALEANIVA4 - IMPOSTAIVA4) / 100) * FIVA4 : APPOIVA4 = Math.Round(APPOIVA4, 2, MidpointRounding.AwayFromZero)
                     APPO4 = APPOIVA4.ToString.Substring(0, APPOIVA4.ToString.IndexOf(",") + 2)
                     If UBound(Split(APPOIVA4, ",")) = 1 Then
-                        If APPO4.LastIndexOf(",") = APPO4.Length - 2 Then
+                        If APPOIVA4.ToString.LastIndexOf(",") = APPOIVA4.ToString.Length - 2 Then
                             SPAZIO = 10
                             SUFFISSO = "0"
                         ElseIf APPO4.LastIndexOf(",") = APPO4.Length - 1 Then
@@ -326,7 +328,7 @@ Partial Public Class VisualOrdinazione
             TOTALE_IVA = IMPOSTAIVA1 + IMPOSTAIVA2 + IMPOSTAIVA3 + IMPOSTAIVA4
             TOTALEIVA = TOTALE_IVA.ToString.Substring(0, TOTALE_IVA.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALE_IVA, ",")) = 1 Then
-                If TOTALEIVA.LastIndexOf(",") = TOTALEIVA.Length - 2 Then
+                If TOTALE_IVA.ToString.LastIndexOf(",") = TOTALE_IVA.ToString.Length - 2 Then
                     SPAZIO = 10
                     SUFFISSO = "0"
                 ElseIf TOTALEIVA.LastIndexOf(",") = TOTALEIVA.Length - 1 Then
@@ -344,7 +346,7 @@ Partial Public Class VisualOrdinazione
             TOTALEDOCUMENTO = TOTALEANIVA1 + TOTALEANIVA2 + TOTALEANIVA3 + TOTALEANIVA4
             APPO1 = TOTALEDOCUMENTO.ToString.Substring(0, TOTALEDOCUMENTO.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEDOCUMENTO, ",")) = 1 Then
-                If APPO1.LastIndexOf(",") = APPO1.Length - 2 Then
+                If TOTALEDOCUMENTO.ToString.LastIndexOf(",") = TOTALEDOCUMENTO.ToString.Length - 2 Then
                     SPAZIO = 10
                     SUFFISSO = "0"
                 ElseIf APPO1.LastIndexOf(",") = APPO1.Length - 1 Then
@@ -361,12 +363,12 @@ Partial Public Class VisualOrdinazione
             'calcola acconto
             Dim AVVISO, T_SPESE As Double
             ' Taxable total plus the three expense boxes. Example: 122 - 22 + 5 + 0 + 0 = 105. An
-            ' expense box whose text CDbl cannot convert, such as an empty one, raises an error
+            ' empty expense box counts as zero; one whose text CDbl cannot convert raises an error
             ' and jumps to L2 before the totals are finished.
-            AVVISO = TOTALEDOCUMENTO - TOTALE_IVA + ((CDbl(TextBox15.Text) * 1)) + (CDbl(TextBox16.Text) * 1) + (CDbl(TextBox17.Text) * 1)
+            AVVISO = TOTALEDOCUMENTO - TOTALE_IVA + (If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1)) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1)
             tmp = AVVISO.ToString.Substring(0, AVVISO.ToString.IndexOf(",") + 2)
             If UBound(Split(AVVISO, ",")) = 1 Then
-                If tmp.LastIndexOf(",") = tmp.Length - 2 Then
+                If AVVISO.ToString.LastIndexOf(",") = AVVISO.ToString.Length - 2 Then
                     SPAZIO = 10
                     SUFFISSO = "0"
                 ElseIf tmp.LastIndexOf(",") = tmp.Length - 1 Then
@@ -385,7 +387,7 @@ Partial Public Class VisualOrdinazione
             T_SPESE = APPOIVA1 + APPOIVA2 + APPOIVA3 + APPOIVA4
             TOTALEIVA = T_SPESE.ToString.Substring(0, T_SPESE.ToString.IndexOf(",") + 2)
             If UBound(Split(T_SPESE, ",")) = 1 Then
-                If TOTALEIVA.LastIndexOf(",") = TOTALEIVA.Length - 2 Then
+                If T_SPESE.ToString.LastIndexOf(",") = T_SPESE.ToString.Length - 2 Then
                     SPAZIO = 10
                     SUFFISSO = "0"
                 ElseIf TOTALEIVA.LastIndexOf(",") = TOTALEIVA.Length - 1 Then
@@ -473,17 +475,20 @@ Partial Public Class VisualOrdinazione
             NumPagParziale = NumPagParziale + 1
         End If
 
+        prFont.Dispose() : prFont1.Dispose() : prFont4.Dispose() : prFont2.Dispose() : prFont3.Dispose() : prFontSMALL.Dispose()
         ' Keeps a successful page from falling through into the error handler.
         Exit Sub
 ' After an error, HasMorePages keeps its default of False, so printing stops after this page. The
 ' paging fields are not reset on this path.
 L2:
         If Err.Number <> 0 Then
+            If reader1 IsNot Nothing AndAlso Not reader1.IsClosed Then reader1.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             ' Appends one line per error to Error.log in the application folder, with
             ' day/month/year, hour:minute, the error number, Erl and the description.
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
+        prFont.Dispose() : prFont1.Dispose() : prFont4.Dispose() : prFont2.Dispose() : prFont3.Dispose() : prFontSMALL.Dispose()
     End Sub
     Dim objConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Principale.TextBox5.Text & ";Persist Security Info=False")
     Dim NumPagParziale As Integer = 1

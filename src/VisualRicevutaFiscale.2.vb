@@ -37,7 +37,9 @@ Partial Public Class VisualRicevutaFiscale
         ' With a logo, the header goes below the image in the small 7-point font. Without one, it
         ' starts at the top in the 11-point bold font.
         If System.IO.File.Exists(Persorso) = True Then
-            e.Graphics.DrawImage(Drawing.Image.FromFile(Persorso), 40, 10, 200, 100)
+            Dim ImgLogo As Drawing.Image = Drawing.Image.FromFile(Persorso)
+            e.Graphics.DrawImage(ImgLogo, 40, 10, 200, 100)
+            ImgLogo.Dispose()
             rowTesto = VLogo.Item(1).ToString                                                                           '1 NomeAzienda
             e.Graphics.DrawString(rowTesto, FontG20, Brushes.Black, 40, 111)
             rowTesto = VLogo.Item(2).ToString & "   N° " & VLogo.Item(3).ToString                                       '2 Via Civico
@@ -105,7 +107,7 @@ Partial Public Class VisualRicevutaFiscale
 
         ' DATGRIDVIEW2 ProdottoNUMERORIGHE SOVRAPPOSTO ALLA GRIGLIA VISUALIZZATA
         'If ends we dont print anything  
-        If (NumPagParziale = NumPagine) Then
+        If (NumPagParziale >= NumPagine) Then
             STARTC = ENDC
             ENDC = NumeroRighe
         Else
@@ -159,7 +161,7 @@ Partial Public Class VisualRicevutaFiscale
         'ULTIMA PAGINA
         'ULTIMA PAGINA
         'ULTIMA PAGINA
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             Dim TOTALE1 As Double = 0
             Dim TOTALE2 As Double = 0
             Dim TOTALE3 As Double = 0
@@ -210,7 +212,7 @@ Partial Public Class VisualRicevutaFiscale
                     IMPO1 = TOTALE1.ToString.Substring(0, TOTALE1.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTALE1, ",")) = 1 Then
                         'SPAZIO DESTRA
-                        If IMPO1.LastIndexOf(",") = IMPO1.Length - 2 Then
+                        If TOTALE1.ToString.LastIndexOf(",") = TOTALE1.ToString.Length - 2 Then
                             SPAZIOint = 10
                             SPAZIOstr = "0"
                         ElseIf IMPO1.LastIndexOf(",") = IMPO1.Length - 1 Then
@@ -234,7 +236,7 @@ Partial Public Class VisualRicevutaFiscale
                     IMPO2 = TOTALE2.ToString.Substring(0, TOTALE2.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTALE2, ",")) = 1 Then
                         'SPAZIO DESTRA
-                        If IMPO2.LastIndexOf(",") = IMPO2.Length - 2 Then
+                        If TOTALE2.ToString.LastIndexOf(",") = TOTALE2.ToString.Length - 2 Then
                             SPAZIOint = 10
                             SPAZIOstr = "0"
                         ElseIf IMPO2.LastIndexOf(",") = IMPO2.Length - 1 Then
@@ -258,7 +260,7 @@ Partial Public Class VisualRicevutaFiscale
                     IVAS1 = IVA1.ToString.Substring(0, IVA1.ToString.IndexOf(",") + 2)
                     If UBound(Split(IVA1, ",")) = 1 Then
                         'SPAZIO DESTRA
-                        If IVAS1.LastIndexOf(",") = IVAS1.Length - 2 Then
+                        If IVA1.ToString.LastIndexOf(",") = IVA1.ToString.Length - 2 Then
                             SPAZIOint = 10
                             SPAZIOstr = "0"
                         ElseIf IVAS1.LastIndexOf(",") = IVAS1.Length - 1 Then
@@ -276,7 +278,7 @@ Partial Public Class VisualRicevutaFiscale
                     IMPO3 = TOTALE3.ToString.Substring(0, TOTALE3.ToString.IndexOf(",") + 2)
                     If UBound(Split(TOTALE3, ",")) = 1 Then
                         'SPAZIO DESTRA
-                        If IMPO3.LastIndexOf(",") = IMPO3.Length - 2 Then
+                        If TOTALE3.ToString.LastIndexOf(",") = TOTALE3.ToString.Length - 2 Then
                             SPAZIOint = 10
                             SPAZIOstr = "0"
                         ElseIf IMPO3.LastIndexOf(",") = IMPO3.Length - 1 Then
@@ -297,7 +299,7 @@ Partial Public Class VisualRicevutaFiscale
                     IVAS2 = IVA2.ToString.Substring(0, IVA2.ToString.IndexOf(",") + 2)
                     If UBound(Split(IVA2, ",")) = 1 Then
                         'SPAZIO DESTRA
-                        If IVAS2.LastIndexOf(",") = IVAS2.Length - 2 Then
+                        If IVA2.ToString.LastIndexOf(",") = IVA2.ToString.Length - 2 Then
                             SPAZIOint = 10
                             SPAZIOstr = "0"
                         ElseIf IVAS2.LastIndexOf(",") = IVAS2.Length - 1 Then
@@ -315,7 +317,7 @@ Partial Public Class VisualRicevutaFiscale
                     IMPO4 = TOTALE4.ToString.Substring(0, TOTALE4.ToString.IndexOf(",") + 2)
                     If UBound(Split(IMPO4, ",")) = 1 Then
                         'SPAZIO DESTRA
-                        If IMPO4.LastIndexOf(",") = IMPO4.Length - 2 Then
+                        If TOTALE4.ToString.LastIndexOf(",") = TOTALE4.ToString.Length - 2 Then
                             SPAZIOint = 10
                             SPAZIOstr = "0"
                         ElseIf IMPO4.LastIndexOf(",") = IMPO4.Length - 1 Then
@@ -336,7 +338,7 @@ Partial Public Class VisualRicevutaFiscale
                     IVAS3 = IVA3.ToString.Substring(0, IVA3.ToString.IndexOf(",") + 2)
                     If UBound(Split(IVA3, ",")) = 1 Then
                         'SPAZIO DESTRA
-                        If IVAS3.LastIndexOf(",") = IVAS3.Length - 2 Then
+                        If IVA3.ToString.LastIndexOf(",") = IVA3.ToString.Length - 2 Then
                             SPAZIOint = 10
                             SPAZIOstr = "0"
                         ElseIf IVAS3.LastIndexOf(",") = IVAS3.Length - 1 Then
@@ -358,7 +360,7 @@ Partial Public Class VisualRicevutaFiscale
             IVAS4 = iva.ToString.Substring(0, iva.ToString.IndexOf(",") + 2)
             If UBound(Split(iva, ",")) = 1 Then
                 'SPAZIO DESTRA
-                If IVAS4.LastIndexOf(",") = IVAS4.Length - 2 Then
+                If iva.ToString.LastIndexOf(",") = iva.ToString.Length - 2 Then
                     SPAZIOint = 10
                     SPAZIOstr = "0"
                 ElseIf IVAS4.LastIndexOf(",") = IVAS4.Length - 1 Then
@@ -380,7 +382,7 @@ Partial Public Class VisualRicevutaFiscale
             STRESULT = DOPPIO0.ToString.Substring(0, DOPPIO0.ToString.IndexOf(",") + 2)
             If UBound(Split(DOPPIO0, ",")) = 1 Then
                 'SPAZIO DESTRA
-                If STRESULT.LastIndexOf(",") = STRESULT.Length - 2 Then
+                If DOPPIO0.ToString.LastIndexOf(",") = DOPPIO0.ToString.Length - 2 Then
                     SPAZIOint = 10
                     SPAZIOstr = "0"
                 ElseIf STRESULT.LastIndexOf(",") = STRESULT.Length - 1 Then
@@ -397,12 +399,12 @@ Partial Public Class VisualRicevutaFiscale
             e.Graphics.DrawString(DOPPIO0 & SPAZIOstr, Fontg, Brushes.Black, 90 - (Int(STRESULT.ToString.Length) * 5) + SPAZIOint, 807)
             ' The taxable amount is the gross total minus the column 7 tax, plus stamp duty,
             ' shipping and packaging. Multiplying the text by 1 makes Visual Basic convert it to a
-            ' number. Empty or non-numeric text raises an error and jumps to L2.
-            Doppio = DOPPIO0 - iva + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
-            STRESULT01 = Doppio.ToString.Substring(0, STRESULT01.ToString.IndexOf(",") + 2)
+            ' number. Empty text counts as zero; non-numeric text raises an error and jumps to L2.
+            Doppio = DOPPIO0 - iva + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            STRESULT01 = Doppio.ToString.Substring(0, Doppio.ToString.IndexOf(",") + 2)
             If UBound(Split(Doppio, ",")) = 1 Then
                 'SPAZIO DESTRA
-                If STRESULT01.LastIndexOf(",") = STRESULT01.Length - 2 Then
+                If Doppio.ToString.LastIndexOf(",") = Doppio.ToString.Length - 2 Then
                     SPAZIOint = 10
                     SPAZIOstr = "0"
                 ElseIf STRESULT01.LastIndexOf(",") = STRESULT01.Length - 1 Then
@@ -421,7 +423,7 @@ Partial Public Class VisualRicevutaFiscale
             STRESULT01 = SI1.ToString.Substring(0, SI1.ToString.IndexOf(",") + 2)
             If UBound(Split(SI1, ",")) = 1 Then
                 'SPAZIO DESTRA
-                If STRESULT01.LastIndexOf(",") = STRESULT01.Length - 2 Then
+                If SI1.ToString.LastIndexOf(",") = SI1.ToString.Length - 2 Then
                     SPAZIOint = 10
                     SPAZIOstr = "0"
                 ElseIf STRESULT01.LastIndexOf(",") = STRESULT01.Length - 1 Then
@@ -533,10 +535,12 @@ L2:
         ' Normal completion also reaches L2. The Err.Number check keeps a successful page from
         ' showing a message or writing to the log.
         If Err.Number <> 0 Then
+            If VLogo IsNot Nothing AndAlso Not VLogo.IsClosed Then VLogo.Close()
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             ' Errors are appended to Error.log in the application's start folder, which creates
             ' the file if it is missing.
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
         End If
+        Fontm.Dispose() : Fontg.Dispose() : Fontgr.Dispose() : FontG2.Dispose() : FontG10.Dispose() : FontG20.Dispose()
     End Sub
 End Class

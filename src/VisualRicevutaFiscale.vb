@@ -43,7 +43,9 @@ Partial Public Class VisualRicevutaFiscale
         ' With a logo, the header is drawn in 7 pt under the image at 10 unit spacing. Without
         ' one, it is drawn in 11 pt bold from the top at 25 unit spacing.
         If System.IO.File.Exists(path1) Then
-            e.Graphics.DrawImage(Image.FromFile(path1), 40, 10, 200, 100)
+            Dim logoImg As Image = Image.FromFile(path1)
+            e.Graphics.DrawImage(logoImg, 40, 10, 200, 100)
+            logoImg.Dispose()
             ws = drF(1).ToString 'rag sociale
             e.Graphics.DrawString(ws, FontPdD, Brushes.Black, 40, 111)
             ws = drF(2).ToString & "   N° " & drF(3).ToString 'civico
@@ -128,7 +130,7 @@ Partial Public Class VisualRicevutaFiscale
         ' STARTC takes over the previous page's ENDC. On the last page the window runs to
         ' NumeroRighe; otherwise it grows by RigheAssegnatePerPagina. Example: 25 per page and
         ' 60 lines gives 0-25, 25-50, then 50-60. Both must be 0 before the first page.
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
             STARTC = ENDC
             ENDC = NumeroRighe
         Else
@@ -183,9 +185,9 @@ Partial Public Class VisualRicevutaFiscale
 
                 Else 'contiene almeno 35 caratteri nella descrizione
                     ' This is the number of printed lines for the description. Example: 80
-                    ' characters gives Int(2.22) + 1 = 3 lines, taken from 0-34, 35-69 and
+                    ' characters gives Int(2.29) + 1 = 3 lines, taken from 0-34, 35-69 and
                     ' 70-79. Cell advances twice, so the prices land on the third line.
-                    Dim LunNeces As Int32 = Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 36) + 1
+                    Dim LunNeces As Int32 = Int(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length / 35) + 1
                     Dim LunUtil As Integer = 0
                     ' i is used as the loop counter here. Both branches below set it again
                     ' before it is used as an x shift.
@@ -251,7 +253,7 @@ Partial Public Class VisualRicevutaFiscale
 
 
         ' The VAT breakdown and the totals appear only on the last page.
-        If NumPagParziale = NumPagine Then
+        If NumPagParziale >= NumPagine Then
 
             Dim TOTIVA1, TOTIVA2, TOTIVA3, TOTIVA4, x3, x1, x2, x4, k As Double
             Dim Iivauno, Iivadue, Iivatre, Iivaquattro, Itemp, ITOTALE, y, y2, y3, y4 As Double
@@ -312,12 +314,12 @@ Partial Public Class VisualRicevutaFiscale
                 ' are complete.
                 If X = DataGridView1.RowCount - 1 Then
                     ' The tests below expect a comma as the decimal separator in
-                    ' Double.ToString. This text is used only for the width and padding
-                    ' decisions.
+                    ' Double.ToString. This text is used for the width; the padding check
+                    ' reads the full value.
                     arroty1 = y.ToString.Substring(0, (y.ToString.IndexOf(",") + 2))
 
                     If UBound(Split(y, ",")) = 1 Then
-                        If arroty1.LastIndexOf(",") = arroty1.Length - 2 Then
+                        If y.ToString.LastIndexOf(",") = y.ToString.Length - 2 Then
                             i = 10
                             ws = "0"
                         ElseIf arroty1.LastIndexOf(",") = arroty1.Length - 1 Then
@@ -342,7 +344,7 @@ Partial Public Class VisualRicevutaFiscale
                     arroty2 = y2.ToString.Substring(0, (y2.ToString.IndexOf(",") + 2))
 
                     If UBound(Split(y2, ",")) = 1 Then
-                        If arroty2.LastIndexOf(",") = arroty2.Length - 2 Then
+                        If y2.ToString.LastIndexOf(",") = y2.ToString.Length - 2 Then
                             i = 10
                             ws = "0"
                         ElseIf arroty2.LastIndexOf(",") = arroty2.Length - 1 Then
@@ -370,7 +372,7 @@ Partial Public Class VisualRicevutaFiscale
 
 
                     If UBound(Split(TOTIVA2, ",")) = 1 Then
-                        If arroty3.LastIndexOf(",") = arroty3.Length - 2 Then
+                        If TOTIVA2.ToString.LastIndexOf(",") = TOTIVA2.ToString.Length - 2 Then
                             i = 10
                             ws = "0"
                         ElseIf arroty3.LastIndexOf(",") = arroty3.Length - 1 Then
@@ -388,7 +390,7 @@ Partial Public Class VisualRicevutaFiscale
                     arroty2 = y3.ToString.Substring(0, (y3.ToString.IndexOf(",") + 2))
 
                     If UBound(Split(y3, ",")) = 1 Then
-                        If arroty2.LastIndexOf(",") = arroty2.Length - 2 Then
+                        If y3.ToString.LastIndexOf(",") = y3.ToString.Length - 2 Then
                             i = 10
                             ws = "0"
                         ElseIf arroty2.LastIndexOf(",") = arroty2.Length - 1 Then
@@ -410,7 +412,7 @@ Partial Public Class VisualRicevutaFiscale
                     arroty3 = TOTIVA3.ToString.Substring(0, (TOTIVA3.ToString.IndexOf(",") + 2))
 
                     If UBound(Split(TOTIVA3, ",")) = 1 Then
-                        If arroty3.LastIndexOf(",") = arroty3.Length - 2 Then
+                        If TOTIVA3.ToString.LastIndexOf(",") = TOTIVA3.ToString.Length - 2 Then
                             i = 10
                             ws = "0"
                         ElseIf arroty3.LastIndexOf(",") = arroty3.Length - 1 Then
@@ -429,7 +431,7 @@ Partial Public Class VisualRicevutaFiscale
                     arroty4 = y4.ToString.Substring(0, (y4.ToString.IndexOf(",") + 2))
 
                     If UBound(Split(arroty4, ",")) = 1 Then
-                        If arroty4.LastIndexOf(",") = arroty4.Length - 2 Then
+                        If y4.ToString.LastIndexOf(",") = y4.ToString.Length - 2 Then
                             i = 10
                             ws = "0"
                         ElseIf arroty4.LastIndexOf(",") = arroty4.Length - 1 Then
@@ -451,7 +453,7 @@ Partial Public Class VisualRicevutaFiscale
                     arroty4 = TOTIVA4.ToString.Substring(0, (TOTIVA4.ToString.IndexOf(",") + 2))
 
                     If UBound(Split(TOTIVA4, ",")) = 1 Then
-                        If arroty4.LastIndexOf(",") = arroty4.Length - 2 Then
+                        If TOTIVA4.ToString.LastIndexOf(",") = TOTIVA4.ToString.Length - 2 Then
                             i = 10
                             ws = "0"
                         ElseIf arroty4.LastIndexOf(",") = arroty4.Length - 1 Then
@@ -478,7 +480,7 @@ Partial Public Class VisualRicevutaFiscale
             arroty1 = x2.ToString.Substring(0, (x2.ToString.IndexOf(",") + 2))
 
             If UBound(Split(x2, ",")) = 1 Then
-                If arroty1.LastIndexOf(",") = arroty1.Length - 2 Then
+                If x2.ToString.LastIndexOf(",") = x2.ToString.Length - 2 Then
                     i = 10
                     ws = "0"
                 ElseIf arroty1.LastIndexOf(",") = arroty1.Length - 1 Then
@@ -502,7 +504,7 @@ Partial Public Class VisualRicevutaFiscale
             arroty1 = Itemp.ToString.Substring(0, (Itemp.ToString.IndexOf(",") + 2))
 
             If UBound(Split(Itemp, ",")) = 1 Then
-                If arroty1.LastIndexOf(",") = arroty1.Length - 2 Then
+                If Itemp.ToString.LastIndexOf(",") = Itemp.ToString.Length - 2 Then
                     i = 10
                     ws = "0"
                 ElseIf arroty1.LastIndexOf(",") = arroty1.Length - 1 Then
@@ -518,13 +520,13 @@ Partial Public Class VisualRicevutaFiscale
 
             e.Graphics.DrawString(Itemp & ws, FontDett, Brushes.Black, 90 - Int(arroty1.ToString.Length) * 5 + i, 807)
 
-            ' Multiplying by 1 forces the extra-charge text to a number. Empty or non-numeric
-            ' text raises an error, which goes to Err_.
-            ITOTALE = (Itemp - x2) + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
-            arotyT = ITOTALE.ToString.Substring(0, (arotyT.ToString.IndexOf(",") + 2))
+            ' Multiplying by 1 forces the extra-charge text to a number. Empty text counts as
+            ' zero; non-numeric text raises an error, which goes to Err_.
+            ITOTALE = (Itemp - x2) + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            arotyT = ITOTALE.ToString.Substring(0, (ITOTALE.ToString.IndexOf(",") + 2))
 
             If UBound(Split(ITOTALE, ",")) = 1 Then
-                If arotyT.LastIndexOf(",") = arotyT.Length - 2 Then
+                If ITOTALE.ToString.LastIndexOf(",") = ITOTALE.ToString.Length - 2 Then
                     i = 10
                     ws = "0"
                 ElseIf arotyT.LastIndexOf(",") = arotyT.Length - 1 Then
@@ -548,7 +550,7 @@ Partial Public Class VisualRicevutaFiscale
 
             If UBound(Split(Surplus, ",")) = 1 Then
 
-                If arroty1.LastIndexOf(",") = arroty1.Length - 2 Then
+                If Surplus.ToString.LastIndexOf(",") = Surplus.ToString.Length - 2 Then
                     i = 10
                     ws = "0"
                 ElseIf arroty1.LastIndexOf(",") = arroty1.Length - 1 Then
@@ -659,6 +661,7 @@ Partial Public Class VisualRicevutaFiscale
         End If
 
 
+        FontCr.Dispose() : FontMini.Dispose() : FontMini2.Dispose() : FontDett.Dispose() : FontIntest.Dispose() : FontPdD.Dispose()
         ' Ends the page here so the error handler is not reached.
         Exit Sub
 
@@ -689,6 +692,8 @@ Err_:
                vbCrLf)
 
         End If
+        If drF IsNot Nothing AndAlso Not drF.IsClosed Then drF.Close()
+        FontCr.Dispose() : FontMini.Dispose() : FontMini2.Dispose() : FontDett.Dispose() : FontIntest.Dispose() : FontPdD.Dispose()
 
     End Sub
 
