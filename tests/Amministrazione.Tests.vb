@@ -40,6 +40,12 @@ Public Class AmministrazioneTests
         Premi(ins.Button1)
         Assert.Equal("Controllare la Password", ins.TextBox8.Text)
         Assert.Equal(2L, Sql("SELECT count(*) FROM Utente"))
+
+        ' A second administrator is saved and logged once; the logged-in account stays.
+        NuovoAccount("mario", "x3", "Amministratore")
+        Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
+        Assert.Equal(1L, Sql("SELECT count(*) FROM Operazioni WHERE Testo='Aggiunto l''Utente: mario con il ruolo di Amministratore'"))
+        Assert.Equal("admin", Sql("SELECT group_concat(Nome) FROM Utente2"))
     End Sub
 
     <Fact>
@@ -98,6 +104,17 @@ Public Class AmministrazioneTests
         Assert.Equal("Verdi|Collaboratore", Sql("SELECT Cognome || '|' || Ruolo FROM Utente WHERE Nome='lucia'"))
         Assert.Equal(0L, Sql("SELECT count(*) FROM Utente WHERE Nome='luca'"))
         Assert.Equal(1L, Sql("SELECT count(*) FROM Operazioni WHERE Testo='Modificato l''Utente: luca in lucia con il ruolo di Collaboratore'"))
+
+        ' Two different passwords change nothing, not even the logged-in account's name.
+        m.ComboBox2.Text = "admin"
+        m.TextBox9.Text = "pw"
+        Premi(m.Button2)
+        m.TextBox1.Text = "root"
+        m.TextBox3.Text = "a"
+        m.TextBox4.Text = "b"
+        Premi(m.Button1)
+        Assert.Equal(0L, Sql("SELECT count(*) FROM Utente WHERE Nome='root'"))
+        Assert.Equal("admin", Sql("SELECT Nome FROM Utente2 WHERE ID=1"))
     End Sub
 
     <Fact>
@@ -254,6 +271,16 @@ Public Class AmministrazioneTests
         Assert.Contains(Messaggi, Function(t) t.Contains("Esiste già un documento dell'anno " & anno & " con con il numero 5!"))
         Assert.Contains(Messaggi, Function(t) t.Contains("Le modifiche richieste non sono possibili."))
         Assert.Equal(2L, Sql("SELECT Numero FROM DDT WHERE ID=2"))
+
+        ' A row chosen among the invoices is not carried over to the delivery notes.
+        Sql("INSERT INTO Fatture (Numero,Giorno,Mese,Anno,Numerazione) VALUES (2,12,3," & anno & ",' ')")
+        n.RadioButton1.Checked = True
+        Application.DoEvents()
+        scegli(0)
+        n.RadioButton2.Checked = True
+        Application.DoEvents()
+        Premi(n.Button1)
+        Assert.Contains(Messaggi, Function(t) t.Contains("Nessun elemento selezionato!"))
     End Sub
 
     <Fact>

@@ -230,6 +230,7 @@ Public Class ClientiTests
         registro.CheckBox9.Checked = True
         registro.CheckBox13.Checked = True
         Assert.Equal({"Bianchi", "Verdi"}, Cerca(registro, registro.RadioButton2, "*Mostra Tutti*"))
+        Assert.Equal(2, Cerca(registro, registro.RadioButton4, "*Mostra Tutti*").Count)
         registro.CheckBox13.Checked = False
         registro.CheckBox12.Checked = True
         registro.NumericUpDown4.Value = 2
@@ -392,6 +393,14 @@ Public Class ClientiTests
         Premi(registro.Button45)
         Assert.Equal(2L, Sql("SELECT count(*) FROM Anagrafica WHERE Archivio='SC-2'"))
         Assert.Equal("SC-1", Sql("SELECT Archivio FROM Anagrafica WHERE Cognome='Bianchi'"))
+
+        ' A range picked from its end first covers the same rows.
+        Clicca(registro, 2)
+        registro.RadioButtonArcFine.Checked = True
+        Clicca(registro, 0)
+        registro.TextBoxArcArc.Text = "SC-3"
+        Premi(registro.Button45)
+        Assert.Equal(3L, Sql("SELECT count(*) FROM Anagrafica WHERE Archivio='SC-3'"))
     End Sub
 
     <Fact>

@@ -37,6 +37,11 @@ Public Class FattureEmesseTests
         f.ComboBox1.SelectedIndex = 0
         DDTTests.Riga(f.ComboBox2, f.ComboBox5, f.TextBox10, f.TextBox12, f.ComboBox3, f.Button5, "2|10|22")
         DDTTests.Riga(f.ComboBox2, f.ComboBox5, f.TextBox10, f.TextBox12, f.ComboBox3, f.Button5, "1|5|0")
+        ' The discount button is off while the discount box is empty.
+        Dim sconto = f.TextBox14.Text
+        f.TextBox14.Text = ""
+        Assert.False(f.Button9.Enabled)
+        f.TextBox14.Text = sconto
         f.ComboBox6.SelectedItem = "Art. 10"
         Assert.Equal("29,40", f.DataGridView3.Rows(0).Cells(1).Value)
         Assert.Equal("24,40", f.DataGridView2.Rows(3).Cells(3).Value)

@@ -147,6 +147,19 @@ Public Class FattureRicevuteTests
         f.TextBox10.Text = "3"
         Premi(f.Button2)
         Assert.Equal("70,90", f.DataGridView3.Rows(0).Cells(1).Value)
+        ' A line with a decimal price and no discount is added as it is, then deleted.
+        f.ComboBox5.SelectedItem = "8002"
+        f.TextBox10.Text = "1"
+        f.TextBox12.Text = "3,5"
+        f.TextBox14.Text = "0"
+        f.ComboBox3.SelectedIndex = 2
+        Premi(f.Button5)
+        Assert.Equal("3,85", f.DataGridView1.Rows(2).Cells(8).Value)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(2).Cells(0)
+        RispondiSi = True
+        Chiama(f, "DataGridView1_MouseDown", f.DataGridView1, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        RispondiSi = False
+        Assert.Equal("70,90", f.DataGridView3.Rows(0).Cells(1).Value)
         f.TextBox24.Text = "F-1/A"
         f.DateTimePicker1.Value = New Date(Now.Year, Now.Month, 1)
         f.ComboBox4.SelectedItem = "Contanti"

@@ -54,6 +54,17 @@ Public Class OrdinazioniTests
         Assert.Equal("3", f.DataGridView1.Rows(0).Cells(1).Value)
         Assert.Equal("36,60", f.DataGridView2.Rows(3).Cells(3).Value)
         Assert.Equal("41,60", f.DataGridView3.Rows(0).Cells(1).Value)
+        ' A decimal price is taken as it is; then the price is put back.
+        Chiama(f, "DataGridView1_CellClick", f.DataGridView1, New DataGridViewCellEventArgs(0, 0))
+        f.TextBox12.Text = "10,5"
+        f.TextBox14.Text = "0"
+        Premi(f.Button2)
+        Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
+        Assert.Equal("43,43", f.DataGridView3.Rows(0).Cells(1).Value)
+        Chiama(f, "DataGridView1_CellClick", f.DataGridView1, New DataGridViewCellEventArgs(0, 0))
+        f.TextBox12.Text = "10"
+        Premi(f.Button2)
+        Assert.Equal("41,60", f.DataGridView3.Rows(0).Cells(1).Value)
         f.ComboBox4.SelectedItem = "Contanti"
         f.TextBox23.Text = "30 giorni"
         Anteprima(f.Button7)

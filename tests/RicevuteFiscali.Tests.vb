@@ -141,6 +141,13 @@ Public Class RicevuteFiscaliTests
         Assert.Equal("SC-2", f.TextBox23.Text)
         Assert.Equal("29,60", f.DataGridView3.Rows(0).Cells(1).Value)
         Riga(f.ComboBox2, f.ComboBox5, f.TextBox10, f.TextBox12, f.ComboBox3, f.Button5, "1|3|10")
+        ' A line's decimal price is taken as it is.
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(2).Cells(0)
+        Chiama(f, "DataGridView1_CellClick", f.DataGridView1, New DataGridViewCellEventArgs(0, 2))
+        f.TextBox12.Text = "3,5"
+        f.TextBox14.Text = "0"
+        Premi(f.Button2)
+        Assert.Equal("3,85", f.DataGridView1.Rows(2).Cells(8).Value)
         f.TextBox1.Text = "3"
         f.TextBox23.Text = "SC-9"
         Anteprima(f.Button7)
