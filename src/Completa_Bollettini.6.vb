@@ -153,6 +153,16 @@ Partial Public Class Completa_Bollettini
         End If
     End Sub
 
+    ' Takes back the apostrophes doubled for the appointment's INSERT in the six boxes.
+    Private Sub ApiciRipristinati()
+        TextBox16.Text = TextBox16.Text.Replace("''", "'")
+        TextBox15.Text = TextBox15.Text.Replace("''", "'")
+        TextBox14.Text = TextBox14.Text.Replace("''", "'")
+        TextBox11.Text = TextBox11.Text.Replace("''", "'")
+        TextBox10.Text = TextBox10.Text.Replace("''", "'")
+        TextBox4.Text = TextBox4.Text.Replace("''", "'")
+    End Sub
+
     Private Sub salvanuono()
 
         On Error GoTo salvanuono_Error
@@ -202,12 +212,7 @@ Partial Public Class Completa_Bollettini
         Dim objCmd As New OleDbCommand(str, objConnection)
         Dim DataAdapter As OleDbDataAdapter
         DataAdapter = objCmd.ExecuteScalar()
-        TextBox16.Text = TextBox16.Text.Replace("''", "'")
-        TextBox15.Text = TextBox15.Text.Replace("''", "'")
-        TextBox14.Text = TextBox14.Text.Replace("''", "'")
-        TextBox11.Text = TextBox11.Text.Replace("''", "'")
-        TextBox10.Text = TextBox10.Text.Replace("''", "'")
-        TextBox4.Text = TextBox4.Text.Replace("''", "'")
+        ApiciRipristinati()
         Escapati = False
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -232,15 +237,7 @@ Partial Public Class Completa_Bollettini
         Exit Sub
 
 salvanuono_Error:
-        If Escapati Then
-            TextBox16.Text = TextBox16.Text.Replace("''", "'")
-            TextBox15.Text = TextBox15.Text.Replace("''", "'")
-            TextBox14.Text = TextBox14.Text.Replace("''", "'")
-            TextBox11.Text = TextBox11.Text.Replace("''", "'")
-            TextBox10.Text = TextBox10.Text.Replace("''", "'")
-            TextBox4.Text = TextBox4.Text.Replace("''", "'")
-            Escapati = False
-        End If
+        If Escapati Then ApiciRipristinati()
         MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
         System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & System.Environment.NewLine)
 
@@ -311,12 +308,7 @@ salvanuono_Error:
         Dim objCmd As New OleDbCommand(str, objConnection)
         Dim DataAdapter As OleDbDataAdapter
         DataAdapter = objCmd.ExecuteScalar()
-        TextBox16.Text = TextBox16.Text.Replace("''", "'")
-        TextBox15.Text = TextBox15.Text.Replace("''", "'")
-        TextBox14.Text = TextBox14.Text.Replace("''", "'")
-        TextBox11.Text = TextBox11.Text.Replace("''", "'")
-        TextBox10.Text = TextBox10.Text.Replace("''", "'")
-        TextBox4.Text = TextBox4.Text.Replace("''", "'")
+        ApiciRipristinati()
         Escapati = False
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -341,15 +333,7 @@ salvanuono_Error:
         Exit Sub
 
 salvanuono_Error:
-        If Escapati Then
-            TextBox16.Text = TextBox16.Text.Replace("''", "'")
-            TextBox15.Text = TextBox15.Text.Replace("''", "'")
-            TextBox14.Text = TextBox14.Text.Replace("''", "'")
-            TextBox11.Text = TextBox11.Text.Replace("''", "'")
-            TextBox10.Text = TextBox10.Text.Replace("''", "'")
-            TextBox4.Text = TextBox4.Text.Replace("''", "'")
-            Escapati = False
-        End If
+        If Escapati Then ApiciRipristinati()
         MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
         System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & System.Environment.NewLine)
 

@@ -169,6 +169,17 @@ Partial Public Class SchedaCliente
         End If
 
     End Sub
+
+    ' Takes back the apostrophes doubled for the appointment's INSERT in the six boxes.
+    Private Sub ApiciRipristinati()
+        TextBox16.Text = TextBox16.Text.Replace("''", "'")
+        TextBox15.Text = TextBox15.Text.Replace("''", "'")
+        TextBox14.Text = TextBox14.Text.Replace("''", "'")
+        TextBox11.Text = TextBox11.Text.Replace("''", "'")
+        TextBox10.Text = TextBox10.Text.Replace("''", "'")
+        TextBox4.Text = TextBox4.Text.Replace("''", "'")
+    End Sub
+
     Private Sub salvanuono()
         On Error GoTo trappola
         Dim stringasql As String
@@ -217,13 +228,7 @@ Partial Public Class SchedaCliente
         Dim cmd2 As OleDbDataAdapter
         cmd2 = New OleDbCommand(stringasql, objConnection).ExecuteScalar()
 
-        TextBox16.Text = TextBox16.Text.Replace("''", "'")
-        TextBox15.Text = TextBox15.Text.Replace("''", "'")
-        TextBox14.Text = TextBox14.Text.Replace("''", "'")
-
-        TextBox11.Text = TextBox11.Text.Replace("''", "'")
-        TextBox10.Text = TextBox10.Text.Replace("''", "'")
-        TextBox4.Text = TextBox4.Text.Replace("''", "'")
+        ApiciRipristinati()
         Escapati = False
 
         If objConnection.State = ConnectionState.Closed Then
@@ -248,15 +253,7 @@ Partial Public Class SchedaCliente
 
         Exit Sub
 trappola:
-        If Escapati Then
-            TextBox16.Text = TextBox16.Text.Replace("''", "'")
-            TextBox15.Text = TextBox15.Text.Replace("''", "'")
-            TextBox14.Text = TextBox14.Text.Replace("''", "'")
-            TextBox11.Text = TextBox11.Text.Replace("''", "'")
-            TextBox10.Text = TextBox10.Text.Replace("''", "'")
-            TextBox4.Text = TextBox4.Text.Replace("''", "'")
-            Escapati = False
-        End If
+        If Escapati Then ApiciRipristinati()
         If Err.Number <> 0 Then
 
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -336,13 +333,7 @@ trappola:
         Dim cmd2 As OleDbDataAdapter
         cmd2 = New OleDbCommand(stringasql, objConnection).ExecuteScalar()
 
-        TextBox16.Text = TextBox16.Text.Replace("''", "'")
-        TextBox15.Text = TextBox15.Text.Replace("''", "'")
-        TextBox14.Text = TextBox14.Text.Replace("''", "'")
-
-        TextBox11.Text = TextBox11.Text.Replace("''", "'")
-        TextBox10.Text = TextBox10.Text.Replace("''", "'")
-        TextBox4.Text = TextBox4.Text.Replace("''", "'")
+        ApiciRipristinati()
         Escapati = False
 
         If objConnection.State = ConnectionState.Closed Then
@@ -368,15 +359,7 @@ trappola:
         MsgBox("Il contatto è stato duplicato.")
         Exit Sub
 trappola:
-        If Escapati Then
-            TextBox16.Text = TextBox16.Text.Replace("''", "'")
-            TextBox15.Text = TextBox15.Text.Replace("''", "'")
-            TextBox14.Text = TextBox14.Text.Replace("''", "'")
-            TextBox11.Text = TextBox11.Text.Replace("''", "'")
-            TextBox10.Text = TextBox10.Text.Replace("''", "'")
-            TextBox4.Text = TextBox4.Text.Replace("''", "'")
-            Escapati = False
-        End If
+        If Escapati Then ApiciRipristinati()
 
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
