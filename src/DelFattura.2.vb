@@ -626,8 +626,7 @@ Partial Public Class DelFattura
             ' reads the counters advanced here.
             NumPagParziale += 1
         End If
-        MyFont.Dispose() : MyFont10.Dispose() : MyFont11.Dispose() : MyFont12.Dispose() : MyFont16.Dispose() : MyFontINT.Dispose()
-        Exit Sub
+        ' Normal completion also reaches L2; only a nonzero Err.Number means a failure.
 L2:
         If leggi IsNot Nothing AndAlso Not leggi.IsClosed Then leggi.Close()
         If leggir IsNot Nothing AndAlso Not leggir.IsClosed Then leggir.Close()

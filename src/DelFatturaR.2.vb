@@ -469,8 +469,7 @@ Partial Public Class DelFatturaR
             e.HasMorePages = True
             NumPagParziale = NumPagParziale + 1
         End If
-        FontFormData.Dispose() : Font10.Dispose() : FontIntestaz.Dispose() : Font15.Dispose() : Font20.Dispose() : Font7.Dispose()
-        Exit Sub
+        ' Normal completion also reaches VediErrore; only a nonzero Err.Number means a failure.
 VediErrore:
         ' The error is shown to the user and appended to Error.log in the application folder. The
         ' timestamp is day/month/year hour:minute without zero padding.

@@ -519,11 +519,8 @@ Partial Public Class DelOrdinazione
       NumPagParziale += 1
 
     End If
-    FontStd.Dispose() : FontStd1.Dispose() : FontStd2.Dispose() : FontStd3.Dispose() : FontStd4.Dispose() : FontStd5.Dispose()
 
-    ' Keeps the normal path out of the error handler.
-    Exit Sub
-
+    ' Normal completion also reaches L2; only a nonzero Err.Number means a failure.
 L2:
     ' Shows the error and appends a line to Error.log in the startup folder. On this path
     ' HasMorePages is not set true and the paging fields are not reset.

@@ -597,14 +597,7 @@ Partial Public Class DelRicevutaFiscale
             e.HasMorePages = True
             NumPagParziale += 1
         End If
-        fnt9.Dispose()
-        fnt10.Dispose()
-        fntb11.Dispose()
-        fntb10.Dispose()
-        fntb16.Dispose()
-        fntb7.Dispose()
-        ' Keeps the normal path out of the error handler.
-        Exit Sub
+        ' Normal completion also reaches L2; only a nonzero Err.Number means a failure.
 L2:
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")

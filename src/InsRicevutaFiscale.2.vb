@@ -476,10 +476,7 @@ Partial Public Class InsRicevutaFiscale
         End If
 
 
-        FontStringa.Dispose() : FontStringa2.Dispose() : FontAzienda.Dispose() : FontClientePrincipale.Dispose() : FontNumeroFattura.Dispose() : Fattura_certificato.Dispose()
-        ' Keeps the normal path out of the handler.
-        Exit Sub
-
+        ' Normal completion also reaches L2; only a nonzero Err.Number means a failure.
 L2:
         If Reader IsNot Nothing AndAlso Not Reader.IsClosed Then Reader.Close()
         If Err.Number <> 0 Then
