@@ -185,15 +185,7 @@ Errore1:
     '---------------------------------
     Private Sub controlloartiva()
         ' The first line with rate "0" sets ARTIVA and shows the exemption controls, then stops.
-        ' With no lines the controls are reset as when no line is exempt.
-        If DataGridView1.RowCount = 0 Then
-            ARTIVA = 0
-            ComboBox6.Enabled = True
-            ComboBox6.Visible = False
-            TextBox13.Visible = False
-            Label17.Visible = False
-            Label18.Visible = False
-        End If
+        ' With no such line, and with no lines at all, the controls are reset after the loop.
         For i As Integer = 0 To DataGridView1.RowCount - 1
             If DataGridView1.Rows(i).Cells(6).Value = "0" Then
                 ARTIVA = 1
@@ -203,16 +195,14 @@ Errore1:
                 Label17.Visible = True
                 Label18.Visible = True
                 Exit Sub
-            Else
-                ARTIVA = 0
-                ComboBox6.Enabled = True
-                ComboBox6.Visible = False
-                TextBox13.Visible = False
-                Label17.Visible = False
-                Label18.Visible = False
             End If
-
         Next
+        ARTIVA = 0
+        ComboBox6.Enabled = True
+        ComboBox6.Visible = False
+        TextBox13.Visible = False
+        Label17.Visible = False
+        Label18.Visible = False
     End Sub
 
     '---------------------------------
