@@ -590,15 +590,14 @@ ErrHandler:
                 Label17.Visible = True
                 Label18.Visible = True
                 Exit Sub
-            Else
-                ARTIVA = 0
-                ComboBox6.Enabled = True
-                ComboBox6.Visible = False
-                TextBox13.Visible = False
-                Label17.Visible = False
-                Label18.Visible = False
             End If
         Next
+        ARTIVA = 0
+        ComboBox6.Enabled = True
+        ComboBox6.Visible = False
+        TextBox13.Visible = False
+        Label17.Visible = False
+        Label18.Visible = False
     End Sub
 
 End Class

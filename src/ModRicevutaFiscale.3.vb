@@ -197,15 +197,13 @@ Fine:
                 Label18.Visible = True
                 Exit Sub
             End If
-            ' Reached only by a row with a non-zero rate; it resets ARTIVA and hides the fields
-            ' until a later zero-rate row is found.
-            ARTIVA = 0
-            ComboBox6.Enabled = True
-            ComboBox6.Visible = False
-            TextBox13.Visible = False
-            Label17.Visible = False
-            Label18.Visible = False
         Next i
+        ARTIVA = 0
+        ComboBox6.Enabled = True
+        ComboBox6.Visible = False
+        TextBox13.Visible = False
+        Label17.Visible = False
+        Label18.Visible = False
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click

@@ -175,8 +175,8 @@ Partial Public Class RevOrdinazione
         Dim i As Integer
         For i = 0 To DataGridView1.RowCount - 1
             ' Comparing an Object with "0" also matches the numeric 0 stored by inserisciriga. The
-            ' first such row sets ARTIVA to 1 and exits. With an empty grid the loop never runs
-            ' and the flag and controls keep their state.
+            ' first such row sets ARTIVA to 1 and exits. With no such row, or an empty grid, the
+            ' flag and controls are reset after the loop.
             If DataGridView1.Rows(i).Cells(6).Value = "0" Then
                 ARTIVA = 1
                 ComboBox6.Enabled = False
@@ -185,17 +185,14 @@ Partial Public Class RevOrdinazione
                 Label17.Visible = True
                 Label18.Visible = True
                 Exit Sub
-            Else
-                ' Every non-exempt row resets the flag, so only an exempt row found later can set
-                ' it back to 1.
-                ARTIVA = 0
-                ComboBox6.Enabled = True
-                ComboBox6.Visible = False
-                TextBox13.Visible = False
-                Label17.Visible = False
-                Label18.Visible = False
             End If
         Next
+        ARTIVA = 0
+        ComboBox6.Enabled = True
+        ComboBox6.Visible = False
+        TextBox13.Visible = False
+        Label17.Visible = False
+        Label18.Visible = False
     End Sub
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         If MsgBox("Cancellare tutte le righe dell'ordinazione?", MsgBoxStyle.YesNo) = vbYes Then
