@@ -203,14 +203,15 @@ L0:
 
             strvagg = "SELECT Numero FROM AggiornamentiV WHERE ID=1"
             Dim objCommand As New OleDbCommand(strvagg, objConnection)
-            Dim objReader As OleDbDataReader = objCommand.ExecuteReader()
-            ' If Read finds no row, objReader(0) throws and the Catch returns 0.
-            objReader.Read()
-            Dim Prima As String
-            Prima = objReader(0)
-            objReader.Close()
-            ' The String is converted implicitly, so "12" becomes 12.
-            VaggDB = Prima
+            Using objReader As OleDbDataReader = objCommand.ExecuteReader()
+                ' If Read finds no row, objReader(0) throws and the Catch returns 0.
+                objReader.Read()
+                Dim Prima As String
+                Prima = objReader(0)
+                objReader.Close()
+                ' The String is converted implicitly, so "12" becomes 12.
+                VaggDB = Prima
+            End Using
 
 
         Catch ex As Exception
@@ -256,6 +257,8 @@ L0:
             TextAutoSaveDB.Text = Prima
 
         Catch ex As Exception
+        Finally
+            objConnection.Dispose()
         End Try
     End Sub
 
