@@ -137,6 +137,8 @@ Partial Public Class Principale
             TrovatoRecesso = True
         Catch ex As Exception
             TrovatoRecesso = False
+        Finally
+            objConnection.Close()
         End Try
         Return TrovatoRecesso
     End Function
@@ -256,6 +258,8 @@ Partial Public Class Principale
             Query = "create table ConfrontoCUAA (ID COUNTER primary key, ElencoCUAA text(255),  FileCUAA text(255))"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabDatiSian2()
@@ -279,6 +283,8 @@ Partial Public Class Principale
             Query = "create table DatiSian2 (ID COUNTER primary key, CUAA text(255), Anno int, Valore double)"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabFattoriIntegrato()
@@ -306,6 +312,8 @@ Partial Public Class Principale
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
             Query = "alter table FattoriBiologico add column IntArgu int"
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabFattoriBiologico()
@@ -329,6 +337,8 @@ Partial Public Class Principale
             Query = "create table FattoriBiologico (ID COUNTER primary key, IDCliente int, OlivoMin15 int, OlivoMag15 int, AgrumiMin15 int, AgrumiMag15 int, Legumi int, Semi int, Vigne int)"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TABEcoschemaCliente2()
@@ -356,6 +366,8 @@ Partial Public Class Principale
             ' inserting code sets max2, because no default is declared.
             Query = "UPDATE EcoschemaCliente Set max2='0'"
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TABEcoschemiRidistributivo2()
@@ -383,6 +395,8 @@ Partial Public Class Principale
             ' written with a value.
             Query = "UPDATE EcoschemiRidistributivo Set FMAX='14'"
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TABEcoschemaCliente()
@@ -410,6 +424,8 @@ Partial Public Class Principale
             ' same catch. It is never checked on its own.
             Query = "create table EcoschemaClienteContenuto (ID COUNTER primary key, IDEcoschemaCliente int, IDCategoria int, Ettari Double )"
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TABCategorieEcoschemi()
@@ -433,6 +449,8 @@ Partial Public Class Principale
             Query = "create table CategorieEcoschemi (ID COUNTER primary key, Nome text(255), Valore Double, EcoschemaID int)"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TABEcoschemi()
@@ -456,6 +474,8 @@ Partial Public Class Principale
             Query = "create table Ecoschemi (ID COUNTER primary key, Nome text(255), Anno int)"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TABEcoschemiRidistributivo()
@@ -479,6 +499,8 @@ Partial Public Class Principale
             Query = "create table EcoschemiRidistributivo (ID COUNTER primary key, Valore Double, Anno int)"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabDatiSian1()
@@ -502,6 +524,8 @@ Partial Public Class Principale
             Query = "create table DatiSian1 (ID COUNTER primary key, CUAA text(255), Anno int, ValoreGruppo double, SuperficieGruppo double)"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabFixCAA()
@@ -522,6 +546,8 @@ Partial Public Class Principale
             ColumnsNumber2 = New OleDbCommand(Query, objConnection).ExecuteScalar
         Catch ex As Exception
 
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabDatiBollettiniM()
@@ -568,6 +594,8 @@ Partial Public Class Principale
                 ColumnsNumberM = New OleDbCommand(Query, objConnection).ExecuteScalar
                 mdReader1.Close()
             End If
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabAnagraficaArchivio()
@@ -595,6 +623,8 @@ Partial Public Class Principale
             Query = "UPDATE Anagrafica SET Archivio=''"
             Dim ColumnsNumberM As OleDbDataAdapter
             ColumnsNumberM = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabMandati2()
@@ -618,6 +648,8 @@ Partial Public Class Principale
             Query = "alter table Mandati add column Anno int"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
         ' Anno and SchedaVideo are checked separately, so either one can be added alone. An error
         ' in the first catch stops the second check from running.
@@ -637,6 +669,8 @@ Partial Public Class Principale
             Query = "alter table Mandati add column SchedaVideo text(255)"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabFidelity()
@@ -2319,6 +2353,8 @@ Partial Public Class Principale
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
         Catch ex As Exception
 
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TABDadiBollettiniIBAN()
@@ -2344,6 +2380,8 @@ Partial Public Class Principale
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
             Query = "UPDATE DatiBollettini SET IBAN=''"
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabPrezziDomandaUnicaStorico()
@@ -2367,6 +2405,8 @@ Partial Public Class Principale
             Query = "create table TabPrezziDomandaUnicaStorico (ID COUNTER primary key, Anno int, Da double, A double, Base double, Percentuale double)"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabValoreDUAnagrafica()
@@ -2392,6 +2432,8 @@ Partial Public Class Principale
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
             Query = "UPDATE Anagrafica SET ValoreRifDU=0"
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabCodiceLettere()
@@ -2415,6 +2457,8 @@ Partial Public Class Principale
             Query = "create table CodiceLettere (ID COUNTER primary key, IDCLi int, Codice int, Inviata int)"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabCAA()
@@ -2438,6 +2482,8 @@ Partial Public Class Principale
             Query = "create table CAA (ID COUNTER primary key, Nome text(255), Descrizione text(255), Colore int, Note text(255))"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabMandati()
@@ -2461,6 +2507,8 @@ Partial Public Class Principale
             Query = "create table Mandati (ID COUNTER primary key, Nome text(255), IDCli int, Firmato text(255), Problematiche text(255), Appuntamento text(255), DataAppuntamento datetime, Nota memo)"
             Dim ColumnsNumber As OleDbDataAdapter
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
     Private Sub TabAnagraficaCAA()
@@ -2486,6 +2534,8 @@ Partial Public Class Principale
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
             Query = "UPDATE Anagrafica SET CAA=0"
             ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+        Finally
+            objConnection.Close()
         End Try
     End Sub
 End Class
