@@ -69,7 +69,7 @@ Partial Public Class Principale
             ToolStripMenuItem51.Visible = True
             ToolStripMenuItem52.Visible = True
             'in questo caso inserisco lo username relativo all'utente Amministratore cosi da poterlo salvare sul database
-            strSQL = "SELECT Nome FROM Utente"
+            strSQL = "SELECT Nome FROM Utente WHERE Attivo='SI'"
             Dim cmd3 As New OleDbCommand(strSQL, objConnection)
             Dim dr3 As OleDbDataReader = cmd3.ExecuteReader
             dr3.Read()
@@ -152,6 +152,7 @@ Partial Public Class Principale
             SelUtente.MdiParent = Me
             SelUtente.Show()
         End If
+        objConnection.Close()
     End Sub
 
     ''' <summary>
@@ -434,6 +435,7 @@ Partial Public Class Principale
             cmdinsert2.Parameters.AddWithValue("@Utente", user)
             con2.InsertCommand = cmdinsert2
             Dim obj2 As Object = cmdinsert2.ExecuteScalar()
+            objconnection2.Close()
             '##########################################################################################
 
         Else
