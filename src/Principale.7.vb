@@ -92,6 +92,11 @@ Partial Public Class Principale
                 TCP00.Dispose()
             Catch ex As Exception
                 Cursor.Current = Cursors.Default
+                Try
+                    File.Delete(Application.StartupPath & "\TORVALIOAssistenza.exe")
+                Catch
+                End Try
+                MsgBox("Impossibile scaricare il programma per l'assistenza remota.", MsgBoxStyle.Exclamation)
             End Try
         Else
             System.Diagnostics.Process.Start(Application.StartupPath & "/TORVALIOAssistenza.exe", "open")
@@ -196,6 +201,7 @@ Partial Public Class Principale
             If NumeroVagg < Int(righe(0).ToString) Then
                 ConnessioneInternet()
                 If Connessione = True And (StatoInternet = 81 Or StatoInternet = 18 Or StatoInternet = 82 Or StatoInternet = 86) Then
+                    NumeroVaggInAttesa = Int(righe(0).ToString)
                     If BackgroundWorker2.IsBusy <> True Then
                         ' Start the asynchronous operation.
                         BackgroundWorker2.RunWorkerAsync()
@@ -204,10 +210,21 @@ Partial Public Class Principale
                     MsgBox("ATTENZIONE!!!" & vbCr & "Impossibile trovare il file Aggiornamenti" & vbCr & "La funzione Aggiornamento sarà inattiva." & vbCr & vbCr & "Per risolvere il problema collegare i pc ad internet e riavviare il software." & vbCr & "oppure contattare il fornitore al numero 0123/456789", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical)
                     AggiornamentoSoftwareToolStripMenuItem.Enabled = False
                 End If
-                MODVaggDB(Int(righe(0).ToString))
             End If
         Catch ex As Exception
         End Try
+    End Sub
+
+    ' The number read from Vagg.txt is stored only once BackgroundWorker2 has fetched the updater.
+    ' BackgroundWorker2_DoWork swallows its errors, and a failed download leaves no file, so the
+    ' file is checked too.
+    Private NumeroVaggInAttesa As Integer = 0
+
+    Private Sub BackgroundWorker2_AggiornaNumeroV(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
+        If e.Error Is Nothing AndAlso Not e.Cancelled AndAlso NumeroVaggInAttesa > 0 AndAlso File.Exists(Application.StartupPath & "\TORVALIOAggiornamenti.exe") Then
+            MODVaggDB(NumeroVaggInAttesa)
+            NumeroVaggInAttesa = 0
+        End If
     End Sub
 
     Private Sub MODVaggDB(NewNumV As Integer)
