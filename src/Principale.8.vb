@@ -121,9 +121,10 @@ Partial Public Class Principale
             objConnectionClienti.Open()
         End If
 
-        Dim controlloSIMPLE As String = "Data1<#" & Month(Date.Today) & "/" & Date.Today.AddDays(1).Day & "/" & Year(Date.Today) & "#"
-        Dim controlloDAYTIMEminOra2 As String = "(Min1+(Ora1*60))<" & Int(Date.Now.AddMinutes(1).Minute) + (Int(Date.Now.Hour) * 60)
-        Dim QData = "SELECT count(*) FROM Allarme WHERE (OK=1 AND ((" & controlloSIMPLE & ") AND (" & controlloSIMPLE & " AND " & controlloDAYTIMEminOra2 & ")))"
+        Dim controlloSIMPLE As String = "Data1<#" & Month(Date.Today.AddDays(1)) & "/" & Date.Today.AddDays(1).Day & "/" & Year(Date.Today.AddDays(1)) & "#"
+        Dim controlloDAYTIMEminOra2 As String = "(Min1+(Ora1*60))<" & Int(Date.Now.Minute) + 1 + (Int(Date.Now.Hour) * 60)
+        Dim controlloPRIMA As String = "Data1<#" & Month(Date.Today) & "/" & Date.Today.Day & "/" & Year(Date.Today) & "#"
+        Dim QData = "SELECT count(*) FROM Allarme WHERE (OK=1 AND ((" & controlloPRIMA & ") OR (" & controlloSIMPLE & " AND " & controlloDAYTIMEminOra2 & ")))"
         Dim commandAllarm As OleDb.OleDbCommand = New OleDb.OleDbCommand(QData, objConnectionClienti)
         Dim readerAllarm As OleDb.OleDbDataReader = commandAllarm.ExecuteReader()
         readerAllarm.Read()
@@ -135,7 +136,7 @@ Partial Public Class Principale
         readerAllarm.Close()
 
         Dim controlloSIMPLE2 As String = "Data1>#" & Month(Date.Today) & "/" & Date.Today.Day & "/" & Year(Date.Today) & "#"
-        QData = "SELECT count(*) FROM Allarme WHERE ((OK=1 AND ((" & controlloSIMPLE & ") AND (" & controlloSIMPLE & " AND " & controlloDAYTIMEminOra2 & "))) OR " & controlloSIMPLE2 & " )"
+        QData = "SELECT count(*) FROM Allarme WHERE ((OK=1 AND ((" & controlloPRIMA & ") OR (" & controlloSIMPLE & " AND " & controlloDAYTIMEminOra2 & "))) OR " & controlloSIMPLE2 & " )"
         Dim commandAllarm2 As OleDb.OleDbCommand = New OleDb.OleDbCommand(QData, objConnectionClienti)
         Dim readerAllarm2 As OleDb.OleDbDataReader = commandAllarm2.ExecuteReader()
         readerAllarm2.Read()
@@ -154,6 +155,15 @@ Partial Public Class Principale
 
 ErrorHandler:
         If Err.Number <> 0 Then
+            If readerAllarm IsNot Nothing AndAlso Not readerAllarm.IsClosed Then
+                readerAllarm.Close()
+            End If
+            If readerAllarm2 IsNot Nothing AndAlso Not readerAllarm2.IsClosed Then
+                readerAllarm2.Close()
+            End If
+            If objConnectionClienti IsNot Nothing AndAlso objConnectionClienti.State = ConnectionState.Open Then
+                objConnectionClienti.Close()
+            End If
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & _
                         "Contattare il Fornitore del Software per segnalare l'errore.")
             'La Log
@@ -392,6 +402,10 @@ ErrorHandler:
             Dim cmd1 As OleDb.OleDbCommand = New OleDb.OleDbCommand(QData, objConnection)
             cmd1.Parameters.AddWithValue("@Percorso", TextBox5.Text)
             Dim DataSet4 As OleDb.OleDbDataAdapter = cmd1.ExecuteScalar()
+            If (objConnection.State = ConnectionState.Open) Then
+                objConnection.Close()
+            End If
+        Finally
             If (objConnection.State = ConnectionState.Open) Then
                 objConnection.Close()
             End If
