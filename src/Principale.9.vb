@@ -375,7 +375,7 @@ Partial Public Class Principale
 
                     ' The choice is accepted only when the file name contains "Database", and that
                     ' test is case-sensitive.
-                    If OpenFileDialog1.CheckFileExists And OpenFileDialog1.FileName.Contains("Database") Then
+                    If result = DialogResult.OK AndAlso OpenFileDialog1.FileName.Contains("Database") Then
                         If MsgBox("ATTENZIONE !!!" & vbCr & "Si sta per impostare il percorso di rete del cliente." & vbCr & "PROCEDERE?", CType(MsgBoxStyle.YesNo, MsgBoxStyle)) = MsgBoxResult.Yes Then
                             Dim dett As String = ""
                             TextBox5.Text = OpenFileDialog1.FileName
@@ -442,7 +442,7 @@ Partial Public Class Principale
                 OpenFileDialog1.Filter = "Text Files (*.mdb)|*.mdb"
                 Dim result As DialogResult = OpenFileDialog1.ShowDialog() ' Show the Dialog
 
-                If OpenFileDialog1.CheckFileExists And OpenFileDialog1.FileName.Contains("Database") Then
+                If result = DialogResult.OK AndAlso OpenFileDialog1.FileName.Contains("Database") Then
                     If MsgBox("ATTENZIONE !!!" & vbCr & "Si sta per impostare il percorso di rete del cliente." & vbCr & "PROCEDERE?", CType(MsgBoxStyle.YesNo, MsgBoxStyle)) = MsgBoxResult.Yes Then
                         Dim dett As String = ""
                         TextBox5.Text = OpenFileDialog1.FileName
@@ -453,31 +453,36 @@ Partial Public Class Principale
                             dett = dett & Chr(Asc(OpenFileDialog1.FileName.Substring(ch, 1)) + 3)
                         Next ch
                         ' The NET row goes into the database behind objConnection, while con
-                        ' points at the chosen file. The insert happens before the date is read
-                        ' from con, so a failure after this point still leaves the workstation
-                        ' marked as a client.
+                        ' points at the chosen file. The date is read from con before the insert,
+                        ' so an empty Operazioni table cancels the setup without marking the
+                        ' workstation as a client.
+                        If con.State = 0 Then con.Open()
+                        ' The date of the first Operazioni row by ID in the chosen database is
+                        ' copied into DatiSoftware.DataInstall of the database behind
+                        ' objConnection.
+                        ardata = "SELECT Data FROM Operazioni ORDER BY ID"
+                        Dim aroleDbCommand20 As OleDbCommand = New OleDbCommand(ardata, con)
+                        Dim aroleDbDataReader20 As OleDbDataReader = aroleDbCommand20.ExecuteReader()
+                        If Not aroleDbDataReader20.Read() Then
+                            aroleDbDataReader20.Close()
+                            con.Dispose()
+                            TextBox5.Text = Application.StartupPath & "\Database.mdb"
+                            MsgBox("Operazione Annullata!" & vbCr & "Collegamento non effettuato.", MsgBoxStyle.Information)
+                            Exit Sub
+                        End If
+                        Dim DataDaControllare As Date
+
+                        DataDaControllare = aroleDbDataReader20(0)
+                        aroleDbDataReader20.Close()
+
                         ardata = "INSERT INTO Table19 (Clan,CODICE) VALUES (?,'NET')"
                         Dim comandoClan As OleDbCommand = New OleDbCommand(ardata, objConnection)
                         comandoClan.Parameters.AddWithValue("Clan", dett)
                         Dim ArOleDb5 As OleDbDataAdapter
                         ArOleDb5 = comandoClan.ExecuteScalar()
 
-                        If con.State = 0 Then con.Open()
-                        ' The date of the first Operazioni row by ID in the chosen database is
-                        ' copied into DatiSoftware.DataInstall of the database behind
-                        ' objConnection. If Operazioni is empty, Read finds no row and reading
-                        ' column 0 throws. Nothing in this handler catches that.
-                        ardata = "SELECT Data FROM Operazioni ORDER BY ID"
-                        Dim aroleDbCommand20 As OleDbCommand = New OleDbCommand(ardata, con)
-                        Dim aroleDbDataReader20 As OleDbDataReader = aroleDbCommand20.ExecuteReader()
-                        aroleDbDataReader20.Read()
-                        Dim DataDaControllare As Date
-
-                        DataDaControllare = aroleDbDataReader20(0)
-                        aroleDbDataReader20.Close()
-
                         If con.State = 1 Then con.Close()
-                        If con.State = 0 Then con.Open()
+                        con.Dispose()
                         ' The date is written as month/day/year text. For example, 5 March 2021
                         ' becomes '3/5/2021'.
                         ardata = "UPDATE DatiSoftware SET DataInstall='" & DataDaControllare.Month & "/" & DataDaControllare.Day & "/" & DataDaControllare.Year & "' WHERE ID=0"
@@ -589,6 +594,7 @@ Partial Public Class Principale
         ' date only where the date is printed with ten characters, for example "05/03/2021
         ' 14:00:00" gives "05/03/2021".
         Dim AnAdesso As String = "Compleanni di oggi " & Date.Now.ToString.Substring(0, 10) & " :" & vbCr & vbCr
+        Dim LunghezzaIntestazione As Integer = AnAdesso.Length
         If objConnection.State = 0 Then objConnection.Open()
         Dim stringasql As Object
         Dim oleDbCommand1 As OleDbCommand
@@ -615,15 +621,14 @@ Partial Public Class Principale
                 oleDbDataReader100.Read()
                 ' Anagrafica columns are read by position: 5 is the date, 1 is the optional prefix
                 ' shown in parentheses, and 2 and 3 are the name. Reordering the table's columns
-                ' changes what is read. A null date makes this conversion throw, and nothing here
-                ' catches it.
+                ' changes what is read. A record with a null date is skipped.
+                If IsDBNull(oleDbDataReader100(5)) Then Continue For
                 DataQ = CType(oleDbDataReader100(5), Date)
-                ' When the month/day/year text parses under the current culture, month and day are
-                ' swapped before the comparison below. When it does not parse, they are compared
-                ' as stored. For example, "5/20/1980" fails under a day-first culture.
+                ' Month and day are compared as stored, whether or not the month/day/year text
+                ' parses under the current culture.
                 If Date.TryParse(DataQ.Month.ToString & "/" & DataQ.Day.ToString & "/" & DataQ.Year.ToString, ValorereData) Then
-                    DataG = DataQ.Month
-                    DataM = DataQ.Day
+                    DataM = DataQ.Month
+                    DataG = DataQ.Day
                 Else
                     DataM = DataQ.Month
                     DataG = DataQ.Day
@@ -638,8 +643,9 @@ Partial Public Class Principale
                 End If
 
             Next ii
+            Dim trovati As Boolean = AnAdesso.Length > LunghezzaIntestazione
             AnAdesso = AnAdesso & vbCr & "Tanti Auguri anche da TORVALIO!"
-            If AnAdesso.Length > 62 Then
+            If trovati Then
                 MsgBox(AnAdesso.ToString, MsgBoxStyle.Information, "Avviso Compleanni")
             End If
 
