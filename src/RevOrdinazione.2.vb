@@ -149,10 +149,11 @@ loaderror:
         ' The conversion follows the current culture, so the comma must be its decimal separator.
         Dim TOTCLI As Double = TextBox14.Text * 1
         Dim TOTREG As Double = TextBox12.Text * 1 * TextBox10.Text
-        ' Button5 needs every field filled and the client total no greater than amount times
-        ' quantity. For example, 10,50 × 2 = 21, so a client total of 20 enables it and 22 does
-        ' not. VB And evaluates every operand.
-        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And TOTCLI <= TOTREG Then
+        ' Button5 needs every field filled, a discount the conversion can read (a TOTCLI left at
+        ' 0 would pass) and the client total no greater than amount times quantity. For example,
+        ' 10,50 × 2 = 21, so a client total of 20 enables it and 22 does not. VB And evaluates
+        ' every operand.
+        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And IsNumeric(TextBox14.Text) And TOTCLI <= TOTREG Then
 
             Button5.Enabled = True
         Else
@@ -163,7 +164,7 @@ loaderror:
         On Error Resume Next
         Dim TOTCLI As Double = TextBox14.Text * 1
         Dim TOTREG As Double = TextBox12.Text * 1 * TextBox10.Text
-        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And TOTCLI <= TOTREG Then
+        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And IsNumeric(TextBox14.Text) And TOTCLI <= TOTREG Then
 
             Button5.Enabled = True
         Else
@@ -191,7 +192,7 @@ loaderror:
         Dim TOTCLI As Double = TextBox14.Text * 1
         If TextBox14.Text <> "" Then TOTCLI = TextBox14.Text
         Dim TOTREG As Double = TextBox12.Text * 1 * TextBox10.Text
-        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And TOTCLI <= TOTREG Then
+        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And IsNumeric(TextBox14.Text) And TOTCLI <= TOTREG Then
 
             Button5.Enabled = True
         Else
@@ -223,7 +224,7 @@ loaderror:
         On Error Resume Next
         Dim TOTCLI As Double = TextBox14.Text * 1
         Dim TOTREG As Double = TextBox12.Text * 1 * TextBox10.Text
-        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And TOTCLI <= TOTREG Then
+        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And IsNumeric(TextBox14.Text) And TOTCLI <= TOTREG Then
 
             Button5.Enabled = True
         Else
@@ -236,8 +237,8 @@ loaderror:
     Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         On Error Resume Next
         Dim TOTCLI As Double = TextBox14.Text
-        Dim TOTREG As Double = TextBox12.Text
-        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And TOTCLI <= TOTREG Then  'TOTALECLIENTE <= TOTALEREGISTRATO
+        Dim TOTREG As Double = TextBox12.Text * 1 * TextBox10.Text
+        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And IsNumeric(TextBox14.Text) And TOTCLI <= TOTREG Then  'TOTALECLIENTE <= TOTALEREGISTRATO
 
             Button5.Enabled = True
         Else
@@ -248,8 +249,8 @@ loaderror:
     Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
         On Error Resume Next
         Dim TOTCLI As Double = TextBox14.Text
-        Dim TOTREG As Double = TextBox12.Text
-        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And TOTCLI <= TOTREG Then  'TOTALECLIENTE <= TOTALEREGISTRATO
+        Dim TOTREG As Double = TextBox12.Text * 1 * TextBox10.Text
+        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And IsNumeric(TextBox14.Text) And TOTCLI <= TOTREG Then  'TOTALECLIENTE <= TOTALEREGISTRATO
 
             Button5.Enabled = True
         Else
