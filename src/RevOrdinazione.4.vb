@@ -150,8 +150,10 @@ Partial Public Class RevOrdinazione
         Dim objCmd6 As New OleDbCommand(vSQL, objConnection)
         Dim objReader6 As OleDbDataReader = objCmd6.ExecuteReader
         objReader6.Read()
+        Dim ESISTECLIENTE As Object = objReader6.Item(0)
+        objReader6.Close()
         'se il cliente è nella tabella Clienti...altrimenti niente!
-        If objReader6.Item(0) = 1 And CheckBox5.Checked = True Then
+        If ESISTECLIENTE = 1 And CheckBox5.Checked = True Then
             vSQL = "SELECT * FROM Fornitori WHERE ID=" & CLIENTE(ComboBox8.SelectedIndex) & ""
             Dim objCmd4 As New OleDbCommand(vSQL, objConnection)
             Dim objReader4 As OleDbDataReader = objCmd4.ExecuteReader
@@ -333,8 +335,6 @@ Partial Public Class RevOrdinazione
         objCmd66.SelectCommand.ExecuteScalar()
 
 
-        objReader6.Close()
-
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf &
         "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -352,7 +352,7 @@ Partial Public Class RevOrdinazione
     End Sub
 
     Private Sub TextBox15_MouseClick(sender As Object, e As MouseEventArgs) Handles TextBox15.MouseClick
-        If TextBox12.Text = "0,00" Then TextBox12.Text = ""
+        If TextBox15.Text = "0,00" Then TextBox15.Text = ""
     End Sub
 
     Private Sub TextBox16_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox16.KeyPress
@@ -362,7 +362,7 @@ Partial Public Class RevOrdinazione
     End Sub
 
     Private Sub TextBox16_MouseClick(sender As Object, e As MouseEventArgs) Handles TextBox16.MouseClick
-        If TextBox12.Text = "0,00" Then TextBox12.Text = ""
+        If TextBox16.Text = "0,00" Then TextBox16.Text = ""
     End Sub
 
     Private Sub TextBox17_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox17.KeyPress
@@ -372,7 +372,7 @@ Partial Public Class RevOrdinazione
     End Sub
 
     Private Sub TextBox17_MouseClick(sender As Object, e As MouseEventArgs) Handles TextBox17.MouseClick
-        If TextBox12.Text = "0,00" Then TextBox12.Text = ""
+        If TextBox17.Text = "0,00" Then TextBox17.Text = ""
     End Sub
 
     Private Sub ComboBox1_KeyPress1(sender As Object, e As KeyPressEventArgs) Handles ComboBox1.KeyPress
@@ -552,11 +552,12 @@ ErrorHandler:
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         ' If no IvaOrdinazioni row exists, Read returns False and reading Item throws. The Catch
         ' then shows FIVA1 to FIVA4 instead.
+        Dim objReader As OleDbDataReader = Nothing
         Try
             ' IDF is an Integer, so only digits reach the SQL text.
             Dim vSQL As Object = "SELECT iva1,iva2,iva3,iva4 FROM IvaOrdinazioni WHERE IDfattura=" & IDF & ""
             Dim objCmd As New OleDbCommand(vSQL, objConnection) ' crea la riga sopra
-            Dim objReader As OleDbDataReader = objCmd.ExecuteReader
+            objReader = objCmd.ExecuteReader
             objReader.Read()
             ' DataGridView2 must already have at least four rows. Each rate is shown with a
             ' percent sign, so 22 appears as "22%".
@@ -568,6 +569,7 @@ ErrorHandler:
             objReader.Close()
 
         Catch ex As Exception
+            If objReader IsNot Nothing Then objReader.Close()
             DataGridView2.Rows(0).Cells(1).Value = FIVA1 & "%"
             DataGridView2.Rows(1).Cells(1).Value = FIVA2 & "%"
             DataGridView2.Rows(2).Cells(1).Value = FIVA3 & "%"
