@@ -65,6 +65,7 @@ Public Class RiattivaUtente
         Exit Sub
 
 Err_Print:
+        If dr3 IsNot Nothing AndAlso Not dr3.IsClosed Then dr3.Close()
         If Err.Number <> 0 Then
 
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -114,6 +115,7 @@ Err_Print:
         Exit Sub
 
 Err_Print:
+        If dr5 IsNot Nothing AndAlso Not dr5.IsClosed Then dr5.Close()
         If Err.Number <> 0 Then
 
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -125,6 +127,10 @@ Err_Print:
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
         If ListBox1.SelectedIndex <> -1 Then Button1.Enabled = True
+    End Sub
+
+    Private Sub RiattivaUtente_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        objConnection.Close()
     End Sub
 
 End Class
