@@ -238,6 +238,8 @@ Partial Public Class SchedaCliente
 
         Dim reader As OleDbDataReader = command.ExecuteReader()
 
+        reader.Close()
+
         SQL = "DELETE * FROM ABBControlS WHERE IDABBonamento=?"
 
         Dim command1 As New OleDbCommand(SQL, objConnection)
@@ -246,6 +248,8 @@ Partial Public Class SchedaCliente
 
         Dim reader1 As OleDbDataReader = command1.ExecuteReader()
 
+        reader1.Close()
+
         SQL = "DELETE * FROM ABBControlP WHERE IDABBonamento=?"
 
         Dim command2 As New OleDbCommand(SQL, objConnection)
@@ -253,6 +257,8 @@ Partial Public Class SchedaCliente
         command2.Parameters.AddWithValue("?", DataGridView2.Item(0, DataGridView2.CurrentRow.Index).Value)
 
         Dim reader2 As OleDbDataReader = command2.ExecuteReader()
+
+        reader2.Close()
 
 
     End Sub
@@ -414,7 +420,7 @@ Partial Public Class SchedaCliente
         comando.Connection = objConnection
 
         ' Unlike the # literals elsewhere, this date is stored as quoted day/month/year text, for
-        ' example '5/3/2024'. The letter reads back its first 10 characters.
+        ' example '5/3/2024'. The letter reads back at most its first 10 characters.
         SQL = "INSERT INTO Privacy (Cliente,Data) Values (" & ID & ",'" & data.Day & "/" & data.Month & "/" & data.Year & "')"
 
         Dim command As OleDbDataAdapter
@@ -495,6 +501,9 @@ Partial Public Class SchedaCliente
 
         reader4.Close()
 
+        ' In the default print units of 1/100 inch, 800 by 1000 is 8 by 10 inches.
+        e.Graphics.DrawImage(ArcImg.PictureBox4.Image, 0, 0, 800, 1000)
+
         ' DatiFatture columns are read by position: 1 name, 2 street, 3 number, 4 and 5 place, 7
         ' fiscal code, 8 VAT number. Reordering the table would shift the header.
         If NumR > 0 Then
@@ -508,17 +517,15 @@ Partial Public Class SchedaCliente
             reader3.Read()
 
             e.Graphics.DrawString(reader3(1), fnt, Brushes.Black, 10, 10)
-            e.Graphics.DrawString("Via " & reader3(2) & "N° " & reader3(3), fnt, Brushes.Black, 10, 10)
-            e.Graphics.DrawString(reader3(4) & " - " & reader3(5), fnt, Brushes.Black, 10, 10)
+            e.Graphics.DrawString("Via " & reader3(2) & "N° " & reader3(3), fnt, Brushes.Black, 10, 10 + fnt.GetHeight(e.Graphics))
+            e.Graphics.DrawString(reader3(4) & " - " & reader3(5), fnt, Brushes.Black, 10, 10 + 2 * fnt.GetHeight(e.Graphics))
             ' Provincia stays empty without letterhead data, so the date line then starts with a
             ' space.
             Provincia = reader3(5).ToString
-            e.Graphics.DrawString("Cod.F. " & reader3(7), fnt, Brushes.Black, 10, 10)
-            e.Graphics.DrawString("P.Iva  " & reader3(8), fnt, Brushes.Black, 10, 10)
+            e.Graphics.DrawString("Cod.F. " & reader3(7), fnt, Brushes.Black, 10, 10 + 3 * fnt.GetHeight(e.Graphics))
+            e.Graphics.DrawString("P.Iva  " & reader3(8), fnt, Brushes.Black, 10, 10 + 4 * fnt.GetHeight(e.Graphics))
+            reader3.Close()
         End If
-
-        ' In the default print units of 1/100 inch, 800 by 1000 is 8 by 10 inches.
-        e.Graphics.DrawImage(ArcImg.PictureBox4.Image, 0, 0, 800, 1000)
 
         e.Graphics.DrawString("Sig. " & TextBox2.Text & " " & TextBox1.Text, fnt, Brushes.Black, 540, 120)
         e.Graphics.DrawString("Egr. Sig. " & TextBox2.Text & " " & TextBox1.Text, fnt, Brushes.Black, 60, 210)
@@ -544,7 +551,7 @@ Partial Public Class SchedaCliente
             Dim command2 As New OleDbCommand(SQL, objConnection)
             Dim reader As OleDbDataReader = command2.ExecuteReader()
             reader.Read()
-            e.Graphics.DrawString(Provincia & " " & reader(0).ToString.Substring(0, 10), fnt, Brushes.Black, 60, 550)
+            e.Graphics.DrawString(Provincia & " " & reader(0).ToString.Substring(0, Math.Min(10, reader(0).ToString.Length)), fnt, Brushes.Black, 60, 550)
             reader.Close()
         End If
     End Sub
