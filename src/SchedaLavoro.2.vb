@@ -476,8 +476,11 @@ Partial Public Class SchedaLavoro
             sql = "SELECT Campo1 FROM Merce WHERE ID=" & ids(indice)
             Dim cmdMerce As New OleDbCommand(sql, objConnection)
             readerMerce = cmdMerce.ExecuteReader()
-            readerMerce.Read()
-            TextBox5.Text = readerMerce(0).ToString() & " N°" & CStr(massimo)
+            If readerMerce.Read() Then
+                TextBox5.Text = readerMerce(0).ToString() & " N°" & CStr(massimo)
+            Else
+                TextBox5.Text = "Prodotto rimosso."
+            End If
             readerMerce.Close()
             readerIds.Close()
         Else
@@ -504,7 +507,7 @@ Partial Public Class SchedaLavoro
             reader.Read()
             ' Only the first 10 characters of the stored value are parsed. If parsing fails,
             ' today's date is shown. Day and month are written without leading zeros.
-            If Date.TryParse(reader(0).ToString().Substring(0, 10), dataCliente) Then
+            If Date.TryParse(Microsoft.VisualBasic.Left(reader(0).ToString(), 10), dataCliente) Then
                 TextBox2.Text = CStr(dataCliente.Day) & "/" & CStr(dataCliente.Month) & "/" & CStr(dataCliente.Year)
             Else
                 TextBox2.Text = CStr(Date.Today.Day) & "/" & CStr(Date.Today.Month) & "/" & CStr(Date.Today.Year)
@@ -530,7 +533,7 @@ Partial Public Class SchedaLavoro
             Dim cmd As New OleDbCommand(sql, objConnection)
             Dim reader As OleDbDataReader = cmd.ExecuteReader()
             reader.Read()
-            TextBox3.Text = reader(0).ToString().Substring(0, 10)
+            TextBox3.Text = Microsoft.VisualBasic.Left(reader(0).ToString(), 10)
             reader.Close()
         Else
             TextBox3.Text = "Prima Volta"
