@@ -153,6 +153,7 @@ Partial Public Class SchedaLavoro
                 Query = "SELECT IDCliente FROM ContenutoLavoroAttesa WHERE SchedaLavoro=" & SchedaLavoro & ""
                 objCommand = New OleDbCommand(Query, objConnection)
                 objReader = objCommand.ExecuteReader
+                Try
                 ' The loop reads exactly the number of rows counted a moment earlier and does not
                 ' check what Read returns.
                 For Conta = 0 To Conto - 1
@@ -165,11 +166,16 @@ Partial Public Class SchedaLavoro
                     objCommand1.Parameters.AddWithValue("?", DataGridView3.Item(0, Conta).Value)
                     Dim objReader1 As OleDbDataReader
                     objReader1 = objCommand1.ExecuteReader
-                    objReader1.Read()
-                    DataGridView3.Item(1, Conta).Value = objReader1.Item(0).ToString & " " & objReader1.Item(1).ToString
-                    objReader1.Close()
+                    Try
+                        objReader1.Read()
+                        DataGridView3.Item(1, Conta).Value = objReader1.Item(0).ToString & " " & objReader1.Item(1).ToString
+                    Finally
+                        objReader1.Close()
+                    End Try
                 Next
-                objReader.Close()
+                Finally
+                    objReader.Close()
+                End Try
             End If
             'Ora bisogna verificare lo stato della sezione 1
             Query = "SELECT count(*) FROM ContenutoLavoroLavorazione WHERE SchedaLavoro=" & SchedaLavoro & ""
@@ -183,6 +189,7 @@ Partial Public Class SchedaLavoro
                 Query = "SELECT IDCliente,IDServizio,IDProdotto,IDOperatore FROM ContenutoLavoroLavorazione WHERE SchedaLavoro=" & SchedaLavoro & ""
                 objCommand = New OleDbCommand(Query, objConnection)
                 objReader = objCommand.ExecuteReader
+                Try
                 For Conta = 0 To Conto - 1
                     objReader.Read()
                     DataGridView1.Item(0, Conta).Value = objReader.Item(0)
@@ -194,9 +201,12 @@ Partial Public Class SchedaLavoro
                     objCommand1.Parameters.AddWithValue("?", DataGridView1.Item(0, Conta).Value)
                     Dim objReader1 As OleDbDataReader
                     objReader1 = objCommand1.ExecuteReader
-                    objReader1.Read()
-                    DataGridView1.Item(1, Conta).Value = objReader1.Item(0).ToString & " " & objReader1.Item(1).ToString
-                    objReader1.Close()
+                    Try
+                        objReader1.Read()
+                        DataGridView1.Item(1, Conta).Value = objReader1.Item(0).ToString & " " & objReader1.Item(1).ToString
+                    Finally
+                        objReader1.Close()
+                    End Try
                     ' DataGridView4 keeps one row per distinct client ID found among the rows in
                     ' progress; a client with several services is listed once.
                     Dim RiempiGridView4 As Integer = DataGridView4.RowCount
@@ -224,9 +234,12 @@ Partial Public Class SchedaLavoro
                         objCommand1 = New OleDbCommand(Query, objConnection) ' Definisce l'oggetto CMD come oggetto Command d'accesso
                         objCommand1.Parameters.AddWithValue("?", DataGridView1.Item(2, Conta).Value)
                         objReader1 = objCommand1.ExecuteReader
-                        objReader1.Read()
-                        DataGridView1.Item(3, Conta).Value = objReader1.Item(0).ToString
-                        objReader1.Close()
+                        Try
+                            objReader1.Read()
+                            DataGridView1.Item(3, Conta).Value = objReader1.Item(0).ToString
+                        Finally
+                            objReader1.Close()
+                        End Try
                     Else
                         DataGridView1.Item(3, Conta).Value = "Nessuno"
                     End If
@@ -237,9 +250,12 @@ Partial Public Class SchedaLavoro
                         objCommand1 = New OleDbCommand(Query, objConnection) ' Definisce l'oggetto CMD come oggetto Command d'accesso
                         objCommand1.Parameters.AddWithValue("?", CStr(DataGridView1.Item(4, Conta).Value))
                         objReader1 = objCommand1.ExecuteReader
-                        objReader1.Read()
-                        DataGridView1.Item(5, Conta).Value = objReader1.Item(0).ToString
-                        objReader1.Close()
+                        Try
+                            objReader1.Read()
+                            DataGridView1.Item(5, Conta).Value = objReader1.Item(0).ToString
+                        Finally
+                            objReader1.Close()
+                        End Try
                     Else
                         DataGridView1.Item(5, Conta).Value = "Nessuno"
                     End If
@@ -248,11 +264,16 @@ Partial Public Class SchedaLavoro
                     objCommand2.Parameters.AddWithValue("?", DataGridView1.Item(6, Conta).Value)
                     Dim objReader2 As OleDbDataReader
                     objReader2 = objCommand2.ExecuteReader
-                    objReader2.Read()
-                    DataGridView1.Item(7, Conta).Value = objReader2.Item(0).ToString & " " & objReader2.Item(1).ToString
-                    objReader2.Close()
+                    Try
+                        objReader2.Read()
+                        DataGridView1.Item(7, Conta).Value = objReader2.Item(0).ToString & " " & objReader2.Item(1).ToString
+                    Finally
+                        objReader2.Close()
+                    End Try
                 Next
-                objReader.Close()
+                Finally
+                    objReader.Close()
+                End Try
                 'Infine il resoconto...
                 Query = "SELECT count(*) FROM ContenutoLavoroResoconto WHERE SchedaLavoro=" & SchedaLavoro & ""
                 objCommand = New OleDbCommand(Query, objConnection)
@@ -266,6 +287,7 @@ Partial Public Class SchedaLavoro
                     Query = "SELECT IDCliente,IVA,SCONTO FROM ContenutoLavoroResoconto WHERE SchedaLavoro=" & SchedaLavoro & ""
                     objCommand = New OleDbCommand(Query, objConnection)
                     objReader = objCommand.ExecuteReader
+                    Try
                     ' Only the first summary row is read, and this reader stays open until IVA and
                     ' SCONTO are taken from it further down.
                     objReader.Read()
@@ -276,9 +298,12 @@ Partial Public Class SchedaLavoro
                     Dim objCommand1 As OleDbCommand = New OleDbCommand(Query, objConnection)
                     Dim objReader1 As OleDbDataReader
                     objReader1 = objCommand1.ExecuteReader
-                    objReader1.Read()
-                    TextBox9.Text = objReader1.Item(0).ToString & " " & objReader1.Item(1).ToString
-                    objReader1.Close()
+                    Try
+                        objReader1.Read()
+                        TextBox9.Text = objReader1.Item(0).ToString & " " & objReader1.Item(1).ToString
+                    Finally
+                        objReader1.Close()
+                    End Try
                     Query = "SELECT count(*) FROM ContenutoLavoroResocontoServizi WHERE SchedaLavoro=" & SchedaLavoro & ""
                     objCommand1 = New OleDbCommand(Query, objConnection)
                     objReader1 = objCommand1.ExecuteReader
@@ -291,12 +316,14 @@ Partial Public Class SchedaLavoro
                         Dim objCommand2 As OleDbCommand = New OleDbCommand(Query, objConnection)
                         Dim objReader2 As OleDbDataReader = objCommand2.ExecuteReader
                         Dim objReader3 As OleDbDataReader
+                        Try
                         For Conta1 = 0 To Conto - 1
                             objReader2.Read()
                             Query = "SELECT Descrizione,Prezzo FROM Servizi WHERE ID=?"
                             Dim objCommand3 As OleDbCommand = New OleDbCommand(Query, objConnection)
                             objCommand3.Parameters.AddWithValue("?", objReader2.Item(0))
                             objReader3 = objCommand3.ExecuteReader
+                            Try
                             objReader3.Read()
                             DataGridView5.Item(0, Conta1).Value = objReader2.Item(0)
                             ' Checkx is stored as the text "SI" for a ticked row; any other value
@@ -308,9 +335,13 @@ Partial Public Class SchedaLavoro
                             End If
                             DataGridView5.Item(2, Conta1).Value = objReader3.Item(0)
                             DataGridView5.Item(3, Conta1).Value = objReader2.Item(2)
-                            objReader3.Close()
+                            Finally
+                                objReader3.Close()
+                            End Try
                         Next
-                        objReader2.Close()
+                        Finally
+                            objReader2.Close()
+                        End Try
                     End If
                     Query = "SELECT count(*) FROM ContenutoLavoroResocontoProdotti WHERE SchedaLavoro=" & SchedaLavoro & ""
                     objCommand1 = New OleDbCommand(Query, objConnection)
@@ -324,12 +355,14 @@ Partial Public Class SchedaLavoro
                         Dim objCommand2 As OleDbCommand = New OleDbCommand(Query, objConnection)
                         Dim objReader2 As OleDbDataReader = objCommand2.ExecuteReader
                         Dim objReader3 As OleDbDataReader
+                        Try
                         For Conta1 = 0 To Conto - 1
                             objReader2.Read()
                             Query = "SELECT CampoA3,CampoV2 FROM Table20 WHERE CODICE=?"
                             Dim objCommand3 As OleDbCommand = New OleDbCommand(Query, objConnection)
                             objCommand3.Parameters.AddWithValue("?", objReader2.Item(0).ToString)
                             objReader3 = objCommand3.ExecuteReader
+                            Try
                             objReader3.Read()
                             DataGridView6.Item(0, Conta1).Value = objReader2.Item(0)
                             If objReader2.Item(1).ToString = "SI" Then
@@ -339,16 +372,22 @@ Partial Public Class SchedaLavoro
                             End If
                             DataGridView6.Item(2, Conta1).Value = objReader3.Item(0)
                             DataGridView6.Item(3, Conta1).Value = objReader2.Item(2)
-                            objReader3.Close()
+                            Finally
+                                objReader3.Close()
+                            End Try
                         Next
-                        objReader2.Close()
+                        Finally
+                            objReader2.Close()
+                        End Try
                     End If
                     Totali()
                     ' IVA and SCONTO come from the same first summary row whose client was loaded
                     ' above.
                     IVA = objReader.Item(1)
                     SCONTO = objReader.Item(2)
-                    objReader.Close()
+                    Finally
+                        objReader.Close()
+                    End Try
                 End If
             End If
         Else
