@@ -15,12 +15,14 @@ Partial Public Class SchedaLavoro
     ''' row with Qt 0.
     ''' </summary>
     Private Sub sincronizzaScarico()
+        Dim mysqlread As MySqlDataReader = Nothing
+        Try
         If objConnection3.State = ConnectionState.Closed Then objConnection3.Open()
 
         Dim id = IDProdotti(ComboBox2.SelectedIndex)
         Dim query As Object = "SELECT CODBAR FROM Merce WHERE ID=" & id
         Dim mysqlcomm = New MySqlCommand(query, objConnection3)
-        Dim mysqlread = mysqlcomm.ExecuteReader
+        mysqlread = mysqlcomm.ExecuteReader
         ' If no Merce row has this ID, Read returns False and Item(0) throws.
         mysqlread.Read()
         Dim cb As String = mysqlread.Item(0)
@@ -71,18 +73,23 @@ Partial Public Class SchedaLavoro
         End If
 
 
-        If objConnection3.State = ConnectionState.Open Then objConnection3.Close()
+        Finally
+            If mysqlread IsNot Nothing AndAlso Not mysqlread.IsClosed Then mysqlread.Close()
+            If objConnection3.State = ConnectionState.Open Then objConnection3.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Loading: raises the quantity by one, or creates the row with Qt 1.
     ''' </summary>
     Private Sub sincronizzaCarico()
+        Dim mysqlread As MySqlDataReader = Nothing
+        Try
         If objConnection3.State = ConnectionState.Closed Then objConnection3.Open()
 
         Dim id = IDProdotti(ComboBox2.SelectedIndex)
         Dim query As Object = "SELECT CODBAR FROM Merce WHERE ID=" & id
         Dim mysqlcomm = New MySqlCommand(query, objConnection3)
-        Dim mysqlread = mysqlcomm.ExecuteReader
+        mysqlread = mysqlcomm.ExecuteReader
         mysqlread.Read()
         Dim cb As String = mysqlread.Item(0)
         mysqlread.Close()
@@ -126,7 +133,10 @@ Partial Public Class SchedaLavoro
         End If
 
 
-        If objConnection3.State = ConnectionState.Open Then objConnection3.Close()
+        Finally
+            If mysqlread IsNot Nothing AndAlso Not mysqlread.IsClosed Then mysqlread.Close()
+            If objConnection3.State = ConnectionState.Open Then objConnection3.Close()
+        End Try
     End Sub
 
 End Class
