@@ -70,13 +70,13 @@ Partial Public Class SchedaLavoro
 
     Private Sub SchedaLavoro_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Aliquota As Date
-        ' Today's date is rebuilt as day/month/year text and parsed with the current culture, so
-        ' the value carries no time part. If parsing fails, TryParse leaves Date.MinValue.
-        DateTime.TryParse(Date.Today.Day & "/" & Date.Today.Month & "/" & Date.Today.Year, Aliquota)
+        ' Today's date is taken directly, so the value carries no time part.
+        Aliquota = Date.Today
         Dim DataCambio As Date
-        ' If the cutover text on the main window doesn't parse, DataCambio stays Date.MinValue, so
-        ' any parsed date compares later and the rate becomes 21.
-        DateTime.TryParse(My.Forms.Principale.IVA2021.Text, DataCambio)
+        ' The cutover text on the main window is day/month/year, so it is parsed as Italian
+        ' whatever the current culture. If it doesn't parse, DataCambio stays Date.MinValue, so
+        ' any date compares later and the rate becomes 21.
+        DateTime.TryParse(My.Forms.Principale.IVA2021.Text, Globalization.CultureInfo.GetCultureInfo("it-IT"), Globalization.DateTimeStyles.None, DataCambio)
         ' Strictly later: on the cutover day itself the rate stays 20, and 21 applies from the
         ' next day.
         If Aliquota > DataCambio Then
