@@ -20,6 +20,10 @@ Public Class SelROL
     Private Sub SelROL_Load(sender As Object, e As EventArgs) Handles Me.Load
 
     End Sub
+
+    Private Sub SelROL_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        objConnection.Close()
+    End Sub
     Private Sub carica()
         Dim rs As Object
         Dim cmd As OleDbCommand
@@ -63,7 +67,7 @@ Public Class SelROL
         Try
             Call ConnessioneInternet()
 
-            If Connessione And (StatoInternet = 81 Or StatoInternet = 18 Or StatoInternet = 82) Then
+            If Connessione Then
             Else
                 MsgBox("Nessuna connessione Internet!", MsgBoxStyle.Critical)
                 Me.Close()
@@ -120,6 +124,9 @@ Public Class SelROL
             MsgBox("Unexpected error" + Str(Err.Number) + " in Form " + Me.Name.ToString + Chr(13) + Chr(10) + "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath + "\Error.log", Date.Now.Day.ToString + "/" + Date.Now.Month.ToString + "/" + Date.Now.Year.ToString + " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
             Exit Sub
+        Finally
+            If dr1 IsNot Nothing AndAlso Not dr1.IsClosed Then dr1.Close()
+            objConnection2.Close()
         End Try
 
         MsgBox("Collegamento Avvenuto.")
