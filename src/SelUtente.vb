@@ -30,7 +30,7 @@ Public Class SelUtente
             Dim data As DateTime
             data = DateTime.Now
             Dim path As String = ""
-            If Not System.IO.File.Exists("PraticheAgricole.log") Then
+            If Not System.IO.File.Exists(Application.StartupPath & "\PraticheAgricole.log") Then
                 path = Application.StartupPath & "\PraticheAgricole.log"
                 sw = System.IO.File.CreateText(path)
                 File.SetAttributes(path, FileAttributes.Hidden)
@@ -162,8 +162,10 @@ Public Class SelUtente
             End If
             Me.Close()
         End If
+        objConnection.Close()
 Exit Sub
 ErrorHandler:
+        objConnection.Close()
         MsgBox("Unexpected error" & CStr(Err.Number.ToString) & " in Form " & Me.Name.ToString() & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
         File.AppendAllText(Application.StartupPath & "\Error.log", System.DateTime.Now.Day.ToString & "/" & System.DateTime.Now.Month.ToString & "/" & System.DateTime.Now.Year.ToString & " Ora:" & System.DateTime.Now.Hour & ":" & System.DateTime.Now.Minute & " - Error Number: " & Err.Number.ToString & " Line:" & Err.Erl & " in Form " & Me.Name.ToString() & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
         Exit Sub
