@@ -84,9 +84,9 @@ Public Class Sian_plus_DU
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         If WebBrowser1.Url.ToString.Contains("SINSESSIONID=") Then
-            ' This keeps the text between the first "=" and the next "&". For example,
+            ' This keeps the text between "SINSESSIONID=" and the next "&". For example,
             ' "index.do?SINSESSIONID=123&x=1" gives "123".
-            SINSESSIONID = Split(Split(WebBrowser1.Url.ToString, "=")(1), "&")(0)
+            SINSESSIONID = Split(Split(WebBrowser1.Url.ToString, "SINSESSIONID=")(1), "&")(0)
             AvviaProcesso()
         Else
             MsgBox("Per avviare il processo è necessario avviare una sessione cliente.")
@@ -102,6 +102,7 @@ Public Class Sian_plus_DU
         Label1.Text = ""
         ProgressBar1.Value = 0
 
+        Try
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
         End If
@@ -160,6 +161,9 @@ Public Class Sian_plus_DU
             Timer2.Interval = 1500
             Timer2.Start()
         End If
+        Finally
+            objConnection.Close()
+        End Try
     End Sub
 
     Private Sub Sian_plus_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
@@ -226,6 +230,7 @@ Public Class Sian_plus_DU
                     objComando.ExecuteNonQuery()
                     objComando.Dispose()
                 End If
+                objConnection.Close()
             Else
                 DataGridView1.Item(1, RigaLetta).Value = "Anno NO"
             End If
