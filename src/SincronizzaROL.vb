@@ -14,6 +14,7 @@ Public Class SincronizzaROL
 
     Dim StatoInternet As Integer
     Dim Connessione As Boolean
+    Dim transazione As MySqlTransaction
     'dicharo le var che vengono settate dal form pricipale
     Dim IDRete As String = Principale.TextBoxROL.Text
     Dim NomeLocale As String = Principale.TextBoxLocal.Text
@@ -47,12 +48,12 @@ Public Class SincronizzaROL
         'controllo che il backgroundWorker non sia in cosa
         If Not BackgroundWorker1.IsBusy Then
             ConnessioneInternet()
-            ' Only these three flag values count as connected; any other flag combination is
-            ' treated as offline even when the call returns True.
-            If Connessione = True And (StatoInternet = 81 Or StatoInternet = 18 Or StatoInternet = 82) Then
+            ' The return value of the call decides whether the machine counts as connected,
+            ' whatever the flag combination.
+            If Connessione = True Then
                 MsgBox("Sincronizzazione Avviata")
                 ' The work keeps running after Close below, and DoWork reports the outcome with
-                ' its own message boxes.
+                ' its own message boxes; an error that stops it is shown by RunWorkerCompleted.
                 Me.BackgroundWorker1.RunWorkerAsync()
                 Me.Close()
             Else
@@ -73,7 +74,7 @@ Public Class SincronizzaROL
         Dim AdapterTarget As MySqlDataAdapter
         AdapterTarget = New MySqlDataAdapter(comando, objConnection2)
         Dim esegui As Object
-        esegui = New MySqlCommand(comando, objConnection2)
+        esegui = New MySqlCommand(comando, objConnection2, transazione)
         esegui.Parameters.AddWithValue("@NomeLocale", NomeLocale)
         esegui.ExecuteScalar()
     End Sub
@@ -127,7 +128,7 @@ Public Class SincronizzaROL
                 contenitore4 = cmd2.ExecuteReader()
                 ' Only the first row for a code is read, so with several rows per code the barcode
                 ' and description come from whichever row Jet returns first.
-                contenitore4.Read()
+                Dim trovato As Boolean = contenitore4.Read()
 
 
                 comando = "SELECT sum(CampoN1) FROM Table20 WHERE CODICE=?"
@@ -138,13 +139,17 @@ Public Class SincronizzaROL
                 contenitore3.Read()
                 ' Adds up every row of the code, e.g. rows of 3, -1 and 5 give 8.
                 QTTotale = contenitore3(0) 'QTTotale è la quantita totale di un prodotto a magazzino
+                contenitore3.Close()
+                cmd3.Dispose()
 
-                Dim CodBar As String = contenitore4(2).ToString 'variabile che memorizza il codice a bare del prosotto a magazzino
-                Dim DescProdotto As String = contenitore4(4).ToString 'variabile che memorizza la descrizione del prosotto a magazzino
+                Dim CodBar As String = If(trovato, contenitore4(2).ToString, "") 'variabile che memorizza il codice a bare del prosotto a magazzino
+                Dim DescProdotto As String = If(trovato, contenitore4(4).ToString, "") 'variabile che memorizza la descrizione del prosotto a magazzino
+                contenitore4.Close()
+                cmd2.Dispose()
                 '----------------------------------------------------------------------------------------
 
 
-                If QTTotale <> 0 Then
+                If trovato AndAlso Not IsDBNull(QTTotale) AndAlso QTTotale <> 0 Then
                     'inserisco nella TAB il nuovo prodotto letto dalla tabella Table20
                     comando = "INSERT INTO `TAB" & IDRete.Replace("`", "``") & "` (`ID`, `Qt`, `CodBar`, `Desc`, `NomeLocale`, `Data`) VALUES "
                     ' Month and day are not zero-padded, so month 3 is written as "-3-".
@@ -152,7 +157,7 @@ Public Class SincronizzaROL
                     Dim AdapterTarget As MySqlDataAdapter
                     AdapterTarget = New MySqlDataAdapter(comando, objConnection2)
                     Dim esegui As Object
-                    esegui = New MySqlCommand(comando, objConnection2)
+                    esegui = New MySqlCommand(comando, objConnection2, transazione)
                     esegui.Parameters.AddWithValue("@Qt", CStr(QTTotale))
                     esegui.Parameters.AddWithValue("@CodBar", CodBar)
                     esegui.Parameters.AddWithValue("@Desc", DescProdotto)
@@ -171,11 +176,31 @@ Public Class SincronizzaROL
 
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        ' This shop's rows are deleted before the refill, so a failure inside RiempiOnLine leaves
-        ' the online table with only part of this shop's products.
-        azzeraOnLine()
-        RiempiOnLine()
-        MsgBox("Sincronizzazione Terminata.")
+        ' This shop's rows are deleted before the refill inside one transaction, so a failure
+        ' inside RiempiOnLine rolls back to the previous online rows.
+        Try
+            If objConnection2.State = ConnectionState.Closed Then objConnection2.Open()
+            transazione = objConnection2.BeginTransaction()
+            azzeraOnLine()
+            RiempiOnLine()
+            transazione.Commit()
+            MsgBox("Sincronizzazione Terminata.")
+        Catch
+            Try
+                transazione.Rollback()
+            Catch
+            End Try
+            Throw
+        Finally
+            objConnection.Close()
+            objConnection2.Close()
+        End Try
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            MsgBox("Errore durante la sincronizzazione: " & e.Error.Message, MsgBoxStyle.Critical)
+        End If
     End Sub
 
 
