@@ -13,6 +13,10 @@ Public Class StatisticheMerce
 
     End Sub
 
+    Private Sub StatisticheMerce_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        objConnection.Close()
+    End Sub
+
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' Rows are rebuilt and zeroed on every click, so totals never carry over.
         DataGridView1.Rows.Clear()
@@ -158,11 +162,12 @@ Public Class StatisticheMerce
 
             'qui abbiamo il prezzo indipendentemente se è un carico o uno scarico
             'adesso devo vedere in che riga della griglia inserirlo
-            Dim posRiga As Integer
+            Dim posRiga As Integer = -1
             For k = 0 To DataGridView1.Rows.Count - 1 Step 1
                 ' Rows are matched on the hidden column 0, which holds the supplier ID.
                 If DataGridView1.Rows(k).Cells(0).Value = nomeFornitore Then posRiga = k
             Next
+            If posRiga = -1 Then Continue For
 
             'controlliamo se si tratta di un carico o di uno scarico
             If articoloTipo = "CARICO" And CheckBox1.Checked = True Then
