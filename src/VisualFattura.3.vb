@@ -56,6 +56,8 @@ Partial Public Class VisualFattura
                                            & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute _
                                            & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString _
                                            & " - Descrizione Tecnica: " & Err.Description & vbNewLine)
+        Finally
+            ConnessioneOnline.Close()
         End Try
     End Sub
 
