@@ -12,8 +12,13 @@ Public Class PrimaNota
 
     Dim NumPagine As Integer
     Dim RIGHEfatte As Integer = 0
+    Dim InserimentoAnnullato As Boolean = False
     Private Sub PrimaNota_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
+    End Sub
+
+    Private Sub PrimaNota_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        objConnection.Close()
     End Sub
 
     Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress
@@ -45,10 +50,10 @@ Public Class PrimaNota
         INSERT()
         Button2.Enabled = False
         ' carica must run before contollacolore, which colours the total that carica has just
-        ' written. canc clears the input fields last.
+        ' written. canc clears the input fields last, unless the insert was cancelled.
         carica()
         contollacolore()
-        canc()
+        If Not InserimentoAnnullato Then canc()
     End Sub
     Private Sub canc()
         TextBox2.Text = ""
@@ -60,6 +65,7 @@ Public Class PrimaNota
     Private Sub INSERT()
         Dim comando, stringaData As String
         Dim DataUscitaA As Date
+        InserimentoAnnullato = False
         ' A date that does not parse falls back to today's date only if the user agrees. Otherwise
         ' nothing is inserted.
         If Date.TryParse(TextBox2.Text.Replace(".", "/").Replace("-", "/"), DataUscitaA) = True Then
@@ -69,6 +75,7 @@ Public Class PrimaNota
             If MsgBox("Il valore della data non è corretto!" + vbCr + "Proseguire con la data odierna?", vbYesNo) = MsgBoxResult.Yes Then
             Else
                 MsgBox("Operazione interrotta dall'utente.", vbCritical)
+                InserimentoAnnullato = True
                 Exit Sub
             End If
         End If
@@ -152,7 +159,7 @@ Public Class PrimaNota
         Dim objTotale As Object = dr(0)
         dr.Close()
         ' objTotale is an Object, so this comparison is late-bound. When no rows match, the grid
-        ' stays empty and TextBox1 keeps the value it had before.
+        ' stays empty and TextBox1 shows a zero balance.
         If objTotale > 0 Then
             comando = "SELECT ID,Data01,Note1,CampoA2,CampoV1 FROM Table07 WHERE Data01>#" & DA.Month & "/" & DA.Day & "/" & DA.Year & "# AND  Data01<#" & AL.Month & "/" & AL.Day & "/" & AL.Year & "# ORDER BY Data01"
             Dim cmd2 As New OleDbCommand(comando, objConnection)
@@ -210,6 +217,8 @@ Public Class PrimaNota
             End If
 
             TextBox1.Text = datacorta & datizero
+        Else
+            TextBox1.Text = "0,00"
         End If
     End Sub
 
@@ -357,14 +366,14 @@ L0:
         dr.Read()
         Dim oggetto As Integer = dr(0)
         dr.Close()
-        ' The header uses only the first row of DatiFatture. Column 10 is assigned to a String, so
-        ' a null value there raises an error and jumps to L2.
+        ' The header uses only the first row of DatiFatture. Column 10 is read as text, so
+        ' a null value there gives an empty path.
         If oggetto > 0 Then
             comando = "Select * FROM DatiFatture"
             Dim cmd0Y As New OleDbCommand(comando, objConnection)
             Dim dr0Y As OleDbDataReader = cmd0Y.ExecuteReader
             dr0Y.Read()
-            Dim LOGO As String = dr0Y(10)
+            Dim LOGO As String = dr0Y(10).ToString
 
             If IO.File.Exists(LOGO) Then
                 scritta = dr0Y(1).ToString
@@ -507,7 +516,7 @@ L0:
             ENDC = 0
             NumPagParziale = 1
             NumeroRighe = DataGridView1.Rows.Count
-            NumPagine = Int(1 + ((DataGridView1.Rows.Count / 31) - 0.01))
+            If DataGridView1.Rows.Count = 0 Then NumPagine = 1 Else NumPagine = Int(1 + ((DataGridView1.Rows.Count / 31) - 0.01))
             RIGHEfatte = 0
         Else
             ' Setting HasMorePages makes PrintDocument call this handler again for the next page.
