@@ -25,13 +25,13 @@ Partial Public Class RevOrdinazione
         'Conferma dati rilevante i controlli di modifica del documento
         On Error Resume Next
         Dim r As Double
-        r = TextBox14.Text * 1
+        Dim scontoValido As Boolean = Double.TryParse(TextBox14.Text, r)
         Dim D As Double
         D = TextBox12.Text * 1 * TextBox10.Text
 
         ' Button5 is enabled only when the discount r does not exceed quantity times price D, e.g.
         ' price 12,50 × qty 4 gives D = 50, so a discount of 60 disables it.
-        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And r <= D Then
+        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And scontoValido And r <= D Then
             Button5.Enabled = True
 
         Else
@@ -72,9 +72,9 @@ Partial Public Class RevOrdinazione
 
         ' Adds the rewritten line's total (cell 5), discount (cell 7) and VAT-inclusive amount
         ' (cell 8); column 1 of DataGridView2 is never touched.
-        DataGridView2.Rows((m)).Cells(0).Value = (DataGridView2.Rows((m)).Cells(0).Value + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value) * 1 'quantità
+        DataGridView2.Rows((m)).Cells(0).Value = DataGridView2.Rows((m)).Cells(0).Value + (DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value * 1) 'quantità
         DataGridView2.Rows((m)).Cells(2).Value = DataGridView2.Rows((m)).Cells(2).Value + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value * 1 'sommaelementimonetari
-        DataGridView2.Rows((m)).Cells(3).Value = (DataGridView2.Rows((m)).Cells(3).Value + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value) * 1 'totale righe
+        DataGridView2.Rows((m)).Cells(3).Value = DataGridView2.Rows((m)).Cells(3).Value + (DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value * 1) 'totale righe
         DataGridView3.Rows(0).Cells(0).Value = DataGridView3.Rows(0).Cells(0).Value + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value * 1 'Imponibile
         DataGridView3.Rows(0).Cells(1).Value = DataGridView3.Rows(0).Cells(1).Value + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value * 1 'Imponibile+Imposta
 
