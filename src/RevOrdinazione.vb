@@ -47,7 +47,7 @@ Partial Public Class RevOrdinazione
         SQL = "Select * FROM DatiOrdinazione"
         rec = New OleDbCommand(SQL, objConnection)
 
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         dr = rec.ExecuteReader()
         dr.Read()
         ' Only the first row of DatiOrdinazione is used, and column 10 holds the logo path. If the
@@ -646,6 +646,12 @@ Fine:
             ' One line is appended to Error.log in the application folder for each error, with the
             ' date as day/month/year and the time as hour:minute.
             File.AppendAllText(Application.StartupPath + "\Error.log", Date.Now.Day.ToString() + "/" + Date.Now.Month.ToString() + "/" + Date.Now.Year.ToString() + " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " + Err.Number.ToString() + " Line:" & Err.Erl & " in Form " + Me.Name.ToString() + " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            STARTC = 0
+            ENDC = 0
+            NumPagParziale = 1
+            NumeroRighe = DataGridView1.Rows.Count
+            NumPagine = Int(1 + ((DataGridView1.Rows.Count) / 20 - 0.01))
+            RIGHEfatte = 0
             Exit Sub
         End If
     End Sub
