@@ -304,17 +304,17 @@ Partial Public Class SchedaCliente
                                     End If
                                     reader6.Close()
                                 Next
-                                For j = 0 To 5
-                                    If reader3.Item(6 + j * 2) > contenuto5(j) Then
+                                For j = 1 To 5
+                                    If Contenuto3(j) > contenuto5(j) Then
                                         controlloqta(j) += 0
-                                    ElseIf reader3.Item(6 + j * 2) < contenuto5(j) Or reader3.Item(6 + j * 2) = contenuto5(j) Then
+                                    ElseIf Contenuto3(j) < contenuto5(j) Or Contenuto3(j) = contenuto5(j) Then
                                         controlloqta(j) += 1
                                     End If
                                 Next
-                                For k = 0 To 5
-                                    If reader3.Item(6 + k * 2) > contenuto5(k) Then
+                                For k = 1 To 5
+                                    If Contenuto4(k) > contenuto6(k) Then
                                         controlloqta(k + 5) += 0
-                                    ElseIf reader3.Item(6 + k * 2) < contenuto5(k) Or reader3.Item(6 + k * 2) = contenuto5(k) Then
+                                    ElseIf Contenuto4(k) < contenuto6(k) Or Contenuto4(k) = contenuto6(k) Then
                                         controlloqta(k + 5) += 1
                                     End If
                                 Next
