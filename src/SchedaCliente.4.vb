@@ -447,6 +447,7 @@ Partial Public Class SchedaCliente
                         Dim Letto4 As Boolean
                         objReader4 = comando4.ExecuteReader
                         Letto4 = objReader4.Read
+                        If Letto2 Then
                         Select Case objReader4(0)
                             Case "ABBOMANENTO"
                                 DataGridView1.Item(1, i).Value = objReader2(0).ToString
@@ -455,6 +456,10 @@ Partial Public Class SchedaCliente
                                 DataGridView1.Item(1, i).Value = objReader2(0).ToString
                                 DataGridView1.Item(5, i).Value = objReader3(8) * (objReader2(1) - ((objReader2(1) / 100) * objReader4(2)))
                         End Select
+                        Else
+                            DataGridView1.Item(1, i).Value = "Servizio rimosso"
+                            DataGridView1.Item(5, i).Value = 0
+                        End If
 
                         objReader4.Close()
                         DataGridView1.Rows(i).DefaultCellStyle.ForeColor = Color.Green
@@ -470,7 +475,7 @@ Partial Public Class SchedaCliente
                     objReader8 = comando8.ExecuteReader
                     Letto8 = objReader8.Read
 
-                    If objReader3(6) = "" Then
+                    If objReader3(6).ToString = "" Then
 
                         DataGridView1.Item(1, i).Value = objReader8(0).ToString
                         DataGridView1.Item(5, i).Value = objReader3(8) * (objReader8(1) - ((objReader8(1) / 100) * objReader3(11)) + ((objReader8(1) / 100) * objReader3(11)) / 100 * objReader3(10))
