@@ -71,6 +71,7 @@ Partial Public Class SchedaCliente
             sql = "SELECT * FROM EcoschemaCliente Where Anno=" & NumericUpDown1.Value & " AND IDCLiente=" & ID
             Dim cmd2 As OleDbCommand = New OleDbCommand(sql, objConnection)
             Dim Rdr2 As OleDbDataReader = cmd2.ExecuteReader
+            Try
             Rdr2.Read()
 
 
@@ -80,7 +81,9 @@ Partial Public Class SchedaCliente
                 TextBox50.Text = Math.Round(Rdr2.Item(4) + Rdr2.Item(5), 2, MidpointRounding.AwayFromZero)
             End If
 
-            Rdr2.Close()
+            Finally
+                Rdr2.Close()
+            End Try
 
         End If
 
@@ -184,6 +187,7 @@ Partial Public Class SchedaCliente
         On Error GoTo trappola
         Dim stringasql As String
         Dim Escapati As Boolean = False
+        Dim intestEscaped As Boolean = False
         Dim array(3) As String
         array(0) = ""
         array(1) = ""
@@ -241,6 +245,7 @@ Partial Public Class SchedaCliente
         TextBox1.Text = TextBox1.Text.Replace("'", "''")
         TextBox2.Text = TextBox2.Text.Replace("'", "''")
         TextBox3.Text = TextBox3.Text.Replace("'", "''")
+        intestEscaped = True
 
         stringasql = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Inserito il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text & "','" & NOME & "');"
 
@@ -249,11 +254,17 @@ Partial Public Class SchedaCliente
         TextBox1.Text = TextBox1.Text.Replace("''", "'")
         TextBox2.Text = TextBox2.Text.Replace("''", "'")
         TextBox3.Text = TextBox3.Text.Replace("''", "'")
+        intestEscaped = False
         MsgBox("Il Contatto è stato inserito.")
 
         Exit Sub
 trappola:
         If Escapati Then ApiciRipristinati()
+        If intestEscaped Then
+            TextBox1.Text = TextBox1.Text.Replace("''", "'")
+            TextBox2.Text = TextBox2.Text.Replace("''", "'")
+            TextBox3.Text = TextBox3.Text.Replace("''", "'")
+        End If
         If Err.Number <> 0 Then
 
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -276,6 +287,7 @@ trappola:
         On Error GoTo trappola
         Dim stringasql As String
         Dim Escapati As Boolean = False
+        Dim intestEscaped As Boolean = False
         Dim array(3) As String
         array(0) = ""
         array(1) = ""
@@ -303,7 +315,7 @@ trappola:
             objConnection.Open()
         End If
 
-        If CheckBox1.Visible = True And CheckBox1.Enabled = True Then
+        If CheckBox1.Visible = True And CheckBox1.Enabled = True And CheckBox1.Checked = True Then
             fatto = "S"
             datafatto = TextBox12.Text
 
@@ -346,6 +358,7 @@ trappola:
         TextBox1.Text = TextBox1.Text.Replace("'", "''")
         TextBox2.Text = TextBox2.Text.Replace("'", "''")
         TextBox3.Text = TextBox3.Text.Replace("'", "''")
+        intestEscaped = True
 
         stringasql = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Duplicato il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text & "','" & NOME & "');"
 
@@ -355,11 +368,17 @@ trappola:
         TextBox1.Text = TextBox1.Text.Replace("''", "'")
         TextBox2.Text = TextBox2.Text.Replace("''", "'")
         TextBox3.Text = TextBox3.Text.Replace("''", "'")
+        intestEscaped = False
 
         MsgBox("Il contatto è stato duplicato.")
         Exit Sub
 trappola:
         If Escapati Then ApiciRipristinati()
+        If intestEscaped Then
+            TextBox1.Text = TextBox1.Text.Replace("''", "'")
+            TextBox2.Text = TextBox2.Text.Replace("''", "'")
+            TextBox3.Text = TextBox3.Text.Replace("''", "'")
+        End If
 
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
