@@ -157,6 +157,7 @@ errore:
             Button9.Enabled = False
             Button7.Enabled = False
             Button8.Enabled = False
+            Button3.Enabled = False
             Button6.Visible = False
             CheckBox1.Visible = False
             TextBox12.Visible = False
@@ -332,7 +333,10 @@ errore:
         Dim adattatore As New OleDbCommand(strSQL, objConnection)        'crea le istruzioni per inserire nella connection il database
 
         Dim MESSAGGIO As String
+        Dim dr2 As OleDbDataReader
+        Dim dr3 As OleDbDataReader
         Dim dr As OleDbDataReader = adattatore.ExecuteReader     ' fa eseguire all'adattatore le istruzioni
+        Try
         dr.Read()   'legge una linea 
 
         MESSAGGIO = dr(25).ToString & " Codice " & dr(1).ToString & vbCr & vbCr
@@ -340,7 +344,6 @@ errore:
         MESSAGGIO = MESSAGGIO & "SERVIZI :" & vbCr
 
         Dim i As Integer
-        Dim dr2 As OleDbDataReader
         For i = 0 To 4
             ' An empty ID slot is skipped.
             If dr(5 + i * 2).ToString = "" Then
@@ -369,7 +372,7 @@ errore:
             Else
                 strSQL = "SELECT * FROM Merce WHERE ID =" & dr(15 + i * 2) 'crea l'instruzione per ottenere il database
                 Dim adattatore2 As New OleDbCommand(strSQL, objConnection)       'crea le istruzioni per inserire nella connection il database
-                Dim dr3 As OleDbDataReader = adattatore2.ExecuteReader     ' fa eseguire all'adattatore le istruzioni
+                dr3 = adattatore2.ExecuteReader     ' fa eseguire all'adattatore le istruzioni
                 dr3.Read()   'legge una linea 
                 MESSAGGIO = MESSAGGIO & " - " & dr3(3).ToString
                 If dr(25).ToString = "ABBONAMENTO" Then
@@ -390,6 +393,11 @@ errore:
 
         MsgBox(MESSAGGIO, MsgBoxStyle.Information, "Info " & dr(25).ToString)
         dr.Close()      'chiude
+        Finally
+            If dr2 IsNot Nothing AndAlso Not dr2.IsClosed Then dr2.Close()
+            If dr3 IsNot Nothing AndAlso Not dr3.IsClosed Then dr3.Close()
+            If Not dr.IsClosed Then dr.Close()
+        End Try
     End Sub
 
     ''' <summary>
