@@ -185,7 +185,7 @@ Partial Public Class VisualFattura
             ' drawn again.
             If RIGHEfatte - 1 < NumeroRighe - 1 Then
                 'stampa corpo, colonna quantità
-                If DataGridView1.Rows(RigaI).Cells(1).Value <> "0,00" Then
+                If DataGridView1.Rows(counter).Cells(1).Value <> "0,00" Then
                     ' Right-aligned near x 460 by moving 5 units left per character of cell 1;
                     ' cell 0 is printed before it.
                     e.Graphics.DrawString(DataGridView1.Rows(counter).Cells(0).Value & " " & DataGridView1.Rows(counter).Cells(1).Value, Font10, Brushes.Black, (460) - (Int(DataGridView1.Rows(counter).Cells(1).Value.ToString.Length) * 5), ((280 + (counter * 25)) - ((NumPagParziale - 1) * 20 * 25)))
@@ -206,7 +206,7 @@ Partial Public Class VisualFattura
                     Separatori = ",00"
                 End If
 
-                If DataGridView1.Rows(RigaI).Cells(4).Value <> "0,00" Then
+                If DataGridView1.Rows(counter).Cells(4).Value <> "0,00" Then
                     e.Graphics.DrawString(DataGridView1.Rows(counter).Cells(4).Value & Separatori, Font10, Brushes.Black, (580) - (Int(DataGridView1.Rows(counter).Cells(4).Value.ToString.Length) * 5) + Extra_Spaces, ((280 + (counter * 25)) - ((NumPagParziale - 1) * 20 * 25)))
                 End If
                 If UBound(Split(DataGridView1.Rows(counter).Cells(5).Value.ToString, ",")) = 1 Then 'Verifica se ci sono i centesimi, quindi la sottostringa sarà composta da due parti
@@ -217,7 +217,7 @@ Partial Public Class VisualFattura
                     Separatori = ",00"
                 End If
 
-                If DataGridView1.Rows(RigaI).Cells(5).Value <> "0,00" Then
+                If DataGridView1.Rows(counter).Cells(5).Value <> "0,00" Then
                     e.Graphics.DrawString(DataGridView1.Rows(counter).Cells(5).Value & Separatori, Font10, Brushes.Black, (700) - (Int(DataGridView1.Rows(counter).Cells(5).Value.ToString.Length) * 5) + Extra_Spaces, ((280 + (counter * 25)) - ((NumPagParziale - 1) * 20 * 25)))
                 End If
 
@@ -281,6 +281,10 @@ Partial Public Class VisualFattura
                 ' Per-rate figures are drawn once, on the row at index ENDC-1. On the last page
                 ' ENDC equals NumeroRighe, so they include rows up to that index.
                 If counter = ENDC - 1 Then
+                    VarREN23 = Math.Round(VarREN23, 2, MidpointRounding.AwayFromZero)
+                    VarREN20 = Math.Round(VarREN20, 2, MidpointRounding.AwayFromZero)
+                    VarREN22 = Math.Round(VarREN22, 2, MidpointRounding.AwayFromZero)
+                    VarREN19 = Math.Round(VarREN19, 2, MidpointRounding.AwayFromZero)
 
                     '+++++++++ Aliquota 1 +++++++++
 
@@ -455,7 +459,7 @@ Partial Public Class VisualFattura
 
             Next
             'Totale Imponibile
-            TOTALE_IMPONIBILE = VarELE23 + VarELE20 + VarELE22 + VarELE19
+            TOTALE_IMPONIBILE = Math.Round(VarELE23 + VarELE20 + VarELE22 + VarELE19, 2, MidpointRounding.AwayFromZero)
             ' TOTALE_IMPONIBILE is the sum of the four per-rate cell-7 totals, drawn at y 807.
             TOTA5 = TOTALE_IMPONIBILE.ToString.Substring(0, TOTALE_IMPONIBILE.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALE_IMPONIBILE, ",")) = 1 Then
@@ -475,7 +479,7 @@ Partial Public Class VisualFattura
 
             e.Graphics.DrawString(TOTALE_IMPONIBILE & Separatori, Font10, Brushes.Black, 250 - (Int(TOTA5.ToString.Length) * 5) + Extra_Spaces, 807)
             ' Mytotale is the sum of the four per-rate cell-5 totals.
-            Mytotale = VarREN23 + VarREN20 + VarREN22 + VarREN19
+            Mytotale = Math.Round(VarREN23 + VarREN20 + VarREN22 + VarREN19, 2, MidpointRounding.AwayFromZero)
             VarIMPIVA242 = Mytotale.ToString.Substring(0, Mytotale.ToString.IndexOf(",") + 2)
             If UBound(Split(Mytotale, ",")) = 1 Then
                 If Mytotale.ToString.LastIndexOf(",") = Mytotale.ToString.Length - 2 Then  'Totale con UN decimale
@@ -495,6 +499,7 @@ Partial Public Class VisualFattura
             e.Graphics.DrawString(Mytotale & Separatori, Font10, Brushes.Black, 90 - (Int(VarIMPIVA242.ToString.Length) * 5) + Extra_Spaces, 807)
             'Spese Accessorie
             Dim mytotale2 As Double = Mytotale - TOTALE_IMPONIBILE + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            mytotale2 = Math.Round(mytotale2, 2, MidpointRounding.AwayFromZero)
             VarIMPIVA241 = mytotale2.ToString.Substring(0, mytotale2.ToString.IndexOf(",") + 2)
 
             ' mytotale2 is Mytotale minus TOTALE_IMPONIBILE plus the three extra charges. The "*
@@ -518,7 +523,7 @@ Partial Public Class VisualFattura
             e.Graphics.DrawString(mytotale2 & Separatori, Font10, Brushes.Black, (700 - (Int(mytotale2.ToString.Length) * 5) + Extra_Spaces), 807)
 
             'Totale Iva
-            Dim mytotale3 As Double = VarIM1 + IMP2 + IMP3 + IMP4
+            Dim mytotale3 As Double = Math.Round(VarIM1 + IMP2 + IMP3 + IMP4, 2, MidpointRounding.AwayFromZero)
             ' The VAT total is VarIM1 + IMP2 + IMP3 + IMP4, drawn at y 840.
             VarIMPIVA242 = mytotale3.ToString.Substring(0, mytotale3.ToString.IndexOf(",") + 2)
             If UBound(Split(mytotale3, ",")) = 1 Then
