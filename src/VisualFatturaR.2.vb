@@ -344,6 +344,10 @@ Partial Public Class VisualFatturaR
                 ' The rate table is drawn only once, on the last row, after all sums are complete.
                 ' With an empty grid it is never drawn.
                 If K = DataGridView1.RowCount - 1 Then
+                    AIVA = Math.Round(AIVA, 2, MidpointRounding.AwayFromZero)
+                    BIVA = Math.Round(BIVA, 2, MidpointRounding.AwayFromZero)
+                    CIVA = Math.Round(CIVA, 2, MidpointRounding.AwayFromZero)
+                    DIVA = Math.Round(DIVA, 2, MidpointRounding.AwayFromZero)
                     Dim MyString7 As String
 
                     ' Keeps the text up to and including the first decimal digit, and its length
@@ -529,7 +533,7 @@ Partial Public Class VisualFatturaR
 
             ' Replaces the running total with the sum of the four rate buckets. Rows matching no
             ' rate are therefore left out of the printed taxable amount.
-            IMPONIBILE = IMPONIBILE1 + IMPONIBILE2 + IMPONIBILE3 + IMPONIBILE4
+            IMPONIBILE = Math.Round(IMPONIBILE1 + IMPONIBILE2 + IMPONIBILE3 + IMPONIBILE4, 2, MidpointRounding.AwayFromZero)
 
             Dim MyString11 As String
 
@@ -553,7 +557,7 @@ Partial Public Class VisualFatturaR
             e.Graphics.DrawString(IMPONIBILE & DEC, myfont10, Brushes.Black, 250 - Int(MyString11.ToString.Length) * 5 + SPAZIO, 807)
 
 
-            TOTFATTURA = AIVA + BIVA + CIVA + DIVA
+            TOTFATTURA = Math.Round(AIVA + BIVA + CIVA + DIVA, 2, MidpointRounding.AwayFromZero)
 
             Dim MyString12 As String
 
@@ -580,6 +584,7 @@ Partial Public Class VisualFatturaR
             ' Multiplying by 1 converts the text boxes to numbers using the current culture. An
             ' empty box counts as zero; non-numeric text raises an error and goes to L2.
             Dim TOTFat As Double = TOTFATTURA - IMPONIBILE + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            TOTFat = Math.Round(TOTFat, 2, MidpointRounding.AwayFromZero)
 
             Dim MyString As String = ""
 
@@ -605,7 +610,7 @@ Partial Public Class VisualFatturaR
 
             Dim TOTIMPOSTA As Double
 
-            TOTIMPOSTA = IMPOSTAIVA1 + IMPOSTAIVA2 + IMPOSTAIVA3 + IMPOSTAIVA4
+            TOTIMPOSTA = Math.Round(IMPOSTAIVA1 + IMPOSTAIVA2 + IMPOSTAIVA3 + IMPOSTAIVA4, 2, MidpointRounding.AwayFromZero)
 
 
             Dim MyString4 As String
