@@ -240,9 +240,13 @@ Partial Public Class VisualFatturaR
 
                 End Select
                 ImponibileTotale = ImponibileTotale + DataGridView1.Rows(ii).Cells(7).Value
-                ' The VAT breakdown is drawn once, when the loop reaches row ENDC - 1. On the last
-                ' page ENDC is NumeroRighe, so the sums cover every row.
-                If ii = ENDC - 1 Then
+                ' The VAT breakdown is drawn once, when the loop reaches the last grid row, so the
+                ' sums cover every row.
+                If ii = DataGridView1.RowCount - 1 Then
+                    ImponibileFIVA1 = Math.Round(ImponibileFIVA1, 2, MidpointRounding.AwayFromZero)
+                    ImponibileFIVA2 = Math.Round(ImponibileFIVA2, 2, MidpointRounding.AwayFromZero)
+                    ImponibileFIVA3 = Math.Round(ImponibileFIVA3, 2, MidpointRounding.AwayFromZero)
+                    ImponibileFIVA4 = Math.Round(ImponibileFIVA4, 2, MidpointRounding.AwayFromZero)
                     ' The trimmed string is used only for the width offset. It keeps the text up
                     ' to one digit after the comma. With no comma, IndexOf returns -1 and only the
                     ' first character is kept.
@@ -385,7 +389,7 @@ Partial Public Class VisualFatturaR
                 End If
             Next
             ' The printed total is the sum of the four per-rate column 7 sums only.
-            ImponibileTotale = Scontonew1 + Scontonew2 + Scontonew3 + Scontonew4
+            ImponibileTotale = Math.Round(Scontonew1 + Scontonew2 + Scontonew3 + Scontonew4, 2, MidpointRounding.AwayFromZero)
 
             ImponibileFIVA1B1 = ImponibileTotale.ToString().Substring(0, ImponibileTotale.ToString().IndexOf(",") + 2)
 
@@ -405,7 +409,7 @@ Partial Public Class VisualFatturaR
             e.Graphics.DrawString(ImponibileTotale & DCF, Descr, Brushes.Black, 250 - Int(ImponibileFIVA1B1.ToString().Length) * 5 + GxC, 807)
 
             ' Totalef is the sum of the four per-rate column 5 sums.
-            Dim Totalef As Object = ImponibileFIVA1 + ImponibileFIVA2 + ImponibileFIVA3 + ImponibileFIVA4
+            Dim Totalef As Object = Math.Round(ImponibileFIVA1 + ImponibileFIVA2 + ImponibileFIVA3 + ImponibileFIVA4, 2, MidpointRounding.AwayFromZero)
             ImponibileFIVA1B11 = Totalef.ToString().Substring(0, Totalef.ToString().IndexOf(",") + 2)
             TOTALE = ImponibileFIVA1B11
             If UBound(Split(Totalef, ","), 1) = 1 AndAlso Totalef.ToString().LastIndexOf(",") = Totalef.ToString().Length - 2 Then
@@ -427,6 +431,7 @@ Partial Public Class VisualFatturaR
             ' Multiplying by 1 converts the three text boxes to numbers. Empty text counts as zero;
             ' non-numeric text raises a conversion error and goes to L2.
             Dim TotaleS As Double = Totalef - ImponibileTotale + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            TotaleS = Math.Round(TotaleS, 2, MidpointRounding.AwayFromZero)
 
 
             TOTALEB = TotaleS.ToString().Substring(0, TotaleS.ToString().IndexOf(",") + 2)
@@ -446,7 +451,7 @@ Partial Public Class VisualFatturaR
 
             e.Graphics.DrawString(TotaleS & DCF, Descr, Brushes.Black, 700 - Int(TotaleS.ToString().Length) * 5 + GxC, 807)
 
-            Dim ScontoFIVA3BB As Double = ScontoFIVA1 + ScontoFIVA2 + ScontoFIVA3 + ScontoFIVA4
+            Dim ScontoFIVA3BB As Double = Math.Round(ScontoFIVA1 + ScontoFIVA2 + ScontoFIVA3 + ScontoFIVA4, 2, MidpointRounding.AwayFromZero)
 
             ImponibileFIVA4B44 = ScontoFIVA3BB.ToString().Substring(0, ScontoFIVA3BB.ToString().IndexOf(",") + 2)
             If UBound(Split(ScontoFIVA3BB, ","), 1) = 1 AndAlso ScontoFIVA3BB.ToString().LastIndexOf(",") = ScontoFIVA3BB.ToString().Length - 2 Then
