@@ -9,7 +9,7 @@ Partial Public Class VisualOrdinazione
     ''' <summary>
     ''' Handles one printed page per call. STARTC, ENDC, NumPagParziale, NumPagine, NumeroRighe and
     ''' RIGHEfatte live outside this method and carry the paging between calls; only the last page
-    ''' resets them.
+    ''' or an error resets them.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' Until the handler switches to L2, errors in opening the connection or drawing the
@@ -465,8 +465,8 @@ Partial Public Class VisualOrdinazione
             NumeroRighe = DataGridView1.Rows.Count
             ' This gives pages of 20 rows, rounded up: 20 rows give Int(1,99) = 1, 21 rows give
             ' Int(2,04) = 2. Fractions of n/20 step by 0,05, so subtracting 0,01 never drops a
-            ' whole page. 0 rows gives 0 pages.
-            NumPagine = Int(1 + ((DataGridView1.Rows.Count / 20) - 0.01))
+            ' whole page. 0 rows gives 1 page.
+            NumPagine = Math.Max(1, Int(1 + ((DataGridView1.Rows.Count / 20) - 0.01)))
             RIGHEfatte = 0
         Else
             ' Any other page asks for one more page and advances the page counter. The row range
@@ -478,8 +478,8 @@ Partial Public Class VisualOrdinazione
         prFont.Dispose() : prFont1.Dispose() : prFont4.Dispose() : prFont2.Dispose() : prFont3.Dispose() : prFontSMALL.Dispose()
         ' Keeps a successful page from falling through into the error handler.
         Exit Sub
-' After an error, HasMorePages keeps its default of False, so printing stops after this page. The
-' paging fields are not reset on this path.
+' After an error, HasMorePages keeps its default of False, so printing stops after this page, and
+' the paging fields are reset so the next print starts again from page 1.
 L2:
         If Err.Number <> 0 Then
             If reader1 IsNot Nothing AndAlso Not reader1.IsClosed Then reader1.Close()
@@ -487,6 +487,10 @@ L2:
             ' Appends one line per error to Error.log in the application folder, with
             ' day/month/year, hour:minute, the error number, Erl and the description.
             File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
+            STARTC = 0
+            ENDC = 0
+            NumPagParziale = 1
+            RIGHEfatte = 0
         End If
         prFont.Dispose() : prFont1.Dispose() : prFont4.Dispose() : prFont2.Dispose() : prFont3.Dispose() : prFontSMALL.Dispose()
     End Sub
