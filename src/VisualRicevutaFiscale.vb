@@ -194,7 +194,7 @@ Partial Public Class VisualRicevutaFiscale
                     For i = 0 To LunNeces - 1
                         ' A line takes a full 35 characters while more text follows it;
                         ' otherwise it takes only the remaining characters. Exactly 35
-                        ' characters gives one line of 35.
+                        ' characters gives one line of 35 and an empty one.
                         If DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Length > ((i + 1) * 35) Then
                             LunUtil = 35
                             e.Graphics.DrawString(DataGridView1.Rows(RigaI).Cells(3).Value.ToString.Substring(35 * i, LunUtil), FontDett, Brushes.Black, 148, 280 + (Cell * 25) - ((NumPagParziale - 1) * RigheAssegnatePerPagina * 25))
@@ -313,6 +313,10 @@ Partial Public Class VisualRicevutaFiscale
                 ' The breakdown is drawn only once, on the last grid row, when all the sums
                 ' are complete.
                 If X = DataGridView1.RowCount - 1 Then
+                    y = Round(y, 2, MidpointRounding.AwayFromZero)
+                    y2 = Round(y2, 2, MidpointRounding.AwayFromZero)
+                    y3 = Round(y3, 2, MidpointRounding.AwayFromZero)
+                    y4 = Round(y4, 2, MidpointRounding.AwayFromZero)
                     ' The tests below expect a comma as the decimal separator in
                     ' Double.ToString. This text is used for the width; the padding check
                     ' reads the full value.
@@ -475,7 +479,7 @@ Partial Public Class VisualRicevutaFiscale
 
             ' From here on x2 holds the sum of all four column 7 totals, no longer the FIVA4
             ' group alone.
-            x2 = x3 + x4 + x1 + x2
+            x2 = Round(x3 + x4 + x1 + x2, 2, MidpointRounding.AwayFromZero)
 
             arroty1 = x2.ToString.Substring(0, (x2.ToString.IndexOf(",") + 2))
 
@@ -500,7 +504,7 @@ Partial Public Class VisualRicevutaFiscale
 
             ' This is the sum of the four rate groups only. Rows with another rate are not
             ' part of it.
-            Itemp = (y + y2 + y3 + y4)
+            Itemp = Round(y + y2 + y3 + y4, 2, MidpointRounding.AwayFromZero)
             arroty1 = Itemp.ToString.Substring(0, (Itemp.ToString.IndexOf(",") + 2))
 
             If UBound(Split(Itemp, ",")) = 1 Then
@@ -523,6 +527,7 @@ Partial Public Class VisualRicevutaFiscale
             ' Multiplying by 1 forces the extra-charge text to a number. Empty text counts as
             ' zero; non-numeric text raises an error, which goes to Err_.
             ITOTALE = (Itemp - x2) + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            ITOTALE = Round(ITOTALE, 2, MidpointRounding.AwayFromZero)
             arotyT = ITOTALE.ToString.Substring(0, (ITOTALE.ToString.IndexOf(",") + 2))
 
             If UBound(Split(ITOTALE, ",")) = 1 Then
@@ -544,7 +549,7 @@ Partial Public Class VisualRicevutaFiscale
 
             ' This is the sum of the four rounded VAT amounts, so it can differ from VAT
             ' worked out on the total.
-            Surplus = (TOTIVA1 + TOTIVA2 + TOTIVA3 + TOTIVA4)
+            Surplus = Round(TOTIVA1 + TOTIVA2 + TOTIVA3 + TOTIVA4, 2, MidpointRounding.AwayFromZero)
 
             arroty1 = Surplus.ToString.Substring(0, (Surplus.ToString.IndexOf(",") + 2))
 
