@@ -45,8 +45,7 @@ Public Class CercaROL
         Dim objCommand As MySqlCommand
         Dim Sql As Object
         Try
-            ' The connection is kept for the form's lifetime and reused, so it is opened only when
-            ' closed.
+            ' The connection is opened for each search and closed when the search ends.
             If objConnection2.State = System.Data.ConnectionState.Closed Then
                 objConnection2.Open()
             End If
@@ -96,6 +95,8 @@ Public Class CercaROL
             MsgBox("Unexpected error" & Str(Err.Number) & " in Form " & Me.Name.ToString() & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")
             System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", Date.Now.Day.ToString & "/" & Date.Now.Month.ToString & "/" & Date.Now.Year.ToString & " Ora:" & Date.Now.Hour & ":" & Date.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString() & " - Descrizione Tecnica: " & Err.Description & vbCrLf)
             If objDataReader IsNot Nothing AndAlso Not objDataReader.IsClosed Then objDataReader.Close()
+        Finally
+            objConnection2.Close()
         End Try
     End Sub
 

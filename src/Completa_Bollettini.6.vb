@@ -55,13 +55,16 @@ Partial Public Class Completa_Bollettini
             str = "SELECT * FROM EcoschemaCliente Where Anno=" & NumericUpDown1.Value & " AND IDCLiente=" & ID
             objCmd = New OleDbCommand(str, objConnection)
             objReader = objCmd.ExecuteReader()
+            Try
             objReader.Read()
             If IsNumeric(TextBox52.Text) Then
                 TextBox50.Text = Math.Round(TextBox52.Text + (objReader.Item(4) + objReader.Item(5)), 2, MidpointRounding.AwayFromZero)
             Else
                 TextBox50.Text = Math.Round(objReader.Item(4) + objReader.Item(5), 2, MidpointRounding.AwayFromZero)
             End If
-            objReader.Close()
+            Finally
+                objReader.Close()
+            End Try
 
 
         End If
@@ -169,6 +172,7 @@ Partial Public Class Completa_Bollettini
 
         Dim str, Reperibilita As String
         Dim Escapati As Boolean = False
+        Dim intestEscaped As Boolean = False
 
         Dim appo(3) As String
         appo(0) = ""
@@ -225,6 +229,7 @@ Partial Public Class Completa_Bollettini
         TextBox1.Text = TextBox1.Text.Replace("'", "''")
         TextBox2.Text = TextBox2.Text.Replace("'", "''")
         TextBox3.Text = TextBox3.Text.Replace("'", "''")
+        intestEscaped = True
 
         str = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Inserito il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " " & "Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text.Replace("'", "''") & "','" & Utente & "');"
         objCmd = New OleDbCommand(str, objConnection)
@@ -232,12 +237,18 @@ Partial Public Class Completa_Bollettini
         TextBox1.Text = TextBox1.Text.Replace("''", "'")
         TextBox2.Text = TextBox2.Text.Replace("''", "'")
         TextBox3.Text = TextBox3.Text.Replace("''", "'")
+        intestEscaped = False
 
         MsgBox("Il Contatto è stato inserito.")
         Exit Sub
 
 salvanuono_Error:
         If Escapati Then ApiciRipristinati()
+        If intestEscaped Then
+            TextBox1.Text = TextBox1.Text.Replace("''", "'")
+            TextBox2.Text = TextBox2.Text.Replace("''", "'")
+            TextBox3.Text = TextBox3.Text.Replace("''", "'")
+        End If
         MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
         System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & System.Environment.NewLine)
 
@@ -257,6 +268,7 @@ salvanuono_Error:
         Dim Datafatto As String
         Dim str, Reperibilita As String
         Dim Escapati As Boolean = False
+        Dim intestEscaped As Boolean = False
 
         Dim appo(3) As String
         appo(0) = ""
@@ -277,7 +289,7 @@ salvanuono_Error:
             objConnection.Open()
         End If
 
-        If CheckBox1.Visible And CheckBox1.Enabled Then
+        If CheckBox1.Visible And CheckBox1.Enabled And CheckBox1.Checked Then
             Fatto = "S"
             Datafatto = TextBox12.Text
         Else
@@ -321,6 +333,7 @@ salvanuono_Error:
         TextBox1.Text = TextBox1.Text.Replace("'", "''")
         TextBox2.Text = TextBox2.Text.Replace("'", "''")
         TextBox3.Text = TextBox3.Text.Replace("'", "''")
+        intestEscaped = True
 
         str = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Duplicato il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " " & "Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text.Replace("'", "''") & "','" & Utente & "');"
         objCmd = New OleDbCommand(str, objConnection)
@@ -328,12 +341,18 @@ salvanuono_Error:
         TextBox1.Text = TextBox1.Text.Replace("''", "'")
         TextBox2.Text = TextBox2.Text.Replace("''", "'")
         TextBox3.Text = TextBox3.Text.Replace("''", "'")
+        intestEscaped = False
 
         MsgBox("Il contatto è stato duplicato.")
         Exit Sub
 
 salvanuono_Error:
         If Escapati Then ApiciRipristinati()
+        If intestEscaped Then
+            TextBox1.Text = TextBox1.Text.Replace("''", "'")
+            TextBox2.Text = TextBox2.Text.Replace("''", "'")
+            TextBox3.Text = TextBox3.Text.Replace("''", "'")
+        End If
         MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
         System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & System.Environment.NewLine)
 

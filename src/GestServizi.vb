@@ -64,13 +64,13 @@ Partial Public Class GestServizi
     ''' </summary>
     Private Sub GestServizi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim oggi As Date
-        ' Rebuilds today's date from its parts, so it parses back to today only under a culture
-        ' that reads day first.
-        Date.TryParse(Date.Today.Day & "/" & Date.Today.Month & "/" & Date.Today.Year, oggi)
+        ' Today's date is taken directly, so the value carries no time part.
+        oggi = Date.Today
         Dim dataIva As Date
-        ' If the cut-off text does not parse, dataIva is left as Date.MinValue and the rate
-        ' becomes 21.
-        Date.TryParse(Principale.IVA2021.Text, dataIva)
+        ' The cut-off text on the main window is day/month/year, so it is parsed as Italian
+        ' whatever the current culture. If it does not parse, dataIva is left as Date.MinValue
+        ' and the rate becomes 21.
+        Date.TryParse(Principale.IVA2021.Text, Globalization.CultureInfo.GetCultureInfo("it-IT"), Globalization.DateTimeStyles.None, dataIva)
         ' The comparison is strict, so on the cut-off date itself the rate is still 20.
         If oggi > dataIva Then
             IVA2021 = 21

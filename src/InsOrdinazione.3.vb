@@ -232,13 +232,14 @@ FINE:
     End Sub
 
     ''' <summary>
-    ''' "Inserisci riga" needs every line field and a discount not above quantity times price.
+    ''' "Inserisci riga" needs every line field and a discount the conversion can read (a TOTCLI
+    ''' left at 0 would pass) that is not above quantity times price.
     ''' </summary>
     Private Sub TextBox10_TextChanged(sender As Object, e As EventArgs) Handles TextBox10.TextChanged, TextBox11.TextChanged, TextBox12.TextChanged, TextBox14.TextChanged, ComboBox2.SelectedIndexChanged
         On Error Resume Next
         Dim TOTCLI As Double = TextBox14.Text * 1
         Dim TOTREG As Double = TextBox12.Text * 1 * TextBox10.Text
-        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And TOTCLI <= TOTREG Then
+        If TextBox10.Text <> "" And TextBox11.Text <> "" And TextBox12.Text <> "" And TextBox14.Text <> "" And ComboBox2.Text <> "" And ComboBox3.Text <> "" And IsNumeric(TextBox14.Text) And TOTCLI <= TOTREG Then
             Button5.Enabled = True
         Else
             Button5.Enabled = False

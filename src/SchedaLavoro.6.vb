@@ -58,17 +58,23 @@ Partial Public Class SchedaLavoro
                     Dim objCommand As New OleDb.OleDbCommand("SELECT Descrizione,Prezzo FROM Servizi WHERE ID=?", objConnection)
                     objCommand.Parameters.AddWithValue("?", DataGridView1.Item(2, Conta).Value)
                     Dim objReader As OleDb.OleDbDataReader = objCommand.ExecuteReader
-                    objReader.Read()
-                    DataGridView5.Rows.Add(DataGridView1.Item(2, Conta).Value, False, objReader.Item(0).ToString, objReader.Item(1))
-                    objReader.Close()
+                    Try
+                        objReader.Read()
+                        DataGridView5.Rows.Add(DataGridView1.Item(2, Conta).Value, False, objReader.Item(0).ToString, objReader.Item(1))
+                    Finally
+                        objReader.Close()
+                    End Try
                 End If
                 If DataGridView1.Item(4, Conta).Value <> 0 Then
                     Dim objCommand As New OleDb.OleDbCommand("SELECT CampoA3,CampoV2 FROM Table20 WHERE CODICE=?", objConnection)
                     objCommand.Parameters.AddWithValue("?", CStr(DataGridView1.Item(4, Conta).Value))
                     Dim objReader As OleDb.OleDbDataReader = objCommand.ExecuteReader
-                    objReader.Read()
-                    DataGridView6.Rows.Add(DataGridView1.Item(4, Conta).Value, False, objReader.Item(0).ToString, objReader.Item(1))
-                    objReader.Close()
+                    Try
+                        objReader.Read()
+                        DataGridView6.Rows.Add(DataGridView1.Item(4, Conta).Value, False, objReader.Item(0).ToString, objReader.Item(1))
+                    Finally
+                        objReader.Close()
+                    End Try
                 End If
             End If
         Next
