@@ -291,6 +291,10 @@ Partial Public Class DelFattura
                 ' Totals are drawn only on the last pass, after every row has been added to the
                 ' per-rate sums.
                 If ii = DataGridView1.RowCount - 1 Then
+                    TotalCI1 = Math.Round(TotalCI1, 2, MidpointRounding.AwayFromZero)
+                    TotalCI2 = Math.Round(TotalCI2, 2, MidpointRounding.AwayFromZero)
+                    TotalCI3 = Math.Round(TotalCI3, 2, MidpointRounding.AwayFromZero)
+                    TotalCI4 = Math.Round(TotalCI4, 2, MidpointRounding.AwayFromZero)
                     'Metto questa istruzione perchè ho scoperto che i totali verrebbero visualizzati 
                     'tante volte quanto vale DataGridView1.RowCount tenuto conto del fatto che il primo giro dà valore 0 all'articolo
                     '*********MODIFICA FONDAMENTALE PER CALCOLO IVA SU PIù PAGINE
@@ -451,7 +455,7 @@ Partial Public Class DelFattura
             Next
 
             '****************************************************************',
-            TotalCAT = TotalCA1 + TotalCA2 + TotalCA3 + TotalCA4
+            TotalCAT = Math.Round(TotalCA1 + TotalCA2 + TotalCA3 + TotalCA4, 2, MidpointRounding.AwayFromZero)
             Dim IvaDimp1 As String = FinoADueDecimali(TotalCAT.ToString)
             If UBound(Split(TotalCAT, ",")) = 1 Then
                 If IvaDimp1.LastIndexOf(",") = IvaDimp1.Length - 2 Then
@@ -472,7 +476,7 @@ Partial Public Class DelFattura
             e.Graphics.DrawString(TotalCAT & cd, MyFont10, Brushes.Black, 250 - Int(IvaDimp1.ToString.Length) * 5 + resto, 807)
             '****************************
             Dim TOTALE_FINALE As Object
-            TOTALE_FINALE = TotalCI1 + TotalCI2 + TotalCI3 + TotalCI4
+            TOTALE_FINALE = Math.Round(TotalCI1 + TotalCI2 + TotalCI3 + TotalCI4, 2, MidpointRounding.AwayFromZero)
             Dim VAT1 As String = FinoADueDecimali(TOTALE_FINALE.ToString)
             If UBound(Split(TOTALE_FINALE, ",")) = 1 Then
                 If VAT1.LastIndexOf(",") = VAT1.Length - 2 Then
@@ -495,6 +499,7 @@ Partial Public Class DelFattura
 
             'qui il valore dell'imponibile oggetto di fattura
             Dim TOTALETOTFATT As Double = (TOTALE_FINALE - TotalCAT) + (CDbl(TextBox15.Text) * 1) + (CDbl(TextBox16.Text) * 1) + (CDbl(TextBox17.Text) * 1)
+            TOTALETOTFATT = Math.Round(TOTALETOTFATT, 2, MidpointRounding.AwayFromZero)
             TOTALEIMPONIBILE_SENZA_IVA = FinoADueDecimali(TOTALETOTFATT.ToString)
             If UBound(Split(TOTALETOTFATT, ",")) = 1 Then
                 If TOTALEIMPONIBILE_SENZA_IVA.LastIndexOf(",") = TOTALEIMPONIBILE_SENZA_IVA.Length - 2 Then
@@ -514,7 +519,7 @@ Partial Public Class DelFattura
             End If
             e.Graphics.DrawString(TOTALETOTFATT & cd, MyFont10, Brushes.Black, 700 - Int(TOTALETOTFATT.ToString.Length) * 5 + resto, 807)
             '********************************************************************
-            Dim TOTIVA As Double = TotalIVAD1 + TotalIVAD2 + TotalIVAD3 + TotalIVAD4
+            Dim TOTIVA As Double = Math.Round(TotalIVAD1 + TotalIVAD2 + TotalIVAD3 + TotalIVAD4, 2, MidpointRounding.AwayFromZero)
             Dim TOTALE_IVA As String = FinoADueDecimali(TOTIVA.ToString)
             If UBound(Split(TOTIVA, ",")) = 1 Then
                 If TOTALE_IVA.LastIndexOf(",") = TOTALE_IVA.Length - 2 Then

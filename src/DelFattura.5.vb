@@ -229,6 +229,10 @@ Partial Public Class DelFattura
                 TOTALEIVATO = TOTALEIVATO + DataGridView1.Rows(RIGHE).Cells(7).Value
                 ' The per-rate block is drawn only once, on the iteration whose index is ENDC - 1.
                 If RIGHE = ENDC - 1 Then
+                    Imp1 = Math.Round(Imp1, 2, MidpointRounding.AwayFromZero)
+                    Imp2 = Math.Round(Imp2, 2, MidpointRounding.AwayFromZero)
+                    Imp3 = Math.Round(Imp3, 2, MidpointRounding.AwayFromZero)
+                    Imp4 = Math.Round(Imp4, 2, MidpointRounding.AwayFromZero)
 
                     ' The figure is cut to one digit after the comma, and that cut length sets the
                     ' right-alignment offset. Splitting the Double on "," only works when the
@@ -373,7 +377,7 @@ Partial Public Class DelFattura
 
             ' This replaces the running total built in the loop with the sum of the four rate
             ' groups. Rows with any other rate therefore drop out of the printed figure.
-            TOTALEIVATO = TOTALENETTOSCO1 + TOTALENETTOSCO2 + TOTALENETTOSCO3 + TOTALENETTOSCO4
+            TOTALEIVATO = Math.Round(TOTALENETTOSCO1 + TOTALENETTOSCO2 + TOTALENETTOSCO3 + TOTALENETTOSCO4, 2, MidpointRounding.AwayFromZero)
             '9 500 Totale IVA
             STRING4 = TOTALEIVATO.ToString.Substring(0, TOTALEIVATO.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEIVATO, ",")) = 1 Then
@@ -393,7 +397,7 @@ Partial Public Class DelFattura
             e.Graphics.DrawString(TOTALEIVATO & SEGNO, fontv, Brushes.Black, 250 - (Int(STRING4.ToString.Length) * 5) + spaziomarca, 807)
 
             '9 915 Imponibile
-            TOTALEGENERALE = Imp1 + Imp2 + Imp3 + Imp4
+            TOTALEGENERALE = Math.Round(Imp1 + Imp2 + Imp3 + Imp4, 2, MidpointRounding.AwayFromZero)
 
             tot = TOTALEGENERALE.ToString.Substring(0, TOTALEGENERALE.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEGENERALE, ",")) = 1 Then
@@ -415,6 +419,7 @@ Partial Public Class DelFattura
             ' An empty box counts as zero. CDbl raises an error on non-numeric text. That sends control
             ' to the error label, and nothing after this point is drawn on the page.
             TOTALEIMPONIBILE = TOTALEGENERALE - TOTALEIVATO + If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1.0) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1.0) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1.0)
+            TOTALEIMPONIBILE = Math.Round(TOTALEIMPONIBILE, 2, MidpointRounding.AwayFromZero)
 
             TOTT = TOTALEIMPONIBILE.ToString.Substring(0, TOTALEIMPONIBILE.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEIMPONIBILE, ",")) = 1 Then
@@ -434,7 +439,7 @@ Partial Public Class DelFattura
             e.Graphics.DrawString(TOTALEIMPONIBILE & SEGNO, fontv, Brushes.Black, 700 - (Int(TOTALEIMPONIBILE.ToString.Length) * 5) + spaziomarca, 807)
 
             Dim TOTALEAgadatreinta As Double
-            TOTALEAgadatreinta = IVA1 + IVA2 + IVA3 + IVA4
+            TOTALEAgadatreinta = Math.Round(IVA1 + IVA2 + IVA3 + IVA4, 2, MidpointRounding.AwayFromZero)
 
             STRING4 = TOTALEAgadatreinta.ToString.Substring(0, TOTALEAgadatreinta.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEAgadatreinta, ",")) = 1 Then

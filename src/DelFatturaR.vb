@@ -231,6 +231,10 @@
                 ' The subtotals are drawn only on the last row, once every row has been summed. An
                 ' empty grid draws none of them.
                 If K = DataGridView1.RowCount - 1 Then
+                    Tiva1 = Math.Round(Tiva1, 2, MidpointRounding.AwayFromZero)
+                    Tiva2 = Math.Round(Tiva2, 2, MidpointRounding.AwayFromZero)
+                    Tiva3 = Math.Round(Tiva3, 2, MidpointRounding.AwayFromZero)
+                    Tiva4 = Math.Round(Tiva4, 2, MidpointRounding.AwayFromZero)
                     ' The text is cut to one digit after the comma, and the padding is chosen from
                     ' the full text. 12,5 prints as 12,50, and a value with no comma gets ",00"
                     ' appended.
@@ -374,7 +378,7 @@
 
             ' Ivatot is rebuilt from the four per-rate taxable sums, so rows whose rate matches no
             ' FIVA value do not reach this figure.
-            Ivatot = Imponibile1 + Imponibile2 + Imponibile3 + Imponibile4
+            Ivatot = Math.Round(Imponibile1 + Imponibile2 + Imponibile3 + Imponibile4, 2, MidpointRounding.AwayFromZero)
             Stringa = Ivatot.ToString.Substring(0, Ivatot.ToString.IndexOf(",") + 2)
             If UBound(Split(Ivatot, ",")) = 1 Then
                 If Ivatot.ToString.LastIndexOf(",") = Ivatot.ToString.Length - 2 Then
@@ -391,7 +395,7 @@
                 StringaIva = ",00"
             End If
             e.Graphics.DrawString(Ivatot & StringaIva, myfont1, Brushes.Black, 250 - (Int(Stringa.ToString.Length) * 5) + IntNumIva, 807)
-            Dim ST As Object = Tiva1 + Tiva2 + Tiva3 + Tiva4
+            Dim ST As Object = Math.Round(Tiva1 + Tiva2 + Tiva3 + Tiva4, 2, MidpointRounding.AwayFromZero)
             StringaTOT = ST.ToString.Substring(0, ST.ToString.IndexOf(",") + 2)
             If UBound(Split(ST, ",")) = 1 Then
                 If ST.ToString.LastIndexOf(",") = ST.ToString.Length - 2 Then
@@ -412,6 +416,7 @@
             ' boxes. Text that cannot be read as a number raises an error and jumps to err_int.
             ' With ST=122, Ivatot=22 and boxes 5, 0, 0 the total is 105.
             Dim TotDocumento As Double = ST - Ivatot + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
+            TotDocumento = Math.Round(TotDocumento, 2, MidpointRounding.AwayFromZero)
 
             StringaIvaTOT = TotDocumento.ToString.Substring(0, Math.Min(TotDocumento.ToString.Length, TotDocumento.ToString.IndexOf(",") + 3))
             If UBound(Split(TotDocumento, ",")) = 1 Then
@@ -429,7 +434,7 @@
                 StringaIva = ",00"
             End If
             e.Graphics.DrawString(TotDocumento & StringaIva, myfont1, Brushes.Black, 700 - (Int(TotDocumento.ToString.Length) * 5) + IntNumIva, 807)
-            Dim Tottai As Double = TIVARIT1 + TIVARIT2 + TIVARIT3 + TIVARIT4
+            Dim Tottai As Double = Math.Round(TIVARIT1 + TIVARIT2 + TIVARIT3 + TIVARIT4, 2, MidpointRounding.AwayFromZero)
             StringaTOT = Tottai.ToString.Substring(0, Tottai.ToString.IndexOf(",") + 2)
             If UBound(Split(Tottai, ",")) = 1 Then
                 If Tottai.ToString.LastIndexOf(",") = Tottai.ToString.Length - 2 Then

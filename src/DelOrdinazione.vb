@@ -209,6 +209,10 @@ Partial Public Class DelOrdinazione
         'Stampa Riepilogo Imposte
 
         If STAMPRIEP = ENDC - 1 Then
+          Imponibile1 = Math.Round(Imponibile1, 2, MidpointRounding.AwayFromZero)
+          Imponibile2 = Math.Round(Imponibile2, 2, MidpointRounding.AwayFromZero)
+          Imponibile3 = Math.Round(Imponibile3, 2, MidpointRounding.AwayFromZero)
+          Imponibile4 = Math.Round(Imponibile4, 2, MidpointRounding.AwayFromZero)
 
           ' The block around this line runs once, when the loop reaches row ENDC-1. Inamedelfile1
           ' keeps the text up to one digit after the comma and is used only to size the offset.
@@ -356,7 +360,7 @@ Partial Public Class DelOrdinazione
 
       'Totale Imposte
 
-      ImposteTot1 = Imposta1 + Imposta2 + Imposta3 + Imposta4
+      ImposteTot1 = Math.Round(Imposta1 + Imposta2 + Imposta3 + Imposta4, 2, MidpointRounding.AwayFromZero)
       Inamedelfile1 = ImposteTot1.ToString.Substring(0, (ImposteTot1.ToString).IndexOf(",") + 2)
       If UBound(Split(ImposteTot1, ",")) = 1 Then
         If ImposteTot1.ToString.LastIndexOf(",") = ImposteTot1.ToString.Length - 2 Then
@@ -375,7 +379,7 @@ Partial Public Class DelOrdinazione
       ' Total tax, printed at y 807.
       e.Graphics.DrawString(ImposteTot1 & senoimp, FontStd2, Brushes.Black, 250 - (Int(Inamedelfile1.ToString.Length) * 5) + senovalore, 807)
       ' Total taxable amount across the four rates.
-      STAMP8 = Imponibile1 + Imponibile2 + Imponibile3 + Imponibile4
+      STAMP8 = Math.Round(Imponibile1 + Imponibile2 + Imponibile3 + Imponibile4, 2, MidpointRounding.AwayFromZero)
       TOTIMPSTRf = STAMP8.ToString.Substring(0, (STAMP8.ToString).IndexOf(",") + 2)
       If UBound(Split(STAMP8, ",")) = 1 Then
         If STAMP8.ToString.LastIndexOf(",") = STAMP8.ToString.Length - 2 Then
@@ -398,6 +402,7 @@ Partial Public Class DelOrdinazione
       ' Multiplying by 1 turns the three extra-charge texts into numbers. An empty text counts
       ' as zero; non-numeric text jumps to L2. Example: 1220 - 220 + 10 + 5 + 0 = 1015.
       STAMP9 = STAMP8 - ImposteTot1 + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+      STAMP9 = Math.Round(STAMP9, 2, MidpointRounding.AwayFromZero)
 
       TOTSTRf = STAMP9.ToString.Substring(0, (STAMP9.ToString).IndexOf(",") + 2)
       If UBound(Split(STAMP9, ",")) = 1 Then
@@ -418,7 +423,7 @@ Partial Public Class DelOrdinazione
       e.Graphics.DrawString(STAMP9 & senoimp, FontStd2, Brushes.Black, 700 - (Int(STAMP9.ToString.Length) * 5) + senovalore, 807)
 
       ' Sum of the per-rate taxes computed above. The first rate always adds 0.
-      STAMP10 = ImposteTot1n + ImposteTot2n + ImposteTot3n + ImposteTot4n
+      STAMP10 = Math.Round(ImposteTot1n + ImposteTot2n + ImposteTot3n + ImposteTot4n, 2, MidpointRounding.AwayFromZero)
       TOTIMPSTRf = STAMP10.ToString.Substring(0, (STAMP10.ToString).IndexOf(",") + 2)
       If UBound(Split(STAMP10, ",")) = 1 Then
         If STAMP10.ToString.LastIndexOf(",") = STAMP10.ToString.Length - 2 Then

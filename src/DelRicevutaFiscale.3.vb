@@ -284,6 +284,10 @@ Partial Public Class DelRicevutaFiscale
                 ' The per-rate summary is drawn only on the final pass, when all four buckets are
                 ' complete. With an empty grid the loop never runs and no rate lines appear.
                 If j = DataGridView1.RowCount - 1 Then
+                    TotImp20 = Math.Round(TotImp20, 2, MidpointRounding.AwayFromZero)
+                    TotImp10 = Math.Round(TotImp10, 2, MidpointRounding.AwayFromZero)
+                    TotImp4 = Math.Round(TotImp4, 2, MidpointRounding.AwayFromZero)
+                    TotImp105 = Math.Round(TotImp105, 2, MidpointRounding.AwayFromZero)
                     ' Keeps everything up to one digit after the comma ("123,456" gives "123,4")
                     ' and is used only to measure width. With no comma, IndexOf is -1 and only the
                     ' first character is kept. The padding checks below read the full text.
@@ -430,7 +434,7 @@ Partial Public Class DelRicevutaFiscale
 
             ' This replaces the running sum from the loop. Discounts on rows whose rate matches
             ' none of FIVA1 to FIVA4 are left out.
-            TotIva = TotNoscAllIva20 + TotNoscAllIva10 + TotNoscAllIva4 + TotNoscAllIva105
+            TotIva = Math.Round(TotNoscAllIva20 + TotNoscAllIva10 + TotNoscAllIva4 + TotNoscAllIva105, 2, MidpointRounding.AwayFromZero)
 
             Dim StrImp As String = TotIva.ToString.Substring(0, TotIva.ToString.IndexOf(",") + 2)
             If Split(TotIva, ",").GetUpperBound(0) = 1 Then
@@ -450,7 +454,7 @@ Partial Public Class DelRicevutaFiscale
             e.Graphics.DrawString(TotIva & SpaceInt, fnt10, Brushes.Black, 250 - Int(StrImp.ToString.Length) * 5 + MARG, 807)
 
             ' Tot is an Object holding a Double, so the Split and arithmetic below are late-bound.
-            Dim Tot As Object = TotImp20 + TotImp10 + TotImp4 + TotImp105
+            Dim Tot As Object = Math.Round(TotImp20 + TotImp10 + TotImp4 + TotImp105, 2, MidpointRounding.AwayFromZero)
 
             StrTot = Tot.ToString.Substring(0, Tot.ToString.IndexOf(",") + 2)
             If Split(Tot, ",").GetUpperBound(0) = 1 Then
@@ -473,6 +477,7 @@ Partial Public Class DelRicevutaFiscale
             ' zero; a non-numeric one raises an error and jumps to L2. Example: 200 - 20 + 5 + 0 +
             ' 2,5 = 187,5.
             Dim StrTot22Bis1 As Double = Tot - TotIva + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            StrTot22Bis1 = Math.Round(StrTot22Bis1, 2, MidpointRounding.AwayFromZero)
             StrTotDoc = StrTot22Bis1.ToString
             If Split(StrTot22Bis1, ",").GetUpperBound(0) = 1 Then
                 If Not StrTotDoc.LastIndexOf(",") <> StrTotDoc.Length - 2 Then
@@ -493,7 +498,7 @@ Partial Public Class DelRicevutaFiscale
             Dim TOTMIVA As Double
 
             ' Tot7ACapo is always 0 here, so only the FIVA2 to FIVA4 VAT amounts contribute.
-            TOTMIVA = Tot7ACapo + Tot22ACapo + Tot7Bis + Tot22Bis
+            TOTMIVA = Math.Round(Tot7ACapo + Tot22ACapo + Tot7Bis + Tot22Bis, 2, MidpointRounding.AwayFromZero)
 
             Dim StrTotIva As String = TOTMIVA.ToString.Substring(0, TOTMIVA.ToString.IndexOf(",") + 2)
             If Split(TOTMIVA, ",").GetUpperBound(0) = 1 Then

@@ -240,6 +240,10 @@ Partial Public Class DelRicevutaFiscale
                 ' The VAT breakdown is drawn once, when the loop reaches the last row of the final
                 ' window. It covers rows 0 to ENDC - 1.
                 If jj = ENDC - 1 Then
+                    TOTIVA1 = System.Math.Round(TOTIVA1, 2, MidpointRounding.AwayFromZero)
+                    TOTIVA2 = System.Math.Round(TOTIVA2, 2, MidpointRounding.AwayFromZero)
+                    TOTIVA3 = System.Math.Round(TOTIVA3, 2, MidpointRounding.AwayFromZero)
+                    TOTIVA4 = System.Math.Round(TOTIVA4, 2, MidpointRounding.AwayFromZero)
 
                     ' Keeps the text up to one digit after the comma and is used only to measure
                     ' width. For 123,45 it gives "123,4". With no comma, IndexOf returns -1 and
@@ -391,7 +395,7 @@ Partial Public Class DelRicevutaFiscale
 
             ' The discount total is rebuilt from the four rate bands, so a row whose rate matches
             ' none of them adds nothing to it.
-            TOTIVASC = TOTIVA1SC + TOTIVA2SC + TOTIVA3SC + TOTIVA4SC
+            TOTIVASC = System.Math.Round(TOTIVA1SC + TOTIVA2SC + TOTIVA3SC + TOTIVA4SC, 2, MidpointRounding.AwayFromZero)
 
             TOTIVA5C = TOTIVASC.ToString.Substring(0, TOTIVASC.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTIVASC, ",")) = 1 Then
@@ -410,7 +414,7 @@ Partial Public Class DelRicevutaFiscale
             End If
             e.Graphics.DrawString(TOTIVASC & trattini, MiaFontGrande, Brushes.Black, 250 - Int(TOTIVA5C.ToString.Length) * 5 + Offset, 807)
 
-            TOTALEIMPONIBILE = (TOTIVA1 + TOTIVA2 + TOTIVA3 + TOTIVA4)
+            TOTALEIMPONIBILE = System.Math.Round(TOTIVA1 + TOTIVA2 + TOTIVA3 + TOTIVA4, 2, MidpointRounding.AwayFromZero)
             NumeroFattura = TOTALEIMPONIBILE.ToString
             If UBound(Split(TOTALEIMPONIBILE, ",")) = 1 Then
                 If NumeroFattura.LastIndexOf(",") = NumeroFattura.Length - 2 Then
@@ -432,6 +436,7 @@ Partial Public Class DelRicevutaFiscale
             ' non-numeric text raises an error and jumps to the handler. For example, 500 - 20 +
             ' 10 + 0 + 5 = 495.
             TOTALEFATTURA = TOTALEIMPONIBILE - TOTIVASC + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            TOTALEFATTURA = System.Math.Round(TOTALEFATTURA, 2, MidpointRounding.AwayFromZero)
             NumeroFatturaSC = TOTALEFATTURA.ToString
             If UBound(Split(TOTALEFATTURA, ",")) = 1 Then
                 If NumeroFatturaSC.LastIndexOf(",") = NumeroFatturaSC.Length - 2 Then
@@ -450,7 +455,7 @@ Partial Public Class DelRicevutaFiscale
             e.Graphics.DrawString(TOTALEFATTURA & trattini, MiaFontGrande, Brushes.Black, 700 - Int(TOTALEFATTURA.ToString.Length) * 5 + Offset, 807)
 
             ' Band 1 adds nothing here because its VAT amount stays 0.
-            TOTALEIVA = TOTIVA1CN + TOTIVA2CN + TOTIVA3CN + TOTIVA4CN
+            TOTALEIVA = System.Math.Round(TOTIVA1CN + TOTIVA2CN + TOTIVA3CN + TOTIVA4CN, 2, MidpointRounding.AwayFromZero)
 
             TOTIVA3CASSA = TOTALEIVA.ToString.Substring(0, TOTALEIVA.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEIVA, ",")) = 1 Then

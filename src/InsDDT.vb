@@ -222,6 +222,10 @@ Partial Public Class InsDDT
                 SumImponibili += DataGridView1.Rows(I).Cells(7).Value
                 ' ****** CALCOLO IVA GENERALE ******'
                 If I = ENDC - 1 Then
+                    M05Tot = Math.Round(M05Tot, 2, MidpointRounding.AwayFromZero)
+                    M04Tot = Math.Round(M04Tot, 2, MidpointRounding.AwayFromZero)
+                    M10Tot = Math.Round(M10Tot, 2, MidpointRounding.AwayFromZero)
+                    M20Tot = Math.Round(M20Tot, 2, MidpointRounding.AwayFromZero)
                     ' Only the length of this text is used, to right-align the figure. It keeps
                     ' everything up to one digit after the comma: "1234,56" gives "1234,5". With
                     ' no comma, IndexOf returns -1 and only the first character is kept.
@@ -314,7 +318,7 @@ Partial Public Class InsDDT
 
             ' This replaces the running total from the loop. Only the four listed rates count, so
             ' rows with another rate drop out of the printed total.
-            SumImponibili = SumEsente + SumM5 + SumM10 + SumM20
+            SumImponibili = Math.Round(SumEsente + SumM5 + SumM10 + SumM20, 2, MidpointRounding.AwayFromZero)
             ImporDiversi20 = SumImponibili.ToString.Substring(0, SumImponibili.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(SumImponibili), ",")) = 1 Then
                 riga = 20
@@ -327,7 +331,7 @@ Partial Public Class InsDDT
 
 
             '*****************TOTALI CALCOLATI********************
-            mydate = M05Tot + M04Tot + M10Tot + M20Tot
+            mydate = Math.Round(M05Tot + M04Tot + M10Tot + M20Tot, 2, MidpointRounding.AwayFromZero)
             ImpTot = mydate.ToString.Substring(0, mydate.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(mydate), ",")) = 1 Then
                 riga = 20
@@ -340,6 +344,7 @@ Partial Public Class InsDDT
             ' Multiplying by 1 turns each box's text into a number. A blank box counts as zero; a
             ' non-numeric box raises an error, handled at L6.
             ImpEsc = mydate - SumImponibili + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            ImpEsc = Math.Round(ImpEsc, 2, MidpointRounding.AwayFromZero)
             ImpEscStr = ImpEsc.ToString.Substring(0, ImpEsc.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(ImpEsc), ",")) = 1 Then
                 riga = 20
@@ -350,7 +355,7 @@ Partial Public Class InsDDT
             End If
 
             e.Graphics.DrawString(ImpEsc & dato2, DatidittaFont, Brushes.Black, 700 - (Int(ImpEsc.ToString.Length) * 5) + riga, 807)
-            IvaTot = IvaESC2 + IvaM04 + IvaM10 + IvaM20
+            IvaTot = Math.Round(IvaESC2 + IvaM04 + IvaM10 + IvaM20, 2, MidpointRounding.AwayFromZero)
             IvaESC = IvaTot.ToString.Substring(0, IvaTot.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(IvaTot), ",")) = 1 Then
                 riga = 20

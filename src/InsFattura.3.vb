@@ -285,6 +285,10 @@ Partial Public Class InsFattura
                 ' The breakdown is drawn once, when VCol reaches ENDC-1. The sums are complete at
                 ' that point only if ENDC equals the grid row count.
                 If VCol = ENDC - 1 Then
+                    NBase1 = Math.Round(NBase1, 2, MidpointRounding.AwayFromZero)
+                    NBase2 = Math.Round(NBase2, 2, MidpointRounding.AwayFromZero)
+                    NBase3 = Math.Round(NBase3, 2, MidpointRounding.AwayFromZero)
+                    NBase4 = Math.Round(NBase4, 2, MidpointRounding.AwayFromZero)
                     ' All amount formatting relies on the current culture writing doubles with a
                     ' comma as decimal separator, because the Split and IndexOf tests look for
                     ' ",". ValoreC is the text appended to the number and ValoreIVA the rightward
@@ -408,7 +412,7 @@ Partial Public Class InsFattura
             ' The figure drawn at y=807 is the sum of cell 7 over the four known rates only. It
             ' replaces the running total built in the loop, so rows with any other rate are left
             ' out.
-            NTotImp = NTotIva + NTotIva1 + NTotIva2 + NTotIva3
+            NTotImp = Math.Round(NTotIva + NTotIva1 + NTotIva2 + NTotIva3, 2, MidpointRounding.AwayFromZero)
 
 
             Nstringa4 = NTotImp.ToString.Substring(0, NTotImp.ToString.IndexOf(",") + 2)
@@ -425,7 +429,7 @@ Partial Public Class InsFattura
             End If
             e.Graphics.DrawString(NTotImp & ValoreC, font1, System.Drawing.Brushes.Black, 250 - Int(Nstringa4.ToString.Length * 5) + ValoreIVA, 807)
             'Totale DOC
-            ValoreC3 = NBase1 + NBase2 + NBase3 + NBase4
+            ValoreC3 = Math.Round(NBase1 + NBase2 + NBase3 + NBase4, 2, MidpointRounding.AwayFromZero)
             Nstringa3 = ValoreC3.ToString.Substring(0, ValoreC3.ToString.IndexOf(",") + 2)
             If UBound(Split(ValoreC3, ",")) = 1 Then
                 If ValoreC3.ToString.LastIndexOf(",") = ValoreC3.ToString.Length - 2 Then
@@ -442,6 +446,7 @@ Partial Public Class InsFattura
 
             'Da Dare 19-02-2018
             NTotalePagar = (ValoreC3 - NTotImp) + If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1)
+            NTotalePagar = Math.Round(NTotalePagar, 2, MidpointRounding.AwayFromZero)
             ValoreT = NTotalePagar.ToString.Substring(0, NTotalePagar.ToString.IndexOf(",") + 2)
             If UBound(Split(NTotalePagar, ",")) = 1 Then
                 If NTotalePagar.ToString.LastIndexOf(",") = NTotalePagar.ToString.Length - 2 Then
@@ -457,7 +462,7 @@ Partial Public Class InsFattura
             e.Graphics.DrawString(NTotalePagar & ValoreC, font1, System.Drawing.Brushes.Black, 700 - Int(NTotalePagar.ToString.Length * 5) + ValoreIVA, 807)
 
             ' VAT total is the sum of the four per-rate VAT amounts.
-            NTotalePagar1 = ValoreIVA1 + ValoreIVA2 + ValoreIVA3 + ValoreIVA4
+            NTotalePagar1 = Math.Round(ValoreIVA1 + ValoreIVA2 + ValoreIVA3 + ValoreIVA4, 2, MidpointRounding.AwayFromZero)
             Nstringa = NTotalePagar1.ToString.Substring(0, NTotalePagar1.ToString.IndexOf(",") + 2)
             If UBound(Split(NTotalePagar1, ",")) = 1 Then
                 If NTotalePagar1.ToString.LastIndexOf(",") = NTotalePagar1.ToString.Length - 2 Then

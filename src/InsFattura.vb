@@ -297,6 +297,10 @@ Partial Public Class InsFattura
                 ' The totals block is drawn only on the last iteration, once every sum is
                 ' complete.
                 If t = DataGridView1.RowCount - 1 Then
+                    IVA1f = Math.Round(IVA1f, 2, MidpointRounding.AwayFromZero)
+                    IVA2f = Math.Round(IVA2f, 2, MidpointRounding.AwayFromZero)
+                    IVA3f = Math.Round(IVA3f, 2, MidpointRounding.AwayFromZero)
+                    IVA4f = Math.Round(IVA4f, 2, MidpointRounding.AwayFromZero)
                     ' Padding to two decimals relies on the current culture writing a comma as the
                     ' decimal separator. MyString keeps the text up to one digit after the comma.
                     ' For example, 12.5 prints as "12,5" plus "0", giving "12,50", shifted right
@@ -465,7 +469,7 @@ Partial Public Class InsFattura
             Next
             ' TotIva is rebuilt from the four rate groups only, replacing the running sum from the
             ' loop.
-            TotIva = SOM1IVA + SOM2IVA + SOM3IVA + SOM4IVA
+            TotIva = Math.Round(SOM1IVA + SOM2IVA + SOM3IVA + SOM4IVA, 2, MidpointRounding.AwayFromZero)
             '******************************************CALCOLI TOTALE FATTURA*************************************
             MyString5 = TotIva.ToString.Substring(0, TotIva.ToString.IndexOf(",") + 2)
             If UBound(Split(TotIva, ",")) = 1 Then
@@ -486,7 +490,7 @@ Partial Public Class InsFattura
                 [decimal] = ",00"
             End If
             e.Graphics.DrawString(TotIva & [decimal], prFont, Brushes.Black, 250 - (Int(MyString5.ToString.Length) * 5) + h, 873 - 66)
-            Dim SommaTOTI As Object = IVA1f + IVA2f + IVA3f + IVA4f
+            Dim SommaTOTI As Object = Math.Round(IVA1f + IVA2f + IVA3f + IVA4f, 2, MidpointRounding.AwayFromZero)
             TotPr = SommaTOTI.ToString.Substring(0, SommaTOTI.ToString.IndexOf(",") + 2)
             If UBound(Split(SommaTOTI, ",")) = 1 Then
                 If SommaTOTI.ToString.LastIndexOf(",") = SommaTOTI.ToString.Length - 2 Then
@@ -511,6 +515,7 @@ Partial Public Class InsFattura
             ' empty box counts as zero; if one is not numeric, CDbl throws and control jumps to L2.
             ' For example, 122 - 22 + 2 + 0 + 0 = 102.
             Dim TotTotale As Double = SommaTOTI - TotIva + If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1)
+            TotTotale = Math.Round(TotTotale, 2, MidpointRounding.AwayFromZero)
             TotFatt = TotTotale.ToString.Substring(0, TotTotale.ToString.IndexOf(",") + 2)
             If UBound(Split(TotTotale, ",")) = 1 Then
                 If TotTotale.ToString.LastIndexOf(",") = TotTotale.ToString.Length - 2 Then
@@ -530,7 +535,7 @@ Partial Public Class InsFattura
                 [decimal] = ",00"
             End If
             e.Graphics.DrawString(TotTotale & [decimal], prFont, Brushes.Black, 700 - (Int(TotTotale.ToString.Length) * 5) + h, 873 - 66)
-            Dim Sommap As Double = ImpIva1 + ImpIva2 + ImpIva3 + ImpIva4
+            Dim Sommap As Double = Math.Round(ImpIva1 + ImpIva2 + ImpIva3 + ImpIva4, 2, MidpointRounding.AwayFromZero)
             MyString6 = Sommap.ToString.Substring(0, Sommap.ToString.IndexOf(",") + 2)
             If UBound(Split(Sommap, ",")) = 1 Then
                 If Sommap.ToString.LastIndexOf(",") = Sommap.ToString.Length - 2 Then

@@ -287,6 +287,10 @@ Partial Public Class InsFatturaR
                 ' The rate summary is drawn only while handling the last grid row. With an empty
                 ' grid no rate lines are printed.
                 If x = DataGridView1.RowCount - 1 Then
+                    Imp1 = Math.Round(Imp1, 2, MidpointRounding.AwayFromZero)
+                    Imp2 = Math.Round(Imp2, 2, MidpointRounding.AwayFromZero)
+                    Imp3 = Math.Round(Imp3, 2, MidpointRounding.AwayFromZero)
+                    Imp4 = Math.Round(Imp4, 2, MidpointRounding.AwayFromZero)
 
 
                     ' The text is cut to one character after the decimal comma. This relies on the
@@ -445,7 +449,7 @@ Partial Public Class InsFatturaR
 
             ' The printed discount is the sum of the four per-rate discounts, replacing the
             ' running total built in the loop.
-            ScontoT = Imp1tmp + Imp2tmp + Imp3tmp + Imp4tmp
+            ScontoT = Math.Round(Imp1tmp + Imp2tmp + Imp3tmp + Imp4tmp, 2, MidpointRounding.AwayFromZero)
 
 
             TotaleDoc = ScontoT.ToString.Substring(0, (ScontoT.ToString.IndexOf(",") + 2))
@@ -467,7 +471,7 @@ Partial Public Class InsFatturaR
 
             e.Graphics.DrawString(ScontoT & strStatus, font2, Brushes.Black, 250 - (Int(TotaleDoc.ToString.Length) * 5) + IndiceRiga, 807)
 
-            Totale = Imp1 + Imp2 + Imp3 + Imp4
+            Totale = Math.Round(Imp1 + Imp2 + Imp3 + Imp4, 2, MidpointRounding.AwayFromZero)
 
             iva = Totale.ToString.Substring(0, (Totale.ToString.IndexOf(",") + 2))
             If UBound(Split(Totale, ",")) = 1 Then
@@ -492,6 +496,7 @@ Partial Public Class InsFatturaR
             ' by 1 forces numeric conversion. An empty or non-numeric box raises an error and
             ' jumps to L2 before the totals below are drawn.
             ScontoT = Totale - ScontoT + TextBox15.Text * 1 + TextBox16.Text * 1 + TextBox17.Text * 1
+            ScontoT = Math.Round(ScontoT, 2, MidpointRounding.AwayFromZero)
 
             Dim SCStr As String = ScontoT.ToString.Substring(0, (ScontoT.ToString.IndexOf(",") + 2))
             If UBound(Split(ScontoT, ",")) = 1 Then
@@ -512,7 +517,7 @@ Partial Public Class InsFatturaR
 
 
             ' Iva1 is reused from here as the total tax of all rates.
-            Iva1 = Iva1 + Iva2 + Iva3 + Iva4
+            Iva1 = Math.Round(Iva1 + Iva2 + Iva3 + Iva4, 2, MidpointRounding.AwayFromZero)
 
             Dim TOTAL As String = Iva1.ToString.Substring(0, (Iva1.ToString.IndexOf(",") + 2))
             If UBound(Split(Iva1, ",")) = 1 Then

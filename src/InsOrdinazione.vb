@@ -208,6 +208,10 @@ Partial Public Class InsOrdinazione
                 ' page ENDC equals NumeroRighe, so the sums are complete only if NumeroRighe
                 ' matches the grid's current row count.
                 If NumRiga = ENDC - 1 Then
+                    ImpImponibilePiena = Math.Round(ImpImponibilePiena, 2, MidpointRounding.AwayFromZero)
+                    ImpImponibileRidotta10 = Math.Round(ImpImponibileRidotta10, 2, MidpointRounding.AwayFromZero)
+                    ImpImponibileRidotta4 = Math.Round(ImpImponibileRidotta4, 2, MidpointRounding.AwayFromZero)
+                    ImpImponibileEsente = Math.Round(ImpImponibileEsente, 2, MidpointRounding.AwayFromZero)
                     ' Cuts the amount to one digit after the comma. Example: "123,456" becomes
                     ' "123,4". The padding choice below is made on the full amount. Example:
                     ' 12,5 gets "0" appended and a shift of 10, printing "12,50".
@@ -366,7 +370,7 @@ Partial Public Class InsOrdinazione
             Next
             ' Replaces the running total with the sum of the four rate buckets. Rows with an
             ' unmatched rate therefore drop out of the printed VAT total.
-            ImpIvaTotaleD = ImpIvaPienaD + ImpIvaRidotta10D + ImpIvaRidotta4D + ImpIvaEsenteD
+            ImpIvaTotaleD = Math.Round(ImpIvaPienaD + ImpIvaRidotta10D + ImpIvaRidotta4D + ImpIvaEsenteD, 2, MidpointRounding.AwayFromZero)
 
             ImpIvaTotaleS = ImpIvaTotaleD.ToString().Substring(0, ImpIvaTotaleD.ToString().IndexOf(",") + 2)
             If UBound(Split(ImpIvaTotaleD, ",")) = 1 Then
@@ -389,7 +393,7 @@ Partial Public Class InsOrdinazione
 
             ' Declared as Object, so the sum and the later Split use late-bound conversions.
             Dim imponibile As Object
-            imponibile = ImpImponibilePiena + ImpImponibileRidotta10 + ImpImponibileRidotta4 + ImpImponibileEsente
+            imponibile = Math.Round(ImpImponibilePiena + ImpImponibileRidotta10 + ImpImponibileRidotta4 + ImpImponibileEsente, 2, MidpointRounding.AwayFromZero)
 
             TotImponibileS = imponibile.ToString().Substring(0, imponibile.ToString().IndexOf(",") + 2)
             If UBound(Split(imponibile, ",")) = 1 Then
@@ -415,6 +419,7 @@ Partial Public Class InsOrdinazione
             ' converts their text to numbers; empty text counts as zero, and non-numeric text
             ' raises an error that jumps to ErrHandler.
             DaPagare = imponibile - ImpIvaTotaleD + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            DaPagare = Math.Round(DaPagare, 2, MidpointRounding.AwayFromZero)
             TotSuperMessaggio = DaPagare.ToString()
             If UBound(Split(DaPagare, ",")) = 1 Then
                 If TotSuperMessaggio.LastIndexOf(",") = TotSuperMessaggio.Length - 2 Then
@@ -437,7 +442,7 @@ Partial Public Class InsOrdinazione
             Dim TotDaPagareIva As Double
             ' Total VAT printed beside the expenses is the sum of the four computed per-rate VAT
             ' amounts. The full-rate part is always zero.
-            TotDaPagareIva = ImpIvaPiena + ImpIvaRidotta10 + ImpIvaRidotta4 + ImpIvaEsente
+            TotDaPagareIva = Math.Round(ImpIvaPiena + ImpIvaRidotta10 + ImpIvaRidotta4 + ImpIvaEsente, 2, MidpointRounding.AwayFromZero)
 
             TotImponibileS = TotDaPagareIva.ToString().Substring(0, TotDaPagareIva.ToString().IndexOf(",") + 2)
             If UBound(Split(TotDaPagareIva, ",")) = 1 Then

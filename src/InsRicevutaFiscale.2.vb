@@ -230,6 +230,10 @@ Partial Public Class InsRicevutaFiscale
                 ' Drawing waits for the last row so the sums are complete. With an empty grid, no
                 ' per-rate line is printed.
                 If j = DataGridView1.RowCount - 1 Then
+                    Imponibile1 = Math.Round(Imponibile1, 2, MidpointRounding.AwayFromZero)
+                    Imponibile2 = Math.Round(Imponibile2, 2, MidpointRounding.AwayFromZero)
+                    Imponibile3 = Math.Round(Imponibile3, 2, MidpointRounding.AwayFromZero)
+                    Imponibile4 = Math.Round(Imponibile4, 2, MidpointRounding.AwayFromZero)
 
                     'CALCOLO IMPONIBILE NETTO 
 
@@ -356,7 +360,7 @@ Partial Public Class InsRicevutaFiscale
             Next
             ' This replaces the running sum with the four per-rate discount sums, so discounts on
             ' rows that matched no rate are not printed.
-            SommaPreTaglio = SommaTagli1 + SommaTagli2 + SommaTagli3 + SommaTagli4
+            SommaPreTaglio = Math.Round(SommaTagli1 + SommaTagli2 + SommaTagli3 + SommaTagli4, 2, MidpointRounding.AwayFromZero)
             SmTaglio = SommaPreTaglio.ToString.Substring(0, SommaPreTaglio.ToString.IndexOf(",") + 2)
             If UBound(Split(SommaPreTaglio, ",")) = 1 Then
                 If SommaPreTaglio.ToString.LastIndexOf(",") = SommaPreTaglio.ToString.Length - 2 Then
@@ -369,7 +373,7 @@ Partial Public Class InsRicevutaFiscale
                 h = 0 : SegnoDecimale = ",00"
             End If
             e.Graphics.DrawString(CStr(SommaPreTaglio & SegnoDecimale), FontClientePrincipale, Brushes.Black, 250 - Int(SmTaglio.ToString.Length) * 5 + h, 807)
-            SommaImpStringa = Imponibile1 + Imponibile2 + Imponibile3 + Imponibile4
+            SommaImpStringa = Math.Round(Imponibile1 + Imponibile2 + Imponibile3 + Imponibile4, 2, MidpointRounding.AwayFromZero)
             SvTaglio = SommaImpStringa.ToString.Substring(0, SommaImpStringa.ToString.IndexOf(",") + 2)
             If UBound(Split(SommaImpStringa, ",")) = 1 Then
                 If SommaImpStringa.ToString.LastIndexOf(",") = SommaImpStringa.ToString.Length - 2 Then
@@ -385,6 +389,7 @@ Partial Public Class InsRicevutaFiscale
             ' "* 1" turns the text of TextBox15-17 into a number using the current culture. An
             ' empty box counts as zero; a non-numeric box raises an error, and the page ends in the handler below.
             Dim SommaNetta As Double = SommaImpStringa - SommaPreTaglio + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1) 'Visualizzo l'imponibile netto
+            SommaNetta = Math.Round(SommaNetta, 2, MidpointRounding.AwayFromZero)
 
             NettoTaglio = SommaNetta.ToString.Substring(0, Math.Min(SommaNetta.ToString.Length, SommaNetta.ToString.IndexOf(",") + 3))
             If UBound(Split(SommaNetta, ",")) = 1 Then
@@ -399,7 +404,7 @@ Partial Public Class InsRicevutaFiscale
             End If
             e.Graphics.DrawString(CStr(SommaNetta & SegnoDecimale), FontClientePrincipale, Brushes.Black, 700 - Int(SommaNetta.ToString.Length) * 5 + h, 807)
             'Visualizzo il totale Iva
-            Dim SommaTotale As Double = importoimposta1 + importoimposta2 + importoimposta3 + importoimposta4
+            Dim SommaTotale As Double = Math.Round(importoimposta1 + importoimposta2 + importoimposta3 + importoimposta4, 2, MidpointRounding.AwayFromZero)
             SmTaglio = SommaTotale.ToString.Substring(0, SommaTotale.ToString.IndexOf(",") + 2)
             If UBound(Split(SommaTotale, ",")) = 1 Then
                 If SommaTotale.ToString.LastIndexOf(",") = SommaTotale.ToString.Length - 2 Then

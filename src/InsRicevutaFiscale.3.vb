@@ -220,6 +220,10 @@ Partial Public Class InsRicevutaFiscale
                 ' NumeroRighe, so by then every grid row has been added to its rate bucket, as
                 ' long as NumeroRighe still equals RowCount.
                 If A = ENDC - 1 Then
+                    vATT1 = Math.Round(vATT1, 2, MidpointRounding.AwayFromZero)
+                    vATT2 = Math.Round(vATT2, 2, MidpointRounding.AwayFromZero)
+                    vATT3 = Math.Round(vATT3, 2, MidpointRounding.AwayFromZero)
+                    vATT4 = Math.Round(vATT4, 2, MidpointRounding.AwayFromZero)
                     ' The substring keeps one digit after the comma, and the checks below pad it
                     ' to two. 12,5 gives "12,5", so "0" is appended and the text moves 10 units
                     ' right: "12,50". With no comma IndexOf returns -1, so the substring is only
@@ -368,7 +372,7 @@ Partial Public Class InsRicevutaFiscale
             Next
             ' Only the four rate buckets are summed into the VAT total; the running sum kept in
             ' the loop is replaced here.
-            vTOTIvaSuNiveSP = vIVA1 + vIVA2 + vIVA3 + vIVA4
+            vTOTIvaSuNiveSP = Math.Round(vIVA1 + vIVA2 + vIVA3 + vIVA4, 2, MidpointRounding.AwayFromZero)
             vTOTIva = vTOTIvaSuNiveSP.ToString.Substring(0, vTOTIvaSuNiveSP.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(vTOTIvaSuNiveSP), ",")) = 1 Then
                 If CStr(vTOTIvaSuNiveSP).LastIndexOf(",") = CStr(vTOTIvaSuNiveSP).Length - 2 Then
@@ -386,7 +390,7 @@ Partial Public Class InsRicevutaFiscale
                 DecimalPlace = ",00"
             End If
             e.Graphics.DrawString(vTOTIvaSuNiveSP & DecimalPlace, newFont1, System.Drawing.Brushes.Black, 250 - Int(vTOTIva.ToString.Length * 5) + NumSpaces, 807)
-            VtotT = vATT1 + vATT2 + vATT3 + vATT4
+            VtotT = Math.Round(vATT1 + vATT2 + vATT3 + vATT4, 2, MidpointRounding.AwayFromZero)
             ViVaSuTotimponibile = VtotT.ToString.Substring(0, VtotT.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(VtotT), ",")) = 1 Then
                 If CStr(VtotT).LastIndexOf(",") = CStr(VtotT).Length - 2 Then
@@ -410,6 +414,7 @@ Partial Public Class InsRicevutaFiscale
             ' error and control passes to L2. For example, a total of 122, VAT of 22 and charges of
             ' 2, 0 and 0 give 102.
             VtotT2 = VtotT - vTOTIvaSuNiveSP + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            VtotT2 = Math.Round(VtotT2, 2, MidpointRounding.AwayFromZero)
             ViVaSuTotimponibile2 = VtotT2.ToString.Substring(0, VtotT2.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(VtotT2), ",")) = 1 Then
                 If CStr(VtotT2).LastIndexOf(",") = CStr(VtotT2).Length - 2 Then
@@ -430,7 +435,7 @@ Partial Public Class InsRicevutaFiscale
 
             ' This sums the taxes computed for the second to fourth rates; the first rate adds
             ' zero.
-            VtotT3 = vTOTriportoNOnimponibile + vIvaSuAtt2 + vIvaSuAtt3 + vIvaSuAtt4
+            VtotT3 = Math.Round(vTOTriportoNOnimponibile + vIvaSuAtt2 + vIvaSuAtt3 + vIvaSuAtt4, 2, MidpointRounding.AwayFromZero)
             vTOTNonimponibile = VtotT3.ToString.Substring(0, VtotT3.ToString.IndexOf(",") + 2)
             If UBound(Split(CStr(VtotT3), ",")) = 1 Then
                 If CStr(VtotT3).LastIndexOf(",") = CStr(VtotT3).Length - 2 Then

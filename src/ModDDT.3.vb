@@ -224,6 +224,10 @@ Partial Public Class ModDDT
                 ' equals NumeroRighe, so the sums are complete only if NumeroRighe matches the
                 ' grid's row count.
                 If i = ENDC - 1 Then
+                    Esenteiva = Math.Round(Esenteiva, 2, MidpointRounding.AwayFromZero)
+                    iva4 = Math.Round(iva4, 2, MidpointRounding.AwayFromZero)
+                    iva10 = Math.Round(iva10, 2, MidpointRounding.AwayFromZero)
+                    iva20 = Math.Round(iva20, 2, MidpointRounding.AwayFromZero)
                     ' This keeps the text up to one digit after the comma and is used only to
                     ' estimate width for alignment, so "12,55" gives "12,5". With no comma IndexOf
                     ' returns -1 and only the first character is kept.
@@ -318,7 +322,7 @@ Partial Public Class ModDDT
             Next
 
             ' Subtotal of taxable bases across the four rates.
-            imponibile = imponibileEsente + imponibile4 + imponibile10 + imponibile20
+            imponibile = Math.Round(imponibileEsente + imponibile4 + imponibile10 + imponibile20, 2, MidpointRounding.AwayFromZero)
             st1 = imponibile.ToString.Substring(0, imponibile.ToString.IndexOf(",") + 2)
             If UBound(Split(imponibile, ",")) = 1 Then
                 Spazio = 20
@@ -329,7 +333,7 @@ Partial Public Class ModDDT
             End If
             e.Graphics.DrawString(imponibile & StringaDaStampare1, Printfont10, Brushes.Black, 250 - (Int(st1.ToString.Length) * 5) + Spazio, 807) 'imposta nel subtotale
             ' Sum of the cell 5 amounts across the four rates.
-            totimponibile = (Esenteiva + iva4 + iva10 + iva20)
+            totimponibile = Math.Round(Esenteiva + iva4 + iva10 + iva20, 2, MidpointRounding.AwayFromZero)
             toteco1 = totimponibile.ToString.Substring(0, totimponibile.ToString.IndexOf(",") + 2)
             If UBound(Split(totimponibile, ",")) = 1 Then
                 Spazio = 20
@@ -343,6 +347,7 @@ Partial Public Class ModDDT
             ' numbers. An empty box counts as zero; a non-numeric box raises a conversion error
             ' that jumps to L6 and leaves the footer unfinished.
             toteco = totimponibile - imponibile + If(TextBox15.Text = "", 0, 1.0 * TextBox15.Text) + If(TextBox16.Text = "", 0, 1.0 * TextBox16.Text) + If(TextBox17.Text = "", 0, 1.0 * TextBox17.Text)
+            toteco = Math.Round(toteco, 2, MidpointRounding.AwayFromZero)
             aliqua = toteco.ToString.Substring(0, toteco.ToString.IndexOf(",") + 2)
             If UBound(Split(toteco, ",")) = 1 Then
                 Spazio = 20
@@ -352,7 +357,7 @@ Partial Public Class ModDDT
                 StringaDaStampare1 = ",00"
             End If
             e.Graphics.DrawString(toteco & StringaDaStampare1, Printfont10, Brushes.Black, 700 - (Int(CDbl(toteco).ToString.Length) * 5) + Spazio, 807) 'totale nel subtotale
-            Dim impo As Double = imposta + imposta4 + imposta10 + imposta20
+            Dim impo As Double = Math.Round(imposta + imposta4 + imposta10 + imposta20, 2, MidpointRounding.AwayFromZero)
             Dim st = impo.ToString.Substring(0, impo.ToString.IndexOf(",") + 2)
             If UBound(Split(impo, ",")) = 1 Then
                 Spazio = 20

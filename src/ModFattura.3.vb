@@ -300,6 +300,10 @@ Partial Public Class ModFattura
                 ' The summary block is drawn once, when the scan reaches the last row of this
                 ' page. On the last page that is the final row, so all sums are complete.
                 If i = ENDC - 1 Then
+                    FIVA1imponibile = Math.Round(FIVA1imponibile, 2, MidpointRounding.AwayFromZero)
+                    FIVA2imponibile = Math.Round(FIVA2imponibile, 2, MidpointRounding.AwayFromZero)
+                    FIVA3imponibile = Math.Round(FIVA3imponibile, 2, MidpointRounding.AwayFromZero)
+                    FIVA4imponibile = Math.Round(FIVA4imponibile, 2, MidpointRounding.AwayFromZero)
                     'se dopo il punto c'è 1 zero devo impostare lo spostamento di 10 pixel altrimenti devo impostare lo spostamento di 20 pixel
                     Uni1 = Microsoft.VisualBasic.Left(FIVA1imponibile.ToString, FIVA1imponibile.ToString.IndexOf(",") + 3) 'Totale Imponibile FIva 1
                     If UBound(Split(FIVA1imponibile, ",")) = 1 Then
@@ -442,7 +446,7 @@ Partial Public Class ModFattura
             Next
             ' Replaces the running total from the loop with the sum of the four rate buckets, so
             ' rows with other rates are left out.
-            FIIvaTotale = FIIvaTotale1 + FIIvaTotale2 + FIIvaTotale3 + FIIvaTotale4
+            FIIvaTotale = Math.Round(FIIvaTotale1 + FIIvaTotale2 + FIIvaTotale3 + FIIvaTotale4, 2, MidpointRounding.AwayFromZero)
             Uni4 = Microsoft.VisualBasic.Left(FIIvaTotale.ToString, FIIvaTotale.ToString.IndexOf(",") + 3)
             If UBound(Split(FIIvaTotale, ",")) = 1 Then
                 If Uni4.LastIndexOf(",") = Uni4.Length - 2 Then
@@ -460,7 +464,7 @@ Partial Public Class ModFattura
             End If
             e.Graphics.DrawString((FIIvaTotale & Pari), font2, Brushes.Black, 250 - (Int(Uni4.ToString.Length) * 5) + rari, 807)
 
-            Tot2 = FIVA1imponibile + FIVA2imponibile + FIVA3imponibile + FIVA4imponibile
+            Tot2 = Math.Round(FIVA1imponibile + FIVA2imponibile + FIVA3imponibile + FIVA4imponibile, 2, MidpointRounding.AwayFromZero)
             Imp1 = Microsoft.VisualBasic.Left(Tot2.ToString, Tot2.ToString.IndexOf(",") + 3)
             If UBound(Split(Tot2, ",")) = 1 Then
                 If Imp1.LastIndexOf(",") = Imp1.Length - 2 Then
@@ -480,6 +484,7 @@ Partial Public Class ModFattura
 
             '****** DDT *******
             ImpDDT = (Tot2 - FIIvaTotale) + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
+            ImpDDT = Math.Round(ImpDDT, 2, MidpointRounding.AwayFromZero)
             Imp2 = Microsoft.VisualBasic.Left(ImpDDT.ToString, ImpDDT.ToString.IndexOf(",") + 3)
             If UBound(Split(ImpDDT, ",")) = 1 Then
                 If Imp2.LastIndexOf(",") = Imp2.Length - 2 Then
@@ -497,7 +502,7 @@ Partial Public Class ModFattura
             End If
             e.Graphics.DrawString((ImpDDT & Pari), font2, Brushes.Black, 700 - (Int(ImpDDT.ToString.Length) * 5) + rari, 807)
 
-            Tot2 = Aliquota1Iva + Aliquota2Iva + Aliquota3Iva + Aliquota4Iva
+            Tot2 = Math.Round(Aliquota1Iva + Aliquota2Iva + Aliquota3Iva + Aliquota4Iva, 2, MidpointRounding.AwayFromZero)
             Imp1 = Microsoft.VisualBasic.Left(Tot2.ToString, Tot2.ToString.IndexOf(",") + 3)
             If UBound(Split(Tot2, ",")) = 1 Then
                 If Imp1.LastIndexOf(",") = Imp1.Length - 2 Then

@@ -307,6 +307,10 @@ Partial Public Class ModFattura
                 ' Drawing waits for the last row so that every per-rate sum is complete before it
                 ' prints.
                 If K = DataGridView1.RowCount - 1 Then
+                    FIVA1_TOT = Math.Round(FIVA1_TOT, 2, MidpointRounding.AwayFromZero)
+                    FIVA2_TOT = Math.Round(FIVA2_TOT, 2, MidpointRounding.AwayFromZero)
+                    FIVA3_TOT = Math.Round(FIVA3_TOT, 2, MidpointRounding.AwayFromZero)
+                    FIVA4_TOT = Math.Round(FIVA4_TOT, 2, MidpointRounding.AwayFromZero)
                     ' This string is used only to measure width and assumes "," is the culture's
                     ' decimal separator. Double.ToString drops trailing zeros, e.g. 12.5 gives
                     ' "12,5", padded below to "12,50".
@@ -432,7 +436,7 @@ Partial Public Class ModFattura
                 End If
             Next
             'stampa il totale netto a fattura
-            IMP_IVA_TOT = IMP_IVA1 + IMP_IVA2 + IMP_IVA3 + IMP_IVA4
+            IMP_IVA_TOT = Math.Round(IMP_IVA1 + IMP_IVA2 + IMP_IVA3 + IMP_IVA4, 2, MidpointRounding.AwayFromZero)
             ' IMP_IVA_TOT is recomputed from the four rate buckets only, so rows with any other
             ' rate are left out of the printed figure.
             IMP_IVA_TOT_STR = DueDecimali(IMP_IVA_TOT.ToString)
@@ -450,7 +454,7 @@ Partial Public Class ModFattura
             e.Graphics.DrawString(IMP_IVA_TOT & Div, ft_12, Brushes.Black, 250 - Int(IMP_IVA_TOT_STR.ToString.Length) * 5 + Aggiustamento, 807)
 
             ' Declared as Object, so the string calls below are late-bound on a boxed Double.
-            TOT_Fattura = FIVA1_TOT + FIVA2_TOT + FIVA3_TOT + FIVA4_TOT
+            TOT_Fattura = Math.Round(FIVA1_TOT + FIVA2_TOT + FIVA3_TOT + FIVA4_TOT, 2, MidpointRounding.AwayFromZero)
             TOT_Fattura_STR = DueDecimali(TOT_Fattura.ToString)
             If UBound(Split(TOT_Fattura, ",")) = 1 Then
                 If TOT_Fattura_STR.LastIndexOf(",") = TOT_Fattura_STR.Length - 2 Then
@@ -469,6 +473,7 @@ Partial Public Class ModFattura
             ' Multiplying by 1 forces the text boxes to convert to numbers. An empty box counts
             ' as zero; a non-numeric box raises and goes to L2.
             Imponibile_TOT = TOT_Fattura - IMP_IVA_TOT + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            Imponibile_TOT = Math.Round(Imponibile_TOT, 2, MidpointRounding.AwayFromZero)
             Imponibile_TOT_STR = DueDecimali(Imponibile_TOT.ToString)
             If UBound(Split(Imponibile_TOT, ",")) = 1 Then
                 If Imponibile_TOT_STR.LastIndexOf(",") = Imponibile_TOT_STR.Length - 2 Then
@@ -483,7 +488,7 @@ Partial Public Class ModFattura
             End If
             e.Graphics.DrawString(Imponibile_TOT & Div, ft_12, Brushes.Black, 700 - Int(Imponibile_TOT.ToString.Length) * 5 + Aggiustamento, 807)
 
-            TOT_IVA = TOT_Scorporo1 + TOT_Scorporo2 + TOT_Scorporo3 + TOT_Scorporo4
+            TOT_IVA = Math.Round(TOT_Scorporo1 + TOT_Scorporo2 + TOT_Scorporo3 + TOT_Scorporo4, 2, MidpointRounding.AwayFromZero)
             TOT_IVA_STR = DueDecimali(TOT_IVA.ToString)
             If UBound(Split(TOT_IVA, ",")) = 1 Then
                 If TOT_IVA_STR.LastIndexOf(",") = TOT_IVA_STR.Length - 2 Then

@@ -320,6 +320,10 @@ Partial Public Class ModFatturaR
                 ' The summary is drawn once, after the last row has been added; with no rows it is
                 ' not drawn at all.
                 If CONT = DataGridView1.RowCount - 1 Then
+                    VV = Math.Round(VV, 2, MidpointRounding.AwayFromZero)
+                    VA = Math.Round(VA, 2, MidpointRounding.AwayFromZero)
+                    VE = Math.Round(VE, 2, MidpointRounding.AwayFromZero)
+                    VI = Math.Round(VI, 2, MidpointRounding.AwayFromZero)
 
 
                     ' Keeps the text up to one decimal, e.g. "1234,56" gives "1234,5"; its length
@@ -507,7 +511,7 @@ Partial Public Class ModFatturaR
 
 
             ' TM is rebuilt from the four rate buckets only.
-            TM = T1 + T2 + T3 + T4
+            TM = Math.Round(T1 + T2 + T3 + T4, 2, MidpointRounding.AwayFromZero)
 
             Str6 = TM.ToString.Substring(0, TM.ToString.IndexOf(",") + 2)
             If UBound(Split(TM, ",")) = 1 Then
@@ -531,7 +535,7 @@ Partial Public Class ModFatturaR
 
 
             Dim RT As Object
-            RT = VV + VA + VE + VI
+            RT = Math.Round(VV + VA + VE + VI, 2, MidpointRounding.AwayFromZero)
             Str7 = RT.ToString.Substring(0, RT.ToString.IndexOf(",") + 2)
             If UBound(Split(RT, ",")) = 1 Then
                 If RT.ToString.LastIndexOf(",") = RT.ToString.Length - 2 Then
@@ -557,6 +561,7 @@ Partial Public Class ModFatturaR
             ' Multiplying by 1 turns the box text into a number; empty or non-numeric text raises
             ' an error and ends at L2 with the page incomplete.
             RT1 = RT - TM + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
+            RT1 = Math.Round(RT1, 2, MidpointRounding.AwayFromZero)
             Str8 = RT1.ToString.Substring(0, RT1.ToString.IndexOf(",") + 2)
             If UBound(Split(RT1, ",")) = 1 Then
                 If RT1.ToString.LastIndexOf(",") = RT1.ToString.Length - 2 Then
@@ -580,7 +585,7 @@ Partial Public Class ModFatturaR
 
             Dim RT2 As Double
 
-            RT2 = IMP1 + IMP2 + IMP3 + IMP4
+            RT2 = Math.Round(IMP1 + IMP2 + IMP3 + IMP4, 2, MidpointRounding.AwayFromZero)
             Stamp1 = RT2.ToString.Substring(0, RT2.ToString.IndexOf(",") + 2)
             If UBound(Split(RT2, ",")) = 1 Then
                 If RT2.ToString.LastIndexOf(",") = RT2.ToString.Length - 2 Then

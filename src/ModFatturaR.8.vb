@@ -183,6 +183,10 @@ Partial Public Class ModFatturaR
                 ' The summary block is drawn once, when k reaches ENDC - 1. On the last page ENDC
                 ' equals NumeroRighe, so every row has been summed by then.
                 If k = ENDC - 1 Then
+                    IVATot1 = Math.Round(IVATot1, 2, MidpointRounding.AwayFromZero)
+                    iva2 = Math.Round(iva2, 2, MidpointRounding.AwayFromZero)
+                    iva3 = Math.Round(iva3, 2, MidpointRounding.AwayFromZero)
+                    iva4 = Math.Round(iva4, 2, MidpointRounding.AwayFromZero)
                     ' This keeps the text up to one digit past the comma, e.g. "12,345" becomes
                     ' "12,3". One digit after the comma in the full value pads "0" and shifts 10; a
                     ' trailing comma pads "00" and shifts 20; no comma appends ",00".
@@ -320,7 +324,7 @@ Partial Public Class ModFatturaR
                     e.Graphics.DrawString(ImpTot4 & TestoRiga, Font10, Brushes.Black, 300 - Int(ImTot4.ToString.Length) * 5 + a, 939)
                 End If
             Next
-            ImpTot = ImportoTot1 + ImportoTot2 + ImportoTot3 + ImportoTot4
+            ImpTot = Math.Round(ImportoTot1 + ImportoTot2 + ImportoTot3 + ImportoTot4, 2, MidpointRounding.AwayFromZero)
             ImposteImp4 = ImpTot.ToString.Substring(0, ImpTot.ToString.IndexOf(",") + 2)
             If UBound(Split(ImpTot, ",")) = 1 Then
                 If ImpTot.ToString.LastIndexOf(",") = ImpTot.ToString.Length - 2 Then
@@ -337,7 +341,7 @@ Partial Public Class ModFatturaR
                 TestoRiga = ",00"
             End If
             e.Graphics.DrawString(ImpTot & TestoRiga, Font10, Brushes.Black, 250 - Int(ImposteImp4.ToString.Length) * 5 + a, 807)
-            ImpIvaTot = (IVATot1 + iva2 + iva3 + iva4)
+            ImpIvaTot = Math.Round(IVATot1 + iva2 + iva3 + iva4, 2, MidpointRounding.AwayFromZero)
             TotFatt = ImpIvaTot.ToString.Substring(0, ImpIvaTot.ToString.IndexOf(",") + 2)
             If UBound(Split(ImpIvaTot, ",")) = 1 Then
                 If ImpIvaTot.ToString.LastIndexOf(",") = ImpIvaTot.ToString.Length - 2 Then
@@ -356,6 +360,7 @@ Partial Public Class ModFatturaR
             e.Graphics.DrawString(ImpIvaTot & TestoRiga, Font10, Brushes.Black, 90 - Int(TotFatt.ToString.Length) * 5 + a, 807)
             'Somma imponibile
             TOTALE = ((ImpIvaTot) - (ImpTot)) + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            TOTALE = Math.Round(TOTALE, 2, MidpointRounding.AwayFromZero)
             TotFattcontributi = TOTALE.ToString.Substring(0, TOTALE.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALE, ",")) = 1 Then
                 If TOTALE.ToString.LastIndexOf(",") = TOTALE.ToString.Length - 2 Then
@@ -372,7 +377,7 @@ Partial Public Class ModFatturaR
                 TestoRiga = ",00"
             End If
             e.Graphics.DrawString(TOTALE & TestoRiga, Font10, Brushes.Black, 700 - Int(TOTALE.ToString.Length) * 5 + a, 807)
-            ImposteTotale = ImpTot1 + ImpTot2 + ImpTot3 + ImpTot4
+            ImposteTotale = Math.Round(ImpTot1 + ImpTot2 + ImpTot3 + ImpTot4, 2, MidpointRounding.AwayFromZero)
             ImposteImp3 = ImposteTotale.ToString.Substring(0, ImposteTotale.ToString.IndexOf(",") + 2)
             If UBound(Split(ImposteTotale, ",")) = 1 Then
                 If ImposteTotale.ToString.LastIndexOf(",") = ImposteTotale.ToString.Length - 2 Then

@@ -244,6 +244,10 @@ Partial Public Class ModRicevutaFiscale
                 ImpTot = ImpTot + DataGridView1.Rows(i).Cells(7).Value
                 'Aggiunto il 1-7-2015
                 If i = ENDC - 1 Then
+                    Imp1 = Math.Round(Imp1, 2, MidpointRounding.AwayFromZero)
+                    Imp2 = Math.Round(Imp2, 2, MidpointRounding.AwayFromZero)
+                    Imp3 = Math.Round(Imp3, 2, MidpointRounding.AwayFromZero)
+                    Imp4 = Math.Round(Imp4, 2, MidpointRounding.AwayFromZero)
                     'Imponibili 'sistemato x stampamiser 9/7/2017
                     sImpCar1 = TagliaDueDecimali(Imp1.ToString)
                     ' Reached when i equals ENDC − 1, so the per-rate sums include every row up to
@@ -393,7 +397,7 @@ Partial Public Class ModRicevutaFiscale
                 End If
             Next
             'stampio le varie iva 
-            ImpTot = Imposta + Imposta2 + Imposta3 + Imposta4
+            ImpTot = Math.Round(Imposta + Imposta2 + Imposta3 + Imposta4, 2, MidpointRounding.AwayFromZero)
             sImpTotale = TagliaDueDecimali(ImpTot.ToString)
             If (UBound(Split(ImpTot, ","))) = 1 Then
                 If sImpTotale.LastIndexOf(",") = sImpTotale.Length - 2 Then
@@ -411,7 +415,7 @@ Partial Public Class ModRicevutaFiscale
                                           Brushes.Black, 250 - (Int(sImpTotale.ToString.Length) * 5) + Spazio, 807)
 
             'stampio il totale imponibilami serve per  il resto    
-            Dim TotImponibile As Object = Imp1 + Imp2 + Imp3 + Imp4
+            Dim TotImponibile As Object = Math.Round(Imp1 + Imp2 + Imp3 + Imp4, 2, MidpointRounding.AwayFromZero)
             sImpVi1_2 = TagliaDueDecimali(TotImponibile.ToString)
             If (UBound(Split(TotImponibile, ","))) = 1 Then
                 If sImpVi1_2.LastIndexOf(",") = sImpVi1_2.Length - 2 Then
@@ -433,6 +437,7 @@ Partial Public Class ModRicevutaFiscale
             ' non-numeric text, which jumps to ErrorAvviso. All three boxes must therefore hold
             ' numbers, such as 0.
             Dim ContaResto As Double = (TotImponibile - ImpTot) + (CDbl(TextBox15.Text) * 1) + (CDbl(TextBox16.Text) * 1) + (CDbl(TextBox17.Text) * 1)
+            ContaResto = Math.Round(ContaResto, 2, MidpointRounding.AwayFromZero)
             'stampa ok...
             sIVFtotale = TagliaDueDecimali(ContaResto.ToString)
             If (UBound(Split(ContaResto, ","))) = 1 Then
@@ -453,7 +458,7 @@ Partial Public Class ModRicevutaFiscale
             'stampa iva totale....
             Dim IvaTot As Double
             ' Vi1 is always 0, so this is the tax for rates 2 to 4.
-            IvaTot = Vi1 + Vi2 + Vi3 + Vi4
+            IvaTot = Math.Round(Vi1 + Vi2 + Vi3 + Vi4, 2, MidpointRounding.AwayFromZero)
             sImposta1 = TagliaDueDecimali(IvaTot.ToString)
             If (UBound(Split(IvaTot, ","))) = 1 Then
                 If sImposta1.LastIndexOf(",") = sImposta1.Length - 2 Then

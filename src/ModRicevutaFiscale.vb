@@ -284,6 +284,10 @@ Partial Public Class ModRicevutaFiscale
                 TOTIVA += DataGridView1.Rows(R).Cells(7).Value
                 ' The rate rows are drawn once, after the last grid row has been added in.
                 If R = DataGridView1.RowCount - 1 Then
+                    FIVA1TOT = Math.Round(FIVA1TOT, 2, MidpointRounding.AwayFromZero)
+                    FIVA2TOT = Math.Round(FIVA2TOT, 2, MidpointRounding.AwayFromZero)
+                    FIVA3TOT = Math.Round(FIVA3TOT, 2, MidpointRounding.AwayFromZero)
+                    FIVA4TOT = Math.Round(FIVA4TOT, 2, MidpointRounding.AwayFromZero)
                     Dim xxF As String
                     xxF = FIVA1TOT.ToString.Substring(0, FIVA1TOT.ToString.IndexOf(",") + 2)
 
@@ -453,7 +457,7 @@ Partial Public Class ModRicevutaFiscale
             Next
             ' This sum of the four rate totals replaces the per-row running total from the loop,
             ' so rows with an unmatched rate do not count here.
-            TOTIVA = FIVA1TOTT + FIVA2TOTT + FIVA3TOTT + FIVA4TOTT
+            TOTIVA = Math.Round(FIVA1TOTT + FIVA2TOTT + FIVA3TOTT + FIVA4TOTT, 2, MidpointRounding.AwayFromZero)
             Dim XX10 As String
             XX10 = TOTIVA.ToString.Substring(0, TOTIVA.ToString.IndexOf(",") + 2)
 
@@ -477,7 +481,7 @@ Partial Public Class ModRicevutaFiscale
             e.Graphics.DrawString(TOTIVA & XYS, printFont5, Brushes.Black, 250 - Int(XX10.ToString.Length) * 5 + RigheComune, 807)
 
             Dim FIVAP As Object
-            FIVAP = FIVA1TOT + FIVA2TOT + FIVA3TOT + FIVA4TOT
+            FIVAP = Math.Round(FIVA1TOT + FIVA2TOT + FIVA3TOT + FIVA4TOT, 2, MidpointRounding.AwayFromZero)
             Dim XXP As String = ""
             XXP = FIVAP.ToString.Substring(0, FIVAP.ToString.IndexOf(",") + 2)
 
@@ -504,6 +508,7 @@ Partial Public Class ModRicevutaFiscale
             ' as zero and a non-numeric one raises an error. With 500 in amounts, 100 in the
             ' other totals and charges of 10, 0 and 5 the result is 500 - 100 + 15 = 415.
             TOTIVAP = FIVAP - TOTIVA + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            TOTIVAP = Math.Round(TOTIVAP, 2, MidpointRounding.AwayFromZero)
             xx = TOTIVAP.ToString.Substring(0, TOTIVAP.ToString.IndexOf(",") + 2)
 
             If UBound(Split(TOTIVAP, ",")) = 1 Then
@@ -528,7 +533,7 @@ Partial Public Class ModRicevutaFiscale
 
             Dim TOTCOMPL As Double
             ' The combined VAT is the sum of the four per-rate amounts.
-            TOTCOMPL = TOTIVA1 + TOTIVA2 + TOTIVA3 + TOTIVA4
+            TOTCOMPL = Math.Round(TOTIVA1 + TOTIVA2 + TOTIVA3 + TOTIVA4, 2, MidpointRounding.AwayFromZero)
             Dim XXTOTIVA As String
             XXTOTIVA = TOTCOMPL.ToString.Substring(0, TOTCOMPL.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTCOMPL, ",")) = 1 Then

@@ -280,6 +280,10 @@ Partial Public Class RevOrdinazione
                 ' the last page ENDC equals NumeroRighe. The per-rate sums drawn here cover rows 0
                 ' to ENDC-1. The totals further down use the sums taken after the whole loop.
                 If indi = ENDC - 1 Then
+                    ImportoIVA1 = Math.Round(ImportoIVA1, 2, MidpointRounding.AwayFromZero)
+                    ImportoIVA2 = Math.Round(ImportoIVA2, 2, MidpointRounding.AwayFromZero)
+                    ImportoIVA3 = Math.Round(ImportoIVA3, 2, MidpointRounding.AwayFromZero)
+                    ImportoIVA4 = Math.Round(ImportoIVA4, 2, MidpointRounding.AwayFromZero)
                     ' This keeps the text up to one digit after the comma, so 123,456 gives
                     ' "123,4". With no comma, IndexOf is -1 and only the first character is kept.
                     ' The length of this shortened text, not the full value, sets the x offset
@@ -460,7 +464,7 @@ Partial Public Class RevOrdinazione
 
             ' This is the column-7 total over the four matched rates only; rows with any other
             ' rate are left out.
-            ImportoImposta1 = ImpBase1 + ImpBase2 + ImpBase3 + ImpBase4
+            ImportoImposta1 = Math.Round(ImpBase1 + ImpBase2 + ImpBase3 + ImpBase4, 2, MidpointRounding.AwayFromZero)
 
             string5 = ImportoImposta1.ToString().Substring(0, ImportoImposta1.ToString().IndexOf(",") + 2)
 
@@ -482,7 +486,7 @@ Partial Public Class RevOrdinazione
             e.Graphics.DrawString(ImportoImposta1 & StringaZero, font10, Brushes.Black, 250 - Int(string5.ToString.Length) * (5) + pointer, 807)
 
 
-            StringSum = ImportoIVA1 + ImportoIVA2 + ImportoIVA3 + ImportoIVA4
+            StringSum = Math.Round(ImportoIVA1 + ImportoIVA2 + ImportoIVA3 + ImportoIVA4, 2, MidpointRounding.AwayFromZero)
 
             StringResult1 = StringSum.ToString().Substring(0, StringSum.ToString().IndexOf(",") + 2)
 
@@ -507,6 +511,7 @@ Partial Public Class RevOrdinazione
             ' CDbl reads the boxes using the current culture; an empty box counts as zero, and a
             ' non-numeric one raises an error and jumps to Fine before any total below is drawn.
             TOTASCENS = StringSum - ImportoImposta1 + If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1)
+            TOTASCENS = Math.Round(TOTASCENS, 2, MidpointRounding.AwayFromZero)
 
             '********
             StringResult2 = TOTASCENS.ToString().Substring(0, TOTASCENS.ToString().IndexOf(",") + 2)
@@ -530,7 +535,7 @@ Partial Public Class RevOrdinazione
 
 
             '**************** stampa totale ***************
-            StrResult = ImportoASCENS1 + ImportoASCENS2 + ImportoASCENS3 + ImportoASCENS4
+            StrResult = Math.Round(ImportoASCENS1 + ImportoASCENS2 + ImportoASCENS3 + ImportoASCENS4, 2, MidpointRounding.AwayFromZero)
 
             StringResult1 = StrResult.ToString().Substring(0, StrResult.ToString().IndexOf(",") + 2)
 

@@ -493,6 +493,10 @@ ErrorHandler:
                 ' On the last page ENDC equals NumeroRighe, so this block runs once, after the
                 ' final row has been added to every rate sum.
                 If I = ENDC - 1 Then
+                    AliquotaZeroPercento = Math.Round(AliquotaZeroPercento, 2, MidpointRounding.AwayFromZero)
+                    AliquotaQuattroPercento = Math.Round(AliquotaQuattroPercento, 2, MidpointRounding.AwayFromZero)
+                    AliquotaDieciPercento = Math.Round(AliquotaDieciPercento, 2, MidpointRounding.AwayFromZero)
+                    AliquotaVentiPercento = Math.Round(AliquotaVentiPercento, 2, MidpointRounding.AwayFromZero)
 
                     ' Keeps the text up to one digit after the comma and is used only to measure
                     ' width; for example, "1234,56" gives "1234,5". With no comma, IndexOf returns
@@ -609,7 +613,7 @@ ErrorHandler:
 
             ' Replaces the running sum built in the loop, so only rows with the four listed rates
             ' count toward the column 7 total.
-            totaleEsenteUgualeZeroPercento = AliquotaZeroPercentobassa + AliquotaQuattroPercentobassa + AliquotaDieciPercentobassa + AliquotaVentiPercentobassa
+            totaleEsenteUgualeZeroPercento = Math.Round(AliquotaZeroPercentobassa + AliquotaQuattroPercentobassa + AliquotaDieciPercentobassa + AliquotaVentiPercentobassa, 2, MidpointRounding.AwayFromZero)
 
 
             base = totaleEsenteUgualeZeroPercento.ToString.Substring(0, totaleEsenteUgualeZeroPercento.ToString.IndexOf(",") + 2)
@@ -623,7 +627,7 @@ ErrorHandler:
             e.Graphics.DrawString(totaleEsenteUgualeZeroPercento & Bollo, FontNormaleGrande, Brushes.Black, 250 - Int(base.ToString.Length) * 5 + lunghezzaBollo, 807)
 
 
-            pippo11 = AliquotaZeroPercento + AliquotaQuattroPercento + AliquotaDieciPercento + AliquotaVentiPercento
+            pippo11 = Math.Round(AliquotaZeroPercento + AliquotaQuattroPercento + AliquotaDieciPercento + AliquotaVentiPercento, 2, MidpointRounding.AwayFromZero)
 
             Tot2 = pippo11.ToString.Substring(0, pippo11.ToString.IndexOf(",") + 2)
             If UBound(Split(pippo11, ",")) = 1 Then
@@ -641,6 +645,7 @@ ErrorHandler:
             ' a non-numeric one raises an error and jumps to L6. Example: 1000 in column 5, 200 in
             ' column 7 and surcharges of 10, 5 and 0 give 815.
             Tot3 = pippo11 - totaleEsenteUgualeZeroPercento + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1) ' aggiunto il 2024
+            Tot3 = Math.Round(Tot3, 2, MidpointRounding.AwayFromZero)
 
             pippo = Tot3.ToString.Substring(0, Tot3.ToString.IndexOf(",") + 2)
             If UBound(Split(Tot3, ",")) = 1 Then
@@ -654,7 +659,7 @@ ErrorHandler:
 
 
             ' Sum of the rounded taxes for 4%, 10% and 20%; the 0% part is always 0.
-            pippo8 = Totalescontoperc + totalesconto + totalesconto10 + totalesconto20
+            pippo8 = Math.Round(Totalescontoperc + totalesconto + totalesconto10 + totalesconto20, 2, MidpointRounding.AwayFromZero)
 
 
             pippo6 = pippo8.ToString.Substring(0, pippo8.ToString.IndexOf(",") + 2)

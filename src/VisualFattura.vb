@@ -312,6 +312,10 @@ Partial Public Class VisualFattura
                 End Select
                 TOTV = TOTV + DataGridView1.Rows(RO).Cells(7).Value
                 If RO = DataGridView1.RowCount - 1 Then
+                    TotIva1 = Math.Round(TotIva1, 2, MidpointRounding.AwayFromZero)
+                    TotIva2 = Math.Round(TotIva2, 2, MidpointRounding.AwayFromZero)
+                    TotIva3 = Math.Round(TotIva3, 2, MidpointRounding.AwayFromZero)
+                    TotIva4 = Math.Round(TotIva4, 2, MidpointRounding.AwayFromZero)
                     Dim Ta, Ti As String
                     ' All decimal handling here assumes Double.ToString uses a comma separator, as
                     ' in the current culture. The substring keeps the integer part, the comma and
@@ -467,7 +471,7 @@ Partial Public Class VisualFattura
                 End If
             Next
             'Stampa Totale Fattura e Totali Intermedi
-            TOTV = VAL1 + Ac2 + VAL3 + Ac4
+            TOTV = Math.Round(VAL1 + Ac2 + VAL3 + Ac4, 2, MidpointRounding.AwayFromZero)
 
             Dim Op As String
             ' The same layout rule as the VAT lines applies here. One digit after the comma gets
@@ -491,7 +495,7 @@ Partial Public Class VisualFattura
             End If
             e.Graphics.DrawString(TOTV & Testo2, Arial10, Brushes.Black, 250 - Int(Op.ToString.Length) * 5 + FlagIva, 807)
             Dim tfattura
-            tfattura = TotIva1 + TotIva2 + TotIva3 + TotIva4
+            tfattura = Math.Round(TotIva1 + TotIva2 + TotIva3 + TotIva4, 2, MidpointRounding.AwayFromZero)
             Op = CStr(tfattura.ToString.Substring(0, tfattura.ToString.IndexOf(",") + 2))
             If UBound(Split(tfattura, ",")) = 1 Then
                 If tfattura.ToString.LastIndexOf(",") = tfattura.ToString.Length - 2 Then
@@ -515,6 +519,7 @@ Partial Public Class VisualFattura
             ' Multiplying by 1 forces the three withholding text boxes to numbers. Empty text
             ' counts as zero; non-numeric text raises, and the handler takes over.
             TOTAP = (tfattura - TOTV) + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            TOTAP = Math.Round(TOTAP, 2, MidpointRounding.AwayFromZero)
             OpAP = TOTAP.ToString.Substring(0, TOTAP.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTAP, ",")) = 1 Then
                 If TOTAP.ToString.LastIndexOf(",") = TOTAP.ToString.Length - 2 Then
@@ -534,7 +539,7 @@ Partial Public Class VisualFattura
             End If
             e.Graphics.DrawString(TOTAP & Testo2, Arial10, Brushes.Black, 700 - Int(TOTAP.ToString.Length) * 5 + FlagIva, 807)
             Dim ITOTALE As Double
-            ITOTALE = ACALC1 + ACALC2 + ACALC3 + ACALC4
+            ITOTALE = Math.Round(ACALC1 + ACALC2 + ACALC3 + ACALC4, 2, MidpointRounding.AwayFromZero)
             Op = ITOTALE.ToString.Substring(0, ITOTALE.ToString.IndexOf(",") + 2)
             If UBound(Split(ITOTALE, ",")) = 1 Then
                 If ITOTALE.ToString.LastIndexOf(",") = ITOTALE.ToString.Length - 2 Then

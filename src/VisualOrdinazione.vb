@@ -189,6 +189,10 @@ Partial Public Class VisualOrdinazione
                 ' On the last page ENDC equals NumeroRighe, so the summary is drawn once, on the
                 ' final row, after every bucket is complete.
                 If i = ENDC - 1 Then 'alla fine della pagina
+                    TOTALEANIVA1 = Math.Round(TOTALEANIVA1, 2, MidpointRounding.AwayFromZero)
+                    TOTALEANIVA2 = Math.Round(TOTALEANIVA2, 2, MidpointRounding.AwayFromZero)
+                    TOTALEANIVA3 = Math.Round(TOTALEANIVA3, 2, MidpointRounding.AwayFromZero)
+                    TOTALEANIVA4 = Math.Round(TOTALEANIVA4, 2, MidpointRounding.AwayFromZero)
                     ' This keeps the integer part and one decimal digit, for example 1234,56
                     ' becomes "1234,5". It sets the width; the padding reads the full amount. A
                     ' value with no comma has IndexOf = -1, so only its first character is kept.
@@ -325,7 +329,7 @@ Partial Public Class VisualOrdinazione
             Next
             ' The printed tax total is rebuilt from the four buckets, so rows outside them add
             ' nothing to it.
-            TOTALE_IVA = IMPOSTAIVA1 + IMPOSTAIVA2 + IMPOSTAIVA3 + IMPOSTAIVA4
+            TOTALE_IVA = Math.Round(IMPOSTAIVA1 + IMPOSTAIVA2 + IMPOSTAIVA3 + IMPOSTAIVA4, 2, MidpointRounding.AwayFromZero)
             TOTALEIVA = TOTALE_IVA.ToString.Substring(0, TOTALE_IVA.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALE_IVA, ",")) = 1 Then
                 If TOTALE_IVA.ToString.LastIndexOf(",") = TOTALE_IVA.ToString.Length - 2 Then
@@ -343,7 +347,7 @@ Partial Public Class VisualOrdinazione
             e.Graphics.DrawString(TOTALE_IVA & SUFFISSO, prFont1, Brushes.Black, 250 - (Int((TOTALEIVA.ToString.Length)) * 5) + SPAZIO, 807)
 
             ' This is the sum of column 5 over the four buckets only.
-            TOTALEDOCUMENTO = TOTALEANIVA1 + TOTALEANIVA2 + TOTALEANIVA3 + TOTALEANIVA4
+            TOTALEDOCUMENTO = Math.Round(TOTALEANIVA1 + TOTALEANIVA2 + TOTALEANIVA3 + TOTALEANIVA4, 2, MidpointRounding.AwayFromZero)
             APPO1 = TOTALEDOCUMENTO.ToString.Substring(0, TOTALEDOCUMENTO.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALEDOCUMENTO, ",")) = 1 Then
                 If TOTALEDOCUMENTO.ToString.LastIndexOf(",") = TOTALEDOCUMENTO.ToString.Length - 2 Then
@@ -366,6 +370,7 @@ Partial Public Class VisualOrdinazione
             ' empty expense box counts as zero; one whose text CDbl cannot convert raises an error
             ' and jumps to L2 before the totals are finished.
             AVVISO = TOTALEDOCUMENTO - TOTALE_IVA + (If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1)) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1)
+            AVVISO = Math.Round(AVVISO, 2, MidpointRounding.AwayFromZero)
             tmp = AVVISO.ToString.Substring(0, AVVISO.ToString.IndexOf(",") + 2)
             If UBound(Split(AVVISO, ",")) = 1 Then
                 If AVVISO.ToString.LastIndexOf(",") = AVVISO.ToString.Length - 2 Then
@@ -384,7 +389,7 @@ Partial Public Class VisualOrdinazione
 
             ' This is the sum of the four computed bucket taxes, so the first bucket always adds
             ' 0.
-            T_SPESE = APPOIVA1 + APPOIVA2 + APPOIVA3 + APPOIVA4
+            T_SPESE = Math.Round(APPOIVA1 + APPOIVA2 + APPOIVA3 + APPOIVA4, 2, MidpointRounding.AwayFromZero)
             TOTALEIVA = T_SPESE.ToString.Substring(0, T_SPESE.ToString.IndexOf(",") + 2)
             If UBound(Split(T_SPESE, ",")) = 1 Then
                 If T_SPESE.ToString.LastIndexOf(",") = T_SPESE.ToString.Length - 2 Then

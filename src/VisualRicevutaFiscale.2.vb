@@ -205,6 +205,10 @@ Partial Public Class VisualRicevutaFiscale
                 ' that is NumeroRighe - 1, so every row has already been added to the totals. This
                 ' only holds while NumeroRighe matches DataGridView1.RowCount.
                 If k = ENDC - 1 Then
+                    TOTALE1 = Math.Round(TOTALE1, 2, MidpointRounding.AwayFromZero)
+                    TOTALE2 = Math.Round(TOTALE2, 2, MidpointRounding.AwayFromZero)
+                    TOTALE3 = Math.Round(TOTALE3, 2, MidpointRounding.AwayFromZero)
+                    TOTALE4 = Math.Round(TOTALE4, 2, MidpointRounding.AwayFromZero)
                     ' IndexOf(",") + 2 keeps the text up to the first decimal digit. IMPO1 is only
                     ' used to measure the width, so "12,5" measures as "12,5", gets one "0" added
                     ' and prints as "12,50". With no comma, IndexOf returns -1 and only the first
@@ -356,7 +360,7 @@ Partial Public Class VisualRicevutaFiscale
                 End If
             Next
             'PER CRESCITA PRODUZIONE
-            iva = SOLO1 + SOLO2 + SOLO3 + SOLO4
+            iva = Math.Round(SOLO1 + SOLO2 + SOLO3 + SOLO4, 2, MidpointRounding.AwayFromZero)
             IVAS4 = iva.ToString.Substring(0, iva.ToString.IndexOf(",") + 2)
             If UBound(Split(iva, ",")) = 1 Then
                 'SPAZIO DESTRA
@@ -378,7 +382,7 @@ Partial Public Class VisualRicevutaFiscale
 
             ' DOPPIO0 is an Object holding the Double sum. The comma tests below depend on
             ' ToString producing a comma decimal separator.
-            DOPPIO0 = TOTALE1 + TOTALE2 + TOTALE3 + TOTALE4
+            DOPPIO0 = Math.Round(TOTALE1 + TOTALE2 + TOTALE3 + TOTALE4, 2, MidpointRounding.AwayFromZero)
             STRESULT = DOPPIO0.ToString.Substring(0, DOPPIO0.ToString.IndexOf(",") + 2)
             If UBound(Split(DOPPIO0, ",")) = 1 Then
                 'SPAZIO DESTRA
@@ -401,6 +405,7 @@ Partial Public Class VisualRicevutaFiscale
             ' shipping and packaging. Multiplying the text by 1 makes Visual Basic convert it to a
             ' number. Empty text counts as zero; non-numeric text raises an error and jumps to L2.
             Doppio = DOPPIO0 - iva + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
+            Doppio = Math.Round(Doppio, 2, MidpointRounding.AwayFromZero)
             STRESULT01 = Doppio.ToString.Substring(0, Doppio.ToString.IndexOf(",") + 2)
             If UBound(Split(Doppio, ",")) = 1 Then
                 'SPAZIO DESTRA
@@ -419,7 +424,7 @@ Partial Public Class VisualRicevutaFiscale
                 SPAZIOstr = ",00"
             End If
             e.Graphics.DrawString(Doppio & SPAZIOstr, Fontg, Brushes.Black, 700 - (Int(Doppio.ToString.Length) * 5) + SPAZIOint, 807)
-            SI1 = IVA1 + IVA2 + IVA3 + IVA4
+            SI1 = Math.Round(IVA1 + IVA2 + IVA3 + IVA4, 2, MidpointRounding.AwayFromZero)
             STRESULT01 = SI1.ToString.Substring(0, SI1.ToString.IndexOf(",") + 2)
             If UBound(Split(SI1, ",")) = 1 Then
                 'SPAZIO DESTRA
