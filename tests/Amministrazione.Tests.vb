@@ -238,6 +238,17 @@ Public Class AmministrazioneTests
         Premi(a.Button2)
         Assert.Equal(0L, Sql("SELECT OK FROM Allarme WHERE ID=1"))
         Assert.Equal(1L, Sql("SELECT OK FROM Allarme WHERE ID=0"))
+
+        ' One set for yesterday at a time of day still to come today has expired too.
+        a.DateTimePicker3.Value = Today.AddDays(-1)
+        a.NumericUpDown6.Value = 23
+        a.NumericUpDown5.Value = 59
+        a.TextBox5.Text = "Ritirare il pacco"
+        Premi(a.Button3)
+        Premi(a.Button6)
+        Riavvia()
+        Assert.Contains(Messaggi, Function(t) t.Contains("Ci sono degli allarmi che sono scaduti mentre il software non era attivo!"))
+        Assert.Equal("Ritirare il pacco", Forms.Allarm.TextBox5.Text)
     End Sub
 
     <Fact>

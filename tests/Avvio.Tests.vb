@@ -27,6 +27,11 @@ Public Class AvvioTests
         Assert.False(p.ToolStripButton1.Enabled)
         Assert.True(p.ToolStripMenuItem47.Enabled)
         Assert.True(Forms.SelUtente.Visible)
+
+        ' With the first account disabled, the only active one is the one shown.
+        Sql("UPDATE Utente SET Attivo='NO' WHERE Nome='admin'")
+        p = Riavvia()
+        Assert.Equal("luca", p.TextBox6.Text)
     End Sub
 
     <Fact>

@@ -93,6 +93,17 @@ Public Class ClientiSchedaTests
         Premi(scheda.Button3)
         Assert.Equal(0L, Sql("SELECT count(*) FROM Scadenzario"))
         Assert.Equal(0, scheda.DataGridView4.RowCount)
+        ' Duplicating a done appointment with the Fatto box unticked gives an appointment not done.
+        Premi(scheda.Button5)
+        scheda.ComboBox2.SelectedItem = "11:00"
+        Premi(scheda.Button9)
+        CliccaRiga(scheda, scheda.DataGridView4, 0)
+        Premi(scheda.Button6)
+        CliccaRiga(scheda, scheda.DataGridView4, 0)
+        scheda.CheckBox1.Checked = False
+        Premi(scheda.Button7)
+        Assert.Contains("Il contatto è stato duplicato.", Ultimo())
+        Assert.Equal(1L, Sql("SELECT count(*) FROM Scadenzario WHERE Fatto<>'S' OR Fatto IS NULL"))
     End Sub
 
     <Fact>
@@ -108,6 +119,12 @@ Public Class ClientiSchedaTests
         Assert.Equal("Consulenza", scheda.DataGridView1.Item(1, 0).Value)
         Assert.Equal("Neri Ugo", scheda.DataGridView1.Item(3, 0).Value)
         Assert.Equal(40.0, CDbl(scheda.DataGridView1.Item(5, 0).Value))
+        ' A package row whose service was deleted from ServiziOLD is still listed, as removed.
+        Sql("INSERT INTO Pacchetti (ID, Descrizione, Modo, Prezzo, Sconto) VALUES (1, 'Pacchetto', 'SCONTO', 0, 10)")
+        Sql("INSERT INTO StatisticheClienti (IDCliente, DATA, IDServizio, IDProdotto, IDOperatore, IDPacchetto, QTA, Checkx, IVA, SCONTO) VALUES ('" & IDCliente & "', '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', '9', '', '1', '1', 1, 'NO', 0, 0)")
+        Premi(scheda.Button1s)
+        Assert.Equal("Elementi trovati : 2", scheda.Label7.Text)
+        Assert.Contains("Servizio rimosso", scheda.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
     End Sub
 
     <Fact>

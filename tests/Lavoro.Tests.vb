@@ -115,8 +115,12 @@ Public Class LavoroTests
         Dim s As SchedaLavoro = ApriScheda()
         MettiInAttesa(s, "Rossi", "Mario")
         Assert.Equal(1L, Sql("SELECT count(*) FROM Operazioni WHERE Testo='Messo in attesa il cliente Rossi Mario'"))
+        ' The product the customer bought most (Balsamo) has since been deleted.
+        Sql("INSERT INTO StatisticheClienti (IDCliente,IDServizio,IDProdotto,IDOperatore,QTA) SELECT '" & id & "','',ID,'',2 FROM Merce WHERE Campo1='Balsamo'")
+        Sql("DELETE FROM Merce WHERE Campo1='Balsamo'")
         Clicca(s.DataGridView3, "Rossi Mario", s, "DataGridView3_CellClick")
         Assert.Equal("Prima Volta", s.TextBox3.Text)
+        Assert.Equal({"15/1/2020", "Prodotto rimosso.", "Nessuno", "Nessun Insoluto"}, {s.TextBox2.Text, s.TextBox5.Text, s.TextBox6.Text, s.TextBox7.Text})
         s.ComboBox1.SelectedItem = "Taglio"
         s.ComboBox2.SelectedItem = "Shampoo"
         Assert.Equal("3", s.TextBox13.Text)

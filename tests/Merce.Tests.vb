@@ -254,6 +254,15 @@ Public Class MerceTests
         Assert.Equal("Agri Srl", riga.Cells(1).Value)
         Assert.Equal(New Double() {10, 25, 4, 16, 6, -9}, Enumerable.Range(2, 6).Select(Function(i) CDbl(riga.Cells(i).Value)).ToArray())
         Assert.Equal("-9", f.TextBox3.Text)
+        ' A load of a supplier later removed from the list must not end up on Agri Srl's row.
+        Sql("INSERT INTO Fornitori (RagioneSociale,Cognome,Nome) VALUES ('Beta Snc','','')")
+        Carica("8002", "B1", "Seme", "1,00", "3,00", "Centrale", 5, "Beta Snc")
+        Forms.Principale.AnagraficaFornitoriToolStripMenuItem.PerformClick()
+        Forms.AnagraficaFornitori.DataGridView1.CurrentCell = Forms.AnagraficaFornitori.DataGridView1.Rows(1).Cells(1)
+        ConSi(Sub() Premi(Forms.AnagraficaFornitori.Button3), "Eliminare Beta Snc")
+        Premi(f.Button1)
+        Assert.Equal(1, f.DataGridView1.Rows.Count)
+        Assert.Equal(New Double() {10, 25, 4, 16, 6, -9}, Enumerable.Range(2, 6).Select(Function(i) CDbl(f.DataGridView1.Rows(0).Cells(i).Value)).ToArray())
     End Sub
 
     <Fact>

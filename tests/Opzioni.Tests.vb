@@ -75,6 +75,15 @@ Public Class OpzioniTests
         Riavvia()
         Assert.Equal("SI", Forms.Principale.TextOpzioneCompleanni.Text)
         Assert.Equal("NO", Forms.Principale.TextAutoSaveDB.Text)
+
+        ' A customer born yesterday brings no birthday box; one born on this day is listed in it.
+        Dim nato = Sub(d As Date, cognome As String) Sql("INSERT INTO Anagrafica (RagioneSociale,Cognome,Nome,DataNascita) VALUES ('','" & cognome & "','Mario','" & d.AddYears(-40).ToString("yyyy-MM-dd") & " 00:00:00')")
+        nato(Today.AddDays(-1), "Bianchi")
+        Riavvia()
+        Assert.DoesNotContain(Messaggi, Function(m) m.Contains("Compleanni di oggi"))
+        nato(Today, "Rossi")
+        Riavvia()
+        Assert.Contains(Messaggi, Function(m) m.Contains("Compleanni di oggi") AndAlso m.Contains("Rossi Mario") AndAlso Not m.Contains("Bianchi"))
     End Sub
 
     <Fact>

@@ -101,6 +101,12 @@ Public Class ROLTests
         Assert.Equal("14|Concime|" & Today.ToString("yyyy-MM-dd"), OnLine("SELECT concat(Qt,'|',`Desc`,'|',Data)" & filtro & " AND CodBar='8001'"))
         Assert.Equal(3, OnLine("SELECT Qt" & filtro & " AND CodBar='8002'"))
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
+        ' Rows left without a code or without a quantity are skipped, not a stop of the sync.
+        Sql("INSERT INTO Table20 (CODICE,CampoA1,CampoN1) VALUES (NULL,'senza codice',5), ('999','senza quantità',NULL)")
+        Messaggi.Clear()
+        Sincronizza()
+        Assert.Equal(2L, OnLine("SELECT count(*)" & filtro))
+        Assert.Equal(3, OnLine("SELECT Qt" & filtro & " AND CodBar='8002'"))
     End Sub
 
     <Fact>

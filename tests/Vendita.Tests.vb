@@ -207,6 +207,11 @@ Public Class VenditaTests
         Assert.Equal("-49,50", f.TextBox1.Text)
         Anteprima(f.Button7)
         Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
+        ' A period with no rows left shows a zero balance.
+        f.DateTimePicker2.Value = inizio.AddDays(-1)
+        Premi(f.Button4)
+        Assert.Equal(0, f.DataGridView1.RowCount)
+        Assert.Equal("0,00", f.TextBox1.Text)
     End Sub
 
     <Fact>
@@ -219,6 +224,9 @@ Public Class VenditaTests
         Assert.Contains(Messaggi, Function(m) m.StartsWith("Il valore della data non è corretto!"))
         Assert.Contains(Messaggi, Function(m) m.StartsWith("Operazione interrotta dall'utente."))
         Assert.Equal(0L, Sql("SELECT count(*) FROM Table07"))
+        ' The typed fields stay for the user to correct.
+        Assert.Equal("Senza data", f.TextBox3.Text)
+        Assert.Equal("10", f.TextBox5.Text)
         RispondiSi = True
         f.TextBox3.Text = "Senza data"
         f.TextBox5.Text = "10"
