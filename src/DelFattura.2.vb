@@ -498,7 +498,7 @@ Partial Public Class DelFattura
             '**************************
 
             'qui il valore dell'imponibile oggetto di fattura
-            Dim TOTALETOTFATT As Double = (TOTALE_FINALE - TotalCAT) + (CDbl(TextBox15.Text) * 1) + (CDbl(TextBox16.Text) * 1) + (CDbl(TextBox17.Text) * 1)
+            Dim TOTALETOTFATT As Double = (TOTALE_FINALE - TotalCAT) + If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1)
             TOTALETOTFATT = Math.Round(TOTALETOTFATT, 2, MidpointRounding.AwayFromZero)
             TOTALEIMPONIBILE_SENZA_IVA = FinoADueDecimali(TOTALETOTFATT.ToString)
             If UBound(Split(TOTALETOTFATT, ",")) = 1 Then

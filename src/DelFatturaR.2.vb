@@ -361,7 +361,7 @@ Partial Public Class DelFatturaR
             End If
             e.Graphics.DrawString(ImpIvaTot & TestoRiga, Font10, Brushes.Black, 90 - Int(TotFatt.ToString.Length) * 5 + a, 807)
             'Somma imponibile
-            TOTALE = ((ImpIvaTot) - (ImpTot)) + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
+            TOTALE = ((ImpIvaTot) - (ImpTot)) + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
             TOTALE = Math.Round(TOTALE, 2, MidpointRounding.AwayFromZero)
             TotFattcontributi = TOTALE.ToString.Substring(0, TOTALE.ToString.IndexOf(",") + 2)
             If UBound(Split(TOTALE, ",")) = 1 Then

@@ -415,7 +415,7 @@
             ' Multiplying the text by 1 forces numeric conversion of the expense and withholding
             ' boxes. Text that cannot be read as a number raises an error and jumps to err_int.
             ' With ST=122, Ivatot=22 and boxes 5, 0, 0 the total is 105.
-            Dim TotDocumento As Double = ST - Ivatot + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
+            Dim TotDocumento As Double = ST - Ivatot + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
             TotDocumento = Math.Round(TotDocumento, 2, MidpointRounding.AwayFromZero)
 
             StringaIvaTOT = TotDocumento.ToString.Substring(0, Math.Min(TotDocumento.ToString.Length, TotDocumento.ToString.IndexOf(",") + 3))

@@ -493,9 +493,9 @@ Partial Public Class InsFatturaR
 
 
             ' Net amount is taxable total - discounts + the three fee boxes. Multiplying the text
-            ' by 1 forces numeric conversion. An empty or non-numeric box raises an error and
-            ' jumps to L2 before the totals below are drawn.
-            ScontoT = Totale - ScontoT + TextBox15.Text * 1 + TextBox16.Text * 1 + TextBox17.Text * 1
+            ' by 1 forces numeric conversion; an empty box counts as 0. A non-numeric box raises
+            ' an error and jumps to L2 before the totals below are drawn.
+            ScontoT = Totale - ScontoT + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
             ScontoT = Math.Round(ScontoT, 2, MidpointRounding.AwayFromZero)
 
             Dim SCStr As String = ScontoT.ToString.Substring(0, (ScontoT.ToString.IndexOf(",") + 2))

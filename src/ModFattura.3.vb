@@ -483,7 +483,7 @@ Partial Public Class ModFattura
             e.Graphics.DrawString((Tot2 & Pari), font2, Brushes.Black, 90 - (Int(Imp1.ToString.Length) * 5) + rari, 807)
 
             '****** DDT *******
-            ImpDDT = (Tot2 - FIIvaTotale) + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
+            ImpDDT = (Tot2 - FIIvaTotale) + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
             ImpDDT = Math.Round(ImpDDT, 2, MidpointRounding.AwayFromZero)
             Imp2 = Microsoft.VisualBasic.Left(ImpDDT.ToString, ImpDDT.ToString.IndexOf(",") + 3)
             If UBound(Split(ImpDDT, ",")) = 1 Then

@@ -558,9 +558,9 @@ Partial Public Class ModFatturaR
             e.Graphics.DrawString(RT & Stamp3, Carattere2, System.Drawing.Brushes.Black, 90 - (Int(Str7.ToString.Length) * 5) + X, 807)
 
             Dim RT1 As Double
-            ' Multiplying by 1 turns the box text into a number; empty or non-numeric text raises
-            ' an error and ends at L2 with the page incomplete.
-            RT1 = RT - TM + (TextBox15.Text * 1) + (TextBox16.Text * 1) + (TextBox17.Text * 1)
+            ' Multiplying by 1 turns the box text into a number; an empty box counts as 0, and
+            ' non-numeric text raises an error and ends at L2 with the page incomplete.
+            RT1 = RT - TM + If(TextBox15.Text = "", 0, TextBox15.Text * 1) + If(TextBox16.Text = "", 0, TextBox16.Text * 1) + If(TextBox17.Text = "", 0, TextBox17.Text * 1)
             RT1 = Math.Round(RT1, 2, MidpointRounding.AwayFromZero)
             Str8 = RT1.ToString.Substring(0, RT1.ToString.IndexOf(",") + 2)
             If UBound(Split(RT1, ",")) = 1 Then

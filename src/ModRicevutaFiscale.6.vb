@@ -433,10 +433,9 @@ Partial Public Class ModRicevutaFiscale
                                           Brushes.Black, 90 - (Int(sImpVi1_2.ToString.Length) * 5) + Spazio, 807)
 
 
-            ' The amount net of tax, plus the three payment boxes. CDbl throws on empty or
-            ' non-numeric text, which jumps to ErrorAvviso. All three boxes must therefore hold
-            ' numbers, such as 0.
-            Dim ContaResto As Double = (TotImponibile - ImpTot) + (CDbl(TextBox15.Text) * 1) + (CDbl(TextBox16.Text) * 1) + (CDbl(TextBox17.Text) * 1)
+            ' The amount net of tax, plus the three payment boxes. An empty box counts as 0; CDbl
+            ' throws on non-numeric text, which jumps to ErrorAvviso.
+            Dim ContaResto As Double = (TotImponibile - ImpTot) + If(TextBox15.Text = "", 0, CDbl(TextBox15.Text) * 1) + If(TextBox16.Text = "", 0, CDbl(TextBox16.Text) * 1) + If(TextBox17.Text = "", 0, CDbl(TextBox17.Text) * 1)
             ContaResto = Math.Round(ContaResto, 2, MidpointRounding.AwayFromZero)
             'stampa ok...
             sIVFtotale = TagliaDueDecimali(ContaResto.ToString)
