@@ -166,6 +166,12 @@ Partial Public Class Completa_Bollettini
         TextBox4.Text = TextBox4.Text.Replace("''", "'")
     End Sub
 
+    Private Sub IntestazioneRipristinata()
+        TextBox1.Text = TextBox1.Text.Replace("''", "'")
+        TextBox2.Text = TextBox2.Text.Replace("''", "'")
+        TextBox3.Text = TextBox3.Text.Replace("''", "'")
+    End Sub
+
     Private Sub salvanuono()
 
         On Error GoTo salvanuono_Error
@@ -234,21 +240,14 @@ Partial Public Class Completa_Bollettini
         str = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Inserito il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " " & "Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text.Replace("'", "''") & "','" & Utente & "');"
         objCmd = New OleDbCommand(str, objConnection)
         DataAdapter = objCmd.ExecuteScalar()
-        TextBox1.Text = TextBox1.Text.Replace("''", "'")
-        TextBox2.Text = TextBox2.Text.Replace("''", "'")
-        TextBox3.Text = TextBox3.Text.Replace("''", "'")
-        intestEscaped = False
+        IntestazioneRipristinata()
 
         MsgBox("Il Contatto è stato inserito.")
         Exit Sub
 
 salvanuono_Error:
         If Escapati Then ApiciRipristinati()
-        If intestEscaped Then
-            TextBox1.Text = TextBox1.Text.Replace("''", "'")
-            TextBox2.Text = TextBox2.Text.Replace("''", "'")
-            TextBox3.Text = TextBox3.Text.Replace("''", "'")
-        End If
+        If intestEscaped Then IntestazioneRipristinata()
         MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
         System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & System.Environment.NewLine)
 
@@ -338,21 +337,14 @@ salvanuono_Error:
         str = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Duplicato il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " " & "Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text.Replace("'", "''") & "','" & Utente & "');"
         objCmd = New OleDbCommand(str, objConnection)
         DataAdapter = objCmd.ExecuteScalar()
-        TextBox1.Text = TextBox1.Text.Replace("''", "'")
-        TextBox2.Text = TextBox2.Text.Replace("''", "'")
-        TextBox3.Text = TextBox3.Text.Replace("''", "'")
-        intestEscaped = False
+        IntestazioneRipristinata()
 
         MsgBox("Il contatto è stato duplicato.")
         Exit Sub
 
 salvanuono_Error:
         If Escapati Then ApiciRipristinati()
-        If intestEscaped Then
-            TextBox1.Text = TextBox1.Text.Replace("''", "'")
-            TextBox2.Text = TextBox2.Text.Replace("''", "'")
-            TextBox3.Text = TextBox3.Text.Replace("''", "'")
-        End If
+        If intestEscaped Then IntestazioneRipristinata()
         MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
         System.IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & System.Environment.NewLine)
 

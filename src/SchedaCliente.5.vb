@@ -183,6 +183,12 @@ Partial Public Class SchedaCliente
         TextBox4.Text = TextBox4.Text.Replace("''", "'")
     End Sub
 
+    Private Sub IntestazioneRipristinata()
+        TextBox1.Text = TextBox1.Text.Replace("''", "'")
+        TextBox2.Text = TextBox2.Text.Replace("''", "'")
+        TextBox3.Text = TextBox3.Text.Replace("''", "'")
+    End Sub
+
     Private Sub salvanuono()
         On Error GoTo trappola
         Dim stringasql As String
@@ -251,20 +257,13 @@ Partial Public Class SchedaCliente
 
         Dim cmd1 As OleDbDataAdapter
         cmd1 = New OleDbCommand(stringasql, objConnection).ExecuteScalar()
-        TextBox1.Text = TextBox1.Text.Replace("''", "'")
-        TextBox2.Text = TextBox2.Text.Replace("''", "'")
-        TextBox3.Text = TextBox3.Text.Replace("''", "'")
-        intestEscaped = False
+        IntestazioneRipristinata()
         MsgBox("Il Contatto è stato inserito.")
 
         Exit Sub
 trappola:
         If Escapati Then ApiciRipristinati()
-        If intestEscaped Then
-            TextBox1.Text = TextBox1.Text.Replace("''", "'")
-            TextBox2.Text = TextBox2.Text.Replace("''", "'")
-            TextBox3.Text = TextBox3.Text.Replace("''", "'")
-        End If
+        If intestEscaped Then IntestazioneRipristinata()
         If Err.Number <> 0 Then
 
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
@@ -365,20 +364,13 @@ trappola:
         Dim cmd1 As OleDbDataAdapter
         cmd1 = New OleDbCommand(stringasql, objConnection).ExecuteScalar()
 
-        TextBox1.Text = TextBox1.Text.Replace("''", "'")
-        TextBox2.Text = TextBox2.Text.Replace("''", "'")
-        TextBox3.Text = TextBox3.Text.Replace("''", "'")
-        intestEscaped = False
+        IntestazioneRipristinata()
 
         MsgBox("Il contatto è stato duplicato.")
         Exit Sub
 trappola:
         If Escapati Then ApiciRipristinati()
-        If intestEscaped Then
-            TextBox1.Text = TextBox1.Text.Replace("''", "'")
-            TextBox2.Text = TextBox2.Text.Replace("''", "'")
-            TextBox3.Text = TextBox3.Text.Replace("''", "'")
-        End If
+        If intestEscaped Then IntestazioneRipristinata()
 
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbNewLine & "Contattare il Fornitore del Software per segnalare l'errore.")
