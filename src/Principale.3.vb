@@ -208,7 +208,6 @@ L0:
                 objReader.Read()
                 Dim Prima As String
                 Prima = objReader(0)
-                objReader.Close()
                 ' The String is converted implicitly, so "12" becomes 12.
                 VaggDB = Prima
             End Using

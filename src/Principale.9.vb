@@ -586,7 +586,6 @@ Partial Public Class Principale
         con = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text & ";Persist Security Info=False")
         Dim oggi As Date = Date.Now.Date
         Dim DataQ As Date
-        Dim ValorereData As Date
 
         Dim DataM As Integer
         Dim DataG As Integer
@@ -624,15 +623,9 @@ Partial Public Class Principale
                 ' changes what is read. A record with a null date is skipped.
                 If IsDBNull(oleDbDataReader100(5)) Then Continue For
                 DataQ = CType(oleDbDataReader100(5), Date)
-                ' Month and day are compared as stored, whether or not the month/day/year text
-                ' parses under the current culture.
-                If Date.TryParse(DataQ.Month.ToString & "/" & DataQ.Day.ToString & "/" & DataQ.Year.ToString, ValorereData) Then
-                    DataM = DataQ.Month
-                    DataG = DataQ.Day
-                Else
-                    DataM = DataQ.Month
-                    DataG = DataQ.Day
-                End If
+                ' Month and day are compared as stored.
+                DataM = DataQ.Month
+                DataG = DataQ.Day
 
                 If oggi.Month = DataM And oggi.Day = DataG Then
                     If oleDbDataReader100(1).ToString.TrimEnd(" ").Length > 0 Then
