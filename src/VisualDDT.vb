@@ -43,7 +43,7 @@ Public Class VisualDDT
 
     ''' <summary>
     ''' Lists the DDTs of the year chosen in ComboBox10 with their customer and total; Public,
-    ''' because NumerazioniDateContabilit_ refreshes it after changing numbers or dates.
+    ''' because NumerazioniDateContabilità refreshes it after changing numbers or dates.
     ''' </summary>
     Public Sub riempiGRIGLIAfatture()
         On Error GoTo L0
