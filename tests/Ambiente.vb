@@ -82,7 +82,7 @@ Friend Module Ambiente
         Forms.Principale = Nothing
     End Sub
 
-    Private Const Campi As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+    Public Const Campi As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
 
     ' The text of a message box: its caption and message.
     Public Function TestoDi(ByVal f As Form) As String

@@ -1,10 +1,7 @@
 Imports System.IO
-Imports System.Reflection
 
 ' The main window's administration jobs, each started from its menu as a user does.
 Public Class AmministrazioneTests
-
-    Private Const Campi As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
 
     Private Shared Sub Clicca(ByVal voce As ToolStripItem)
         voce.PerformClick()

@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ' What the customer tests share: the registry opened from the menu, customers added through it,
 ' its list searched and clicked, buttons pressed on the tab that holds them.
@@ -580,7 +579,7 @@ Friend Module Dialoghi
                 f.DialogResult = If(RisposteNo.Any(Function(r) testo.Contains(r)), DialogResult.No, DialogResult.Yes)
             ElseIf TypeOf f Is PrintPreviewDialog Then
                 ' The preview is closed once it has drawn its pages (Mono keeps them in page_infos).
-                Dim pagine = GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(CType(f, PrintPreviewDialog).PrintPreviewControl)
+                Dim pagine = GetType(PrintPreviewControl).GetField("page_infos", Campi).GetValue(CType(f, PrintPreviewDialog).PrintPreviewControl)
                 Attese += 1
                 If pagine IsNot Nothing OrElse Attese > 300 Then
                     Attese = 0
