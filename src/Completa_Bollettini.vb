@@ -327,8 +327,7 @@ errore:
             MsgBox("Generazione bollettini in corso su un'altra postazione!", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
-        Dim tmpReply As OleDbDataAdapter
-        tmpReply = New OleDbCommand("UPDATE TORVALIOPermessi SET Stato1='Occupato' WHERE Descrizione='GeneraBollettini'", objConnection).ExecuteScalar
+        Call New OleDbCommand("UPDATE TORVALIOPermessi SET Stato1='Occupato' WHERE Descrizione='GeneraBollettini'", objConnection).ExecuteScalar()
         Dim Anno As Integer = CInt(NumericUpDown1.Value)
         objCmd = New OleDbCommand("SELECT count(*) FROM ServiziCliente WHERE IDCliente=? AND Anno=? AND IDBollettino=0", objConnection)
         objCmd.Parameters.AddWithValue("?", ID)
@@ -367,7 +366,7 @@ errore:
             If RadioButton5.Checked = True Then ModPag = "Contanti"
             If RadioButton6.Checked = True Then ModPag = "Assegni"
             If RadioButton7.Checked = True Then ModPag = "Posta"
-            tmpReply = New OleDbCommand("UPDATE Anagrafica SET Attivo='SI' WHERE ID=" & ID, objConnection).ExecuteScalar
+            Call New OleDbCommand("UPDATE Anagrafica SET Attivo='SI' WHERE ID=" & ID, objConnection).ExecuteScalar()
             objCmd = New OleDbCommand("INSERT INTO Bollettini (CODBAR,Generato,DataGen,DataScad,Stampato,Spedito,Pagato,Anno,IDCliente,IDAgente,NomeAgente,Versato,Prefisso,IBAN,ModPag,DataPag) VALUES (?,'SI',?,?,'NO','NO',?,?,?,?,?,'NO',?,?,?,?)", objConnection)
             objCmd.Parameters.AddWithValue("?", CodBar)
             objCmd.Parameters.Add("?", OleDbType.Date).Value = Date.Today
@@ -390,7 +389,7 @@ errore:
                 objCmd.Parameters.AddWithValue("?", "")
                 objCmd.Parameters.AddWithValue("?", DBNull.Value)
             End If
-            tmpReply = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
             objReader = New OleDbCommand("SELECT MAX(ID) FROM Bollettini", objConnection).ExecuteReader()
             objReader.Read()
             Dim IDBollettino As Integer = objReader.Item(0)
@@ -409,7 +408,7 @@ errore:
                 Dim objCmd2 As New OleDbCommand("UPDATE ServiziCliente SET IDBollettino=? WHERE ID=?", objConnection)
                 objCmd2.Parameters.AddWithValue("?", IDBollettino)
                 objCmd2.Parameters.AddWithValue("?", objReader.Item(0))
-                tmpReply = objCmd2.ExecuteScalar
+                objCmd2.ExecuteScalar()
                 objCmd2 = New OleDbCommand("INSERT INTO ContenutoBollettini (IDBollettino,IDServizio,Codice,Descrizione,Prezzo,NomeServizio) VALUES (?,?,?,?,?,?)", objConnection)
                 objCmd2.Parameters.AddWithValue("?", IDBollettino)
                 objCmd2.Parameters.AddWithValue("?", objReader.Item(0))
@@ -417,7 +416,7 @@ errore:
                 objCmd2.Parameters.AddWithValue("?", objReader.Item(1).ToString)
                 objCmd2.Parameters.AddWithValue("?", Val(objReader.Item(3)))
                 objCmd2.Parameters.AddWithValue("?", objReader.Item(1).ToString)
-                tmpReply = objCmd2.ExecuteScalar
+                objCmd2.ExecuteScalar()
                 If IsNumeric(objReader.Item(3)) Then Importo += CDbl(objReader.Item(3))
                 Contenuto &= " - " & CodiceServizio
             Next
@@ -431,7 +430,7 @@ errore:
             objCmd.Parameters.AddWithValue("?", Importo)
             objCmd.Parameters.AddWithValue("?", GestBollettini.NumeroInLettere(ImportoString))
             objCmd.Parameters.AddWithValue("?", IDBollettino)
-            tmpReply = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
             ' Payer as AssegnaCliente writes it: "Company (Cognome Nome)", tax code for a private
             ' customer ("P"), VAT number for a firm.
             Dim Eseguito As String
@@ -453,14 +452,14 @@ errore:
             objCmd.Parameters.AddWithValue("?", Cliente(3) & " " & Cliente(4))
             objCmd.Parameters.AddWithValue("?", Cliente(7))
             objCmd.Parameters.AddWithValue("?", Cliente(8) & " (" & Cliente(9) & ")")
-            tmpReply = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
             objCmd = New OleDbCommand("INSERT INTO IntestazioneBollettini (Intestato,CC,IDBollettino) VALUES (?,?,?)", objConnection)
             objCmd.Parameters.AddWithValue("?", Intestato)
             objCmd.Parameters.AddWithValue("?", CC)
             objCmd.Parameters.AddWithValue("?", IDBollettino)
-            tmpReply = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
         End If
-        tmpReply = New OleDbCommand("UPDATE TORVALIOPermessi SET Stato1='Free' WHERE Descrizione='GeneraBollettini'", objConnection).ExecuteScalar
+        Call New OleDbCommand("UPDATE TORVALIOPermessi SET Stato1='Free' WHERE Descrizione='GeneraBollettini'", objConnection).ExecuteScalar()
         riempiserviziCliente()
         riempibollettini()
     End Sub

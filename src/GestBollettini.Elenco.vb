@@ -85,7 +85,7 @@ Partial Public Class GestBollettini
         Dim cmd1 As New OleDb.OleDbCommand("UPDATE TORVALIOPermessi SET Stato1=? WHERE Descrizione=?", objConnection)
         cmd1.Parameters.AddWithValue("?", "Occupato")
         cmd1.Parameters.AddWithValue("?", "GeneraBollettini")
-        Dim tmpReply = CType(cmd1.ExecuteScalar(), OleDb.OleDbDataAdapter)
+        cmd1.ExecuteScalar()
         Return True
     End Function
 
@@ -138,7 +138,7 @@ Partial Public Class GestBollettini
         Else
             cmd.Parameters.AddWithValue("?", "NO")
         End If
-        Dim tmpReply = CType(cmd.ExecuteScalar(), OleDb.OleDbDataAdapter)
+        cmd.ExecuteScalar()
     End Sub
 
     '----------------------------------------------------------------------Elenco bollettini-------------------------------------------
@@ -362,7 +362,7 @@ Partial Public Class GestBollettini
                 End If
             Next
             cmd.Parameters.AddWithValue("?", IDBoll)
-            Dim tmpReply = CType(cmd.ExecuteScalar(), OleDb.OleDbDataAdapter)
+            cmd.ExecuteScalar()
         Next
         riempilistabollettini()
     End Sub
@@ -412,10 +412,10 @@ Partial Public Class GestBollettini
         If MsgBox("Eliminare il bollettino " & Codice & "?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Dim cmd As New OleDb.OleDbCommand("DELETE FROM Bollettini WHERE ID=?", objConnection)
             cmd.Parameters.AddWithValue("?", IDBoll)
-            Dim tmpReply = CType(cmd.ExecuteScalar(), OleDb.OleDbDataAdapter)
+            cmd.ExecuteScalar()
             Dim cmd1 As New OleDb.OleDbCommand("UPDATE ServiziCliente SET IDBollettino=0 WHERE IDBollettino=?", objConnection)
             cmd1.Parameters.AddWithValue("?", IDBoll)
-            tmpReply = CType(cmd1.ExecuteScalar(), OleDb.OleDbDataAdapter)
+            cmd1.ExecuteScalar()
             riempilistabollettini()
         End If
     End Sub

@@ -110,7 +110,7 @@ Partial Public Class GestBollettini
                 SQL = "UPDATE Anagrafica SET Attivo='SI' WHERE ID=" & IDClienteTemp
                 ' The result is discarded. For an UPDATE or INSERT, ExecuteScalar returns Nothing,
                 ' so the cast yields Nothing.
-                Dim tmpReply = CType(New OleDbCommand(SQL, objConnectionT1).ExecuteScalar(), OleDbDataAdapter)
+                Call New OleDbCommand(SQL, objConnectionT1).ExecuteScalar()
                 If objConnectionT1.State = ConnectionState.Closed Then objConnectionT1.Open()
                 ' With CheckBox22 checked, every unbilled service of the year goes on the slip,
                 ' not only the selected one. The client list itself is still filtered by servizio.
@@ -151,7 +151,7 @@ Partial Public Class GestBollettini
                                               & "'NO','" & PRefTemp & "'," _
                                               & "'" & TextBox28.Text.Replace("'", "''") & "'" _
                                               & ")"
-                    tmpReply = CType(New OleDbCommand(SQL, objConnectionT1).ExecuteScalar(), OleDbDataAdapter)
+                    Call New OleDbCommand(SQL, objConnectionT1).ExecuteScalar()
                     ' The new slip's ID is taken as the highest ID. This holds only if nothing
                     ' else inserts into Bollettini between these two statements.
                     SQL = "SELECT MAX(ID) FROM Bollettini"
@@ -182,7 +182,7 @@ Partial Public Class GestBollettini
                             ' Setting IDBollettino takes the service out of the IDBollettino=0
                             ' set, so a later run will not bill it again.
                             SQL = "UPDATE ServiziCliente SET IDBollettino=" & ultimoCODBAR & " WHERE ID=" & objReader5.Item(0)
-                            Dim tmpReply2 = CType(New OleDbCommand(SQL, objConnectionT1).ExecuteScalar(), OleDbDataAdapter)
+                            Call New OleDbCommand(SQL, objConnectionT1).ExecuteScalar()
 
                             If objConnectionT1.State = ConnectionState.Closed Then objConnectionT1.Open()
                             sistemabollettinoMultiAGGIUNGI(objReader5.Item(0), objReader5.Item(1), objReader5.Item(4), objReader5.Item(3), ultimoCODBAR, objReader5.Item(5), IDClienteTemp)
@@ -191,10 +191,10 @@ Partial Public Class GestBollettini
                         Catch ex As Exception
                             If objConnectionT1.State = ConnectionState.Closed Then objConnectionT1.Open()
                             SQL = "UPDATE ServiziCliente SET IDBollettino=0 WHERE ID=" & objReader5.Item(0)
-                            Dim tmpReply3 = CType(New OleDbCommand(SQL, objConnectionT1).ExecuteScalar(), OleDbDataAdapter)
+                            Call New OleDbCommand(SQL, objConnectionT1).ExecuteScalar()
                             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
                             SQL = "DELETE FROM ContenutoBollettini WHERE IDBollettino=" & ultimoCODBAR & " AND IDServizio=" & objReader5.Item(0)
-                            tmpReply3 = CType(New OleDbCommand(SQL, objConnection).ExecuteScalar(), OleDbDataAdapter)
+                            Call New OleDbCommand(SQL, objConnection).ExecuteScalar()
                             TextBolErr &= "Servizio ID:" & objReader5.Item(0) & " non inserito nel bollettino per Cliente ID:" & IDClienteTemp & " (" & ex.Message & ")" & vbCrLf
                         End Try
                     Next
@@ -216,7 +216,7 @@ Partial Public Class GestBollettini
                     Else
                         If objConnectionT1.State = ConnectionState.Closed Then objConnectionT1.Open()
                         SQL = "DELETE FROM Bollettini WHERE ID=" & ultimoCODBAR
-                        tmpReply = CType(New OleDbCommand(SQL, objConnectionT1).ExecuteScalar(), OleDbDataAdapter)
+                        Call New OleDbCommand(SQL, objConnectionT1).ExecuteScalar()
                         TextBolErr &= "Bollettino non generato per Cliente ID:" & IDClienteTemp & vbCrLf
                     End If
                 Else
@@ -266,7 +266,7 @@ Partial Public Class GestBollettini
                                               & "'" & CC.Replace("'", "''") & "'," _
                                               & "" & IDBollettino & ")"
         Dim objcmd2 As New OleDbCommand(SQL, objConnection)
-        Dim tmpReply = CType(objcmd2.ExecuteScalar(), OleDbDataAdapter)
+        objcmd2.ExecuteScalar()
         objcmd2.Dispose()
     End Sub
 
@@ -300,7 +300,7 @@ Partial Public Class GestBollettini
                                               & "'" & cap.Replace("'", "''") & "'," _
                                               & "'" & località.Replace("'", "''") & " (" & Prov.Replace("'", "''") & ")'" _
                                               & ")"
-        Dim tmpReply = CType(New OleDbCommand(SQL, objConnection).ExecuteScalar(), OleDbDataAdapter)
+        Call New OleDbCommand(SQL, objConnection).ExecuteScalar()
     End Sub
 
     Private Sub sistemabollettinoMultiAGGIUNGI(ByVal IDServizio As Integer, ByVal DescrizioneServizio As String, ByVal CodiceServizio As String, ByVal PrezzoServizio As Double, ByVal IDBollettino As Integer, ByVal Anno As Integer, ByVal IDCLITemp As Integer)
@@ -330,7 +330,7 @@ Partial Public Class GestBollettini
         End If
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim SQL As Object = "UPDATE Bollettini SET Contenuto='" & ContenutoTemp & "',Importo='" & Importo & "',CifraLettere='" & NumeroLettere & "' WHERE ID=" & IDBollettino
-        Dim tmpReply = CType(New OleDbCommand(SQL, objConnection).ExecuteScalar(), OleDbDataAdapter)
+        Call New OleDbCommand(SQL, objConnection).ExecuteScalar()
     End Sub
 
     ''' <summary>
@@ -416,7 +416,7 @@ Partial Public Class GestBollettini
         Else
             SQL = "INSERT INTO ContenutoBollettini (IDBollettino,IDServizio,Codice,Descrizione,Prezzo,NomeServizio) VALUES (" & IDBollettino & "," & IDServizio & ",'','" & DescrizioneStringa & "','" & PrezzoStringa & "','" & DescrizioneStringa & "')"
         End If
-        Dim tmpReply = CType(New OleDbCommand(SQL, objConnection).ExecuteScalar(), OleDbDataAdapter)
+        Call New OleDbCommand(SQL, objConnection).ExecuteScalar()
 
     End Sub
     ''' <summary>

@@ -65,7 +65,7 @@ Partial Public Class GestBollettini
         Try
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Dim SQL As Object = "UPDATE TORVALIOPermessi SET Stato1='Free' WHERE Descrizione='GeneraBollettini'"
-            Dim tmpReply = CType(New OleDbCommand(SQL, objConnection).ExecuteScalar(), OleDbDataAdapter)
+            Call New OleDbCommand(SQL, objConnection).ExecuteScalar()
         Catch ex As Exception
 
         End Try
@@ -86,7 +86,7 @@ Partial Public Class GestBollettini
             Dim cmd1 As New OleDbCommand("INSERT INTO TORVALIOPermessi (Descrizione,Stato1) VALUES (?,?)", objConnection)
             cmd1.Parameters.AddWithValue("?", "GeneraBollettini")
             cmd1.Parameters.AddWithValue("?", "Free")
-            Dim tmpReply = CType(cmd1.ExecuteScalar(), OleDbDataAdapter)
+            cmd1.ExecuteScalar()
         End If
     End Sub
 

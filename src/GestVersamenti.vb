@@ -83,7 +83,7 @@
             For i As Integer = 0 To DataGridView1.RowCount - 1
                 Dim cmd As New OleDb.OleDbCommand("UPDATE Bollettini SET Versato='SI' WHERE ID=?", objConnection)
                 cmd.Parameters.AddWithValue("?", DataGridView1.Item(0, i).Value)
-                Dim tmpReply = CType(cmd.ExecuteScalar(), OleDb.OleDbDataAdapter)
+                cmd.ExecuteScalar()
             Next
             riempilista()
         End If

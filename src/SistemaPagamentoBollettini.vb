@@ -119,7 +119,7 @@
         cmd.Parameters.AddWithValue("?", ComboBox2.Text)
         cmd.Parameters.Add("?", OleDb.OleDbType.Date).Value = DateTimePicker1.Value.Date
         cmd.Parameters.AddWithValue("?", IDBoll)
-        Dim tmpReply = CType(cmd.ExecuteScalar(), OleDb.OleDbDataAdapter)
+        cmd.ExecuteScalar()
         Label5.Text = "Pagato il bollettino " & Codice & " (" & ComboBox2.Text & ")."
         If UltimaRicerca = 1 And ComboBox1.SelectedIndex >= 0 Then
             riempilista("IDCliente=?", CLIENTI(ComboBox1.SelectedIndex))
