@@ -266,23 +266,23 @@ error_handler:
                 DataGridView1.Rows(k).Cells(4).Value = System.Math.Round(imp2, 2, MidpointRounding.AwayFromZero) 'qui imp unit
                 imp2 = rd2(4) * rd2(9)
                 DataGridView1.Rows(k).Cells(5).Value = System.Math.Round(imp2, 2, MidpointRounding.AwayFromZero) 'qui imp tot
-                If CType(rd2(6), Object) = 0 Then
+                If rd2(6) = 0 Then
                     DataGridView1.Rows(k).Cells(6).Value = "0" 'qui ali
                     aliquota = 0
                 Else
-                    DataGridView1.Rows(k).Cells(6).Value = CType(rd2(6), Object) * 100
+                    DataGridView1.Rows(k).Cells(6).Value = rd2(6) * 100
                     aliquota = CDbl(rd2(6))
                 End If
 
                 DataGridView1.Rows(k).Cells(7).Value = rd2(7)
-                imp2 = (CType(rd2(4), Object) * CType(rd2(5), Object)) - CType(rd2(7), Object) + ((CType(rd2(4), Object) * CType(rd2(5), Object)) - CType(rd2(7), Object)) * CType(rd2(6), Object)
+                imp2 = (rd2(4) * rd2(5)) - rd2(7) + ((rd2(4) * rd2(5)) - rd2(7)) * rd2(6)
 
                 ' Any column 7 value other than zero, also one between 0 and 1 such as 0,50, takes
                 ' this branch.
                 If DataGridView1.Rows(k).Cells(7).Value <> 0 Then
                     Dim qameno As Double = imp1
-                    Dim ritenuta As Double = CType(DataGridView1.Rows(k).Cells(7).Value, Object)
-                    Dim qta As Double = CType(DataGridView1.Rows(k).Cells(1).Value, Object)
+                    Dim ritenuta As Double = DataGridView1.Rows(k).Cells(7).Value
+                    Dim qta As Double = DataGridView1.Rows(k).Cells(1).Value
                     ' Assigning to Integer rounds the rate to a whole percentage, so 0,22 becomes
                     ' 22.
                     Dim Ali As Integer = (aliquota * 100)
@@ -302,7 +302,7 @@ error_handler:
                     ' Without a withholding, the gross unit price is rounded to two decimals
                     ' before it is multiplied by the quantity, and the product is not rounded
                     ' again. Example: 10,05 at 22% → 12,261 rounds to 12,26, × 3 = 36,78.
-                    DataGridView1.Rows(k).Cells(8).Value = (System.Math.Round(imp1 + (imp1 * (Ali / 100)) - DataGridView1.Rows(k).Cells(7).Value, 2, MidpointRounding.AwayFromZero)) * CType(DataGridView1.Rows(k).Cells(1).Value, Object) 'qui imp a pagare
+                    DataGridView1.Rows(k).Cells(8).Value = (System.Math.Round(imp1 + (imp1 * (Ali / 100)) - DataGridView1.Rows(k).Cells(7).Value, 2, MidpointRounding.AwayFromZero)) * DataGridView1.Rows(k).Cells(1).Value 'qui imp a pagare
                 End If
 
 
@@ -327,16 +327,16 @@ error_handler:
                 ' From the second line on, these cells hold strings such as "63,00" written by
                 ' sistemadecimaliLOAD; the late-bound + converts them back to numbers with the
                 ' current culture before adding.
-                DataGridView2.Rows(z).Cells(0).Value = (CType(DataGridView2.Rows(z).Cells(0).Value, Object) + CType(DataGridView1.Rows(k).Cells(5).Value, Object)) * 1
+                DataGridView2.Rows(z).Cells(0).Value = (DataGridView2.Rows(z).Cells(0).Value + DataGridView1.Rows(k).Cells(5).Value) * 1
                 ' Cell 2 of a rate row sums column 7 and cell 3 sums column 8 of that rate's
                 ' lines.
-                DataGridView2.Rows(z).Cells(2).Value = CType(DataGridView2.Rows(z).Cells(2).Value, Object) + (CType(DataGridView1.Rows(k).Cells(7).Value, Object)) * 1
-                DataGridView2.Rows(z).Cells(3).Value = (CType(DataGridView2.Rows(z).Cells(3).Value, Object) + CType(DataGridView1.Rows(k).Cells(8).Value, Object)) * 1
+                DataGridView2.Rows(z).Cells(2).Value = DataGridView2.Rows(z).Cells(2).Value + DataGridView1.Rows(k).Cells(7).Value * 1
+                DataGridView2.Rows(z).Cells(3).Value = (DataGridView2.Rows(z).Cells(3).Value + DataGridView1.Rows(k).Cells(8).Value) * 1
                 'cella griglia 3 imponibile
-                DataGridView3.Rows(0).Cells(0).Value = CType(DataGridView3.Rows(0).Cells(0).Value, Object) + CType(DataGridView1.Rows(k).Cells(7).Value, Object) * 1  ' spese che non gestiamo
+                DataGridView3.Rows(0).Cells(0).Value = DataGridView3.Rows(0).Cells(0).Value + DataGridView1.Rows(k).Cells(7).Value * 1  ' spese che non gestiamo
                 ' DataGridView3 sums column 7 in cell 0 and the amounts due in cell 1, across all
                 ' rates.
-                DataGridView3.Rows(0).Cells(1).Value = CType(DataGridView3.Rows(0).Cells(1).Value, Object) + CType(DataGridView1.Rows(k).Cells(8).Value, Object) * 1
+                DataGridView3.Rows(0).Cells(1).Value = DataGridView3.Rows(0).Cells(1).Value + DataGridView1.Rows(k).Cells(8).Value * 1
 
                 sistemadecimaliLOAD(k)
             Next
