@@ -146,7 +146,7 @@ ErrorHandler:
             MsgBox("Fattura Registrata")
             ResetALL()
         Else
-            MsgBox("Dati insufficienti per registrare la Fattura!!!", 16)
+            MsgBox("Dati insufficienti per registrare la Fattura!!!", MsgBoxStyle.Critical)
         End If
     End Sub
     Private Sub ResetALL()
@@ -362,7 +362,7 @@ ErrorHandler:
 
         Else
             If PideCL = 0 Then
-                MsgBox("I Dati del Fornitore sono stati rimossi dal DataBase!" & vbCr & "La fattura sarà registrata con i dati visualizzati.", 48)
+                MsgBox("I Dati del Fornitore sono stati rimossi dal DataBase!" & vbCr & "La fattura sarà registrata con i dati visualizzati.", MsgBoxStyle.Exclamation)
 
             End If
             ComboBox4.Text = ComboBox4.Text.Replace("'", "''")

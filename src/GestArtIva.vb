@@ -111,7 +111,7 @@ errorHandler:
         On Error GoTo errorHandler
 
         ' Style 4 is Yes/No; only Yes deletes.
-        If MsgBox("Eliminare " & TextBox1.Text & " : " & TextBox4.Text & " ?", 4) = MsgBoxResult.Yes Then
+        If MsgBox("Eliminare " & TextBox1.Text & " : " & TextBox4.Text & " ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
             If objConnection.State = 0 Then
                 objConnection.Open()

@@ -580,7 +580,7 @@ Errore1:
             numeroddt()
             Button6.Enabled = False
         Else
-            MsgBox("Dati insufficienti per emettere il DDT!!!", 16)
+            MsgBox("Dati insufficienti per emettere il DDT!!!", MsgBoxStyle.Critical)
         End If
     End Sub
 

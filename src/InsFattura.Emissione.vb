@@ -248,7 +248,7 @@ Fine:
             cancellafattura()
             numerofattura()
         Else
-            MsgBox("Dati insufficienti per emettere la Fattura!!!", 16)
+            MsgBox("Dati insufficienti per emettere la Fattura!!!", MsgBoxStyle.Critical)
         End If
     End Sub
 

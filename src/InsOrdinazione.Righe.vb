@@ -555,7 +555,7 @@ loaderror:
             cancellafattura()
             numeroordinazione()
         Else
-            MsgBox("Dati insufficienti per emettere l'Ordinazione!!!", 16)
+            MsgBox("Dati insufficienti per emettere l'Ordinazione!!!", MsgBoxStyle.Critical)
         End If
     End Sub
 

@@ -526,7 +526,7 @@ Fine:
             cancellafattura()
             numeroricevuta()
         Else
-            MsgBox("Dati insufficienti per emettere la Ricevuta Fiscale!!!", 16)
+            MsgBox("Dati insufficienti per emettere la Ricevuta Fiscale!!!", MsgBoxStyle.Critical)
         End If
     End Sub
 
