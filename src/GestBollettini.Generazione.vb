@@ -312,7 +312,7 @@ Partial Public Class GestBollettini
         ' The total is recomputed from every content row after each service is added. After the
         ' last service it covers the whole slip.
         Importo = CalcolaImporto(IDBollettino)
-        ImportoString = CentesimiOK(Importo.ToString).ToString.Replace(",", "")
+        ImportoString = CentesimiOK(Importo.ToString).Replace(",", "")
         ' Left-pads to exactly 10 characters, so a 5-character string gets 5 zeros.
         If ImportoString.Length < 10 Then
             For x = 0 To (9 - ImportoString.Length)

@@ -67,10 +67,10 @@ Partial Public Class InsFattura
 
             ' Shows VAT number and fiscal code when both are filled, otherwise whichever is
             ' filled. If both are blank, "Piva " is printed alone.
-            If reader(7).ToString.ToString.TrimEnd(" ") <> "" And reader(8).ToString.ToString.TrimEnd(" ") <> "" Then
+            If reader(7).ToString.TrimEnd(" ") <> "" And reader(8).ToString.TrimEnd(" ") <> "" Then
                 riga1 = "Piva " & reader(7).ToString & " - CF " & reader(8).ToString
             Else
-                If reader(8).ToString.ToString.TrimEnd(" ") = "" Then
+                If reader(8).ToString.TrimEnd(" ") = "" Then
                     riga1 = "Piva " & reader(7).ToString
                 Else
                     riga1 = "CF " & reader(8).ToString
@@ -94,10 +94,10 @@ Partial Public Class InsFattura
             riga1 = "CAP " & reader(4).ToString & " - " & reader(5).ToString & " - " & reader(6).ToString
             e.Graphics.DrawString(riga1, font2, System.Drawing.Brushes.Black, 40, 70)
 
-            If reader(7).ToString.ToString.TrimEnd(" ") <> "" And reader(8).ToString.ToString.TrimEnd(" ") <> "" Then
+            If reader(7).ToString.TrimEnd(" ") <> "" And reader(8).ToString.TrimEnd(" ") <> "" Then
                 riga1 = "Piva " & reader(7).ToString & " - CF " & reader(8).ToString
             Else
-                If reader(8).ToString.ToString.TrimEnd(" ") = "" Then
+                If reader(8).ToString.TrimEnd(" ") = "" Then
                     riga1 = "Piva " & reader(7).ToString
                 Else
                     riga1 = "CF " & reader(8).ToString

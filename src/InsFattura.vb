@@ -62,9 +62,9 @@ Partial Public Class InsFattura
             e.Graphics.DrawString(NomeCaption, prFont7, Brushes.Black, 40, 131)
             ' VAT number and tax code are both shown when both are non-blank. If the tax code is
             ' blank, only "Piva" is shown; otherwise only "CF".
-            If SqlRead8(7).ToString.ToString.TrimEnd(" ") <> "" And SqlRead8(8).ToString.ToString.TrimEnd(" ") <> "" Then
+            If SqlRead8(7).ToString.TrimEnd(" ") <> "" And SqlRead8(8).ToString.TrimEnd(" ") <> "" Then
                 NomeCaption = "Piva " & SqlRead8(7).ToString & " - CF " & SqlRead8(8).ToString
-            ElseIf SqlRead8(8).ToString.ToString.TrimEnd(" ") = "" Then
+            ElseIf SqlRead8(8).ToString.TrimEnd(" ") = "" Then
                 NomeCaption = "Piva " & SqlRead8(7).ToString
             Else
                 NomeCaption = "CF " & SqlRead8(8).ToString
@@ -82,9 +82,9 @@ Partial Public Class InsFattura
             e.Graphics.DrawString(NomeCaption, prFontN, Brushes.Black, 40, 45)
             NomeCaption = "CAP " & SqlRead8(4).ToString & " - " & SqlRead8(5).ToString & " - " & SqlRead8(6).ToString
             e.Graphics.DrawString(NomeCaption, prFontN, Brushes.Black, 40, 70)
-            If SqlRead8(7).ToString.ToString.TrimEnd(" ") <> "" And SqlRead8(8).ToString.ToString.TrimEnd(" ") <> "" Then
+            If SqlRead8(7).ToString.TrimEnd(" ") <> "" And SqlRead8(8).ToString.TrimEnd(" ") <> "" Then
                 NomeCaption = "Piva " & SqlRead8(7).ToString & " - CF " & SqlRead8(8).ToString
-            ElseIf SqlRead8(8).ToString.ToString.TrimEnd(" ") = "" Then
+            ElseIf SqlRead8(8).ToString.TrimEnd(" ") = "" Then
                 NomeCaption = "Piva " & SqlRead8(7).ToString
             Else
                 NomeCaption = "CF " & SqlRead8(8).ToString

@@ -467,7 +467,7 @@ Partial Public Class InsRicevutaFiscale
             e.Graphics.DrawString(vTOTtutto & DecimalPlace, newFont1, System.Drawing.Brushes.Black, 700 - Int(vTOTtutto.ToString.Length * 5) + NumSpaces, 840)
             ' The three charges are printed as typed, padded to two decimals the same way as the
             ' totals.
-            If UBound(Split(CStr(TextBox15.Text), ",")) = 1 Then
+            If UBound(Split(TextBox15.Text, ",")) = 1 Then
                 If TextBox15.Text.LastIndexOf(",") = TextBox15.Text.Length - 2 Then
                     NumSpaces = 10
                     DecimalPlace = "0"
@@ -482,7 +482,7 @@ Partial Public Class InsRicevutaFiscale
                 DecimalPlace = ",00"
             End If
             e.Graphics.DrawString(TextBox15.Text & DecimalPlace, newFont1, System.Drawing.Brushes.Black, 100, 840)
-            If UBound(Split(CStr(TextBox16.Text), ",")) = 1 Then
+            If UBound(Split(TextBox16.Text, ",")) = 1 Then
                 If TextBox16.Text.LastIndexOf(",") = TextBox16.Text.Length - 2 Then
                     NumSpaces = 10
                     DecimalPlace = "0"
@@ -497,7 +497,7 @@ Partial Public Class InsRicevutaFiscale
                 DecimalPlace = ",00"
             End If
             e.Graphics.DrawString(TextBox16.Text & DecimalPlace, newFont1, System.Drawing.Brushes.Black, 250, 840)
-            If UBound(Split(CStr(TextBox17.Text), ",")) = 1 Then
+            If UBound(Split(TextBox17.Text, ",")) = 1 Then
                 If TextBox17.Text.LastIndexOf(",") = TextBox17.Text.Length - 2 Then
                     NumSpaces = 10
                     DecimalPlace = "0"

@@ -79,9 +79,9 @@ Partial Public Class ModFattura
             e.Graphics.DrawString(RagSociale, ft_8_B, Brushes.Black, 40, 131)
             ' Both identifiers print when both are non-blank. A blank CF prints only Piva, even if
             ' Piva is blank too. Otherwise only CF prints.
-            If objDataReader2.Item(7).ToString.ToString.TrimEnd(" "c) <> "" And objDataReader2.Item(8).ToString.ToString.TrimEnd(" "c) <> "" Then
+            If objDataReader2.Item(7).ToString.TrimEnd(" "c) <> "" And objDataReader2.Item(8).ToString.TrimEnd(" "c) <> "" Then
                 RagSociale = "Piva " & objDataReader2.Item(7).ToString & " - CF " & objDataReader2.Item(8).ToString
-            ElseIf objDataReader2.Item(8).ToString.ToString.TrimEnd(" "c) = "" Then
+            ElseIf objDataReader2.Item(8).ToString.TrimEnd(" "c) = "" Then
                 RagSociale = "Piva " & objDataReader2.Item(7).ToString
             Else
                 RagSociale = "CF " & objDataReader2.Item(8).ToString
@@ -102,9 +102,9 @@ Partial Public Class ModFattura
 
             RagSociale = "CAP " & objDataReader2.Item(4).ToString & " - " & objDataReader2.Item(5).ToString & " - " & objDataReader2.Item(6).ToString
             e.Graphics.DrawString(RagSociale, ft_12_B, Brushes.Black, 40, 70)
-            If objDataReader2.Item(7).ToString.ToString.TrimEnd(" "c) <> "" And objDataReader2.Item(8).ToString.ToString.TrimEnd(" "c) <> "" Then
+            If objDataReader2.Item(7).ToString.TrimEnd(" "c) <> "" And objDataReader2.Item(8).ToString.TrimEnd(" "c) <> "" Then
                 RagSociale = "Piva " & objDataReader2.Item(7).ToString & " - CF " & objDataReader2.Item(8).ToString
-            ElseIf objDataReader2.Item(8).ToString.ToString.TrimEnd(" "c) = "" Then
+            ElseIf objDataReader2.Item(8).ToString.TrimEnd(" "c) = "" Then
                 RagSociale = "Piva " & objDataReader2.Item(7).ToString
             Else
                 RagSociale = "CF " & objDataReader2.Item(8).ToString

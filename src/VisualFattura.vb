@@ -56,7 +56,7 @@ Partial Public Class VisualFattura
             e.Graphics.DrawImage(ImgLogo, 40, 10, 200, 100)
             ImgLogo.Dispose()
 
-            Testo = CStr(objReade2r.Item(1).ToString)
+            Testo = objReade2r.Item(1).ToString
             e.Graphics.DrawString(Testo, Arial7B, Brushes.Black, 40, 111)
 
             Testo = objReade2r.Item(2).ToString & "   N° " & objReade2r.Item(3).ToString
@@ -76,7 +76,7 @@ Partial Public Class VisualFattura
             End If
 
         Else
-            Testo = CStr(objReade2r.Item(1).ToString)
+            Testo = objReade2r.Item(1).ToString
             e.Graphics.DrawString(Testo, Arial11B, Brushes.Black, 40, 20)
 
             Testo = objReade2r.Item(2).ToString & "   N° " & objReade2r.Item(3).ToString
