@@ -36,7 +36,7 @@ Public Class AliquoteIva
         objCmd.Parameters.AddWithValue("?", CDbl(NumericUpDown2.Value))
         objCmd.Parameters.AddWithValue("?", CDbl(NumericUpDown3.Value))
         objCmd.Parameters.AddWithValue("?", CDbl(NumericUpDown4.Value))
-        Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
         Principale.IVA1.Text = CDbl(NumericUpDown1.Value).ToString
         Principale.IVA2.Text = CDbl(NumericUpDown2.Value).ToString
         Principale.IVA3.Text = CDbl(NumericUpDown3.Value).ToString

@@ -220,7 +220,7 @@ Public Class Allarm
             objConnection.Open()
         End If
         Dim strSQL = "UPDATE Allarme SET Data1='" & Giorno & "/" & Mese & "/" & Anno & "',Ora1=" & Ora & ", Min1=" & Min & ", Descrizione='" & Desc.Replace("'", "''") & "',OK=1 WHERE ID=" & num - 1
-        Dim cmd As OleDbDataAdapter = New OleDbCommand(strSQL, objConnection).ExecuteScalar()
+        Call New OleDbCommand(strSQL, objConnection).ExecuteScalar()
 
     End Sub
 
@@ -232,7 +232,7 @@ Public Class Allarm
             objConnection.Open()
         End If
         Dim strSQL = "UPDATE Allarme SET OK=0 WHERE ID=" & num - 1
-        Dim cmd As OleDbDataAdapter = New OleDbCommand(strSQL, objConnection).ExecuteScalar()
+        Call New OleDbCommand(strSQL, objConnection).ExecuteScalar()
 
     End Sub
 

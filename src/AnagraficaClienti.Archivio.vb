@@ -31,10 +31,9 @@ Partial Public Class AnagraficaClienti
         ' SQL text.
         valCaa = "UPDATE Anagrafica SET CAA=" & newCaa & " WHERE ID=?"
 
-        Dim objDataAdapter As OleDbDataAdapter
         Dim aCmd As OleDbCommand = New OleDbCommand(valCaa, objConnection)
         aCmd.Parameters.AddWithValue("@ID", TextBoxCAACliID.Text)
-        objDataAdapter = aCmd.ExecuteScalar
+        aCmd.ExecuteScalar()
 
         MsgBox("Cliente Associato.", MsgBoxStyle.Information)
 
@@ -54,10 +53,9 @@ Partial Public Class AnagraficaClienti
         ' 0 is the value this form writes to detach a customer from any CAA.
         Dim valCaa$ = "UPDATE Anagrafica SET CAA=0 WHERE ID=?"
 
-        Dim objDataAdapter As OleDbDataAdapter
         Dim aCmd As OleDbCommand = New OleDbCommand(valCaa, objConnection)
         aCmd.Parameters.AddWithValue("@ID", TextBoxCAACliID.Text)
-        objDataAdapter = aCmd.ExecuteScalar
+        aCmd.ExecuteScalar()
 
         MsgBox("Cliente Rimosso.", MsgBoxStyle.Information)
 
@@ -244,12 +242,11 @@ Partial Public Class AnagraficaClienti
             ' Doubling single quotes keeps an apostrophe in the archive text inside the SQL
             ' literal.
             Dim popola$ = "UPDATE Anagrafica SET Archivio='" & TextBoxArcArc.Text.Replace("'", "''") & "' WHERE ID=?"
-            Dim objDataAdapter As OleDbDataAdapter
             Dim aCmd As OleDbCommand = New OleDbCommand(popola, objConnection)
             ' OleDb matches "?" placeholders by position, not by name. The order of Parameters.Add
             ' must follow the order of "?" in the text.
             aCmd.Parameters.AddWithValue("@ID", TextBoxArcIDCli.Text)
-            objDataAdapter = aCmd.ExecuteScalar
+            aCmd.ExecuteScalar()
 
             ' TextBoxArcInizioR must hold the grid row index of the chosen customer. The database
             ' is already written when this line runs, and the grid is patched in place rather than
@@ -263,12 +260,11 @@ Partial Public Class AnagraficaClienti
             ' A start greater than the end covers the same rows, taken from the lower index.
             For i As Integer = Math.Min(CInt(TextBoxArcInizioR.Text), CInt(TextBoxArcFineR.Text)) To Math.Max(CInt(TextBoxArcInizioR.Text), CInt(TextBoxArcFineR.Text))
                 Dim popola$ = "UPDATE Anagrafica SET Archivio='" & TextBoxArcArc.Text.Replace("'", "''") & "' WHERE ID=?"
-                Dim objDataAdapter As OleDbDataAdapter
                 Dim aCmd As OleDbCommand = New OleDbCommand(popola, objConnection)
                 ' Each row is its own UPDATE. If one fails partway, the rows before it stay
                 ' written.
                 aCmd.Parameters.AddWithValue("@ID", DataGridView1.Item(0, i).Value)
-                objDataAdapter = aCmd.ExecuteScalar
+                aCmd.ExecuteScalar()
 
                 ' Column 15 is the archive column, the one CheckBox38 shows or hides.
                 DataGridView1.Item(15, i).Value = TextBoxArcArc.Text
@@ -363,9 +359,8 @@ Partial Public Class AnagraficaClienti
                     ' TextBoxArcArc is not rejected, so confirming sets every archive value to
                     ' empty text.
                     Dim popola$ = "UPDATE Anagrafica SET Archivio='" & TextBoxArcArc.Text.Replace("'", "''") & "'"
-                    Dim objDataAdapter As OleDbDataAdapter
                     Dim aCmd As OleDbCommand = New OleDbCommand(popola, objConnection)
-                    objDataAdapter = aCmd.ExecuteScalar
+                    aCmd.ExecuteScalar()
 
                     MsgBox("Archivio Salvato", MsgBoxStyle.Information)
                     ResetArchivio()

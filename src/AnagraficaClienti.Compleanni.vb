@@ -561,7 +561,7 @@ Partial Public Class AnagraficaClienti
                 stringasql = "INSERT INTO Anagrafica (RagioneSociale,Cognome,Nome,CodiceFiscale,DataNascita,Sesso,ResCitta,ResVia,ResN,ResCap,ResStato,DomCitta,DomVia,DomN,DomCap,DomStato,Piva,Mail1,Mail2,Tel1,Tel2,Fax1,Fax2,Cell1,Cell2,Nota1,Nota2,Nota3,Nota4,Data,ResProvincia,DomProvincia) VALUES ('" & RS & "','','','" & cf & "',#" & finitodavvero & "#,'" & dom & "','" & res & "','" & via & "','','" & ck & "','','" & res & "','" & via & "','','" & ck & "','','','','','','','','','','','','','','',#" & Date.Now.Month & "/" & Date.Now.Day & "/" & Date.Now.Year & "#,'" & pr & "','" & pr & "')"
                 Dim objCmd4 As New System.Data.OleDb.OleDbCommand(stringasql, objConnection)
                 ' Runs the INSERT on the main connection while the reader on new_conn stays open.
-                Dim objReader4 As OleDbDataAdapter = objCmd4.ExecuteScalar
+                objCmd4.ExecuteScalar()
             Next s
             objReader.Close()
         End If

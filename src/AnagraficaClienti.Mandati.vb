@@ -329,7 +329,7 @@ Partial Public Class AnagraficaClienti
                 selectSql = "UPDATE Scadenzario SET Fatto='S',DataFatto='" & Date.Today.Date & "' WHERE  Campo2='Appuntamento per Mandato " & TextBoxMandatiCAA.Text.Replace("'", "''") & "' AND Cliente='" & TextBoxMandatiIDCli.Text.Replace("'", "''") & "' AND Fatto='N'"
 
                 ' Closes every matching open appointment at once and sets DataFatto to today.
-                Dim daPrecedente As OleDbDataAdapter = New OleDbCommand(selectSql, objConnection).ExecuteScalar
+                Call New OleDbCommand(selectSql, objConnection).ExecuteScalar()
 
             End If
 

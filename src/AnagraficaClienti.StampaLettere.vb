@@ -107,8 +107,7 @@ Partial Public Class AnagraficaClienti
         objCmd.Parameters.AddWithValue("?", TextBoxCAADescriz.Text)
         objCmd.Parameters.AddWithValue("?", PictureBoxCAAColore.BackColor.ToArgb)
         If TextBoxCAAID.Text <> "" Then objCmd.Parameters.AddWithValue("?", CInt(TextBoxCAAID.Text))
-        Dim da As OleDb.OleDbDataAdapter
-        da = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
         RiempiCAA()
         MsgBox("CAA salvata.", MsgBoxStyle.Information)
     End Sub
@@ -122,11 +121,10 @@ Partial Public Class AnagraficaClienti
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim objCmd As New OleDb.OleDbCommand("DELETE FROM CAA WHERE ID=?", objConnection)
         objCmd.Parameters.AddWithValue("?", CInt(TextBoxCAAID.Text))
-        Dim da As OleDb.OleDbDataAdapter
-        da = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
         Dim objCmd2 As New OleDb.OleDbCommand("UPDATE Anagrafica SET CAA=0 WHERE CAA=?", objConnection)
         objCmd2.Parameters.AddWithValue("?", CInt(TextBoxCAAID.Text))
-        da = objCmd2.ExecuteScalar
+        objCmd2.ExecuteScalar()
         RiempiCAA()
         Button38.PerformClick()
     End Sub
@@ -269,8 +267,7 @@ Partial Public Class AnagraficaClienti
             For i As Integer = 0 To DataGridView1.RowCount - 1
                 Dim objCmd As New OleDb.OleDbCommand("UPDATE Anagrafica SET " & Colonna & "='SI' WHERE ID=?", objConnection)
                 objCmd.Parameters.AddWithValue("?", DataGridView1.Item(0, i).Value)
-                Dim da As OleDb.OleDbDataAdapter
-                da = objCmd.ExecuteScalar
+                objCmd.ExecuteScalar()
             Next
         End If
     End Sub

@@ -145,12 +145,10 @@ Partial Public Class AnagraficaClienti
         Try
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "UPDATE Anagrafica Set CAA=0 WHERE IsNull(CAA)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
 
             Query = "UPDATE Anagrafica Set ValoreRifDU=0 WHERE IsNull(ValoreRifDU)"
-            Dim ColumnsNumber2 As OleDbDataAdapter
-            ColumnsNumber2 = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Catch ex As Exception
 
         End Try
@@ -240,8 +238,7 @@ Partial Public Class AnagraficaClienti
             objCmd2.Parameters.AddWithValue("?", NuovoImporto)
             objCmd2.Parameters.AddWithValue("?", CodiceServizio)
             objCmd2.Parameters.AddWithValue("?", CInt(NumericUpDown11.Value))
-            Dim daF As OleDbDataAdapter
-            daF = objCmd2.ExecuteScalar
+            objCmd2.ExecuteScalar()
             ProgressBar6.Value = NumRec
         End If
         MsgBox("Importi modificati: " & NumRec & " (" & TextBox12.Text & " - anno " & NumericUpDown11.Value & ")", MsgBoxStyle.Information)

@@ -180,12 +180,11 @@ L0:
                 objConnection.Open()
             End If
             Dim Sql As String = "DELETE FROM Dipendenti WHERE ID = ?"
-            Dim MyAdapter As OleDbDataAdapter
             Dim MyCommand As New OleDbCommand(Sql, objConnection)
             ' Deletion is by the ID in cell 0, which stays readable although the column is hidden
             ' at load.
             MyCommand.Parameters.AddWithValue("?", DataGridView1(0, DataGridView1.CurrentRow.Index).Value)
-            MyAdapter = MyCommand.ExecuteScalar()
+            MyCommand.ExecuteScalar()
             If objConnection.State = ConnectionState.Closed Then
                 objConnection.Open()
             End If
@@ -204,7 +203,7 @@ L0:
             MyCommand.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
             MyCommand.Parameters.AddWithValue("?", "Eliminato il dipendente " & rs2 & " " & rs3)
             MyCommand.Parameters.AddWithValue("?", utente)
-            MyAdapter = MyCommand.ExecuteScalar()
+            MyCommand.ExecuteScalar()
             ' The list is reloaded only after the log entry is written.
             clearlista()
             riempilista()

@@ -125,10 +125,9 @@ L0:
                 objConnection.Open()
             End If
             Dim Sql As String = "DELETE FROM Fornitori WHERE ID = ?"
-            Dim MyAdapter As OleDb.OleDbDataAdapter
             Dim MyCommand As New OleDb.OleDbCommand(Sql, objConnection)
             MyCommand.Parameters.AddWithValue("?", DataGridView1(0, DataGridView1.CurrentRow.Index).Value)
-            MyAdapter = MyCommand.ExecuteScalar()
+            MyCommand.ExecuteScalar()
             Dim utente As String
             utente = Principale.TextBox6.Text
             Sql = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?);"
@@ -137,7 +136,7 @@ L0:
             MyCommand.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
             MyCommand.Parameters.AddWithValue("?", "Eliminato il fornitore " & DataGridView1(1, DataGridView1.CurrentRow.Index).Value.ToString & " " & DataGridView1(2, DataGridView1.CurrentRow.Index).Value.ToString & " " & DataGridView1(3, DataGridView1.CurrentRow.Index).Value.ToString)
             MyCommand.Parameters.AddWithValue("?", utente)
-            MyAdapter = MyCommand.ExecuteScalar()
+            MyCommand.ExecuteScalar()
             clearlista()
             riempilista()
         End If

@@ -175,8 +175,7 @@ Public Class AnagraficaRappresentanti
             ' The record is identified by the ID in grid column 0, which stays hidden but still
             ' holds the value.
             objCommand.Parameters.AddWithValue("?", DataGridView1.Item(0, DataGridView1.CurrentRow.Index).Value)
-            Dim objAdapter As OleDb.OleDbDataAdapter
-            objAdapter = objCommand.ExecuteScalar
+            objCommand.ExecuteScalar()
             If objConnection.State = ConnectionState.Closed Then
                 'apre la connessione al db
                 objConnection.Open()
@@ -192,7 +191,7 @@ Public Class AnagraficaRappresentanti
             ' empties the grid.
             objCommand.Parameters.AddWithValue("?", "Eliminato il rappresentante (" & DataGridView1.Item(1, DataGridView1.CurrentRow.Index).Value.ToString & ") " & DataGridView1.Item(2, DataGridView1.CurrentRow.Index).Value.ToString & " (" & DataGridView1.Item(3, DataGridView1.CurrentRow.Index).Value.ToString & " " & DataGridView1.Item(4, DataGridView1.CurrentRow.Index).Value.ToString & ") ")
             objCommand.Parameters.AddWithValue("?", str1)
-            objAdapter = objCommand.ExecuteScalar
+            objCommand.ExecuteScalar()
             clearlista()
             riempilista()
         End If

@@ -113,14 +113,13 @@
             Vecchi.Add(objReader(0))
         End While
         objReader.Close()
-        Dim da As OleDb.OleDbDataAdapter
         For Each Vecchio As Integer In Vecchi
             Dim objCmdC As New OleDb.OleDbCommand("DELETE FROM EcoschemaClienteContenuto WHERE IDEcoschemaCliente=?", objConnection)
             objCmdC.Parameters.AddWithValue("?", Vecchio)
-            da = objCmdC.ExecuteScalar
+            objCmdC.ExecuteScalar()
             Dim objCmdE As New OleDb.OleDbCommand("DELETE FROM EcoschemaCliente WHERE ID=?", objConnection)
             objCmdE.Parameters.AddWithValue("?", Vecchio)
-            da = objCmdE.ExecuteScalar
+            objCmdE.ExecuteScalar()
         Next
         Dim objCmd2 As New OleDb.OleDbCommand("INSERT INTO EcoschemaCliente (IDCliente,Anno,Ettari,Totale,Ridistributivo,max2) VALUES (?,?,?,?,?,0)", objConnection)
         objCmd2.Parameters.AddWithValue("?", CInt(TextBox2.Text))
@@ -128,7 +127,7 @@
         objCmd2.Parameters.AddWithValue("?", CDbl(TextBox3.Text))
         objCmd2.Parameters.AddWithValue("?", CDbl(TextBox4.Text))
         objCmd2.Parameters.AddWithValue("?", CDbl(TextBox5.Text))
-        da = objCmd2.ExecuteScalar
+        objCmd2.ExecuteScalar()
         Dim objCmd3 As New OleDb.OleDbCommand("SELECT MAX(ID) FROM EcoschemaCliente", objConnection)
         Dim objReader3 As OleDb.OleDbDataReader = objCmd3.ExecuteReader()
         objReader3.Read()
@@ -140,7 +139,7 @@
                 objCmd4.Parameters.AddWithValue("?", IDEcoschema)
                 objCmd4.Parameters.AddWithValue("?", DataGridView1.Item(0, i).Value)
                 objCmd4.Parameters.AddWithValue("?", CDbl(DataGridView1.Item(4, i).Value))
-                da = objCmd4.ExecuteScalar
+                objCmd4.ExecuteScalar()
             End If
         Next
         If TypeOf Chiamante Is SchedaCliente Then

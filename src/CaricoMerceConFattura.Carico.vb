@@ -272,7 +272,6 @@ et1:
         End If
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim comando As String
-        Dim ciccio As OleDb.OleDbDataAdapter
         If IDMerce = 0 Then
             comando = "INSERT INTO Merce (CODBAR,CODINT,Campo1,FornitoreID) VALUES (?,?,?,?)"
             Dim cmdMerce As New OleDb.OleDbCommand(comando, objConnection)
@@ -280,7 +279,7 @@ et1:
             cmdMerce.Parameters.AddWithValue("?", TextBox2.Text.Trim)
             cmdMerce.Parameters.AddWithValue("?", TextBox3.Text.Trim)
             cmdMerce.Parameters.AddWithValue("?", FORNITORE(ComboBox2.SelectedIndex))
-            ciccio = cmdMerce.ExecuteScalar
+            cmdMerce.ExecuteScalar()
             comando = "SELECT MAX(ID) FROM Merce"
             Dim cmdID As New OleDb.OleDbCommand(comando, objConnection)
             Dim drID As OleDb.OleDbDataReader = cmdID.ExecuteReader()
@@ -296,7 +295,7 @@ et1:
             cmdMateriale.Parameters.AddWithValue("?", TextBox1.Text.Trim)
             cmdMateriale.Parameters.AddWithValue("?", IDMerce)
             cmdMateriale.Parameters.AddWithValue("?", ComboBox8.Text)
-            ciccio = cmdMateriale.ExecuteScalar
+            cmdMateriale.ExecuteScalar()
             If TextBox1.Text.Trim <> "" Then ComboBox5.Items.Add(TextBox1.Text.Trim)
         End If
         comando = "SELECT count(*) FROM Table20 WHERE CODICE=? AND CampoA4=?"
@@ -314,7 +313,7 @@ et1:
             cmdAgg.Parameters.Add("?", OleDb.OleDbType.Date).Value = DateTimePicker1.Value.Date
             cmdAgg.Parameters.AddWithValue("?", CStr(IDMerce))
             cmdAgg.Parameters.AddWithValue("?", CStr(MAGAZZINO(ComboBox1.SelectedIndex)))
-            ciccio = cmdAgg.ExecuteScalar
+            cmdAgg.ExecuteScalar()
         Else
             comando = "INSERT INTO Table20 (CODICE,CampoA1,CampoA2,CampoA3,CampoA4,CampoN1,CampoN2,CampoV1,CampoV2,Data01) VALUES (?,?,?,?,?,?,1,?,?,?)"
             Dim cmdIns As New OleDb.OleDbCommand(comando, objConnection)
@@ -327,21 +326,21 @@ et1:
             cmdIns.Parameters.AddWithValue("?", CDbl(TextBox4.Text))
             cmdIns.Parameters.AddWithValue("?", CDbl(TextBox9.Text))
             cmdIns.Parameters.Add("?", OleDb.OleDbType.Date).Value = DateTimePicker1.Value.Date
-            ciccio = cmdIns.ExecuteScalar
+            cmdIns.ExecuteScalar()
         End If
         comando = "INSERT INTO Movimenti (DATA,Merce,Tipologia,Quantita) VALUES (?,?,'CARICO',?)"
         Dim cmdMov As New OleDb.OleDbCommand(comando, objConnection)
         cmdMov.Parameters.Add("?", OleDb.OleDbType.Date).Value = DateTimePicker1.Value.Date
         cmdMov.Parameters.AddWithValue("?", IDMerce)
         cmdMov.Parameters.AddWithValue("?", QTA)
-        ciccio = cmdMov.ExecuteScalar
+        cmdMov.ExecuteScalar()
         comando = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?);"
         Dim cmdLog As New OleDb.OleDbCommand(comando, objConnection)
         cmdLog.Parameters.AddWithValue("?", CStr(Now.Date))
         cmdLog.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         cmdLog.Parameters.AddWithValue("?", "Caricati " & QTA & " pz. di " & TextBox3.Text.Trim & " nel Magazzino " & ComboBox1.Text)
         cmdLog.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-        ciccio = cmdLog.ExecuteScalar
+        cmdLog.ExecuteScalar()
         If Principale.TextBoxROL.Text.TrimEnd(" ") <> "" And TextBox1.Text <> "" Then sincronizza()
         If CheckBox2.Checked = True Then
             ComboBox7.Text = ComboBox3.Text

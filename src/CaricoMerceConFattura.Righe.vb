@@ -212,9 +212,8 @@ Err_Manager:
             Dim dttCmd2 As New MySqlCommand(CStr(sqlSEL), objConnection3)
             dttCmd2.Parameters.AddWithValue("@CodBar", TextBox1.Text)
             dttCmd2.Parameters.AddWithValue("@NomeLocale", NomeLocale)
-            Dim myAdapter As MySqlDataAdapter
 
-            myAdapter = dttCmd2.ExecuteScalar()
+            dttCmd2.ExecuteScalar()
 
         Else
 
@@ -228,8 +227,7 @@ Err_Manager:
             dttCmd3.Parameters.AddWithValue("@CodBar", TextBox1.Text)
             dttCmd3.Parameters.AddWithValue("@Desc", TextBox3.Text)
             dttCmd3.Parameters.AddWithValue("@NomeLocale", NomeLocale)
-            Dim myAdapter2 As MySqlDataAdapter
-            myAdapter2 = dttCmd3.ExecuteScalar()
+            dttCmd3.ExecuteScalar()
 
         End If
 

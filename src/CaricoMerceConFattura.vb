@@ -247,10 +247,9 @@ ErrorHandler:
         Dim Dimyan As Integer = Data.Year
 
         mytext = "INSERT INTO FattureR (Numero,NumeroRBis,Giorno,Mese,Anno,Pagamento,ST,SIN,SIM,ARTIVA,Numerazione) VALUES (" & Fattura & ",'" & TextBox34.Text.Replace("'", "''") & "'," & Dimydt & "," & Dimymo & "," & Dimyan & ",'',0,0,0,'','')"
-        Dim NewDataT As OleDb.OleDbDataAdapter
         Dim NewCmd As OleDb.OleDbCommand
         NewCmd = New OleDb.OleDbCommand(mytext, objConnection)
-        NewDataT = NewCmd.ExecuteScalar()
+        NewCmd.ExecuteScalar()
 
         mytext = "SELECT ID FROM FattureR WHERE Numero=" & Fattura & " AND Anno=" & Dimyan & " AND Numerazione=''"
         Dim mycm As New OleDb.OleDbCommand(mytext, objConnection)
@@ -295,16 +294,14 @@ ErrorHandler:
             Ldat550.Close()
         End If
         mytext = "INSERT INTO IntestazioneFatturaR (Fattura,Nome,Via,N,CAP,Citta,Stato,Piva,CF,Reg,Logo) VALUES (" & Fattura & ",'" & RnasF & "','" & CoF & "','" & NoF & "','" & ViaF & "','" & NcF & "','" & CapF & "','" & ciF & "','" & CfF & "','" & PiF & "','" & LdF & "')"
-        Dim NewDataT661 As OleDb.OleDbDataAdapter
         Dim NewCmd661 As OleDb.OleDbCommand
         NewCmd661 = New OleDb.OleDbCommand(mytext, objConnection)
-        NewDataT661 = NewCmd661.ExecuteScalar()
+        NewCmd661.ExecuteScalar()
 
         mytext = "INSERT INTO IvaFattureR (IDFattura,IVA1,IVA2,IVA3,IVA4) VALUES (" & Fattura & "," & My.Forms.Principale.IVA1.Text & "," & My.Forms.Principale.IVA2.Text & "," & My.Forms.Principale.IVA3.Text & "," & My.Forms.Principale.IVA4.Text & ")"
-        Dim NewDataT7 As OleDb.OleDbDataAdapter
         Dim NewCmd7 As OleDb.OleDbCommand
         NewCmd7 = New OleDb.OleDbCommand(mytext, objConnection)
-        NewDataT7 = NewCmd7.ExecuteScalar()
+        NewCmd7.ExecuteScalar()
 
         Dim PideCL As String = ""
         If Immediata = 0 Then
@@ -355,10 +352,9 @@ ErrorHandler:
             End If
             TextBox20.Text = TextBox20.Text.Replace("'", "`")
             mytext = "INSERT INTO ClienteFatturaR (Fattura,RagSociale,Cognome,Nome,Via,N,CAP,Città,Piva,CF,Stato,Provincia,Intestazione) VALUES (" & Fattura & ",'" & ragsociale & "','" & cognome & "','" & nome & "','" & via & "','" & numcasa & "','" & cap & "','" & città & "','" & piva & "','" & stato & "','" & intestazione & "','" & provincia & "','" & fra & "')"
-            Dim NewDataT64 As OleDb.OleDbDataAdapter
             Dim NewCmd64 As OleDb.OleDbCommand
             NewCmd64 = New OleDb.OleDbCommand(mytext, objConnection)
-            NewDataT64 = NewCmd64.ExecuteScalar()
+            NewCmd64.ExecuteScalar()
 
         Else
             If PideCL = 0 Then
@@ -388,10 +384,9 @@ ErrorHandler:
 
 
             mytext = "INSERT INTO ClienteFatturaR (Fattura,RagSociale,Cognome,Nome,Via,N,CAP,Città,Piva,CF,Stato,Provincia,Intestazione) VALUES (" & Fattura & ",'" & TextBox20.Text & "','" & TextBox19.Text & "','" & TextBox21.Text & "','" & TextBox24.Text & "','" & TextBox23.Text & "','" & TextBox17.Text & "','" & TextBox25.Text & "','" & TextBox27.Text & "','" & TextBox16.Text & "','" & TextBox18.Text & "','" & TextBox22.Text & "','" & fra2 & "')"
-            Dim NewDataT64 As OleDb.OleDbDataAdapter
             Dim NewCmd64 As OleDb.OleDbCommand
             NewCmd64 = New OleDb.OleDbCommand(mytext, objConnection)
-            NewDataT64 = NewCmd64.ExecuteScalar()
+            NewCmd64.ExecuteScalar()
 
             ComboBox4.Text = ComboBox4.Text.Replace("''", "'")
             TextBox27.Text = TextBox27.Text.Replace("''", "'")
@@ -419,7 +414,6 @@ ErrorHandler:
             Dim IVAperc As Double
             IVAperc = DataGridView1.Rows(j).Cells(6).Value / 100
             mytext = "INSERT INTO ContenutoFatturaR (Fattura,Descrizione,Un,Quantità,PrezzoUni,AliquotaIVA,Sconto,CODICE,Prez3) VALUES (?,?,?,?,?,?,?,?,?)"
-            Dim NewDataT6 As OleDb.OleDbDataAdapter
             Dim NewCmd6 As OleDb.OleDbCommand
             NewCmd6 = New OleDb.OleDbCommand(mytext, objConnection)
             NewCmd6.Parameters.AddWithValue("@Fattura", Fattura)
@@ -431,17 +425,16 @@ ErrorHandler:
             NewCmd6.Parameters.AddWithValue("@Sconto", If(sco, ""))
             NewCmd6.Parameters.AddWithValue("@CODICE", If(Prezzo, ""))
             NewCmd6.Parameters.AddWithValue("@Prez3", If(ppn, ""))
-            NewDataT6 = NewCmd6.ExecuteScalar()
+            NewCmd6.ExecuteScalar()
         Next
         If objConnection.State = 0 Then objConnection.Open()
         Dim Utente As String
         Utente = My.Forms.Principale.TextBox6.Text
         Utente = Utente.Replace("'", "''")
         mytext = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Registrata la Fattura N°" + TextBox34.Text.Replace("'", "''") + " del " + DateTimePicker2.Value.ToShortDateString & "','" & Utente & "');"
-        Dim NewData4 As OleDb.OleDbDataAdapter
         Dim NewCmd4 As OleDb.OleDbCommand
         NewCmd4 = New OleDb.OleDbCommand(mytext, objConnection)
-        NewData4 = NewCmd4.ExecuteScalar()
+        NewCmd4.ExecuteScalar()
         Ldat2.Close()
         Immediata = 0
 

@@ -228,7 +228,7 @@ Partial Public Class Completa_Bollettini
 
         Dim objAdapter As OleDbCommand
         objAdapter = New OleDbCommand(query, objConnection)
-        Dim ritornoupdate As OleDbDataAdapter = objAdapter.ExecuteScalar
+        objAdapter.ExecuteScalar()
 
     End Sub
     Private Sub salvamodificheanagarafica()
@@ -287,7 +287,7 @@ Partial Public Class Completa_Bollettini
         Query = "UPDATE Anagrafica SET RagioneSociale='" & TextBox18.Text & "',Cognome='" & TextBox1.Text & "',Nome='" & TextBox2.Text & "',DomCitta='" & TextBox3.Text & "',DataNascita=#" & datainizio & "#,Tel2='" & TextBox5.Text & "',Cell1='" & TextBox6.Text & "',Cell2='" & TextBox48.Text.Replace("'", "''") & "',Nota1='" & note(0) & "',Nota2='" & note(1) & "',Nota3='" & note(2) & "',Nota4='" & note(3) & "',Mail1='" & TextBox34.Text & "',Mail2='" & TextBox49.Text.Replace("'", "''") & "',Codicefiscale='" & Nch1 & "',DomVia='" & Nch3 & "',DomN='" & Nch2 & "',DomCap='" & Nch4 & "',DomProvincia='" & nominoteIN & "',DittaPrivato='" & DittaSocPriv & "',Piva='" & TextBox45.Text.Replace("'", "''") & "',Ettari='" & NumericUpDown3.Value & "',Comuni=" & NumericUpDown2.Value & ",EttariBio='" & NumericUpDown5.Value & "',EttariInd='" & NumericUpDown7.Value & "',Tipologia='" & TextBox29.Text.Replace("'", "''") & "',Mandato='" & Mandato & "',ValoreRifDU='" & TextBox50.Text & "' WHERE ID=" & ID & ""
 
         Dim objCommand As New OleDbCommand(Query, objConnection)
-        Dim ritornoupdate As OleDbDataAdapter = objCommand.ExecuteScalar
+        objCommand.ExecuteScalar()
 
 
         TextBox1.Text = TextBox1.Text.Replace("''", "'")
@@ -308,7 +308,7 @@ Partial Public Class Completa_Bollettini
         TextBox2.Text = TextBox2.Text.Replace("'", "''")
         Query = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Modificati, da scheda, i dati del Cliente: " & TextBox1.Text & " " & TextBox2.Text & "','" & nUTENTE & "');"
         Dim objCommand22 As New OleDbCommand(Query, objConnection)
-        Dim ritornoupdate22 As OleDbDataAdapter = objCommand22.ExecuteScalar
+        objCommand22.ExecuteScalar()
         TextBox1.Text = TextBox1.Text.Replace("''", "'")
         TextBox2.Text = TextBox2.Text.Replace("''", "'")
 

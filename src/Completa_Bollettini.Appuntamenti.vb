@@ -220,8 +220,7 @@ Partial Public Class Completa_Bollettini
                 "VALUES (#" & DataFine & "#," & Orario & ",'" & TextBox16.Text & "','" & TextBox15.Text & "','" & TextBox14.Text & "','" & appo(0) & "','" & appo(1) & "','" & appo(2) & "','" & appo(3) & "',#" & DataApp & "#,'" & TextBox11.Text & "','" & TextBox10.Text & "','" & TextBox4.Text & "','" & ID & "')"
 
         Dim objCmd As New OleDbCommand(str, objConnection)
-        Dim DataAdapter As OleDbDataAdapter
-        DataAdapter = objCmd.ExecuteScalar()
+        objCmd.ExecuteScalar()
         ApiciRipristinati()
         Escapati = False
         If objConnection.State = ConnectionState.Closed Then
@@ -239,7 +238,7 @@ Partial Public Class Completa_Bollettini
 
         str = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Inserito il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " " & "Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text.Replace("'", "''") & "','" & Utente & "');"
         objCmd = New OleDbCommand(str, objConnection)
-        DataAdapter = objCmd.ExecuteScalar()
+        objCmd.ExecuteScalar()
         IntestazioneRipristinata()
 
         MsgBox("Il Contatto è stato inserito.")
@@ -317,8 +316,7 @@ salvanuono_Error:
                 "VALUES (#" & DataFine & "#," & Orario & ",'" & TextBox16.Text & "','" & TextBox15.Text & "','" & TextBox14.Text & "','" & appo(0) & "','" & appo(1) & "','" & appo(2) & "','" & appo(3) & "',#" & DataApp & "#,'" & TextBox11.Text & "','" & TextBox10.Text & "','" & TextBox4.Text & "','" & Fatto & "',#" & Datafatto & "#,'" & ID & "')"
 
         Dim objCmd As New OleDbCommand(str, objConnection)
-        Dim DataAdapter As OleDbDataAdapter
-        DataAdapter = objCmd.ExecuteScalar()
+        objCmd.ExecuteScalar()
         ApiciRipristinati()
         Escapati = False
         If objConnection.State = ConnectionState.Closed Then
@@ -336,7 +334,7 @@ salvanuono_Error:
 
         str = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Duplicato il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " " & "Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text.Replace("'", "''") & "','" & Utente & "');"
         objCmd = New OleDbCommand(str, objConnection)
-        DataAdapter = objCmd.ExecuteScalar()
+        objCmd.ExecuteScalar()
         IntestazioneRipristinata()
 
         MsgBox("Il contatto è stato duplicato.")

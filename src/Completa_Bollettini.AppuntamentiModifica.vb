@@ -50,14 +50,14 @@ Partial Public Class Completa_Bollettini
             SQL &= "Nota1=?,Nota2=?,Nota3=?,Nota4=?,Datainserimento=#" & datainserimento & "#,"
             SQL &= "Fatto='S',DataFatto=#" & datafatto & "#,"
             SQL &= "Campo4=?,Campo5=?,Campo6=? WHERE ID=" & ID
-            Dim objAdapter1 As OleDbDataAdapter = comandoScadenzario(SQL, orario, nota).ExecuteScalar
+            comandoScadenzario(SQL, orario, nota).ExecuteScalar()
         Else
             SQL = "UPDATE Scadenzario SET "
             SQL &= "Data=#" & data & "#,Orario=?,Campo1=?,Campo2=?,Campo3=?,"
             SQL &= "Nota1=?,Nota2=?,Nota3=?,Nota4=?,Datainserimento=#" & datainserimento & "#,"
             SQL &= "Fatto='N',"
             SQL &= "Campo4=?,Campo5=?,Campo6=? WHERE ID=" & ID
-            Dim objAdapter1 As OleDbDataAdapter = comandoScadenzario(SQL, orario, nota).ExecuteScalar
+            comandoScadenzario(SQL, orario, nota).ExecuteScalar()
         End If
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -68,7 +68,7 @@ Partial Public Class Completa_Bollettini
         Dim objComando66 As New OleDbCommand(SQL, objConnection)
         objComando66.Parameters.AddWithValue("@Testo", "Modificato il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " Del " & DateTimePicker5.Value.Date & " Ore:" & ComboBox2.Text)
         objComando66.Parameters.AddWithValue("@Utente", Utente)
-        Dim objAdapter66 As OleDbDataAdapter = objComando66.ExecuteScalar
+        objComando66.ExecuteScalar()
         MsgBox("Il Contatto è stato modificato.")
 ' A successful run also falls through to this label. Err.Number is 0 then, so nothing is shown or
 ' logged.
@@ -117,7 +117,7 @@ errore:
         Dim SQL As String
         Dim ID As Integer = Int(DataGridView4.CurrentRow.Cells(0).Value.ToString())
         SQL = "DELETE FROM Scadenzario WHERE ID=" & ID
-        Dim objAdapter1 As OleDbDataAdapter = New OleDbCommand(SQL, objConnection).ExecuteScalar
+        Call New OleDbCommand(SQL, objConnection).ExecuteScalar()
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
         End If
@@ -126,7 +126,7 @@ errore:
         Dim objComando66 As New OleDbCommand(SQL, objConnection)
         objComando66.Parameters.AddWithValue("@Testo", "Eliminato il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " Del " & DateTimePicker5.Value.Date & " Ore:" & ComboBox2.Text)
         objComando66.Parameters.AddWithValue("@Utente", Utente)
-        Dim objAdapter66 As OleDbDataAdapter = objComando66.ExecuteScalar
+        objComando66.ExecuteScalar()
         MsgBox("Il Contatto è stato eliminato.")
 errore:
         If Err.Number Then
@@ -263,7 +263,7 @@ errore:
             SQL &= " ('" & ComboBox4.SelectedItem & "','" & ID & "',#" & datainserimento & "#,?) "
             Dim objComando32 As New OleDbCommand(SQL, objConnection)
             objComando32.Parameters.AddWithValue("@Prezzo", objLettore5(0).ToString())
-            Dim objAdapter32 As OleDbDataAdapter = objComando32.ExecuteScalar
+            objComando32.ExecuteScalar()
             objLettore5.Close()
             ' The new subscription is taken to be the row with the highest ID.
             SQL = "SELECT ID,Prezzo FROM Abbonamenti ORDER BY ID DESC"
@@ -305,7 +305,7 @@ errore:
                     objComando16.Parameters.AddWithValue("@QTA", objLettore8(3))
                     objComando16.Parameters.AddWithValue("@Modo", objLettore8(4).ToString())
                     objComando16.Parameters.AddWithValue("@Sconto", objLettore8(5).ToString())
-                    Dim objAdapter16 As OleDbDataAdapter = objComando16.ExecuteScalar
+                    objComando16.ExecuteScalar()
                 End If
                 objLettore8.Close()
             Next
@@ -331,7 +331,7 @@ errore:
                     objComando16.Parameters.AddWithValue("@QTA", objLettore8(3))
                     objComando16.Parameters.AddWithValue("@Modo", objLettore8(4).ToString())
                     objComando16.Parameters.AddWithValue("@Sconto", objLettore8(5).ToString())
-                    Dim objAdapter16 As OleDbDataAdapter = objComando16.ExecuteScalar
+                    objComando16.ExecuteScalar()
                 End If
                 objLettore8.Close()
             Next

@@ -136,16 +136,15 @@ Partial Public Class Completa_Bollettini
                                 Else
                                 End If
                                 SqlString = "DELETE FROM Bollettini WHERE ID=?"
-                                Dim objCommand2 As OleDbDataAdapter
                                 Dim objCMD As New OleDbCommand(SqlString, objConnection)
                                 objCMD.Parameters.AddWithValue("?", DataGridView6.Item(0, 0).Value)
-                                objCommand2 = objCMD.ExecuteScalar
+                                objCMD.ExecuteScalar()
                                 ' Services that pointed at the deleted slip are reset to 0, so
                                 ' they no longer reference a missing row.
                                 SqlString = "UPDATE ServiziCliente SET IDBollettino=0 WHERE IDBollettino=?"
                                 Dim objCMD4 As New OleDbCommand(SqlString, objConnection)
                                 objCMD4.Parameters.AddWithValue("?", DataGridView6.Item(0, 0).Value)
-                                objCommand2 = objCMD4.ExecuteScalar
+                                objCMD4.ExecuteScalar()
                                 ' The grids are reloaded so that later steps see the state after
                                 ' the deletion.
                                 riempiserviziCliente() : riempibollettini()
@@ -163,9 +162,8 @@ Partial Public Class Completa_Bollettini
                         ' The GeneraBollettini lock is set to Free just before BottoneGenera, so
                         ' each customer's generation starts with the lock marked Free.
                         SqlString = "UPDATE TORVALIOPermessi SET Stato1='Free' WHERE Descrizione='GeneraBollettini'"
-                        Dim objCommand2 As OleDbDataAdapter
                         Dim objCMD5 As New OleDbCommand(SqlString, objConnection)
-                        objCommand2 = objCMD5.ExecuteScalar
+                        objCMD5.ExecuteScalar()
                         If objConnection.State = ConnectionState.Open Then
                             objConnection.Close() : End If
                         If objConnection.State = ConnectionState.Closed Then

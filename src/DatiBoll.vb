@@ -71,7 +71,7 @@ Public Class DatiBoll
         objCmd.Parameters.AddWithValue("?", TextBox3.Text)
         objCmd.Parameters.AddWithValue("?", TextBox4.Text)
         If IDSel <> 0 Then objCmd.Parameters.AddWithValue("?", IDSel)
-        Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
         riempiGriglia()
         AggiornaPrimo()
         MsgBox("Dati salvati.", MsgBoxStyle.Information)
@@ -89,7 +89,7 @@ L0:
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Dim objCmd As New OleDb.OleDbCommand("DELETE FROM DatiBollettiniM WHERE ID=?", objConnection)
             objCmd.Parameters.AddWithValue("?", IDSel)
-            Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
             riempiGriglia()
             AggiornaPrimo()
         End If
@@ -127,7 +127,7 @@ L0:
         For k As Integer = 0 To 3
             objCmd.Parameters.AddWithValue("?", Dati(k))
         Next
-        Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
         Principale.TextBoxBolInt.Text = Dati(0)
         Principale.TextBoxBollCC.Text = Dati(1)
         Principale.PrefBoll.Text = Dati(2)

@@ -54,7 +54,6 @@ Public Class DatiFatt
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim sql As String
         Dim objCmd As OleDb.OleDbCommand
-        Dim objDataAdapter As OleDb.OleDbDataAdapter
         For Each Tabella As String In New String() {"DatiFatture", "DatiDDT", "DatiOrdinazione"}
             sql = "SELECT count(*) FROM " & Tabella
             Dim command As New OleDb.OleDbCommand(sql, objConnection)
@@ -78,7 +77,7 @@ Public Class DatiFatt
             objCmd.Parameters.AddWithValue("?", TextBox8.Text)
             objCmd.Parameters.AddWithValue("?", TextBox9.Text)
             objCmd.Parameters.AddWithValue("?", TextBox10.Text)
-            objDataAdapter = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
         Next
         MsgBox("Dati salvati.", MsgBoxStyle.Information)
 L0:

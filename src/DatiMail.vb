@@ -56,7 +56,7 @@ Public Class DatiMail
         objCmd.Parameters.AddWithValue("?", TextBox3.Text)
         objCmd.Parameters.AddWithValue("?", CInt(NumericUpDown1.Value))
         objCmd.Parameters.AddWithValue("?", If(CheckBox1.Checked, "SI", "NO"))
-        Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
         MsgBox("Dati salvati.", MsgBoxStyle.Information)
 L0:
         If Err.Number <> 0 Then

@@ -63,7 +63,6 @@ Public Class DatiMerce
             objConnection.Open()
         End If
 
-        Dim objDataAdapter As OleDbDataAdapter
         Dim objCmd As OleDbCommand
 
         Dim strEstrattoA As String
@@ -95,7 +94,7 @@ Public Class DatiMerce
             objCmd.Parameters.AddWithValue("@CampoA4", TextBox4.Text)
             objCmd.Parameters.AddWithValue("@CampoA5", TextBox5.Text)
             objCmd.Parameters.AddWithValue("@CampoA6", TextBox6.Text)
-            objDataAdapter = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
 
         Else
             If (objConnection.State = ConnectionState.Closed) Then
@@ -113,7 +112,7 @@ Public Class DatiMerce
             objCmd.Parameters.AddWithValue("@CampoA4", TextBox4.Text)
             objCmd.Parameters.AddWithValue("@CampoA5", TextBox5.Text)
             objCmd.Parameters.AddWithValue("@CampoA6", TextBox6.Text)
-            objDataAdapter = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
 
         End If
         If (objConnection.State = ConnectionState.Closed) Then
@@ -128,7 +127,7 @@ Public Class DatiMerce
         ' Hour and minute are not zero-padded, so 9:05 is stored as "9:5".
         objCmd.Parameters.AddWithValue("@Ora", Now.Hour & ":" & Now.Minute)
         objCmd.Parameters.AddWithValue("@Utente", utente)
-        objDataAdapter = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
 
     End Sub
 

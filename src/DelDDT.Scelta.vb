@@ -246,18 +246,18 @@ L0:
         For Each Query As String In {"DELETE FROM DDT WHERE ID=?", "DELETE FROM ClienteDDT WHERE Fattura=?", "DELETE FROM ContenutoDDT WHERE Fattura=?", "DELETE FROM IntestazioneDDT WHERE Fattura=?"}
             Dim CmdCancella As New OleDbCommand(Query, objConnection)
             CmdCancella.Parameters.AddWithValue("?", IDDDT)
-            Dim eseguicmd As OleDbDataAdapter = CmdCancella.ExecuteScalar
+            CmdCancella.ExecuteScalar()
         Next
         Dim CmdTable02 As New OleDbCommand("DELETE FROM Table02 WHERE CampoA1=?", objConnection)
         CmdTable02.Parameters.AddWithValue("?", IDDDT.ToString)
-        Dim eseguicmd1 As OleDbDataAdapter = CmdTable02.ExecuteScalar
+        CmdTable02.ExecuteScalar()
 
         Dim CmdOperazioni As New OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?)", objConnection)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Date)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         CmdOperazioni.Parameters.AddWithValue("?", "Cancellato il DDT N°" & ComboBox7.Text & " del " & ComboBox1.Text)
         CmdOperazioni.Parameters.AddWithValue("?", My.Forms.Principale.TextBox6.Text)
-        Dim Reg_Operazioni As OleDbDataAdapter = CmdOperazioni.ExecuteScalar
+        CmdOperazioni.ExecuteScalar()
         MsgBox("DDT cancellato")
         cancelladdt()
         riempianni()

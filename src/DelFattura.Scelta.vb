@@ -103,19 +103,19 @@ FINE:
         For Each Query As String In {"DELETE FROM Fatture WHERE ID=?", "DELETE FROM ClienteFattura WHERE Fattura=?", "DELETE FROM ContenutoFattura WHERE Fattura=?", "DELETE FROM IntestazioneFattura WHERE Fattura=?", "DELETE FROM IvaFatture WHERE IDFattura=?"}
             Dim CmdCancella As New OleDbCommand(Query, objConnection)
             CmdCancella.Parameters.AddWithValue("?", IDFattura)
-            Dim eseguicmd As OleDbDataAdapter = CmdCancella.ExecuteScalar
+            CmdCancella.ExecuteScalar()
         Next
         For Each Query As String In {"DELETE FROM Table01 WHERE CampoA1=?", "DELETE FROM Table03 WHERE CODICE=?"}
             Dim CmdCancella As New OleDbCommand(Query, objConnection)
             CmdCancella.Parameters.AddWithValue("?", IDFattura.ToString)
-            Dim eseguicmd As OleDbDataAdapter = CmdCancella.ExecuteScalar
+            CmdCancella.ExecuteScalar()
         Next
         Dim CmdOperazioni As New OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?)", objConnection)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Date)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         CmdOperazioni.Parameters.AddWithValue("?", "Eliminata la Fattura N°" & ComboBox7.Text & " del " & ComboBox1.Text)
         CmdOperazioni.Parameters.AddWithValue("?", My.Forms.Principale.TextBox6.Text)
-        Dim Reg_Operazioni As OleDbDataAdapter = CmdOperazioni.ExecuteScalar
+        CmdOperazioni.ExecuteScalar()
         If Principale.TextBoxFOL.Text <> 0 Then UpFatturaOnLine()
         MsgBox("Fattura eliminata")
         cancellafattura()

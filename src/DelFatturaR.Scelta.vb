@@ -116,14 +116,14 @@ FINE:
         For Each Query As String In {"DELETE FROM FattureR WHERE ID=?", "DELETE FROM ClienteFatturaR WHERE Fattura=?", "DELETE FROM ContenutoFatturaR WHERE Fattura=?", "DELETE FROM IntestazioneFatturaR WHERE Fattura=?", "DELETE FROM IvaFattureR WHERE IDFattura=?"}
             Dim CmdCancella As New OleDb.OleDbCommand(Query, objConnection)
             CmdCancella.Parameters.AddWithValue("?", IDFattura)
-            Dim eseguicmd As OleDb.OleDbDataAdapter = CmdCancella.ExecuteScalar
+            CmdCancella.ExecuteScalar()
         Next
         Dim CmdOperazioni As New OleDb.OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?)", objConnection)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Date)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         CmdOperazioni.Parameters.AddWithValue("?", "Eliminata la Fattura (R) N°" & ComboBox7.Text & " del " & ComboBox1.Text)
         CmdOperazioni.Parameters.AddWithValue("?", My.Forms.Principale.TextBox6.Text)
-        Dim Reg_Operazioni As OleDb.OleDbDataAdapter = CmdOperazioni.ExecuteScalar
+        CmdOperazioni.ExecuteScalar()
         MsgBox("Fattura eliminata")
         cancellafattura()
         ComboBox9.Items.Clear()

@@ -87,18 +87,18 @@ et1:
             Dim comando As String = "DELETE FROM Table20 WHERE CampoA4=?"
             Dim cmdElimina As New OleDb.OleDbCommand(comando, objConnection)
             cmdElimina.Parameters.AddWithValue("?", CStr(MAGAZZINO(ComboBox1.SelectedIndex)))
-            Dim ciccio As OleDb.OleDbDataAdapter = cmdElimina.ExecuteScalar
+            cmdElimina.ExecuteScalar()
             comando = "DELETE FROM Magazzini WHERE ID=?"
             Dim cmdElimina1 As New OleDb.OleDbCommand(comando, objConnection)
             cmdElimina1.Parameters.AddWithValue("?", MAGAZZINO(ComboBox1.SelectedIndex))
-            ciccio = cmdElimina1.ExecuteScalar
+            cmdElimina1.ExecuteScalar()
             comando = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?);"
             Dim cmdLog As New OleDb.OleDbCommand(comando, objConnection)
             cmdLog.Parameters.AddWithValue("?", CStr(Now.Date))
             cmdLog.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
             cmdLog.Parameters.AddWithValue("?", "Eliminato il Magazzino " & nome)
             cmdLog.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-            ciccio = cmdLog.ExecuteScalar
+            cmdLog.ExecuteScalar()
             MsgBox("Il Magazzino è stato eliminato.", vbInformation)
             riempiMagazzini()
         End If

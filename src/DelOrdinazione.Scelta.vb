@@ -320,17 +320,17 @@ FINE:
         For Each Query As String In {"DELETE FROM Ordinazioni WHERE ID=?", "DELETE FROM ClienteOrdinazione WHERE Fattura=?", "DELETE FROM ContenutoOrdinazione WHERE Fattura=?", "DELETE FROM IntestazioneOrdinazione WHERE Fattura=?", "DELETE FROM IvaOrdinazioni WHERE IDFattura=?"}
             Dim CmdCancella As New OleDbCommand(Query, objConnection)
             CmdCancella.Parameters.AddWithValue("?", IDOrdinazione)
-            Dim eseguicmd As OleDbDataAdapter = CmdCancella.ExecuteScalar
+            CmdCancella.ExecuteScalar()
         Next
         Dim CmdValidita As New OleDbCommand("DELETE FROM Table01 WHERE CampoA3=?", objConnection)
         CmdValidita.Parameters.AddWithValue("?", IDOrdinazione.ToString)
-        Dim eseguicmd1 As OleDbDataAdapter = CmdValidita.ExecuteScalar
+        CmdValidita.ExecuteScalar()
         Dim CmdOperazioni As New OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?)", objConnection)
         CmdOperazioni.Parameters.AddWithValue("?", CStr(Now.Date))
         CmdOperazioni.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         CmdOperazioni.Parameters.AddWithValue("?", "Eliminata l'Ordinazione N°" & ComboBox7.Text & " del " & ComboBox1.Text)
         CmdOperazioni.Parameters.AddWithValue("?", My.Forms.Principale.TextBox6.Text)
-        Dim Reg_Operazioni As OleDbDataAdapter = CmdOperazioni.ExecuteScalar
+        CmdOperazioni.ExecuteScalar()
         MsgBox("Ordinazione eliminata")
         cancellafattura()
         riempianni()

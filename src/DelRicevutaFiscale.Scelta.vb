@@ -344,19 +344,19 @@ FINE:
         For Each Query As String In {"DELETE FROM RicevuteFiscali WHERE ID=?", "DELETE FROM ClienteRicevutaFiscale WHERE Fattura=?", "DELETE FROM ContenutoRicevutaFiscale WHERE Fattura=?", "DELETE FROM IntestazioneRicevutaFiscale WHERE Fattura=?", "DELETE FROM IvaRicFisc WHERE IDFattura=?"}
             Dim CmdCancella As New OleDbCommand(Query, objConnection)
             CmdCancella.Parameters.AddWithValue("?", IDRicevuta)
-            Dim eseguicmd As OleDbDataAdapter = CmdCancella.ExecuteScalar
+            CmdCancella.ExecuteScalar()
         Next
         For Each Query As String In {"DELETE FROM Table01 WHERE CampoA7=?", "DELETE FROM Table03RF WHERE CODICE=?"}
             Dim CmdCancella As New OleDbCommand(Query, objConnection)
             CmdCancella.Parameters.AddWithValue("?", IDRicevuta.ToString)
-            Dim eseguicmd As OleDbDataAdapter = CmdCancella.ExecuteScalar
+            CmdCancella.ExecuteScalar()
         Next
         Dim CmdOperazioni As New OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?)", objConnection)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Date)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         CmdOperazioni.Parameters.AddWithValue("?", "Eliminata la Ricevuta Fiscale N°" & ComboBox7.Text & " del " & ComboBox1.Text)
         CmdOperazioni.Parameters.AddWithValue("?", My.Forms.Principale.TextBox6.Text)
-        Dim Reg_Operazioni As OleDbDataAdapter = CmdOperazioni.ExecuteScalar
+        CmdOperazioni.ExecuteScalar()
         MsgBox("Ricevuta Fiscale eliminata")
         cancellafattura()
         ComboBox9.Items.Clear()

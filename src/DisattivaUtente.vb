@@ -70,7 +70,7 @@ L0:
     dr1.Read()
     stringa = "UPDATE Utente SET Attivo='NO' WHERE ID = " & memo(ListBox1.SelectedIndex) & ""
     Dim comand As OleDbCommand = New OleDbCommand(stringa, objConnection)
-    Dim retval As OleDbDataAdapter = comand.ExecuteScalar
+    comand.ExecuteScalar()
     Dim utente As String = Principale.TextBox6.Text
     ' Quotes are doubled so names containing apostrophes do not end the SQL literal.
     utente = utente.Replace("'", "''")
@@ -79,7 +79,7 @@ L0:
     ' Minutes are not zero-padded, so 9:05 is stored as "9:5".
     stringa = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','L''Utente con username: " & ute & " è stato disattivato','" & utente & "');"
     Dim comando As OleDbCommand = New OleDbCommand(stringa, objConnection)
-    Dim retval2 As OleDbDataAdapter = comando.ExecuteScalar
+    comando.ExecuteScalar()
 
     dr1.Close()
     riempilista()

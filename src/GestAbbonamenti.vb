@@ -203,7 +203,7 @@ et1:
         comando = "INSERT INTO Pacchetti (" & colonne() & ") VALUES (?" & String.Concat(Enumerable.Repeat(",?", 26)) & ")"
         Dim cmdInserisci As New OleDb.OleDbCommand(comando, objConnection)
         parametri(cmdInserisci)
-        Dim ciccio As OleDb.OleDbDataAdapter = cmdInserisci.ExecuteScalar
+        cmdInserisci.ExecuteScalar()
         MsgBox("Pacchetto salvato.", vbInformation)
         cancella()
         riempiGriglia()
@@ -227,7 +227,7 @@ et1:
         Dim cmdModifica As New OleDb.OleDbCommand(comando, objConnection)
         parametri(cmdModifica)
         cmdModifica.Parameters.AddWithValue("?", IDPacchetto)
-        Dim ciccio As OleDb.OleDbDataAdapter = cmdModifica.ExecuteScalar
+        cmdModifica.ExecuteScalar()
         MsgBox("Il pacchetto è stato modificato.", vbInformation)
         cancella()
         riempiGriglia()
@@ -250,7 +250,7 @@ et1:
             Dim comando As String = "DELETE FROM Pacchetti WHERE ID=?"
             Dim cmdElimina As New OleDb.OleDbCommand(comando, objConnection)
             cmdElimina.Parameters.AddWithValue("?", IDPacchetto)
-            Dim ciccio As OleDb.OleDbDataAdapter = cmdElimina.ExecuteScalar
+            cmdElimina.ExecuteScalar()
             cancella()
             riempiGriglia()
         End If

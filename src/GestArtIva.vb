@@ -120,7 +120,7 @@ errorHandler:
             Dim strSQL As String = "DELETE FROM ARTIVA WHERE ARTIVA = ?"
             Dim objCmd As New OleDbCommand(strSQL, objConnection)
             objCmd.Parameters.AddWithValue("@ARTIVA", TextBox1.Text)
-            Dim objAdapter As OleDbDataAdapter = objCmd.ExecuteScalar()
+            objCmd.ExecuteScalar()
         End If
 errorHandler:
         If Err.Number <> 0 Then
@@ -159,7 +159,7 @@ errorHandler:
         objCmd.Parameters.AddWithValue("@Contenuto", TextBox3.Text)
         objCmd.Parameters.AddWithValue("@ARTIVA", TextBox2.Text)
         objCmd.Parameters.AddWithValue("@ARTIVAOLD", TextBox1.Text)
-        Dim objAdapter As OleDbDataAdapter = objCmd.ExecuteScalar()
+        objCmd.ExecuteScalar()
 
         MsgBox("L'Art. è stato modificato.", MsgBoxStyle.Information)
         Button2.Enabled = False
@@ -207,7 +207,7 @@ errorHandler:
             Dim objCmd As New OleDbCommand(strSQL, objConnection)
             objCmd.Parameters.AddWithValue("@ARTIVA", TextBox2.Text)
             objCmd.Parameters.AddWithValue("@CONTENUTO", TextBox3.Text)
-            Dim objAdapter As OleDbDataAdapter = objCmd.ExecuteScalar()
+            objCmd.ExecuteScalar()
             MsgBox("Art. salvato.", MsgBoxStyle.Information)
         Else
             MsgBox("L'Art. è già presente.", MsgBoxStyle.Exclamation)

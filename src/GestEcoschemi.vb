@@ -15,8 +15,7 @@ Public Class GestEcoschemi
         For Each Valore As Object In Valori
             objCmd.Parameters.AddWithValue("?", Valore)
         Next
-        Dim da As OleDb.OleDbDataAdapter
-        da = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
     End Sub
 
 #Region "Ecoschemi"

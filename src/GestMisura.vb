@@ -99,7 +99,7 @@ et1:
             comando = "DELETE FROM Misura WHERE Nome = ?"
             Dim cmdElimina As New OleDbCommand(comando, objConnection)
             cmdElimina.Parameters.AddWithValue("@Nome", TextBox1.Text)
-            Dim ciccio As OleDbDataAdapter = cmdElimina.ExecuteScalar
+            cmdElimina.ExecuteScalar()
         End If
         Exit Sub
 et1:
@@ -136,7 +136,7 @@ et1:
         Dim cmdModifica As New OleDbCommand(comando, objConnection)
         cmdModifica.Parameters.AddWithValue("@NomeNuovo", TextBox2.Text)
         cmdModifica.Parameters.AddWithValue("@NomeVecchio", TextBox1.Text)
-        Dim ciccio As OleDbDataAdapter = cmdModifica.ExecuteScalar
+        cmdModifica.ExecuteScalar()
         MsgBox("L'unità di misura è stata modificata.", vbInformation)
         ' This runs only on success; after an error rename stays enabled.
         Button2.Enabled = False
@@ -178,7 +178,7 @@ et1:
             comando = "INSERT INTO Misura (Nome) VALUES (?)"
             Dim cmdInserisci As New OleDbCommand(comando, objConnection)
             cmdInserisci.Parameters.AddWithValue("@Nome", TextBox2.Text)
-            Dim ciccio As OleDbDataAdapter = cmdInserisci.ExecuteScalar
+            cmdInserisci.ExecuteScalar()
             MsgBox("Unità di misura salvata.", vbInformation)
 
         Else

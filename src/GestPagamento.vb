@@ -92,7 +92,7 @@ et1:
             comando = "DELETE FROM Pagamento WHERE Nome = ?"
             Dim cmdElimina As New OleDb.OleDbCommand(comando, objConnection)
             cmdElimina.Parameters.AddWithValue("@Nome", TextBox1.Text)
-            Dim ciccio As OleDb.OleDbDataAdapter = cmdElimina.ExecuteScalar
+            cmdElimina.ExecuteScalar()
         End If
         Exit Sub
 et1:
@@ -129,7 +129,7 @@ et1:
         Dim cmdModifica As New OleDb.OleDbCommand(comando, objConnection)
         cmdModifica.Parameters.AddWithValue("@NomeNuovo", TextBox2.Text)
         cmdModifica.Parameters.AddWithValue("@NomeVecchio", TextBox1.Text)
-        Dim ciccio As OleDb.OleDbDataAdapter = cmdModifica.ExecuteScalar
+        cmdModifica.ExecuteScalar()
         MsgBox("Il tipo di pagamento è stato modificato.", vbInformation)
         ' This runs only on success; after an error rename stays enabled.
         Button2.Enabled = False
@@ -171,7 +171,7 @@ et1:
             comando = "INSERT INTO Pagamento (Nome) VALUES (?)"
             Dim cmdInserisci As New OleDb.OleDbCommand(comando, objConnection)
             cmdInserisci.Parameters.AddWithValue("@Nome", TextBox2.Text)
-            Dim ciccio As OleDb.OleDbDataAdapter = cmdInserisci.ExecuteScalar
+            cmdInserisci.ExecuteScalar()
             MsgBox("Tipo di pagamento salvato.", vbInformation)
 
         Else

@@ -72,8 +72,7 @@ Partial Public Class GestServizi
         Dim objCommand1 As New OleDbCommand(strSQL, objConnection)
         objCommand1.Parameters.AddWithValue("@Codice", TextBox13.Text)
         objCommand1.Parameters.AddWithValue("@Anno", NumericUpDown2.Value)
-        Dim objReader1 As OleDbDataAdapter
-        objReader1 = objCommand1.ExecuteScalar
+        objCommand1.ExecuteScalar()
         objCommand1.Dispose()
         MsgBox(CStr(recordscount) + "Servizii rimossi")
     End Sub

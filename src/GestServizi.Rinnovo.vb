@@ -301,8 +301,7 @@ Partial Public Class GestServizi
                 ' Every selected row is written back, including rows whose price did not change.
                 strSQL = "UPDATE ServiziCliente SET Prezzo='" & NuovoValore & "' WHERE ID=" & IDserv
                 Dim Comms2 As New OleDb.OleDbCommand(strSQL, objConnection)
-                Dim daF As OleDb.OleDbDataAdapter
-                daF = Comms2.ExecuteScalar
+                Comms2.ExecuteScalar()
                 Comms2.Dispose()
             Next
             drServCl.Close()
@@ -429,8 +428,7 @@ ChkErr:
                     Comms.Parameters.AddWithValue("?", drServCl(2).ToString)
                     Comms.Parameters.AddWithValue("?", Prezzo)
                     Comms.Parameters.AddWithValue("?", drServCl(4).ToString)
-                    Dim daF As OleDb.OleDbDataAdapter
-                    daF = Comms.ExecuteScalar
+                    Comms.ExecuteScalar()
                     Comms.Dispose()
                     Rinnovati += 1
                 End If

@@ -192,11 +192,10 @@ ChkErr:
 
             TextBox1.Text = TextBox1.Text.Replace("'", "''")
             Dim sql As String = "DELETE FROM Servizi WHERE ID = ?"
-            Dim dataadapter As OleDbDataAdapter
             Dim mycmd As OleDbCommand = New OleDbCommand(sql, objConnection)
             ' The row is deleted by its ID in column 0, not by its code.
             mycmd.Parameters.AddWithValue("@ID", DataGridView1(0, DataGridView1.CurrentRow.Index).Value)
-            dataadapter = mycmd.ExecuteScalar
+            mycmd.ExecuteScalar()
             TextBox1.Text = TextBox1.Text.Replace("''", "'")
             If objConnection.State = ConnectionState.Closed Then
                 objConnection.Open()
@@ -211,7 +210,7 @@ ChkErr:
             mycmd.Parameters.AddWithValue("@Ora", Now.Hour & ":" & Now.Minute)
             mycmd.Parameters.AddWithValue("@Testo", "Eliminato il servizio :" & TextBox3.Text & " COD:" & TextBox1.Text & " Prezzo €" & TextBox4.Text)
             mycmd.Parameters.AddWithValue("@Utente", Note)
-            dataadapter = mycmd.ExecuteScalar
+            mycmd.ExecuteScalar()
 
         End If
         Exit Sub
@@ -324,14 +323,13 @@ ChkErr:
         ' Parameters are positional in OleDb, so they must be added in the order of the
         ' placeholders, with ID last.
         sql = "UPDATE Servizi SET Codice=?,Descrizione=?,Prezzo=?,CodBol=? WHERE ID = ?"
-        Dim dataadapter As OleDbDataAdapter
         Dim mycmd As OleDbCommand = New OleDbCommand(sql, objConnection)
         mycmd.Parameters.AddWithValue("@Codice", nuovocodice)
         mycmd.Parameters.AddWithValue("@Descrizione", nuovadescrizione)
         mycmd.Parameters.AddWithValue("@Prezzo", nuovacost)
         mycmd.Parameters.AddWithValue("@CodBol", nuovacod)
         mycmd.Parameters.AddWithValue("@ID", DataGridView1(0, DataGridView1.CurrentRow.Index).Value)
-        dataadapter = mycmd.ExecuteScalar
+        mycmd.ExecuteScalar()
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
         End If
@@ -345,7 +343,7 @@ ChkErr:
         ' before the edit, so the entry records the old description, code and price.
         mycmd.Parameters.AddWithValue("@Testo", "Modificato il servizio :" & TextBox3.Text & " COD:" & TextBox1.Text & " Prezzo €" & TextBox4.Text)
         mycmd.Parameters.AddWithValue("@Utente", Note)
-        dataadapter = mycmd.ExecuteScalar
+        mycmd.ExecuteScalar()
 
         MsgBox("Servizio modificato.", MsgBoxStyle.Information)
         ' Button2 stays disabled after a save until another row is clicked.
@@ -408,13 +406,12 @@ ChkErr:
         rs.Close()
         If num = 0 Then
             sql = "INSERT INTO Servizi (Codice,Descrizione,Prezzo,CodBol) VALUES (?,?,?,?)"
-            Dim dataadapter As OleDbDataAdapter
             mycmd = New OleDbCommand(sql, objConnection)
             mycmd.Parameters.AddWithValue("?", TextBox2.Text)
             mycmd.Parameters.AddWithValue("?", TextBox5.Text)
             mycmd.Parameters.AddWithValue("?", TextBox6.Text)
             mycmd.Parameters.AddWithValue("?", TextBox24.Text)
-            dataadapter = mycmd.ExecuteScalar
+            mycmd.ExecuteScalar()
             Dim Note As String
             Note = Principale.TextBox6.Text 'Inserimento Testo di Sistema
             sql = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?);"
@@ -423,7 +420,7 @@ ChkErr:
             mycmd.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
             mycmd.Parameters.AddWithValue("?", "Inserito il servizio :" & TextBox5.Text & " COD:" & TextBox2.Text & " Prezzo €" & TextBox6.Text)
             mycmd.Parameters.AddWithValue("?", Note)
-            dataadapter = mycmd.ExecuteScalar
+            mycmd.ExecuteScalar()
             MsgBox("Servizio salvato.", MsgBoxStyle.Information)
             Button3.Enabled = False
         Else

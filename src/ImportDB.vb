@@ -500,7 +500,7 @@ L0:
             datareader1.Close()
             nome = nome.Replace("'", "''")
             sql = "UPDATE Utente2 SET Nome = '" & nome & "' WHERE ID=1"
-            Dim sqlcmd As OleDbDataAdapter = New OleDbCommand(sql, objConnection).ExecuteScalar
+            Call New OleDbCommand(sql, objConnection).ExecuteScalar()
             sql = "SELECT count(*) FROM Utente WHERE Attivo='NO'"
             Dim dbcmd2 As New OleDbCommand(sql, objConnection)
             Dim datareader2 As OleDbDataReader = dbcmd2.ExecuteReader
@@ -513,7 +513,7 @@ L0:
             Dim testoOper As String = Principale.TextBox6.Text
             testoOper = testoOper.Replace("'", "''")
             sql = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','L''Utente Amministratore ha aviato il Software','" & testoOper & "');"
-            Dim sqlcmd2 As OleDbDataAdapter = New OleDbCommand(sql, objConnection).ExecuteScalar
+            Call New OleDbCommand(sql, objConnection).ExecuteScalar()
             Exit Sub
         End If
         If premi > 1 Then

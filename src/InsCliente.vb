@@ -102,8 +102,7 @@
         comando.Parameters.AddWithValue("?", 0)
         comando.Parameters.AddWithValue("?", 0)
         comando.Parameters.AddWithValue("?", "SI")
-        Dim x1 As OleDb.OleDbDataAdapter
-        x1 = comando.ExecuteScalar
+        comando.ExecuteScalar()
 
         StrSql = "SELECT MAX(ID) FROM Anagrafica"
         Dim comando2 As New OleDb.OleDbCommand(StrSql, objConnection)
@@ -118,15 +117,13 @@
         comando3.Parameters.AddWithValue("?", Tessera)
         comando3.Parameters.AddWithValue("?", IDCliente.ToString)
         comando3.Parameters.Add("?", OleDb.OleDbType.Date).Value = Date.Today
-        Dim x3 As OleDb.OleDbDataAdapter
-        x3 = comando3.ExecuteScalar
+        comando3.ExecuteScalar()
 
         StrSql = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "',?,?);"
         Dim comando4 As New OleDb.OleDbCommand(StrSql, objConnection)
         comando4.Parameters.AddWithValue("?", "Inserito il cliente " & TextBox1.Text & " (" & TextBox2.Text & " " & TextBox3.Text & ") ")
         comando4.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-        Dim x4 As OleDb.OleDbDataAdapter
-        x4 = comando4.ExecuteScalar
+        comando4.ExecuteScalar()
 
         MsgBox("Il cliente è stato inserito.", MsgBoxStyle.Information)
         Me.Close()

@@ -603,7 +603,7 @@ Errore1:
         CmdDDT.Parameters.AddWithValue("?", TextBox16.Text)
         CmdDDT.Parameters.AddWithValue("?", TextBox17.Text)
         CmdDDT.Parameters.AddWithValue("?", TextBox23.Text)
-        Dim eseguicmd As OleDbDataAdapter = CmdDDT.ExecuteScalar
+        CmdDDT.ExecuteScalar()
 
         Dim CmdID As New OleDbCommand("SELECT max(ID) FROM DDT WHERE (Numero=? AND Anno=?)", objConnection)
         CmdID.Parameters.AddWithValue("?", CInt(TextBox1.Text))
@@ -628,7 +628,7 @@ Errore1:
                 CmdInt.Parameters.AddWithValue("?", RD(k).ToString)
             Next
             RD.Close()
-            Dim eseguicmd1 As OleDbDataAdapter = CmdInt.ExecuteScalar
+            CmdInt.ExecuteScalar()
         End If
 
         Dim RadValue As String
@@ -647,7 +647,7 @@ Errore1:
         CmdCli.Parameters.AddWithValue("?", TextBox18.Text)
         CmdCli.Parameters.AddWithValue("?", TextBox22.Text)
         CmdCli.Parameters.AddWithValue("?", RadValue)
-        Dim eseguicmd2 As OleDbDataAdapter = CmdCli.ExecuteScalar
+        CmdCli.ExecuteScalar()
 
         For i As Integer = 0 To DataGridView1.RowCount - 1
             Dim riga As DataGridViewRow = DataGridView1.Rows(i)
@@ -661,7 +661,7 @@ Errore1:
             CmdRiga.Parameters.AddWithValue("?", Aliquota.ToString)
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(7).Value.ToString)
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(2).Value.ToString)
-            Dim eseguicmd3 As OleDbDataAdapter = CmdRiga.ExecuteScalar
+            CmdRiga.ExecuteScalar()
         Next
 
         Dim CmdTrasporto As New OleDbCommand("INSERT INTO Table02 (CampoA1,CampoA2,CampoA3,CampoA4,CampoA5,Data01) VALUES (?,?,?,?,?,?)", objConnection)
@@ -671,14 +671,14 @@ Errore1:
         CmdTrasporto.Parameters.AddWithValue("?", TextBox25.Text)
         CmdTrasporto.Parameters.AddWithValue("?", TextBox24.Text)
         CmdTrasporto.Parameters.AddWithValue("?", DateTimePicker1.Value.Date)
-        Dim eseguicmd4 As OleDbDataAdapter = CmdTrasporto.ExecuteScalar
+        CmdTrasporto.ExecuteScalar()
 
         Dim CmdOperazioni As New OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?)", objConnection)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Date)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         CmdOperazioni.Parameters.AddWithValue("?", "Emesso il DDT N°" & TextBox1.Text & " del " & DataDDT.Year)
         CmdOperazioni.Parameters.AddWithValue("?", My.Forms.Principale.TextBox6.Text)
-        Dim Reg_Operazioni As OleDbDataAdapter = CmdOperazioni.ExecuteScalar
+        CmdOperazioni.ExecuteScalar()
 FINE:
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")

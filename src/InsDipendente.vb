@@ -72,8 +72,7 @@
         MyCommand.Parameters.AddWithValue("?", TextBox9.Text)
         MyCommand.Parameters.AddWithValue("?", TextBox15.Text)
         MyCommand.Parameters.AddWithValue("?", Tipologia)
-        Dim MyAdapter As OleDb.OleDbDataAdapter
-        MyAdapter = MyCommand.ExecuteScalar()
+        MyCommand.ExecuteScalar()
 
         Dim utente As String
         utente = Principale.TextBox6.Text
@@ -83,7 +82,7 @@
         MyCommand.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         MyCommand.Parameters.AddWithValue("?", "Inserito il dipendente " & TextBox2.Text & " " & TextBox3.Text)
         MyCommand.Parameters.AddWithValue("?", utente)
-        MyAdapter = MyCommand.ExecuteScalar()
+        MyCommand.ExecuteScalar()
         MsgBox("Operatore salvato.", MsgBoxStyle.Information)
         Me.Close()
 

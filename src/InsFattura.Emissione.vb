@@ -277,7 +277,7 @@ Fine:
         CmdFattura.Parameters.AddWithValue("?", "")
         CmdFattura.Parameters.AddWithValue("?", ComboBox7.Text)
         CmdFattura.Parameters.AddWithValue("?", IVACAM)
-        Dim eseguicmd As OleDbDataAdapter = CmdFattura.ExecuteScalar
+        CmdFattura.ExecuteScalar()
 
         Dim CmdID As New OleDbCommand("SELECT max(ID) FROM Fatture WHERE Numero=? AND Anno=? AND Numerazione=?", objConnection)
         CmdID.Parameters.AddWithValue("?", CInt(TextBox1.Text))
@@ -306,7 +306,7 @@ Fine:
         For k As Integer = 0 To 9
             CmdInt.Parameters.AddWithValue("?", If(Dati(k), ""))
         Next
-        Dim eseguicmd1 As OleDbDataAdapter = CmdInt.ExecuteScalar
+        CmdInt.ExecuteScalar()
 
         Dim CmdIva As New OleDbCommand("INSERT INTO IvaFatture (IDFattura,IVA1,IVA2,IVA3,IVA4) VALUES (?,?,?,?,?)", objConnection)
         CmdIva.Parameters.AddWithValue("?", IDFattura)
@@ -314,7 +314,7 @@ Fine:
         CmdIva.Parameters.AddWithValue("?", Principale.IVA2.Text)
         CmdIva.Parameters.AddWithValue("?", Principale.IVA3.Text)
         CmdIva.Parameters.AddWithValue("?", Principale.IVA4.Text)
-        Dim eseguicmd2 As OleDbDataAdapter = CmdIva.ExecuteScalar
+        CmdIva.ExecuteScalar()
 
         Dim RadValue As String
         If RadioButton1.Checked Then RadValue = "R" Else RadValue = "CN"
@@ -323,7 +323,7 @@ Fine:
         For Each valore As String In {TextBox20.Text, TextBox19.Text, TextBox21.Text, TextBox4.Text, TextBox5.Text, TextBox7.Text, TextBox3.Text, TextBox8.Text, TextBox9.Text, TextBox18.Text, TextBox22.Text, RadValue}
             CmdCli.Parameters.AddWithValue("?", valore)
         Next
-        Dim eseguicmd3 As OleDbDataAdapter = CmdCli.ExecuteScalar
+        CmdCli.ExecuteScalar()
 
         For i As Integer = 0 To DataGridView1.RowCount - 1
             Dim riga As DataGridViewRow = DataGridView1.Rows(i)
@@ -338,20 +338,20 @@ Fine:
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(7).Value.ToString)
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(2).Value.ToString)
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(9).Value.ToString)
-            Dim eseguicmd4 As OleDbDataAdapter = CmdRiga.ExecuteScalar
+            CmdRiga.ExecuteScalar()
         Next
 
         Dim CmdSc As New OleDbCommand("INSERT INTO Table01 (CampoA1,CampoA2) VALUES (?,?)", objConnection)
         CmdSc.Parameters.AddWithValue("?", IDFattura.ToString)
         CmdSc.Parameters.AddWithValue("?", TextBox23.Text)
-        Dim eseguicmd5 As OleDbDataAdapter = CmdSc.ExecuteScalar
+        CmdSc.ExecuteScalar()
 
         If ComboBox6.Visible = True Then
             Dim CmdEsente As New OleDbCommand("INSERT INTO Table03 (CODICE,CampoA1,Note1) VALUES (?,?,?)", objConnection)
             CmdEsente.Parameters.AddWithValue("?", IDFattura.ToString)
             CmdEsente.Parameters.AddWithValue("?", ComboBox6.Text)
             CmdEsente.Parameters.AddWithValue("?", TextBox13.Text.Replace("’", "'"))
-            Dim eseguicmd6 As OleDbDataAdapter = CmdEsente.ExecuteScalar
+            CmdEsente.ExecuteScalar()
             Dim CmdIDEsente As New OleDbCommand("SELECT max(ID) FROM Table03 WHERE CODICE=?", objConnection)
             CmdIDEsente.Parameters.AddWithValue("?", IDFattura.ToString)
             Dim RdEsente As OleDbDataReader = CmdIDEsente.ExecuteReader
@@ -361,7 +361,7 @@ Fine:
             Dim CmdArt As New OleDbCommand("UPDATE Fatture SET ARTIVA=? WHERE ID=?", objConnection)
             CmdArt.Parameters.AddWithValue("?", IDEsente)
             CmdArt.Parameters.AddWithValue("?", IDFattura)
-            Dim eseguicmd7 As OleDbDataAdapter = CmdArt.ExecuteScalar
+            CmdArt.ExecuteScalar()
         End If
 
         Dim CmdOperazioni As New OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?)", objConnection)
@@ -369,7 +369,7 @@ Fine:
         CmdOperazioni.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         CmdOperazioni.Parameters.AddWithValue("?", "Emessa la Fattura N°" & TextBox1.Text & " del " & TextBox2.Text)
         CmdOperazioni.Parameters.AddWithValue("?", My.Forms.Principale.TextBox6.Text)
-        Dim Reg_Operazioni As OleDbDataAdapter = CmdOperazioni.ExecuteScalar
+        CmdOperazioni.ExecuteScalar()
 FINE:
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")

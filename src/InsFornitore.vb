@@ -55,8 +55,7 @@
         MyCommand.Parameters.AddWithValue("?", NOTA(3))
         MyCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = Now.Date
         MyCommand.Parameters.AddWithValue("?", TextBox9.Text)
-        Dim MyAdapter As OleDb.OleDbDataAdapter
-        MyAdapter = MyCommand.ExecuteScalar()
+        MyCommand.ExecuteScalar()
 
         Dim utente As String
         utente = Principale.TextBox6.Text
@@ -66,7 +65,7 @@
         MyCommand.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         MyCommand.Parameters.AddWithValue("?", "Inserito il fornitore " & TextBox2.Text & " " & TextBox3.Text)
         MyCommand.Parameters.AddWithValue("?", utente)
-        MyAdapter = MyCommand.ExecuteScalar()
+        MyCommand.ExecuteScalar()
         MsgBox("Fornitore salvato.", MsgBoxStyle.Information)
         Me.Close()
 

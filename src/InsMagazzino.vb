@@ -33,14 +33,14 @@
         comando = "INSERT INTO Magazzini (Nome) VALUES (?)"
         Dim cmdInserisci As New OleDb.OleDbCommand(comando, objConnection)
         cmdInserisci.Parameters.AddWithValue("?", TextBox1.Text.Trim)
-        Dim ciccio As OleDb.OleDbDataAdapter = cmdInserisci.ExecuteScalar
+        cmdInserisci.ExecuteScalar()
         comando = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?);"
         Dim cmdLog As New OleDb.OleDbCommand(comando, objConnection)
         cmdLog.Parameters.AddWithValue("?", CStr(Now.Date))
         cmdLog.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         cmdLog.Parameters.AddWithValue("?", "Inserito il Magazzino " & TextBox1.Text.Trim)
         cmdLog.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-        ciccio = cmdLog.ExecuteScalar
+        cmdLog.ExecuteScalar()
         MsgBox("Magazzino salvato.", vbInformation)
         TextBox1.Text = ""
         Exit Sub

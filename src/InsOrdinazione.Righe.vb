@@ -581,7 +581,7 @@ loaderror:
         CmdOrdinazione.Parameters.AddWithValue("?", TextBox17.Text)
         CmdOrdinazione.Parameters.AddWithValue("?", TextBox23.Text)
         CmdOrdinazione.Parameters.AddWithValue("?", "NO")
-        Dim eseguicmd As OleDbDataAdapter = CmdOrdinazione.ExecuteScalar
+        CmdOrdinazione.ExecuteScalar()
 
         Dim CmdID As New OleDbCommand("SELECT max(ID) FROM Ordinazioni WHERE Numero=? AND Anno=?", objConnection)
         CmdID.Parameters.AddWithValue("?", CInt(TextBox1.Text))
@@ -609,7 +609,7 @@ loaderror:
         For k As Integer = 0 To 9
             CmdInt.Parameters.AddWithValue("?", If(Dati(k), ""))
         Next
-        Dim eseguicmd1 As OleDbDataAdapter = CmdInt.ExecuteScalar
+        CmdInt.ExecuteScalar()
 
         Dim CmdIva As New OleDbCommand("INSERT INTO IvaOrdinazioni (IDFattura,IVA1,IVA2,IVA3,IVA4) VALUES (?,?,?,?,?)", objConnection)
         CmdIva.Parameters.AddWithValue("?", IDOrdinazione)
@@ -617,7 +617,7 @@ loaderror:
         CmdIva.Parameters.AddWithValue("?", Principale.IVA2.Text)
         CmdIva.Parameters.AddWithValue("?", Principale.IVA3.Text)
         CmdIva.Parameters.AddWithValue("?", Principale.IVA4.Text)
-        Dim eseguicmd2 As OleDbDataAdapter = CmdIva.ExecuteScalar
+        CmdIva.ExecuteScalar()
 
         Dim Op As String
         If RadioButton1.Checked = True Then
@@ -630,7 +630,7 @@ loaderror:
         For Each valore As String In {TextBox20.Text, TextBox19.Text, TextBox21.Text, TextBox4.Text, TextBox5.Text, TextBox7.Text, TextBox3.Text, TextBox8.Text, TextBox9.Text, TextBox18.Text, TextBox22.Text, Op}
             CmdCli.Parameters.AddWithValue("?", valore)
         Next
-        Dim eseguicmd3 As OleDbDataAdapter = CmdCli.ExecuteScalar
+        CmdCli.ExecuteScalar()
 
         For i As Integer = 0 To DataGridView1.RowCount - 1
             Dim riga As DataGridViewRow = DataGridView1.Rows(i)
@@ -645,20 +645,20 @@ loaderror:
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(7).Value.ToString)
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(2).Value.ToString)
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(9).Value.ToString)
-            Dim eseguicmd4 As OleDbDataAdapter = CmdRiga.ExecuteScalar
+            CmdRiga.ExecuteScalar()
         Next
 
         Dim CmdVal As New OleDbCommand("INSERT INTO Table01 (CampoA3,CampoA4) VALUES (?,?)", objConnection)
         CmdVal.Parameters.AddWithValue("?", IDOrdinazione.ToString)
         CmdVal.Parameters.AddWithValue("?", TextBox23.Text)
-        Dim eseguicmd5 As OleDbDataAdapter = CmdVal.ExecuteScalar
+        CmdVal.ExecuteScalar()
 
         Dim CmdOperazioni As New OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?)", objConnection)
         CmdOperazioni.Parameters.AddWithValue("?", CStr(Now.Date))
         CmdOperazioni.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         CmdOperazioni.Parameters.AddWithValue("?", "Emessa l'Ordinazione N°" & TextBox1.Text & " del " & TextBox2.Text)
         CmdOperazioni.Parameters.AddWithValue("?", My.Forms.Principale.TextBox6.Text)
-        Dim Reg_Operazioni As OleDbDataAdapter = CmdOperazioni.ExecuteScalar
+        CmdOperazioni.ExecuteScalar()
 FINE:
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")

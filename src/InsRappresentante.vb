@@ -94,8 +94,7 @@ L0:
         MyCommand.Parameters.AddWithValue("?", TextBox9.Text)
         MyCommand.Parameters.AddWithValue("?", TextBox15.Text)
         MyCommand.Parameters.AddWithValue("?", ComboBox2.Text)
-        Dim MyAdapter As OleDb.OleDbDataAdapter
-        MyAdapter = MyCommand.ExecuteScalar()
+        MyCommand.ExecuteScalar()
 
         Dim utente As String
         utente = Principale.TextBox6.Text
@@ -105,7 +104,7 @@ L0:
         MyCommand.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         MyCommand.Parameters.AddWithValue("?", "Inserito il rappresentante " & TextBox2.Text & " " & TextBox3.Text)
         MyCommand.Parameters.AddWithValue("?", utente)
-        MyAdapter = MyCommand.ExecuteScalar()
+        MyCommand.ExecuteScalar()
         MsgBox("Rappresentante salvato.", MsgBoxStyle.Information)
         Me.Close()
 

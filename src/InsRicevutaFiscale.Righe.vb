@@ -550,7 +550,7 @@ Fine:
         CmdRicevuta.Parameters.AddWithValue("?", TextBox15.Text)
         CmdRicevuta.Parameters.AddWithValue("?", TextBox16.Text)
         CmdRicevuta.Parameters.AddWithValue("?", TextBox17.Text)
-        Dim eseguicmd As OleDbDataAdapter = CmdRicevuta.ExecuteScalar
+        CmdRicevuta.ExecuteScalar()
 
         Dim CmdID As New OleDbCommand("SELECT max(ID) FROM RicevuteFiscali WHERE Numero=? AND Anno=?", objConnection)
         CmdID.Parameters.AddWithValue("?", CInt(TextBox1.Text))
@@ -573,7 +573,7 @@ Fine:
         For k As Integer = 0 To 9
             CmdInt.Parameters.AddWithValue("?", If(Dati(k), ""))
         Next
-        Dim eseguicmd1 As OleDbDataAdapter = CmdInt.ExecuteScalar
+        CmdInt.ExecuteScalar()
 
         Dim CmdIva As New OleDbCommand("INSERT INTO IvaRicFisc (IDFattura,IVA1,IVA2,IVA3,IVA4) VALUES (?,?,?,?,?)", objConnection)
         CmdIva.Parameters.AddWithValue("?", IDRicevuta)
@@ -581,7 +581,7 @@ Fine:
         CmdIva.Parameters.AddWithValue("?", FIVA2)
         CmdIva.Parameters.AddWithValue("?", FIVA3)
         CmdIva.Parameters.AddWithValue("?", FIVA4)
-        Dim eseguicmd2 As OleDbDataAdapter = CmdIva.ExecuteScalar
+        CmdIva.ExecuteScalar()
 
         Dim RadValue As String
         If RadioButton1.Checked Then RadValue = "R" Else RadValue = "CN"
@@ -590,7 +590,7 @@ Fine:
         For Each valore As String In {TextBox20.Text, TextBox19.Text, TextBox21.Text, TextBox4.Text, TextBox5.Text, TextBox7.Text, TextBox3.Text, TextBox8.Text, TextBox9.Text, TextBox18.Text, TextBox22.Text, RadValue}
             CmdCli.Parameters.AddWithValue("?", valore)
         Next
-        Dim eseguicmd3 As OleDbDataAdapter = CmdCli.ExecuteScalar
+        CmdCli.ExecuteScalar()
 
         For i As Integer = 0 To DataGridView1.RowCount - 1
             Dim riga As DataGridViewRow = DataGridView1.Rows(i)
@@ -605,13 +605,13 @@ Fine:
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(7).Value.ToString)
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(2).Value.ToString)
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(9).Value.ToString)
-            Dim eseguicmd4 As OleDbDataAdapter = CmdRiga.ExecuteScalar
+            CmdRiga.ExecuteScalar()
         Next
 
         Dim CmdSc As New OleDbCommand("INSERT INTO Table01 (CampoA7,CampoA8) VALUES (?,?)", objConnection)
         CmdSc.Parameters.AddWithValue("?", IDRicevuta.ToString)
         CmdSc.Parameters.AddWithValue("?", TextBox23.Text)
-        Dim eseguicmd5 As OleDbDataAdapter = CmdSc.ExecuteScalar
+        CmdSc.ExecuteScalar()
 
         Dim CampoTRF As String = ""
         Dim NoteTRF As String = ""
@@ -623,14 +623,14 @@ Fine:
         CmdEsente.Parameters.AddWithValue("?", IDRicevuta.ToString)
         CmdEsente.Parameters.AddWithValue("?", CampoTRF)
         CmdEsente.Parameters.AddWithValue("?", NoteTRF)
-        Dim eseguicmd6 As OleDbDataAdapter = CmdEsente.ExecuteScalar
+        CmdEsente.ExecuteScalar()
 
         Dim CmdOperazioni As New OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?)", objConnection)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Date)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         CmdOperazioni.Parameters.AddWithValue("?", "Emessa la Ricevuta Fiscale N°" & TextBox1.Text & " del " & TextBox2.Text)
         CmdOperazioni.Parameters.AddWithValue("?", My.Forms.Principale.TextBox6.Text)
-        Dim Reg_Operazioni As OleDbDataAdapter = CmdOperazioni.ExecuteScalar
+        CmdOperazioni.ExecuteScalar()
 FINE:
         If Err.Number <> 0 Then
             MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.ToString & vbCrLf & "Contattare il Fornitore del Software per segnalare l'errore.")

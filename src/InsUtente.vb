@@ -94,7 +94,7 @@ Ex: If Err.Number Then
                 insCmd.Parameters.AddWithValue("@Indirizzo", TextBox5.Text)
                 insCmd.Parameters.AddWithValue("@Telefono", TextBox6.Text)
                 insCmd.Parameters.AddWithValue("@Cellulare", TextBox7.Text)
-                Dim sqlData As OleDbDataAdapter = insCmd.ExecuteScalar
+                insCmd.ExecuteScalar()
                 If objConnection2.State = ConnectionState.Closed Then objConnection2.Open()
                 sql = "SELECT count(*) FROM Utente2 WHERE 1"
                 Dim sqlCmd2 As New OleDbCommand(sql, objConnection2)
@@ -110,7 +110,7 @@ Ex: If Err.Number Then
                     Dim opCmd As New OleDbCommand(sql, objConnection)
                     opCmd.Parameters.AddWithValue("@Testo", "Aggiunto l'Utente: " & TextBox1.Text & " con il ruolo di " & ComboBox1.Text)
                     opCmd.Parameters.AddWithValue("@Utente", TestoOp)
-                    Dim sqlData31 As OleDbDataAdapter = opCmd.ExecuteScalar
+                    opCmd.ExecuteScalar()
                 Else
                 End If
                 If ComboBox1.Text = "Amministratore" AndAlso resultCount2 = 0 Then
@@ -127,7 +127,7 @@ Ex: If Err.Number Then
                     sql = "INSERT INTO Utente2 (ID,NOME) VALUES (1 ,?)"
                     Dim insCmd2 As New OleDbCommand(sql, objConnection2)
                     insCmd2.Parameters.AddWithValue("@Nome", readername2)
-                    Dim sqlData222 As OleDbDataAdapter = insCmd2.ExecuteScalar
+                    insCmd2.ExecuteScalar()
                     Principale.TextBox6.Text = readername2
 
                     Dim TestoOp As String = Principale.TextBox6.Text
@@ -135,7 +135,7 @@ Ex: If Err.Number Then
                     Dim opCmd As New OleDbCommand(sql, objConnection)
                     opCmd.Parameters.AddWithValue("@Testo", "Aggiunto l'Utente: " & TextBox1.Text & " con il ruolo di " & ComboBox1.Text)
                     opCmd.Parameters.AddWithValue("@Utente", TestoOp)
-                    Dim sqlData31 As OleDbDataAdapter = opCmd.ExecuteScalar
+                    opCmd.ExecuteScalar()
                 End If
                 sql = "SELECT count(*) FROM Utente WHERE Attivo='SI'"
                 Dim sqlCmd23 As New OleDbCommand(sql, objConnection)

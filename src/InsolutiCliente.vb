@@ -49,12 +49,11 @@
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Dim objCmd As New OleDb.OleDbCommand("UPDATE Servito SET Pagato=Pagato-Insoluto,Insoluto=0 WHERE ID=?", objConnection)
             objCmd.Parameters.AddWithValue("?", IDServito)
-            Dim da As OleDb.OleDbDataAdapter
-            da = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
             Dim comando As New OleDb.OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "',?,?);", objConnection)
             comando.Parameters.AddWithValue("?", "Saldato insoluto di € " & Importo & " del cliente: " & TextBox1.Text)
             comando.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-            da = comando.ExecuteScalar
+            comando.ExecuteScalar()
             riempilista()
         End If
     End Sub

@@ -193,15 +193,13 @@ errHandler:
         comando.Parameters.AddWithValue("?", TextBox6.Text)
         comando.Parameters.AddWithValue("?", Mandato)
         comando.Parameters.AddWithValue("?", CInt(TextBox28.Text))
-        Dim x1 As OleDb.OleDbDataAdapter
-        x1 = comando.ExecuteScalar
+        comando.ExecuteScalar()
 
         StrSql = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "',?,?);"
         Dim comando1 As New OleDb.OleDbCommand(StrSql, objConnection)
         comando1.Parameters.AddWithValue("?", "Modificati i dati del Cliente: " & TextBox2.Text & " " & TextBox3.Text)
         comando1.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-        Dim x2 As OleDb.OleDbDataAdapter
-        x2 = comando1.ExecuteScalar
+        comando1.ExecuteScalar()
 
         MsgBox("I dati del cliente sono stati modificati.")
         ' The registry list is searched again, so it shows the saved data.

@@ -200,7 +200,7 @@ Errore1:
         CmdDDT.Parameters.AddWithValue("?", TextBox17.Text)
         CmdDDT.Parameters.AddWithValue("?", TextBox23.Text)
         CmdDDT.Parameters.AddWithValue("?", IDDDT)
-        Dim eseguicmd As OleDbDataAdapter = CmdDDT.ExecuteScalar
+        CmdDDT.ExecuteScalar()
 
         Dim Parte(10) As String
         If CheckBox2.Checked And ComboBox8.SelectedIndex <> -1 Then
@@ -221,11 +221,11 @@ Errore1:
         Next
         CmdCli.Parameters.AddWithValue("?", RadValue)
         CmdCli.Parameters.AddWithValue("?", IDDDT)
-        Dim eseguicmd1 As OleDbDataAdapter = CmdCli.ExecuteScalar
+        CmdCli.ExecuteScalar()
 
         Dim CmdCancella As New OleDbCommand("DELETE FROM ContenutoDDT WHERE Fattura=?", objConnection)
         CmdCancella.Parameters.AddWithValue("?", IDDDT)
-        Dim eseguicmd2 As OleDbDataAdapter = CmdCancella.ExecuteScalar
+        CmdCancella.ExecuteScalar()
         For i As Integer = 0 To DataGridView1.RowCount - 1
             Dim riga As DataGridViewRow = DataGridView1.Rows(i)
             Dim Aliquota As Double = 0
@@ -239,7 +239,7 @@ Errore1:
             CmdRiga.Parameters.AddWithValue("?", Aliquota.ToString)
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(7).Value.ToString)
             CmdRiga.Parameters.AddWithValue("?", riga.Cells(2).Value.ToString)
-            Dim eseguicmd3 As OleDbDataAdapter = CmdRiga.ExecuteScalar
+            CmdRiga.ExecuteScalar()
         Next
 
         Dim CmdConta As New OleDbCommand("SELECT count(*) FROM Table02 WHERE CampoA1=?", objConnection)
@@ -260,14 +260,14 @@ Errore1:
         CmdTrasporto.Parameters.AddWithValue("?", TextBox24.Text)
         CmdTrasporto.Parameters.AddWithValue("?", DateTimePicker1.Value.Date)
         CmdTrasporto.Parameters.AddWithValue("?", IDDDT.ToString)
-        Dim eseguicmd4 As OleDbDataAdapter = CmdTrasporto.ExecuteScalar
+        CmdTrasporto.ExecuteScalar()
 
         Dim CmdOperazioni As New OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?)", objConnection)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Date)
         CmdOperazioni.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         CmdOperazioni.Parameters.AddWithValue("?", "Modificato il DDT N°" & ComboBox7.Text & " del " & ComboBox1.Text)
         CmdOperazioni.Parameters.AddWithValue("?", My.Forms.Principale.TextBox6.Text)
-        Dim Reg_Operazioni As OleDbDataAdapter = CmdOperazioni.ExecuteScalar
+        CmdOperazioni.ExecuteScalar()
 FINE:
         If Err.Number <> 0 Then
             If RdID IsNot Nothing AndAlso Not RdID.IsClosed Then RdID.Close()

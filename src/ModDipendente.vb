@@ -128,8 +128,7 @@ L0:
         MyCommand.Parameters.AddWithValue("?", TextBox15.Text)
         MyCommand.Parameters.AddWithValue("?", Tipologia)
         MyCommand.Parameters.AddWithValue("?", ID)
-        Dim MyAdapter As OleDb.OleDbDataAdapter
-        MyAdapter = MyCommand.ExecuteScalar()
+        MyCommand.ExecuteScalar()
 
         Dim utente As String
         utente = Principale.TextBox6.Text
@@ -139,7 +138,7 @@ L0:
         MyCommand.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         MyCommand.Parameters.AddWithValue("?", "Modificato il dipendente " & TextBox2.Text & " " & TextBox3.Text)
         MyCommand.Parameters.AddWithValue("?", utente)
-        MyAdapter = MyCommand.ExecuteScalar()
+        MyCommand.ExecuteScalar()
         MsgBox("Operatore salvato.", MsgBoxStyle.Information)
         Me.Close()
 

@@ -92,7 +92,7 @@ Partial Public Class ModFattura
         CmdAggiornaFattura.Parameters.AddWithValue("?", TextBox15.Text)
         CmdAggiornaFattura.Parameters.AddWithValue("?", TextBox16.Text)
         CmdAggiornaFattura.Parameters.AddWithValue("?", TextBox17.Text)
-        Dim eseguicmd As OleDb.OleDbDataAdapter = CmdAggiornaFattura.ExecuteScalar
+        CmdAggiornaFattura.ExecuteScalar()
         select_query = "SELECT count(*) FROM DatiFatture"
         Dim CmdConta As New OleDb.OleDbCommand(select_query, objConnection)
         Dim RDConta As OleDb.OleDbDataReader = CmdConta.ExecuteReader
@@ -132,7 +132,7 @@ Partial Public Class ModFattura
             RD.Close()
         End If
         select_query = "UPDATE IntestazioneFattura SET Nome='" + Nom + "',Via='" + Indirizzo + "',N='" + Civico + "',CAP='" + CAP + "',Citta='" + Citt + "',Stato='" + Stato + "',Piva='" + Piva + "',CF='" + CF + "',Reg='" + Prov + "',Logo='" + Mail + "' WHERE Fattura=" + IDFattura.ToString + ""
-        Dim eseguicmd1 As OleDb.OleDbDataAdapter = New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar
+        Call New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar()
 
         select_query = "SELECT count(*) FROM Anagrafica WHERE ID=" + CLIENTE(ComboBox8.SelectedIndex).ToString + ""
         Dim SelectRDControllo As OleDb.OleDbDataReader
@@ -176,7 +176,7 @@ Partial Public Class ModFattura
                 RadValue = "CN"
             End If
             select_query = "UPDATE ClienteFattura SET RagSociale='" + RagSoc + "',Cognome='" + Cogn + "',Nome='" + Nom + "',Via='" + Indirizzo + "',N='" + Civico + "',CAP='" + CAP + "',Città='" + Citt + "',Piva='" + Piva + "',CF='" + CF + "',Stato='" + Stato + "',Provincia='" + Prov + "',Intestazione='" & RadValue & "' WHERE Fattura=" + IDFattura.ToString + ""
-            Dim eseguicmd2 As OleDb.OleDbDataAdapter = New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar
+            Call New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar()
         Else
             MsgBox("La fattura sarà emessa con i dati visualizzati del destinatario.", MsgBoxStyle.Exclamation)
             ' Quotes are doubled in the controls themselves because the UPDATE below reads them by
@@ -213,7 +213,7 @@ Partial Public Class ModFattura
                 RadValue = "CN"
             End If
             select_query = "UPDATE ClienteFattura SET RagSociale='" + RagSoc + "',Cognome='" + Cogn + "',Nome='" + Nom + "',Via='" + Indirizzo + "',N='" + Civico + "',CAP='" + CAP + "',Città='" + Citt + "',Piva='" + Piva + "',CF='" + CF + "',Stato='" + Stato + "',Provincia='" + Prov + "',Intestazione='" & RadValue & "' WHERE Fattura=" + IDFattura.ToString + ""
-            Dim eseguicmd2 As OleDb.OleDbDataAdapter = New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar
+            Call New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar()
             ComboBox1.Text = ComboBox1.Text.Replace("''", "'")
             TextBox8.Text = TextBox8.Text.Replace("''", "'")
             TextBox3.Text = TextBox3.Text.Replace("''", "'")
@@ -231,7 +231,7 @@ Partial Public Class ModFattura
         ' Line items are not updated in place. All rows for the invoice are deleted and then
         ' rebuilt from the grid, so the grid must hold the complete list.
         select_query = "DELETE FROM ContenutoFattura WHERE Fattura=" + IDFattura.ToString + ""
-        Dim cancella As OleDb.OleDbDataAdapter = New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar
+        Call New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar()
         For i As Integer = 0 To DataGridView1.RowCount - 1
             Dim descrizione As String = DataGridView1.Rows(i).Cells(3).Value
             Dim UM As String = DataGridView1.Rows(i).Cells(0).Value
@@ -259,7 +259,7 @@ Partial Public Class ModFattura
             CmdContenuto.Parameters.AddWithValue("?", If(Codice, ""))
             CmdContenuto.Parameters.AddWithValue("?", If(Codice1, ""))
             CmdContenuto.Parameters.AddWithValue("?", If(ALIVA, ""))
-            Dim eseguicmdContenutoFatture As OleDb.OleDbDataAdapter = CmdContenuto.ExecuteScalar
+            CmdContenuto.ExecuteScalar()
         Next
         ' Table01 is keyed by the invoice ID stored as text in CampoA1. It is updated when a row
         ' exists and inserted otherwise, so this path never adds a second row for the same
@@ -274,12 +274,12 @@ Partial Public Class ModFattura
             Dim PuntoSconto As String = TextBox23.Text
             PuntoSconto = PuntoSconto.Replace("'", "''")
             select_query = "UPDATE Table01 SET CampoA2='" + PuntoSconto + "' WHERE CampoA1='" + IDFattura.ToString + "'"
-            Dim eseguicmdTable01 As OleDb.OleDbDataAdapter = New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar
+            Call New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar()
         Else
             Dim CampoA2 As String = TextBox23.Text
             CampoA2 = CampoA2.ToString.Replace("'", "''")
             select_query = "INSERT INTO Table01 (CampoA1,CampoA2) VALUES ('" + IDFattura.ToString + "','" + CampoA2 + "')"
-            Dim eseguicmdTable01 As OleDb.OleDbDataAdapter = New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar
+            Call New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar()
         End If
         ' When the spreading-area fields are hidden, both Table03 columns are cleared to empty
         ' strings. Only an UPDATE is issued, so an invoice with no Table03 row gets none.
@@ -289,12 +289,12 @@ Partial Public Class ModFattura
             AreaAgricola = ComboBox6.Text.Replace("'", "''")
             SuperficieSpargimento = TextBox13.Text.Replace("'", "''")
             select_query = "UPDATE Table03 SET CampoA1='" + AreaAgricola + "', Note1='" + SuperficieSpargimento + "' WHERE CODICE='" + IDFattura.ToString + "'"
-            Dim eseguicmdTable03 As OleDb.OleDbDataAdapter = New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar
+            Call New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar()
         Else
             Dim AreaAgricola As String = ""
             Dim SuperficieSpargimento As String = ""
             select_query = "UPDATE Table03 SET CampoA1='" + AreaAgricola + "', Note1='" + SuperficieSpargimento + "' WHERE CODICE='" + IDFattura.ToString + "'"
-            Dim eseguicmdTable03 As OleDb.OleDbDataAdapter = New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar
+            Call New OleDb.OleDbCommand(select_query, objConnection).ExecuteScalar()
         End If
         ' The connection is checked again before the log insert, in case it was closed since the
         ' start of the method.
@@ -309,7 +309,7 @@ Partial Public Class ModFattura
         Dim CmdOperazioni As New OleDb.OleDbCommand(select_query, objConnection)
         CmdOperazioni.Parameters.AddWithValue("?", "Modificata la Fattura N°" + ComboBox7.Text + " del " + ComboBox1.Text)
         CmdOperazioni.Parameters.AddWithValue("?", NomeOperatore)
-        Dim Reg_Operazioni As OleDb.OleDbDataAdapter = CmdOperazioni.ExecuteScalar
+        CmdOperazioni.ExecuteScalar()
         SelectRDControllo.Close()
         ' Any pending error is shown and appended to Error.log in the application's startup
         ' folder, with date, number, line and description.

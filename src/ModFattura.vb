@@ -740,7 +740,7 @@ L2:
             select_query = "INSERT INTO ClienteFattura (Fattura,RagSociale,Cognome,Nome,Via,N,CAP,Città,Piva,CF,Stato,Provincia,Intestazione) VALUES (?,'Nessun Dato','','','','','','','','','','','R')"
             Dim CmdNuovoCliente As New OleDbCommand(select_query, objConnection)
             CmdNuovoCliente.Parameters.AddWithValue("?", IDFattura)
-            Dim eseguicmd As OleDbDataAdapter = CmdNuovoCliente.ExecuteScalar
+            CmdNuovoCliente.ExecuteScalar()
         End If
 
         select_query = "SELECT RagSociale,Cognome,Nome,Via,N,CAP,Città,Piva,CF,Stato,Provincia,Intestazione FROM ClienteFattura WHERE Fattura=?"

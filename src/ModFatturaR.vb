@@ -208,7 +208,7 @@ ErrorHandler:
             sql = "INSERT INTO ClienteFatturaR (Fattura,RagSociale,Cognome,Nome,Via,N,CAP,Città,Piva,CF,Stato,Provincia,Intestazione) VALUES (?,'Nessun Dato','','','','','','','','','','','R')"
             Dim commandCliente As New OleDb.OleDbCommand(sql, objConnection)
             commandCliente.Parameters.AddWithValue("?", IDFATTURA)
-            Dim adapter As OleDb.OleDbDataAdapter = commandCliente.ExecuteScalar()
+            commandCliente.ExecuteScalar()
         End If
 
         sql = "SELECT RagSociale,Cognome,Nome,Via,N,CAP,Città,Piva,CF,Stato,Provincia,Intestazione FROM ClienteFatturaR WHERE Fattura=?"

@@ -111,8 +111,7 @@ L0:
         MyCommand.Parameters.AddWithValue("?", NOTA(3))
         MyCommand.Parameters.AddWithValue("?", TextBox9.Text)
         MyCommand.Parameters.AddWithValue("?", ID)
-        Dim MyAdapter As OleDb.OleDbDataAdapter
-        MyAdapter = MyCommand.ExecuteScalar()
+        MyCommand.ExecuteScalar()
 
         Dim utente As String
         utente = Principale.TextBox6.Text
@@ -122,7 +121,7 @@ L0:
         MyCommand.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         MyCommand.Parameters.AddWithValue("?", "Modificato il fornitore " & TextBox2.Text & " " & TextBox3.Text)
         MyCommand.Parameters.AddWithValue("?", utente)
-        MyAdapter = MyCommand.ExecuteScalar()
+        MyCommand.ExecuteScalar()
         MsgBox("Fornitore salvato.", MsgBoxStyle.Information)
         Me.Close()
 

@@ -76,14 +76,14 @@ et1:
         Dim cmdModifica As New OleDb.OleDbCommand(comando, objConnection)
         cmdModifica.Parameters.AddWithValue("?", TextBox1.Text.Trim)
         cmdModifica.Parameters.AddWithValue("?", MAGAZZINO(ComboBox1.SelectedIndex))
-        Dim ciccio As OleDb.OleDbDataAdapter = cmdModifica.ExecuteScalar
+        cmdModifica.ExecuteScalar()
         comando = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?);"
         Dim cmdLog As New OleDb.OleDbCommand(comando, objConnection)
         cmdLog.Parameters.AddWithValue("?", CStr(Now.Date))
         cmdLog.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         cmdLog.Parameters.AddWithValue("?", "Modificato il Magazzino " & vecchio & " in " & TextBox1.Text.Trim)
         cmdLog.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-        ciccio = cmdLog.ExecuteScalar
+        cmdLog.ExecuteScalar()
         MsgBox("Il Magazzino è stato modificato.", vbInformation)
         TextBox1.Text = ""
         riempiMagazzini()

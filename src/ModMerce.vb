@@ -142,7 +142,7 @@ et1:
         cmdMerce.Parameters.AddWithValue("?", TextBox3.Text.Trim)
         cmdMerce.Parameters.AddWithValue("?", FORNITORE(ComboBox2.SelectedIndex))
         cmdMerce.Parameters.AddWithValue("?", IDMerce)
-        Dim ciccio As OleDb.OleDbDataAdapter = cmdMerce.ExecuteScalar
+        cmdMerce.ExecuteScalar()
         comando = "UPDATE Materiale SET Descrizione=?, CodInterno=?, PrezzoV=?, PrezzoA=?, CodEsterno=? WHERE Merce=?"
         Dim cmdMateriale As New OleDb.OleDbCommand(comando, objConnection)
         cmdMateriale.Parameters.AddWithValue("?", TextBox3.Text.Trim)
@@ -151,7 +151,7 @@ et1:
         cmdMateriale.Parameters.AddWithValue("?", CDbl(TextBox4.Text))
         cmdMateriale.Parameters.AddWithValue("?", TextBox1.Text.Trim)
         cmdMateriale.Parameters.AddWithValue("?", IDMerce)
-        ciccio = cmdMateriale.ExecuteScalar
+        cmdMateriale.ExecuteScalar()
         comando = "UPDATE Table20 SET CampoA1=?, CampoA2=?, CampoA3=?, CampoV1=?, CampoV2=? WHERE CODICE=?"
         Dim cmdStock As New OleDb.OleDbCommand(comando, objConnection)
         cmdStock.Parameters.AddWithValue("?", TextBox1.Text.Trim)
@@ -160,14 +160,14 @@ et1:
         cmdStock.Parameters.AddWithValue("?", CDbl(TextBox4.Text))
         cmdStock.Parameters.AddWithValue("?", CDbl(TextBox9.Text))
         cmdStock.Parameters.AddWithValue("?", CStr(IDMerce))
-        ciccio = cmdStock.ExecuteScalar
+        cmdStock.ExecuteScalar()
         comando = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?);"
         Dim cmdLog As New OleDb.OleDbCommand(comando, objConnection)
         cmdLog.Parameters.AddWithValue("?", CStr(Now.Date))
         cmdLog.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         cmdLog.Parameters.AddWithValue("?", "Modificato il prodotto " & TextBox3.Text.Trim)
         cmdLog.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-        ciccio = cmdLog.ExecuteScalar
+        cmdLog.ExecuteScalar()
         MsgBox("Il prodotto è stato modificato.", vbInformation)
         IDMerce = 0
         Button1.Enabled = False

@@ -74,7 +74,7 @@ Partial Public Class ModRicevutaFiscale
         objcmdAgg.Parameters.AddWithValue("@SIN", TextBox16.Text)
         objcmdAgg.Parameters.AddWithValue("@SIM", TextBox17.Text)
         objcmdAgg.Parameters.AddWithValue("@ID", NUMFATTURA)
-        Dim da2 As OleDbDataAdapter = objcmdAgg.ExecuteScalar
+        objcmdAgg.ExecuteScalar()
         Dim bh, bi, WEmail, Wbrand As String
         Dim cf As String
         Dim cd As String
@@ -114,7 +114,7 @@ Partial Public Class ModRicevutaFiscale
             rs5.Close()
         End If
         SQLInserimento = "UPDATE IntestazioneRicevutaFiscale SET Nome='" & a1 & "',Via='" & a2 & "',N='" & a3 & "',CAP='" & a4 & "',Citta='" & a5 & "',Stato='" & a6 & "',Piva='" & a7 & "',CF='" & a8 & "',Reg='" & a9 & "',Logo='" & an & "' WHERE Fattura=" & NUMFATTURA & ""
-        Dim da As OleDbDataAdapter = New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar
+        Call New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar()
         SQLInserimento = "SELECT count(*) FROM Anagrafica WHERE ID=" & If(ComboBox8.SelectedIndex = -1, 0, CLIENTE(ComboBox8.SelectedIndex)) & ""
         Dim objcmd5 As New OleDbCommand(SQLInserimento, objConnection)
         Dim rs3 As OleDbDataReader = objcmd5.ExecuteReader()
@@ -155,7 +155,7 @@ Partial Public Class ModRicevutaFiscale
             End If
 
             SQLInserimento = "UPDATE ClienteRicevutaFiscale SET RagSociale='" & a1 & "',Cognome='" & a3 & "',Nome='" & a2 & "',Via='" & a6 & "',N='" & a7 & "',CAP='" & a8 & "',Città='" & a5 & "',Piva='" & a9 & "',CF='" & a4 & "',Stato='" & an & "',Provincia='" & bm2 & "',Intestazione='" & jk & "' WHERE Fattura=" & NUMFATTURA & ""
-            Dim da1c As OleDbDataAdapter = New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar
+            Call New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar()
         Else
             MsgBox("La Ricevuta Fiscale sarà emessa con i dati visualizzati del destinatario.", MsgBoxStyle.Exclamation)
             ComboBox1.Text = ComboBox1.Text.Replace("'", "''")
@@ -189,7 +189,7 @@ Partial Public Class ModRicevutaFiscale
                 jk = "CN"
             End If
             SQLInserimento = "UPDATE ClienteRicevutaFiscale SET RagSociale='" & a1 & "',Cognome='" & a3 & "',Nome='" & a2 & "',Via='" & a4 & "',N='" & a5 & "',CAP='" & a6 & "',Città='" & a7 & "',Piva='" & a9 & "',CF='" & a8 & "',Stato='" & an & "',Provincia='" & bm2 & "',Intestazione='" & jk & "' WHERE Fattura=" & NUMFATTURA & ""
-            Dim da1c As OleDbDataAdapter = New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar
+            Call New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar()
             ComboBox1.Text = ComboBox1.Text.Replace("''", "'")
             TextBox8.Text = TextBox8.Text.Replace("''", "'")
             TextBox3.Text = TextBox3.Text.Replace("''", "'")
@@ -206,7 +206,7 @@ Partial Public Class ModRicevutaFiscale
         End If
 
         SQLInserimento = "DELETE FROM ContenutoRicevutaFiscale WHERE Fattura=" & NUMFATTURA & ""
-        Dim da1 As OleDbDataAdapter = New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar
+        Call New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar()
 
         For id = 0 To DataGridView1.RowCount - 1
             bh = DataGridView1.Rows(id).Cells(3).Value
@@ -227,7 +227,7 @@ Partial Public Class ModRicevutaFiscale
             a1 = Replace(a1, "'", "''")
             cd = Replace(cd, "'", "''")
             SQLInserimento = "INSERT INTO ContenutoRicevutaFiscale (Fattura,Descrizione,Un,Quantità,PrezzoUni,AliquotaIVA,Sconto,CODICE,Prez3) VALUES (" & NUMFATTURA & ",'" & bh & "','" & bi & "','" & WEmail & "','" & cf & "','" & numqta & "','" & an & "','" & a1 & "','" & cd & "')"
-            Dim da2righ1a As OleDbDataAdapter = New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar
+            Call New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar()
         Next
         'aggiungiamo Spedizione
         SQLInserimento = "SELECT count(CampoA8) FROM Table01 WHERE CampoA7='" & NUMFATTURA & "'"
@@ -240,27 +240,27 @@ Partial Public Class ModRicevutaFiscale
             Dim Valorespedizione As String = TextBox23.Text
             Valorespedizione = Valorespedizione.Replace("'", "''")
             SQLInserimento = "UPDATE Table01 SET CampoA8='" & Valorespedizione & "' WHERE CampoA7='" & NUMFATTURA & "'"
-            Dim daTabUpdate As OleDbDataAdapter = New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar
+            Call New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar()
         Else
             Dim Valorespedizione As String = TextBox23.Text
 
             Valorespedizione = Valorespedizione.ToString.Replace("'", "''")
 
             SQLInserimento = "INSERT INTO Table01 (CampoA7,CampoA8) VALUES ('" & NUMFATTURA & "','" & Valorespedizione & "')"
-            Dim daTabUpdate As OleDbDataAdapter = New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar
+            Call New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar()
         End If
         If ComboBox6.Visible = True Then
             Dim WCampoTRF, WNoteTRF As String
             WCampoTRF = ComboBox6.Text.Replace("'", "''")
             WNoteTRF = TextBox13.Text.Replace("'", "''")
             SQLInserimento = "UPDATE Table03RF SET CampoA1='" & WCampoTRF & "', Note1='" & WNoteTRF & "' WHERE CODICE='" & NUMFATTURA & "'"
-            Dim daTabUpdate As OleDbDataAdapter = New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar
+            Call New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar()
         Else
             Dim WCampoTRF, WNoteTRF As String
             WCampoTRF = ""
             WNoteTRF = ""
             SQLInserimento = "UPDATE Table03RF SET CampoA1='" & WCampoTRF & "', Note1='" & WNoteTRF & "' WHERE CODICE='" & NUMFATTURA & "'"
-            Dim daTabUpdate As OleDbDataAdapter = New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar
+            Call New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar()
         End If
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -269,7 +269,7 @@ Partial Public Class ModRicevutaFiscale
         testoS = My.Forms.Principale.TextBox6.Text
         testoS = testoS.Replace("'", "''")
         SQLInserimento = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Modificata la Ricevuta Fiscale N°" & ComboBox7.Text & " del " & ComboBox1.Text & "','" & testoS & "');"
-        Dim da2rigaop As OleDbDataAdapter = New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar
+        Call New OleDbCommand(SQLInserimento, objConnection).ExecuteScalar()
         rs3.Close()
 
         If Err.Number <> 0 Then

@@ -99,7 +99,6 @@ L0:     MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.
         On Error GoTo L0
         Dim objCommand As New OleDbCommand
         Dim strsql As String
-        Dim objAdapter As OleDbDataAdapter
 
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -134,7 +133,7 @@ L0:     MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.
             strsql = "UPDATE Utente2 SET Nome=? WHERE ID=1"
             objCommand = New OleDbCommand(strsql, objConnection)
             objCommand.Parameters.AddWithValue("@Nome", TextBox1.Text)
-            objAdapter = objCommand.ExecuteScalar()
+            objCommand.ExecuteScalar()
         End If
 
         If TextBox3.Text <> TextBox4.Text Then
@@ -167,7 +166,7 @@ L0:     MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.
         objCommand.Parameters.AddWithValue("@Telefono", TextBox6.Text)
         objCommand.Parameters.AddWithValue("@Cellulare", TextBox7.Text)
         objCommand.Parameters.AddWithValue("@NomeVecchio", ComboBox2.Text)
-        objAdapter = objCommand.ExecuteScalar()
+        objCommand.ExecuteScalar()
 
         If objConnection.State = ConnectionState.Closed Then
             objConnection.Open()
@@ -179,7 +178,7 @@ L0:     MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.
         objCommand = New OleDbCommand(strsql, objConnection)
         objCommand.Parameters.AddWithValue("@Testo", "Modificato l'Utente: " & ComboBox2.Text & " in " & TextBox1.Text & " con il ruolo di " & ComboBox1.Text)
         objCommand.Parameters.AddWithValue("@Utente", username)
-        objAdapter = objCommand.ExecuteScalar()
+        objCommand.ExecuteScalar()
         TextBox8.Text = "Dati Modificati"
         objConnection.Close()
 

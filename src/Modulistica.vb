@@ -36,7 +36,7 @@ Public Class Modulistica
         Dim objCmd As New OleDb.OleDbCommand("INSERT INTO Modulistica (Nome,Percorso) VALUES (?,?)", objConnection)
         objCmd.Parameters.AddWithValue("?", TextBox1.Text)
         objCmd.Parameters.AddWithValue("?", TextBox2.Text)
-        Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
         TextBox1.Text = ""
         TextBox2.Text = ""
         riempiGriglia()
@@ -71,7 +71,7 @@ L0:
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Dim objCmd As New OleDb.OleDbCommand("DELETE FROM Modulistica WHERE ID=?", objConnection)
             objCmd.Parameters.AddWithValue("?", CInt(DataGridView1.CurrentRow.Cells(0).Value))
-            Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
             riempiGriglia()
         End If
 L0:

@@ -47,7 +47,7 @@ L0:
         Dim objCmd As New OleDb.OleDbCommand(sql, objConnection)
         objCmd.Parameters.AddWithValue("?", Stato)
         objCmd.Parameters.AddWithValue("?", Descrizione)
-        Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
     End Sub
 
 End Class

@@ -38,7 +38,7 @@ Public Class OpzioniStampa
         Dim objCmd As New OleDb.OleDbCommand(sql, objConnection)
         objCmd.Parameters.AddWithValue("?", ComboBox1.Text)
         objCmd.Parameters.AddWithValue("?", "Stampante")
-        Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
         Principale.TextBox8.Text = ComboBox1.Text
         MsgBox("Dati salvati.", MsgBoxStyle.Information)
 L0:

@@ -83,8 +83,7 @@ Public Class PrimaNota
         ' Single quotes are doubled so that text can't end the SQL string literal. The amount is
         ' stored as the text typed, including its comma.
         comando = "INSERT INTO Table07 (Data01,Note1,CampoA2,CampoV1) VALUES ('" & stringaData & "','" & TextBox3.Text.Replace("'", "''") & "','" & ComboBox1.Text.Replace("'", "''") & "','" & TextBox5.Text.Replace("'", "''") & "')"
-        Dim dal As OleDbDataAdapter
-        dal = New OleDbCommand(comando, objConnection).ExecuteScalar
+        Call New OleDbCommand(comando, objConnection).ExecuteScalar()
         MsgBox("Riga inserita.", vbInformation)
     End Sub
 
@@ -255,7 +254,6 @@ L0:
     Private Sub modifica()
 
         Dim comando As String = ""
-        Dim dal As OleDbDataAdapter
         If objConnection.State = 0 Then objConnection.Open()
         comando = "UPDATE Table07 SET "
         ' If TextBox2 got focus, its Leave handler has already changed the separators to "/". If
@@ -267,13 +265,12 @@ L0:
         ' The row is found by the ID in the hidden column 0. Data01 gets TextBox2's text exactly
         ' as it is.
         comando = comando + "WHERE (ID = " & DataGridView1.Item(0, DataGridView1.CurrentRow.Index).Value & ")"
-        dal = New OleDbCommand(comando, objConnection).ExecuteScalar
+        Call New OleDbCommand(comando, objConnection).ExecuteScalar()
         MsgBox("Riga modificata.", vbInformation)
     End Sub
 
     Private Sub DataGridView1_MouseDown(sender As Object, e As MouseEventArgs) Handles DataGridView1.MouseDown
         Dim Salva As Integer, comando As Object
-        Dim dal As OleDbDataAdapter
         On Error GoTo L0
         ' Right-click does not move CurrentRow, so the row deleted is the one last selected. Its
         ' description is shown in the prompt.
@@ -282,7 +279,7 @@ L0:
             If Salva = MsgBoxResult.Yes Then
                 If objConnection.State = 0 Then objConnection.Open()
                 comando = "DELETE FROM Table07 WHERE ID = " & DataGridView1.Item(0, DataGridView1.CurrentRow.Index).Value & ""
-                dal = New OleDbCommand(comando, objConnection).ExecuteScalar
+                Call New OleDbCommand(comando, objConnection).ExecuteScalar()
                 Button2.Enabled = False
                 canc()
                 carica()

@@ -256,8 +256,7 @@ Partial Public Class Principale
             ' uncaught.
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table ConfrontoCUAA (ID COUNTER primary key, ElencoCUAA text(255),  FileCUAA text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -281,8 +280,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table DatiSian2 (ID COUNTER primary key, CUAA text(255), Anno int, Valore double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -308,10 +306,9 @@ Partial Public Class Principale
             ' Both columns are added only when IntOliv is missing. If IntOliv exists but IntArgu
             ' does not, nothing is added.
             Query = "alter table FattoriBiologico add column IntOliv int"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "alter table FattoriBiologico add column IntArgu int"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -335,8 +332,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table FattoriBiologico (ID COUNTER primary key, IDCliente int, OlivoMin15 int, OlivoMag15 int, AgrumiMin15 int, AgrumiMag15 int, Legumi int, Semi int, Vigne int)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -360,12 +356,11 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table EcoschemaCliente  add column max2 Double"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             ' Existing rows get 0 instead of Null. Rows inserted later get Null unless the
             ' inserting code sets max2, because no default is declared.
             Query = "UPDATE EcoschemaCliente Set max2='0'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -389,12 +384,11 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table EcoschemiRidistributivo  add column FMAX Double"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             ' Existing rows get 14. No default is declared, so later rows get Null unless they are
             ' written with a value.
             Query = "UPDATE EcoschemiRidistributivo Set FMAX='14'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -418,12 +412,11 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table EcoschemaCliente (ID COUNTER primary key, IDCliente int, Anno int, Ettari Double, Totale Double, Ridistributivo Double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             ' EcoschemaClienteContenuto is created only together with EcoschemaCliente, in the
             ' same catch. It is never checked on its own.
             Query = "create table EcoschemaClienteContenuto (ID COUNTER primary key, IDEcoschemaCliente int, IDCategoria int, Ettari Double )"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -447,8 +440,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table CategorieEcoschemi (ID COUNTER primary key, Nome text(255), Valore Double, EcoschemaID int)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -472,8 +464,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table Ecoschemi (ID COUNTER primary key, Nome text(255), Anno int)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -497,8 +488,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table EcoschemiRidistributivo (ID COUNTER primary key, Valore Double, Anno int)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -522,8 +512,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table DatiSian1 (ID COUNTER primary key, CUAA text(255), Anno int, ValoreGruppo double, SuperficieGruppo double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -538,12 +527,10 @@ Partial Public Class Principale
             ' If CAA is missing, this UPDATE throws and the method ends silently. ValoreRifDU is
             ' then not filled either.
             Query = "UPDATE Anagrafica Set CAA=0 WHERE IsNull(CAA)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
 
             Query = "UPDATE Anagrafica Set ValoreRifDU=0 WHERE IsNull(ValoreRifDU)"
-            Dim ColumnsNumber2 As OleDbDataAdapter
-            ColumnsNumber2 = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Catch ex As Exception
 
         Finally
@@ -569,8 +556,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table DatiBollettiniM (ID COUNTER primary key, Intestato Memo, CC text(255), PrefissoCausale text(255), IBAN text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             ' The row with ID 0 is copied from DatiBollettini only when DatiBollettiniM has just
             ' been created, so the copy happens once. Checking the count first avoids reading a
             ' row that is not there.
@@ -590,8 +576,7 @@ Partial Public Class Principale
                 ' IBAN, so DatiBollettini must keep that column order. Single quotes are doubled
                 ' so the values stay inside the SQL literals.
                 Query = "INSERT INTO DatiBollettiniM (Intestato,CC,PrefissoCausale,IBAN) VALUES ('" & mdReader1(1).ToString.Replace("'", "''") & "','" & mdReader1(2).ToString.Replace("'", "''") & "','" & mdReader1(3).ToString.Replace("'", "''") & "','" & mdReader1(4).ToString.Replace("'", "''") & "')"
-                Dim ColumnsNumberM As OleDbDataAdapter
-                ColumnsNumberM = New OleDbCommand(Query, objConnection).ExecuteScalar
+                Call New OleDbCommand(Query, objConnection).ExecuteScalar()
                 mdReader1.Close()
             End If
         Finally
@@ -617,12 +602,10 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column Archivio text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             ' Existing rows get an empty string instead of Null.
             Query = "UPDATE Anagrafica SET Archivio=''"
-            Dim ColumnsNumberM As OleDbDataAdapter
-            ColumnsNumberM = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -646,8 +629,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Mandati add column Anno int"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -667,8 +649,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Mandati add column SchedaVideo text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -692,8 +673,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table TessereFidelity (ID COUNTER primary key, Codice text(255), IDCliente text(255), DataIN datetime, note1 text(255), note2 text(255), note3 text(255), note4 text(255), PuntiA1 int DEFAULT 0, PuntiA2 int DEFAULT 0, PuntiA3 int DEFAULT 0, PuntiA4 int DEFAULT 0, PuntiA5 int DEFAULT 0, PuntiA6 int DEFAULT 0, PuntiA7 int DEFAULT 0, PuntiA8 int DEFAULT 0, PuntiA9 int DEFAULT 0, PuntiA10 int DEFAULT 0)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabFatture()
@@ -715,8 +695,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table Fatture (ID COUNTER primary key, Numero int, Giorno int, Mese int, Anno int, Pagamento text(255), ST double, SIN double, SIM double, ARTIVA text(255), Numerazione text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -732,8 +711,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table ClienteFattura (Fattura int, RagSociale text(255), Cognome text(255), Nome text(255), Via text(255), N text(255), CAP text(255), Città text(255), Piva text(255), CF text(255), Stato text(255), Provincia text(255), Intestazione text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -749,8 +727,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table ContenutoFattura (ID COUNTER primary key, Fattura int, Descrizione text(255), Un text(255), Quantità text(255), PrezzoUni text(255), AliquotaIVA text(255), Sconto text(255), CODICE text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -766,8 +743,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table IntestazioneFattura (Fattura int, Nome text(255), Via text(255), N text(255), CAP text(255), Citta text(255), Stato text(255), Piva text(255), CF text(255), Reg text(255), Logo text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     ''' <summary>
@@ -792,8 +768,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table ReteOnLine (ID int, CODICE int, Nome text(255), PasswordX text(255), NomeLocale text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         For Each Chiave As Object In New Object() {0}
@@ -808,8 +783,7 @@ Partial Public Class Principale
                 Query = "INSERT INTO ReteOnLine (ID,CODICE,Nome,PasswordX,NomeLocale) VALUES (0,?,'','','')"
                 Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
                 cmdRiga.Parameters.AddWithValue("?", Chiave)
-                Dim ColumnsNumberR As OleDbDataAdapter
-                ColumnsNumberR = cmdRiga.ExecuteScalar
+                cmdRiga.ExecuteScalar()
             End If
         Next
     End Sub
@@ -832,8 +806,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table AggiornamentiV (ID int primary key, Numero int)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     ''' <summary>
@@ -858,8 +831,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table Allarme (ID int primary key, Data1 datetime, Ora1 int, Min1 int, Descrizione text(255), OK int)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         For Each Chiave As Object In New Object() {0, 1, 2, 3, 4}
@@ -875,8 +847,7 @@ Partial Public Class Principale
                 Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
                 cmdRiga.Parameters.AddWithValue("?", Chiave)
                 cmdRiga.Parameters.Add("?", OleDbType.Date).Value = Date.Today
-                Dim ColumnsNumberR As OleDbDataAdapter
-                ColumnsNumberR = cmdRiga.ExecuteScalar
+                cmdRiga.ExecuteScalar()
             End If
         Next
     End Sub
@@ -902,8 +873,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table TABNumeroV (ID int primary key, NumeroV int)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         For Each Chiave As Object In New Object() {0}
@@ -919,8 +889,7 @@ Partial Public Class Principale
                 Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
                 cmdRiga.Parameters.AddWithValue("?", Chiave)
                 cmdRiga.Parameters.AddWithValue("?", NumeroV)
-                Dim ColumnsNumberR As OleDbDataAdapter
-                ColumnsNumberR = cmdRiga.ExecuteScalar
+                cmdRiga.ExecuteScalar()
             End If
         Next
     End Sub
@@ -943,8 +912,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table Ordinazioni (ID COUNTER primary key, Numero int, Giorno int, Mese int, Anno int, Pagamento text(255), ST double, SIN double, SIM double, Validita text(255), Confermato text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -960,8 +928,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table ClienteOrdinazione (Fattura int, RagSociale text(255), Cognome text(255), Nome text(255), Via text(255), N text(255), CAP text(255), Città text(255), Piva text(255), CF text(255), Stato text(255), Provincia text(255), Intestazione text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -977,8 +944,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table ContenutoOrdinazione (ID COUNTER primary key, Fattura int, Descrizione text(255), Un text(255), Quantità text(255), PrezzoUni text(255), AliquotaIVA text(255), Sconto text(255), CODICE text(255), Prez3 text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -994,8 +960,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table IntestazioneOrdinazione (Fattura int, Nome text(255), Via text(255), N text(255), CAP text(255), Citta text(255), Stato text(255), Piva text(255), CF text(255), Reg text(255), Logo text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -1011,8 +976,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table DatiOrdinazione (ID COUNTER primary key, Nome text(255), Via text(255), N text(255), CAP text(255), Citta text(255), Stato text(255), Piva text(255), CF text(255), Reg text(255), Logo text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabFornitori()
@@ -1034,8 +998,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table Fornitori (ID COUNTER primary key, RagioneSociale text(255), Cognome text(255), Nome text(255), CodiceFiscale text(255), DataNascita datetime, Sesso text(255), ResCitta text(255), ResVia text(255), ResN text(255), ResCap text(255), ResStato text(255), DomCitta text(255), DomVia text(255), DomN text(255), DomCap text(255), DomStato text(255), Piva text(255), Mail1 text(255), Mail2 text(255), Tel1 text(255), Tel2 text(255), Fax1 text(255), Fax2 text(255), Cell1 text(255), Cell2 text(255), Nota1 text(255), Nota2 text(255), Nota3 text(255), Nota4 text(255), Data datetime, ResProvincia text(255), DomProvincia text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabFattureR()
@@ -1057,8 +1020,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table FattureR (ID COUNTER primary key, Numero int, Giorno int, Mese int, Anno int, Pagamento text(255), ST double, SIN double, SIM double, ARTIVA text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -1074,8 +1036,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table ClienteFatturaR (Fattura int, RagSociale text(255), Cognome text(255), Nome text(255), Via text(255), N text(255), CAP text(255), Città text(255), Piva text(255), CF text(255), Stato text(255), Provincia text(255), Intestazione text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -1091,8 +1052,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table ContenutoFatturaR (ID COUNTER primary key, Fattura int, Descrizione text(255), Un text(255), Quantità text(255), PrezzoUni text(255), AliquotaIVA text(255), Sconto text(255), CODICE text(255), Prez3 text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -1108,8 +1068,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table IntestazioneFatturaR (Fattura int, Nome text(255), Via text(255), N text(255), CAP text(255), Citta text(255), Stato text(255), Piva text(255), CF text(255), Reg text(255), Logo text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabFattureR2()
@@ -1131,10 +1090,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table FattureR add column NumeroRBis text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE FattureR SET NumeroRBis=''"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabFattureR3()
@@ -1156,10 +1114,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table FattureR add column Numerazione text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE FattureR SET Numerazione=''"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabFattPrez3()
@@ -1181,8 +1138,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table ContenutoFattura add column Prez3 text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub Tab19Client()
@@ -1227,8 +1183,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table Bollettini (ID COUNTER primary key, CODBAR text(255), Generato text(255), DataGen datetime, DataScad datetime, Stampato text(255), Spedito text(255), Pagato text(255), Anno int, IDCliente int, IDAgente int, NomeAgente text(255), Prefisso text(255), IBAN text(255), Contenuto memo, Importo double, CifraLettere text(255), ModPag text(255), DataPag datetime)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     ''' <summary>
@@ -1253,8 +1208,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table DatiBollettini (ID int primary key, Intestato memo, CC text(255), PrefissoCausale text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabContenutoBollettini()
@@ -1276,8 +1230,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table ContenutoBollettini (ID COUNTER primary key, IDBollettino int, IDServizio int, Codice text(255), Descrizione text(255), Prezzo double, NomeServizio text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabFoglioRitiro()
@@ -1299,8 +1252,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table FoglioRitiro (ID COUNTER primary key, IDCliente int, NomeCliente text(255), CittàCliente text(255), ProvCliente text(255), ViaCliente text(255), NCliente text(255), CapCliente text(255), TelCliente text(255), CFCliente text(255), NomeProdotto text(255), Quantità double, IDMagazzino int, NomeMagazzino text(255), Stato text(255), DataEmissione datetime, DataRitiro datetime)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -1316,8 +1268,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table IntestazioneFoglioRitiro (ID COUNTER primary key, FoglioRitiro int, Nome text(255), Via text(255), N text(255), CAP text(255), Citta text(255), Stato text(255), Piva text(255), CF text(255), Reg text(255), Logo text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabIntestazioneBollettini()
@@ -1339,8 +1290,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table IntestazioneBollettini (ID COUNTER primary key, Intestato memo, CC text(255), IDBollettino int)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabClienteBollettini()
@@ -1362,8 +1312,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table ClienteBollettini (ID COUNTER primary key, idbollettino int, Eseguito text(255), CoFisc text(255), Indirizzo text(255), Cap text(255), Località text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabMaterialeIVAconsigliata()
@@ -1385,8 +1334,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Materiale add column IVAconsigliata text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabAnagraficaDittaPrivato()
@@ -1408,10 +1356,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column DittaPrivato text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET DittaPrivato='P'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     ''' <summary>
@@ -1439,8 +1386,7 @@ Partial Public Class Principale
                     Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
                     cmdRiga.Parameters.AddWithValue("?", Servizi(k, 0))
                     cmdRiga.Parameters.AddWithValue("?", Servizi(k, 1))
-                    Dim ColumnsNumberR As OleDbDataAdapter
-                    ColumnsNumberR = cmdRiga.ExecuteScalar
+                    cmdRiga.ExecuteScalar()
                 End If
                 Query = "SELECT ID FROM Servizi WHERE Codice=? ORDER BY ID"
                 Dim cmdID As OleDbCommand = New OleDbCommand(Query, objConnection)
@@ -1499,8 +1445,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table Rincaro (ID int primary key, Percentuale double, DomandaUnica text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         For Each Chiave As Object In New Object() {0}
@@ -1515,8 +1460,7 @@ Partial Public Class Principale
                 Query = "INSERT INTO Rincaro (ID,Percentuale,DomandaUnica) VALUES (?,0,'NO')"
                 Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
                 cmdRiga.Parameters.AddWithValue("?", Chiave)
-                Dim ColumnsNumberR As OleDbDataAdapter
-                ColumnsNumberR = cmdRiga.ExecuteScalar
+                cmdRiga.ExecuteScalar()
             End If
         Next
     End Sub
@@ -1539,10 +1483,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Dipendenti add column Tipologia text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Dipendenti SET Tipologia='Interno'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabMaterialeDistinct()
@@ -1564,8 +1507,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Materiale add column CodInterno text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabVersamenti()
@@ -1587,10 +1529,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Bollettini add column Versato text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Bollettini SET Versato='NO'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     ''' <summary>
@@ -1615,8 +1556,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table TORVALIOOpzioni (ID COUNTER primary key, Descrizione text(255), Stato1 text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim Opzioni(,) As String = {{"AvvisoCompleanni", "NO"}, {"AutoSaveDB", "Mese"}}
@@ -1633,8 +1573,7 @@ Partial Public Class Principale
                 Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
                 cmdRiga.Parameters.AddWithValue("?", Opzioni(k, 0))
                 cmdRiga.Parameters.AddWithValue("?", Opzioni(k, 1))
-                Dim ColumnsNumberR As OleDbDataAdapter
-                ColumnsNumberR = cmdRiga.ExecuteScalar
+                cmdRiga.ExecuteScalar()
             End If
         Next
     End Sub
@@ -1657,10 +1596,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Servizi add column CodBol text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Servizi SET CodBol=''"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     ''' <summary>
@@ -1685,8 +1623,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table TabPrezziDomandaUnica (ID COUNTER primary key, Da double, A double, Base double, Percentuale double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Query = "SELECT count(*) FROM TabPrezziDomandaUnica"
@@ -1697,8 +1634,7 @@ Partial Public Class Principale
         mdReaderConta.Close()
         For riga As Integer = numero + 1 To 10
             Query = "INSERT INTO TabPrezziDomandaUnica (Da,A,Base,Percentuale) VALUES (0,0,0,0)"
-            Dim ColumnsNumberR As OleDbDataAdapter
-            ColumnsNumberR = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Next
     End Sub
     ''' <summary>
@@ -1723,8 +1659,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table TabPrezziBiologico (ID COUNTER primary key, Da double, A double, Costo double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Query = "SELECT count(*) FROM TabPrezziBiologico"
@@ -1735,8 +1670,7 @@ Partial Public Class Principale
         mdReaderConta.Close()
         For riga As Integer = numero + 1 To 10
             Query = "INSERT INTO TabPrezziBiologico (Da,A,Costo) VALUES (0,0,0)"
-            Dim ColumnsNumberR As OleDbDataAdapter
-            ColumnsNumberR = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Next
     End Sub
     ''' <summary>
@@ -1761,8 +1695,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table TabPrezziIntegrato (ID COUNTER primary key, Analisi double, Ha double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Query = "SELECT count(*) FROM TabPrezziIntegrato"
@@ -1773,8 +1706,7 @@ Partial Public Class Principale
         mdReaderConta.Close()
         For riga As Integer = numero + 1 To 1
             Query = "INSERT INTO TabPrezziIntegrato (Analisi,Ha) VALUES (0,0)"
-            Dim ColumnsNumberR As OleDbDataAdapter
-            ColumnsNumberR = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Next
     End Sub
     ''' <summary>
@@ -1799,8 +1731,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table TabPrezziIndennitàCompensativa (ID COUNTER primary key, Da double, A double, Costo double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Query = "SELECT count(*) FROM TabPrezziIndennitàCompensativa"
@@ -1811,8 +1742,7 @@ Partial Public Class Principale
         mdReaderConta.Close()
         For riga As Integer = numero + 1 To 10
             Query = "INSERT INTO TabPrezziIndennitàCompensativa (Da,A,Costo) VALUES (0,0,0)"
-            Dim ColumnsNumberR As OleDbDataAdapter
-            ColumnsNumberR = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Next
     End Sub
     Private Sub TabModulistica()
@@ -1834,8 +1764,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table Modulistica (ID COUNTER primary key, Nome text(255), Percorso memo)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     ''' <summary>
@@ -1860,10 +1789,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column Ettari text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET Ettari='0'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -1879,10 +1807,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column Comuni int"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET Comuni=0"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -1898,10 +1825,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column IDAgente int"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET IDAgente=0"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -1917,10 +1843,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column NomeAgente text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET NomeAgente=''"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -1936,10 +1861,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column EttariBio text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET EttariBio='0'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -1955,10 +1879,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column EttariInd text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET EttariInd='0'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabIvaFatture()
@@ -1980,8 +1903,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table IvaFatture (ID COUNTER primary key, IDFattura int, IVA1 double, IVA2 double, IVA3 double, IVA4 double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabIvaFattureR()
@@ -2003,8 +1925,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table IvaFattureR (ID COUNTER primary key, IDFattura int, IVA1 double, IVA2 double, IVA3 double, IVA4 double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabIvaRicFisc()
@@ -2026,8 +1947,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table IvaRicFisc (ID COUNTER primary key, IDFattura int, IVA1 double, IVA2 double, IVA3 double, IVA4 double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabIvaOrdinazioni()
@@ -2049,8 +1969,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table IvaOrdinazioni (ID COUNTER primary key, IDFattura int, IVA1 double, IVA2 double, IVA3 double, IVA4 double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabIvaPreventivi()
@@ -2072,8 +1991,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table IvaPreventivi (ID COUNTER primary key, IDFattura int, IVA1 double, IVA2 double, IVA3 double, IVA4 double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub Tab19ModuloMOD2()
@@ -2110,20 +2028,19 @@ Partial Public Class Principale
         Try
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "UPDATE Anagrafica Set DittaPrivato='P' WHERE IsNull(DittaPrivato)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica Set Ettari='0' WHERE IsNull(Ettari)"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica Set Comuni=0 WHERE IsNull(Comuni)"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica Set IDAgente=0 WHERE IsNull(IDAgente)"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica Set NomeAgente='' WHERE IsNull(NomeAgente)"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica Set EttariBio='0' WHERE IsNull(EttariBio)"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica Set EttariInd='0' WHERE IsNull(EttariInd)"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Catch ex As Exception
 
         End Try
@@ -2147,10 +2064,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Fatture add column IPC int"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Fatture SET IPC=0"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabAnagraficaCliAttivi()
@@ -2172,10 +2088,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column Attivo text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET Attivo='SI'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabCoordStamp()
@@ -2197,8 +2112,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table CoordStamp (ID COUNTER primary key, Nome text(255), X double, Y double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     ''' <summary>
@@ -2223,8 +2137,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table AggiornamentiV (ID int primary key, Numero int)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         For Each Chiave As Object In New Object() {1}
@@ -2239,8 +2152,7 @@ Partial Public Class Principale
                 Query = "INSERT INTO AggiornamentiV (ID,Numero) VALUES (?,0)"
                 Dim cmdRiga As OleDbCommand = New OleDbCommand(Query, objConnection)
                 cmdRiga.Parameters.AddWithValue("?", Chiave)
-                Dim ColumnsNumberR As OleDbDataAdapter
-                ColumnsNumberR = cmdRiga.ExecuteScalar
+                cmdRiga.ExecuteScalar()
             End If
         Next
     End Sub
@@ -2263,10 +2175,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column Tipologia text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET Tipologia=''"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabAnagraficaMandatoRevoca()
@@ -2288,10 +2199,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column Mandato text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET Mandato='NO'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
         Try
 
@@ -2307,10 +2217,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column Revoca text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET Revoca='NO'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     Private Sub TabAnagraficaRecesso()
@@ -2332,10 +2241,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column Recesso text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET Recesso='NO'"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         End Try
     End Sub
     ''' <summary>
@@ -2349,8 +2257,7 @@ Partial Public Class Principale
         Try
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "UPDATE Anagrafica Set Attivo='SI' WHERE IsNull(Attivo)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Catch ex As Exception
 
         Finally
@@ -2376,10 +2283,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table DatiBollettini add column IBAN text(255)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE DatiBollettini SET IBAN=''"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -2403,8 +2309,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table TabPrezziDomandaUnicaStorico (ID COUNTER primary key, Anno int, Da double, A double, Base double, Percentuale double)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -2428,10 +2333,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column ValoreRifDU double"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET ValoreRifDU=0"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -2455,8 +2359,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table CodiceLettere (ID COUNTER primary key, IDCLi int, Codice int, Inviata int)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -2480,8 +2383,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table CAA (ID COUNTER primary key, Nome text(255), Descrizione text(255), Colore int, Note text(255))"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -2505,8 +2407,7 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "create table Mandati (ID COUNTER primary key, Nome text(255), IDCli int, Firmato text(255), Problematiche text(255), Appuntamento text(255), DataAppuntamento datetime, Nota memo)"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try
@@ -2530,10 +2431,9 @@ Partial Public Class Principale
         Catch ex As Exception
             If objConnection.State = ConnectionState.Closed Then objConnection.Open()
             Query = "alter table Anagrafica add column CAA int"
-            Dim ColumnsNumber As OleDbDataAdapter
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
             Query = "UPDATE Anagrafica SET CAA=0"
-            ColumnsNumber = New OleDbCommand(Query, objConnection).ExecuteScalar
+            Call New OleDbCommand(Query, objConnection).ExecuteScalar()
         Finally
             objConnection.Close()
         End Try

@@ -389,10 +389,9 @@ Partial Public Class Principale
                             ardata = "UPDATE Table19 SET Clan=? WHERE CODICE='NET'"
                             Dim comandoClan As OleDbCommand = New OleDbCommand(ardata, objConnection)
                             comandoClan.Parameters.AddWithValue("Clan", dett)
-                            Dim ArOleDb5 As OleDbDataAdapter
                             ' ExecuteScalar is used only to run the statement. An UPDATE returns
                             ' no result set, so the variable receives Nothing.
-                            ArOleDb5 = comandoClan.ExecuteScalar()
+                            comandoClan.ExecuteScalar()
 
                             MsgBox("Client Collegato.", MsgBoxStyle.Information)
                             Me.Text = "TORVALIO PraticheAgricole - modalità Client"
@@ -478,16 +477,14 @@ Partial Public Class Principale
                         ardata = "INSERT INTO Table19 (Clan,CODICE) VALUES (?,'NET')"
                         Dim comandoClan As OleDbCommand = New OleDbCommand(ardata, objConnection)
                         comandoClan.Parameters.AddWithValue("Clan", dett)
-                        Dim ArOleDb5 As OleDbDataAdapter
-                        ArOleDb5 = comandoClan.ExecuteScalar()
+                        comandoClan.ExecuteScalar()
 
                         If con.State = 1 Then con.Close()
                         con.Dispose()
                         ' The date is written as month/day/year text. For example, 5 March 2021
                         ' becomes '3/5/2021'.
                         ardata = "UPDATE DatiSoftware SET DataInstall='" & DataDaControllare.Month & "/" & DataDaControllare.Day & "/" & DataDaControllare.Year & "' WHERE ID=0"
-                        Dim ArOleDb2 As OleDbDataAdapter
-                        ArOleDb2 = New OleDbCommand(ardata, objConnection).ExecuteScalar()
+                        Call New OleDbCommand(ardata, objConnection).ExecuteScalar()
 
                         MsgBox("Postazione impostata come CLIENT." & vbCr & "Il software sarà riavviato per rendere effettive le modifiche.", MsgBoxStyle.Information)
 
@@ -509,8 +506,7 @@ Partial Public Class Principale
             If MsgBox("Questa postazione è attualmente impostata come CLINET." & vbCr & "Si desidera modificarla in modalità SERVER?", CType(MsgBoxStyle.YesNo, MsgBoxStyle)) = MsgBoxResult.Yes Then
                 ' Deleting every NET row is what makes the next start come up in server mode.
                 ardata = "DELETE FROM Table19 WHERE CODICE='NET'"
-                Dim ArOleDb5 As OleDbDataAdapter
-                ArOleDb5 = New OleDbCommand(ardata, objConnection).ExecuteScalar()
+                Call New OleDbCommand(ardata, objConnection).ExecuteScalar()
 
                 ' Here the date is read from objConnection itself, not from a second connection.
                 ardata = "SELECT Data FROM Operazioni ORDER BY ID"
@@ -522,8 +518,7 @@ Partial Public Class Principale
                 DataDaControllare = aroleDbDataReader20(0)
                 aroleDbDataReader20.Close()
                 ardata = "UPDATE DatiSoftware SET DataInstall='" & DataDaControllare.Month & "/" & DataDaControllare.Day & "/" & DataDaControllare.Year & "' WHERE ID=0"
-                Dim ArOleDb2 As OleDbDataAdapter
-                ArOleDb2 = New OleDbCommand(ardata, objConnection).ExecuteScalar()
+                Call New OleDbCommand(ardata, objConnection).ExecuteScalar()
 
                 TextBox5.Text = Application.StartupPath & "\Database.mdb"
                 MsgBox("Postazione impostata come SERVER." & vbCr & "Il software sarà riavviato per rendere effettive le modifiche.", MsgBoxStyle.Information)

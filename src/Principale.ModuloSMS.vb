@@ -69,7 +69,7 @@ Partial Public Class Principale
         If Temp = 0 Then
             QData = "INSERT INTO TABNumeroV (ID,NumeroV ) VALUES (0," & NumeroV & ")"
             Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand(QData, Me.objConnection)
-            Dim DataSet1 As OleDb.OleDbDataAdapter = cmd.ExecuteScalar()
+            cmd.ExecuteScalar()
         Else
             QData = "SELECT NumeroV FROM TABNumeroV WHERE ID=0"
             QCampo = New OleDb.OleDbCommand(QData, objConnection)
@@ -101,7 +101,7 @@ Partial Public Class Principale
             ElseIf Temp1 < NumeroV Then
                 QData = "UPDATE TABNumeroV SET NumeroV=" & NumeroV & " WHERE ID=0"
                 Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand(QData, Me.objConnection)
-                Dim DataSet1 As OleDb.OleDbDataAdapter = cmd.ExecuteScalar()
+                cmd.ExecuteScalar()
             End If
         End If
 
@@ -385,7 +385,7 @@ ErrorHandler:
             QData = "UPDATE SMS SET Percorso=? WHERE ID=0"
             Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand(QData, objConnection)
             cmd.Parameters.AddWithValue("@Percorso", TextBox5.Text)
-            Dim DataSet1 As OleDb.OleDbDataAdapter = cmd.ExecuteScalar()
+            cmd.ExecuteScalar()
             If (objConnection.State = ConnectionState.Open) Then
                 objConnection.Close()
             End If
@@ -396,12 +396,12 @@ ErrorHandler:
             Dim QData As String
             QData = "create table SMS (ID int primary key, Percorso memo)"
             Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand(QData, objConnection)
-            Dim DataSet As OleDb.OleDbDataAdapter = cmd.ExecuteScalar()
+            cmd.ExecuteScalar()
 
             QData = "INSERT INTO SMS (ID, Percorso) VALUES (0,?)"
             Dim cmd1 As OleDb.OleDbCommand = New OleDb.OleDbCommand(QData, objConnection)
             cmd1.Parameters.AddWithValue("@Percorso", TextBox5.Text)
-            Dim DataSet4 As OleDb.OleDbDataAdapter = cmd1.ExecuteScalar()
+            cmd1.ExecuteScalar()
             If (objConnection.State = ConnectionState.Open) Then
                 objConnection.Close()
             End If

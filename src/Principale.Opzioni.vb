@@ -122,7 +122,7 @@ Partial Public Class Principale
             Dim cmd2 As New OleDb.OleDbCommand(strSQL, objConnection)
             cmd2.Parameters.AddWithValue("?", Percorso)
             cmd2.Parameters.AddWithValue("?", "Sfondo")
-            Dim esegui As OleDb.OleDbDataAdapter = cmd2.ExecuteScalar
+            cmd2.ExecuteScalar()
         Catch ex As Exception
             MsgBox("Unexpected error" + Str(Err.Number) + " in Form " + Me.Name.ToString + vbNewLine + "Contattare il Fornitore del Software per segnalare l'errore.")
             IO.File.AppendAllText(Application.StartupPath & "\Error.log", DateTime.Now.Day.ToString & "/" & DateTime.Now.Month.ToString & "/" & DateTime.Now.Year.ToString & " Ora:" & DateTime.Now.Hour & ":" & DateTime.Now.Minute & " - Error Number: " & Err.Number & " Line:" & Err.Erl & " in Form " & Me.Name.ToString & " - Descrizione Tecnica: " & Err.Description & vbCr & vbLf)

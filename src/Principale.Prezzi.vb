@@ -109,10 +109,9 @@ Partial Public Class Principale
             End If
             Dim GG As String = TextBox6.Text
             Dim sqlString As String = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Avviato il procedimento per l''assistenza remota',?);"
-            Dim objDataAdapter As OleDbDataAdapter
             Dim objCmd = New OleDbCommand(sqlString, DB2)
             objCmd.Parameters.AddWithValue("?", GG)
-            objDataAdapter = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
             If objConnection.State = ConnectionState.Open Then
                 objConnection.Close()
             End If
@@ -234,9 +233,8 @@ Partial Public Class Principale
                 objConnection.Open()
             End If
             Dim sqlString As Object = "UPDATE AggiornamentiV SET Numero=" & NewNumV & " WHERE ID=1"
-            Dim objDataAdapter As OleDbDataAdapter
             Dim objCmd = New OleDbCommand(sqlString, objConnection)
-            objDataAdapter = objCmd.ExecuteScalar
+            objCmd.ExecuteScalar()
             If objConnection.State = ConnectionState.Open Then
                 objConnection.Close()
             End If

@@ -93,8 +93,7 @@ Err_Print:
 
         SQL = "UPDATE Utente SET Attivo='SI' WHERE ID = " & memo(ListBox1.SelectedIndex) & ""
         Dim OleDbCommand2 As New System.Data.OleDb.OleDbCommand(SQL, objConnection)
-        Dim dr6 As OleDbDataAdapter
-        dr6 = OleDbCommand2.ExecuteScalar
+        OleDbCommand2.ExecuteScalar()
 
         Dim facso As String = Principale.TextBox6.Text
         Dim faccredente As String = dr5.Item(1)
@@ -104,8 +103,7 @@ Err_Print:
         Dim OleDbCommand4 As New System.Data.OleDb.OleDbCommand(SQL, objConnection)
         OleDbCommand4.Parameters.AddWithValue("?", "L'Utente con username: " & faccredente & " è stato riattivato")
         OleDbCommand4.Parameters.AddWithValue("?", facso)
-        Dim dr7 As OleDbDataAdapter
-        dr7 = OleDbCommand4.ExecuteScalar
+        OleDbCommand4.ExecuteScalar()
 
         dr5.Close()
 

@@ -124,7 +124,7 @@ Errore:
         objCmd.Parameters.AddWithValue("?", TextBox5.Text)
         objCmd.Parameters.AddWithValue("?", TextBox6.Text)
         objCmd.Parameters.AddWithValue("?", cliente)
-        Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar()
+        objCmd.ExecuteScalar()
         operazione("Inserito il contatto: " & ComboBox2.Text & " " & TextBox2.Text & " Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox1.Text)
         MsgBox("Il Contatto è stato inserito.")
 Errore:
@@ -151,7 +151,7 @@ Errore:
         Dim objCmd As New OleDb.OleDbCommand(sql, objConnection)
         objCmd.Parameters.AddWithValue("?", Date.Today)
         objCmd.Parameters.AddWithValue("?", CInt(riga.Cells(0).Value))
-        Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar()
+        objCmd.ExecuteScalar()
         operazione("Fatta la scadenza: " & riga.Cells(3).Value & " " & riga.Cells(2).Value & " Del " & DateTimePicker1.Value.Date & " Ore:" & riga.Cells(1).Value)
         MsgBox("La scadenza è stata segnata come fatta.")
 Errore:
@@ -176,7 +176,7 @@ Errore:
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim objCmd As New OleDb.OleDbCommand("DELETE FROM Scadenzario WHERE ID=?", objConnection)
         objCmd.Parameters.AddWithValue("?", CInt(riga.Cells(0).Value))
-        Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar()
+        objCmd.ExecuteScalar()
         operazione("Eliminato il contatto: " & riga.Cells(3).Value & " " & riga.Cells(2).Value & " Del " & DateTimePicker1.Value.Date & " Ore:" & riga.Cells(1).Value)
         MsgBox("Il Contatto è stato eliminato.")
 Errore:
@@ -193,7 +193,7 @@ Errore:
         objCmd.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         objCmd.Parameters.AddWithValue("?", testo)
         objCmd.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-        Dim objDataAdapter As OleDb.OleDbDataAdapter = objCmd.ExecuteScalar()
+        objCmd.ExecuteScalar()
     End Sub
 
     ' The card of the customer in TextBox10; SchedaCliente reads it here when TextSchedaCli is "2".

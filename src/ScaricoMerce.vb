@@ -146,20 +146,20 @@ et1:
         cmdAgg.Parameters.Add("?", OleDb.OleDbType.Date).Value = DateTimePicker1.Value.Date
         cmdAgg.Parameters.AddWithValue("?", CStr(IDMerce))
         cmdAgg.Parameters.AddWithValue("?", CStr(MAGAZZINO(ComboBox1.SelectedIndex)))
-        Dim ciccio As OleDb.OleDbDataAdapter = cmdAgg.ExecuteScalar
+        cmdAgg.ExecuteScalar()
         comando = "INSERT INTO Movimenti (DATA,Merce,Tipologia,Quantita) VALUES (?,?,'SCARICO',?)"
         Dim cmdMov As New OleDb.OleDbCommand(comando, objConnection)
         cmdMov.Parameters.Add("?", OleDb.OleDbType.Date).Value = DateTimePicker1.Value.Date
         cmdMov.Parameters.AddWithValue("?", IDMerce)
         cmdMov.Parameters.AddWithValue("?", QTA)
-        ciccio = cmdMov.ExecuteScalar
+        cmdMov.ExecuteScalar()
         comando = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?);"
         Dim cmdLog As New OleDb.OleDbCommand(comando, objConnection)
         cmdLog.Parameters.AddWithValue("?", CStr(Now.Date))
         cmdLog.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         cmdLog.Parameters.AddWithValue("?", "Scaricati " & QTA & " pz. di " & TextBox3.Text & " dal Magazzino " & ComboBox1.Text)
         cmdLog.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-        ciccio = cmdLog.ExecuteScalar
+        cmdLog.ExecuteScalar()
         MsgBox("Scarico effettuato.", vbInformation)
         TextBox13.Text = ""
         giacenza()

@@ -243,8 +243,7 @@ Partial Public Class SchedaCliente
         Dim comando As OleDb.OleDbCommand
         comando = New OleDb.OleDbCommand(StrSql, objConnection)
         comando.Parameters.AddWithValue("?", TextBox28.Text)
-        Dim x2 As OleDb.OleDbDataAdapter
-        x2 = comando.ExecuteScalar
+        comando.ExecuteScalar()
     End Sub
 
     Private Sub salvamodificheanagarafica()
@@ -328,8 +327,7 @@ Partial Public Class SchedaCliente
         comando.Parameters.AddWithValue("?", TextBox47.Text)
         comando.Parameters.AddWithValue("?", Mandato)
         comando.Parameters.AddWithValue("?", TextBox50.Text)
-        Dim x2 As OleDb.OleDbDataAdapter
-        x2 = comando.ExecuteScalar
+        comando.ExecuteScalar()
 
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim utente As String
@@ -340,8 +338,7 @@ Partial Public Class SchedaCliente
         comando1 = New OleDb.OleDbCommand(StrSql, objConnection)
         comando1.Parameters.AddWithValue("?", "Modificati, da scheda, i dati del Cliente: " & TextBox1.Text & " " & TextBox2.Text)
         comando1.Parameters.AddWithValue("?", utente)
-        Dim x1 As OleDb.OleDbDataAdapter
-        x1 = comando1.ExecuteScalar
+        comando1.ExecuteScalar()
 
         MsgBox("I dati del cliente sono stati modificati.")
     End Sub

@@ -235,8 +235,7 @@ Partial Public Class SchedaCliente
 
         stringasql = "INSERT INTO Scadenzario (Data,Orario,Campo1,Campo2,Campo3,Nota1,Nota2,Nota3,Nota4,Datainserimento,Campo4,Campo5,Campo6,Cliente) VALUES (#" & dato3 & "#," & dato2 & ",'" & TextBox16.Text & "','" & TextBox15.Text & "','" & TextBox14.Text & "','" & array(0) & "','" & array(1) & "','" & array(2) & "','" & array(3) & "',#" & dato1 & "#,'" & TextBox11.Text & "','" & TextBox10.Text & "','" & TextBox4.Text & "','" & ID & "')"
 
-        Dim cmd2 As OleDbDataAdapter
-        cmd2 = New OleDbCommand(stringasql, objConnection).ExecuteScalar()
+        Call New OleDbCommand(stringasql, objConnection).ExecuteScalar()
 
         ApiciRipristinati()
         Escapati = False
@@ -255,8 +254,7 @@ Partial Public Class SchedaCliente
 
         stringasql = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Inserito il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text & "','" & NOME & "');"
 
-        Dim cmd1 As OleDbDataAdapter
-        cmd1 = New OleDbCommand(stringasql, objConnection).ExecuteScalar()
+        Call New OleDbCommand(stringasql, objConnection).ExecuteScalar()
         IntestazioneRipristinata()
         MsgBox("Il Contatto è stato inserito.")
 
@@ -341,8 +339,7 @@ trappola:
         Dim dato3 = datotre.Month & "/" & datotre.Day & "/" & datotre.Year
         stringasql = "INSERT INTO Scadenzario (Data,Orario,Campo1,Campo2,Campo3,Nota1,Nota2,Nota3,Nota4,Datainserimento,Campo4,Campo5,Campo6,Fatto,Datafatto,Cliente) VALUES (#" & dato3 & "#," & dato2 & ",'" & TextBox16.Text & "','" & TextBox15.Text & "','" & TextBox14.Text & "','" & array(0) & "','" & array(1) & "','" & array(2) & "','" & array(3) & "',#" & dato1 & "#,'" & TextBox11.Text & "','" & TextBox10.Text & "','" & TextBox4.Text & "','" & fatto & "',#" & datafatto & "#,'" & ID & "')"
 
-        Dim cmd2 As OleDbDataAdapter
-        cmd2 = New OleDbCommand(stringasql, objConnection).ExecuteScalar()
+        Call New OleDbCommand(stringasql, objConnection).ExecuteScalar()
 
         ApiciRipristinati()
         Escapati = False
@@ -361,8 +358,7 @@ trappola:
 
         stringasql = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Duplicato il contatto: " & TextBox1.Text & " " & TextBox2.Text & " " & TextBox3.Text & " Del " & DateTimePicker2.Value.Date & " Ore:" & ComboBox2.Text & "','" & NOME & "');"
 
-        Dim cmd1 As OleDbDataAdapter
-        cmd1 = New OleDbCommand(stringasql, objConnection).ExecuteScalar()
+        Call New OleDbCommand(stringasql, objConnection).ExecuteScalar()
 
         IntestazioneRipristinata()
 

@@ -443,8 +443,7 @@ errore:
         comando.Parameters.AddWithValue("@Ora", Now.Hour & ":" & Now.Minute)
         comando.Parameters.AddWithValue("@Testo", ComboBox1.SelectedItem.ToString & " " & ComboBox3.SelectedItem.ToString & " cliente: " & TextBox1.Text & " " & TextBox2.Text)
         comando.Parameters.AddWithValue("@Utente", a)
-        ' An INSERT returns no value, so adattatore stays Nothing. Only the insert matters.
-        Dim adattatore As OleDbDataAdapter = comando.ExecuteScalar()         'modifica il campo
+        comando.ExecuteScalar()         'modifica il campo
     End Sub
 
 End Class

@@ -356,8 +356,7 @@ ErrHand:
         objCmd2.Parameters.AddWithValue("?", Descrizione)
         objCmd2.Parameters.AddWithValue("?", CDbl(TextBox36.Text))
         objCmd2.Parameters.AddWithValue("?", CodBol)
-        Dim da As OleDb.OleDbDataAdapter
-        da = objCmd2.ExecuteScalar
+        objCmd2.ExecuteScalar()
         RegistraOperazione("Aggiunto il servizio " & Descrizione & " (" & NumericUpDown1.Value & ") al cliente: " & TextBox1.Text & " " & TextBox2.Text)
         riempiserviziCliente()
     End Sub
@@ -386,8 +385,7 @@ ErrHand:
         If MsgBox("Eliminare il servizio " & Descrizione & "?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Dim objCmd2 As New OleDb.OleDbCommand("DELETE FROM ServiziCliente WHERE ID=?", objConnection)
             objCmd2.Parameters.AddWithValue("?", CInt(TextBox37.Text))
-            Dim da As OleDb.OleDbDataAdapter
-            da = objCmd2.ExecuteScalar
+            objCmd2.ExecuteScalar()
             RegistraOperazione("Eliminato il servizio " & Descrizione & " (" & NumericUpDown1.Value & ") del cliente: " & TextBox1.Text & " " & TextBox2.Text)
             TextBox37.Text = ""
             riempiserviziCliente()
@@ -407,8 +405,7 @@ ErrHand:
         Dim objCmd As New OleDb.OleDbCommand("UPDATE ServiziCliente SET Prezzo=? WHERE ID=?", objConnection)
         objCmd.Parameters.AddWithValue("?", CDbl(TextBox36.Text))
         objCmd.Parameters.AddWithValue("?", CInt(TextBox37.Text))
-        Dim da As OleDb.OleDbDataAdapter
-        da = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
         RegistraOperazione("Modificato l'importo di un servizio (" & TextBox36.Text & ") del cliente: " & TextBox1.Text & " " & TextBox2.Text)
         riempiserviziCliente()
     End Sub
@@ -418,8 +415,7 @@ ErrHand:
         Dim comando As New OleDb.OleDbCommand("INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "',?,?);", objConnection)
         comando.Parameters.AddWithValue("?", Testo)
         comando.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-        Dim x1 As OleDb.OleDbDataAdapter
-        x1 = comando.ExecuteScalar
+        comando.ExecuteScalar()
     End Sub
 #End Region
 
@@ -500,8 +496,7 @@ ErrHand:
         objCmd.Parameters.AddWithValue("?", ModPag)
         objCmd.Parameters.Add("?", OleDb.OleDbType.Date).Value = DateTimePicker10.Value.Date
         objCmd.Parameters.AddWithValue("?", DataGridView6.Item(0, DataGridView6.CurrentRow.Index).Value)
-        Dim da As OleDb.OleDbDataAdapter
-        da = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
         RegistraOperazione("Pagato il bollettino " & TextBox38.Text & " (" & ModPag & ") del cliente: " & TextBox1.Text & " " & TextBox2.Text)
         CheckBox5.Checked = True
         riempibollettini()
@@ -512,8 +507,7 @@ ErrHand:
         If objConnection.State = ConnectionState.Closed Then objConnection.Open()
         Dim objCmd As New OleDb.OleDbCommand("UPDATE Bollettini SET Pagato='NO',ModPag='',DataPag=Null WHERE ID=?", objConnection)
         objCmd.Parameters.AddWithValue("?", DataGridView6.Item(0, DataGridView6.CurrentRow.Index).Value)
-        Dim da As OleDb.OleDbDataAdapter
-        da = objCmd.ExecuteScalar
+        objCmd.ExecuteScalar()
         RegistraOperazione("Non pagato il bollettino " & TextBox38.Text & " del cliente: " & TextBox1.Text & " " & TextBox2.Text)
         CheckBox5.Checked = False
         riempibollettini()
@@ -539,11 +533,10 @@ ErrHand:
         If MsgBox("Eliminare il bollettino " & TextBox38.Text & "?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Dim objCMD As New OleDb.OleDbCommand("DELETE FROM Bollettini WHERE ID=?", objConnection)
             objCMD.Parameters.AddWithValue("?", IDBollettino)
-            Dim objCommand2 As OleDb.OleDbDataAdapter
-            objCommand2 = objCMD.ExecuteScalar
+            objCMD.ExecuteScalar()
             Dim objCMD4 As New OleDb.OleDbCommand("UPDATE ServiziCliente SET IDBollettino=0 WHERE IDBollettino=?", objConnection)
             objCMD4.Parameters.AddWithValue("?", IDBollettino)
-            objCommand2 = objCMD4.ExecuteScalar
+            objCMD4.ExecuteScalar()
             RegistraOperazione("Eliminato il bollettino " & TextBox38.Text & " del cliente: " & TextBox1.Text & " " & TextBox2.Text)
             TextBox38.Text = ""
             TextBox40.Text = ""

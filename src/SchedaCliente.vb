@@ -149,8 +149,7 @@ errore:
         objCmd.Parameters.AddWithValue("?", CDbl(TextBox32.Text))
         objCmd.Parameters.AddWithValue("?", CH)
         objCmd.Parameters.AddWithValue("?", CInt(TextBox33.Text))
-        Dim cmd2 As OleDbDataAdapter
-        cmd2 = objCmd.ExecuteScalar()
+        objCmd.ExecuteScalar()
     End Sub
 
     Private Sub cancMOD()

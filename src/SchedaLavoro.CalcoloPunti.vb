@@ -115,7 +115,7 @@ Partial Public Class SchedaLavoro
             sql_punti = sql_punti & "PuntiA9=(PuntiA9+" & PA9 & "),"
             sql_punti = sql_punti & "PuntiA10=(PuntiA10+" & PA10 & ") "
             sql_punti = sql_punti & "WHERE ID = " & ID
-            Dim database_data_adapter As OleDbDataAdapter = New OleDbCommand(sql_punti, objConnection).ExecuteScalar
+            Call New OleDbCommand(sql_punti, objConnection).ExecuteScalar()
         Else
             If MsgBox(TextBox9.Text & " non ha una Fidelity Card." & Chr(13) & "Assegnare una tessera a questo cliente?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Call generaTessera()
@@ -126,7 +126,7 @@ Partial Public Class SchedaLavoro
                 sql_punti = "INSERT INTO TessereFidelity (Codice,IDCliente,DataIN,note1,note2,note3,note4) VALUES "
                 ' The # date literal is read month first, so the parts are joined in that order.
                 sql_punti = sql_punti & "('" & NuovaTesseraFidelity & "','" & ClienteServito & "',#" & Date.Today.Month & "/" & Date.Today.Day & "/" & Date.Today.Year & "#,'','','','')"
-                Dim inserimento_tessera As OleDbDataAdapter = New OleDbCommand(sql_punti, objConnection).ExecuteScalar
+                Call New OleDbCommand(sql_punti, objConnection).ExecuteScalar()
                 'vado a selezionare la tessera per punti
                 sql_punti = "SELECT ID FROM TessereFidelity WHERE IDCliente='" & ClienteServito & "'"
                 ' Reading again by IDCliente fetches the ID the database gave the new row. The
@@ -148,7 +148,7 @@ Partial Public Class SchedaLavoro
                 sql_punti = sql_punti & "PuntiA9=(PuntiA9+" & PA9 & "),"
                 sql_punti = sql_punti & "PuntiA10=(PuntiA10+" & PA10 & ") "
                 sql_punti = sql_punti & "WHERE ID = " & ID
-                Dim database_data_adapter As OleDbDataAdapter = New OleDbCommand(sql_punti, objConnection).ExecuteScalar
+                Call New OleDbCommand(sql_punti, objConnection).ExecuteScalar()
                 MsgBox("La Fidelity Card n°" & NuovaTesseraFidelity & Chr(13) & "è stata assegnata al cliente " & TextBox9.Text & Chr(13) & Chr(13) & "Per stamparla aprire la cheda del cliente.", MsgBoxStyle.Information)
             End If
         End If
@@ -328,12 +328,12 @@ Partial Public Class SchedaLavoro
         If controllo > 0 Then
             'è gia esistente, aggiorna i dati
             sql = "UPDATE SchedeLavoro SET FondoCassa='" & FondoCassa & "',Incasso='" & Incasso & "',Contanti='" & Contanti & "',Carta='" & Carta & "',Assegni='" & Assegni & "' WHERE Data='" & Date.Today.Month & "/" & Date.Today.Day & "/" & Date.Today.Year & "'"
-            Dim database_data_adapter2 As OleDbDataAdapter = New OleDbCommand(sql, objConnection).ExecuteScalar
+            Call New OleDbCommand(sql, objConnection).ExecuteScalar()
         Else
             'non esiste, cio aggiungiamo alla tabella scheda di lavoro
             'salvo Scheda di Lavoro
             sql = "INSERT INTO SchedeLavoro (Data,FondoCassa,Incasso,Contanti,Carta,Assegni) VALUES ('" & Data & "','" & FondoCassa & "','" & Incasso & "','" & Contanti & "','" & Carta & "','" & Assegni & "')"
-            Dim database_data_adapter2 As OleDbDataAdapter = New OleDbCommand(sql, objConnection).ExecuteScalar
+            Call New OleDbCommand(sql, objConnection).ExecuteScalar()
         End If
 
 
@@ -390,7 +390,7 @@ Partial Public Class SchedaLavoro
         sql_query = sql_query & " VALUES ('" & ClienteServito & "','" & Pagato & "','" & Servito & "',"
         sql_query = sql_query & ("'" & ComboBox5.SelectedItem & "',#" & DateTimePicker1.Value.Month & "/" & DateTimePicker1.Value.Day & "/" & DateTimePicker1.Value.Year & "#,")
         sql_query = sql_query & "'','','','','" & btsNO & "')"
-        Dim database_data_adapter As OleDbDataAdapter = New OleDbCommand(sql_query, objConnection).ExecuteScalar
+        Call New OleDbCommand(sql_query, objConnection).ExecuteScalar()
     End Sub
 
 #End Region

@@ -58,8 +58,7 @@ Partial Public Class SchedaLavoro
             mysqlcomm.Parameters.AddWithValue("@data", DateTime.Today.Year.ToString & "-" & DateTime.Today.Month.ToString & "-" & DateTime.Today.Day.ToString)
             mysqlcomm.Parameters.AddWithValue("@cb", cb)
             mysqlcomm.Parameters.AddWithValue("@nome", NomeLocale)
-            ' An UPDATE returns no scalar, so adp is Nothing.
-            Dim adp As MySqlDataAdapter = mysqlcomm.ExecuteScalar
+            mysqlcomm.ExecuteScalar()
         Else
             query = "INSERT INTO `TAB" & IDRete & "` (`ID`, `Qt`, `CodBar`, `Desc`, `NomeLocale`, `Data`) VALUES "
             query &= "(NULL,'0',@cb,@desc,@nome,@data);"
@@ -69,7 +68,7 @@ Partial Public Class SchedaLavoro
             mysqlcomm.Parameters.AddWithValue("@desc", ComboBox2.Text)
             mysqlcomm.Parameters.AddWithValue("@nome", NomeLocale)
             mysqlcomm.Parameters.AddWithValue("@data", DateTime.Today.Year.ToString & "-" & DateTime.Today.Month.ToString & "-" & DateTime.Today.Day.ToString)
-            Dim adp As MySqlDataAdapter = mysqlcomm.ExecuteScalar
+            mysqlcomm.ExecuteScalar()
         End If
 
 
@@ -119,7 +118,7 @@ Partial Public Class SchedaLavoro
             mysqlcomm.Parameters.AddWithValue("@data", DateTime.Today.Year.ToString & "-" & DateTime.Today.Month.ToString & "-" & DateTime.Today.Day.ToString)
             mysqlcomm.Parameters.AddWithValue("@cb", cb)
             mysqlcomm.Parameters.AddWithValue("@nome", NomeLocale)
-            Dim adp As MySqlDataAdapter = mysqlcomm.ExecuteScalar
+            mysqlcomm.ExecuteScalar()
         Else
             query = "INSERT INTO `TAB" & IDRete & "` (`ID`, `Qt`, `CodBar`, `Desc`, `NomeLocale`, `Data`) VALUES "
             query &= "(NULL,'1',@cb,@desc,@nome,@data);"
@@ -129,7 +128,7 @@ Partial Public Class SchedaLavoro
             mysqlcomm.Parameters.AddWithValue("@desc", DataGridView1.Item(5, DataGridView1.CurrentRow.Index).Value.ToString)
             mysqlcomm.Parameters.AddWithValue("@nome", NomeLocale)
             mysqlcomm.Parameters.AddWithValue("@data", DateTime.Today.Year.ToString & "-" & DateTime.Today.Month.ToString & "-" & DateTime.Today.Day.ToString)
-            Dim adp As MySqlDataAdapter = mysqlcomm.ExecuteScalar
+            mysqlcomm.ExecuteScalar()
         End If
 
 

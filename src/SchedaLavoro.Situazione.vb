@@ -414,8 +414,7 @@ Partial Public Class SchedaLavoro
             objCommand1.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
             objCommand1.Parameters.AddWithValue("?", "Inserito primo fondo cassa di €" & TextBox17.Text)
             objCommand1.Parameters.AddWithValue("?", CStr(Approvato))
-            Dim Responso As OleDbDataAdapter
-            Responso = objCommand1.ExecuteScalar ' Esegue comando senza ritorno
+            objCommand1.ExecuteScalar() ' Esegue comando senza ritorno
         End If
     End Sub
 
@@ -444,8 +443,7 @@ Partial Public Class SchedaLavoro
         objCommand1.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         objCommand1.Parameters.AddWithValue("?", "Salvato Servito cliente " & TextBox9.Text)
         objCommand1.Parameters.AddWithValue("?", CStr(Approvato))
-        Dim Responso As OleDbDataAdapter
-        Responso = objCommand1.ExecuteScalar ' Esegue comando senza ritorno
+        objCommand1.ExecuteScalar() ' Esegue comando senza ritorno
         MsgBox("Dati salvati.", vbApplicationModal + vbInformation)
         cancella()
         ' Frees the slot so another client can be moved into the summary.

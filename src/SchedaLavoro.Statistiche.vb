@@ -239,7 +239,7 @@ Partial Public Class SchedaLavoro
             Dim cmdLog As New OleDbCommand(CStr(sql), objConnection)
             cmdLog.Parameters.AddWithValue("?", "Messo in attesa il cliente " & TextBox1.Text)
             cmdLog.Parameters.AddWithValue("?", utente)
-            Dim adapter As OleDbDataAdapter = CType(cmdLog.ExecuteScalar(), OleDbDataAdapter)
+            cmdLog.ExecuteScalar()
         Else
             MsgBox("Selezionare un cliente.", MsgBoxStyle.Exclamation)
         End If
@@ -560,7 +560,7 @@ Partial Public Class SchedaLavoro
             ' from that row.
             cmdLog.Parameters.AddWithValue("?", "Rimosso dall'attesa il cliente " & DataGridView3(1, DataGridView3.CurrentRow.Index).Value.ToString())
             cmdLog.Parameters.AddWithValue("?", utente)
-            Dim adapter As OleDbDataAdapter = CType(cmdLog.ExecuteScalar(), OleDbDataAdapter)
+            cmdLog.ExecuteScalar()
             DataGridView3.Rows.RemoveAt(DataGridView3.CurrentRow.Index)
             ' The statistics boxes and TextBox8 are emptied, so Button2 is refused until another
             ' queued client is selected.

@@ -169,12 +169,12 @@ Partial Public Class SchedaLavoro
         Dim objCommand1 As New OleDb.OleDbCommand(Query, objConnection)
         objCommand1.Parameters.AddWithValue("?", DateTimePicker1.Value.Date)
         objCommand1.Parameters.AddWithValue("?", IDRiga)
-        Dim Responso As OleDb.OleDbDataAdapter = objCommand1.ExecuteScalar
+        objCommand1.ExecuteScalar()
         Query = "INSERT INTO Movimenti (DATA,Merce,Tipologia,Quantita) VALUES (?,?,'SCARICO',1)"
         Dim objCommand2 As New OleDb.OleDbCommand(Query, objConnection)
         objCommand2.Parameters.AddWithValue("?", DateTimePicker1.Value.Date)
         objCommand2.Parameters.AddWithValue("?", IDProdotto)
-        Responso = objCommand2.ExecuteScalar
+        objCommand2.ExecuteScalar()
     End Sub
 
     ''' <summary>
@@ -258,7 +258,7 @@ Partial Public Class SchedaLavoro
             objCommand.Parameters.AddWithValue("?", Checkx)
             objCommand.Parameters.AddWithValue("?", IVA)
             objCommand.Parameters.AddWithValue("?", SCONTO)
-            Dim Responso As OleDb.OleDbDataAdapter = objCommand.ExecuteScalar
+            objCommand.ExecuteScalar()
         Next
     End Sub
 
@@ -283,7 +283,7 @@ Partial Public Class SchedaLavoro
             objCommand.Parameters.AddWithValue("?", Checkx)
             objCommand.Parameters.AddWithValue("?", IVA)
             objCommand.Parameters.AddWithValue("?", SCONTO)
-            Dim Responso As OleDb.OleDbDataAdapter = objCommand.ExecuteScalar
+            objCommand.ExecuteScalar()
         Next
     End Sub
 

@@ -115,7 +115,7 @@ Public Class SelROL
                 SelectCommand.Parameters.AddWithValue("@Nome", TextBox1.Text)
                 SelectCommand.Parameters.AddWithValue("@PasswordX", TextBox2.Text)
                 SelectCommand.Parameters.AddWithValue("@NomeLocale", Principale.TextBoxLocal.Text)
-                Dim myDataAdapter As OleDbDataAdapter = SelectCommand.ExecuteScalar()
+                SelectCommand.ExecuteScalar()
             Else
                 MsgBox("Dati incorretti!" & Chr(13) & "Ricontrollare i dati e riprovare la connessione.", MsgBoxStyle.Exclamation)
                 Exit Sub

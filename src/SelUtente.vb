@@ -76,8 +76,7 @@ Public Class SelUtente
             objCmd4.Parameters.AddWithValue("@Ora", CStr(Now.Hour) & ":" & CStr(Now.Minute))
             objCmd4.Parameters.AddWithValue("@Testo", "L'Utente con username: " & UsernameTextBox.Text & " ha effettuato l'accesso")
             objCmd4.Parameters.AddWithValue("@Utente", MyTemp)
-            Dim objDS4 As OleDbDataAdapter
-            objDS4 = objCmd4.ExecuteScalar
+            objCmd4.ExecuteScalar()
 
 
             Principale.ClientiToolStripMenuItem.Enabled = True

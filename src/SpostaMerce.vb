@@ -152,7 +152,7 @@ et1:
         cmdAgg.Parameters.Add("?", OleDb.OleDbType.Date).Value = DateTimePicker1.Value.Date
         cmdAgg.Parameters.AddWithValue("?", CStr(IDMerce))
         cmdAgg.Parameters.AddWithValue("?", CStr(MAGAZZINO(ComboBox1.SelectedIndex)))
-        Dim ciccio As OleDb.OleDbDataAdapter = cmdAgg.ExecuteScalar
+        cmdAgg.ExecuteScalar()
         comando = "SELECT count(*) FROM Table20 WHERE CODICE=? AND CampoA4=?"
         Dim cmd As New OleDb.OleDbCommand(comando, objConnection)
         cmd.Parameters.AddWithValue("?", CStr(IDMerce))
@@ -168,7 +168,7 @@ et1:
             cmdAgg1.Parameters.Add("?", OleDb.OleDbType.Date).Value = DateTimePicker1.Value.Date
             cmdAgg1.Parameters.AddWithValue("?", CStr(IDMerce))
             cmdAgg1.Parameters.AddWithValue("?", CStr(MAGAZZINO(ComboBox3.SelectedIndex)))
-            ciccio = cmdAgg1.ExecuteScalar
+            cmdAgg1.ExecuteScalar()
         Else
             ' The new row copies codes, description and prices from the row of the first warehouse.
             comando = "SELECT CampoA1,CampoA2,CampoA3,CampoV1,CampoV2 FROM Table20 WHERE CODICE=? AND CampoA4=?"
@@ -188,7 +188,7 @@ et1:
             cmdIns.Parameters.AddWithValue("?", dr1(3))
             cmdIns.Parameters.AddWithValue("?", dr1(4))
             cmdIns.Parameters.Add("?", OleDb.OleDbType.Date).Value = DateTimePicker1.Value.Date
-            ciccio = cmdIns.ExecuteScalar
+            cmdIns.ExecuteScalar()
             dr1.Close()
         End If
         comando = "INSERT INTO Movimenti (DATA,Merce,Tipologia,Quantita) VALUES (?,?,'SPOSTAMENTO',?)"
@@ -196,14 +196,14 @@ et1:
         cmdMov.Parameters.Add("?", OleDb.OleDbType.Date).Value = DateTimePicker1.Value.Date
         cmdMov.Parameters.AddWithValue("?", IDMerce)
         cmdMov.Parameters.AddWithValue("?", QTA)
-        ciccio = cmdMov.ExecuteScalar
+        cmdMov.ExecuteScalar()
         comando = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES (?,?,?,?);"
         Dim cmdLog As New OleDb.OleDbCommand(comando, objConnection)
         cmdLog.Parameters.AddWithValue("?", CStr(Now.Date))
         cmdLog.Parameters.AddWithValue("?", Now.Hour & ":" & Now.Minute)
         cmdLog.Parameters.AddWithValue("?", "Spostati " & QTA & " pz. di " & TextBox3.Text & " dal Magazzino " & ComboBox1.Text & " al Magazzino " & ComboBox3.Text)
         cmdLog.Parameters.AddWithValue("?", Principale.TextBox6.Text)
-        ciccio = cmdLog.ExecuteScalar
+        cmdLog.ExecuteScalar()
         MsgBox("Spostamento effettuato.", vbInformation)
         TextBox13.Text = ""
         giacenza()

@@ -87,8 +87,7 @@ ChkErr:
                 mycmd.Parameters.AddWithValue("?", CDbl(DataGridView1.Rows(i).Cells(c).Value))
             Next
             mycmd.Parameters.AddWithValue("?", DataGridView1.Rows(i).Cells(0).Value)
-            Dim dataadapter As OleDb.OleDbDataAdapter
-            dataadapter = mycmd.ExecuteScalar
+            mycmd.ExecuteScalar()
         Next
         MsgBox("Tabella prezzi salvata.", MsgBoxStyle.Information)
         riempi()

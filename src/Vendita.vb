@@ -140,7 +140,7 @@ Partial Public Class Vendita
             strSQL = strSQL & "'" & Cittàmittente & "','" & ProvCliente & "','" & Viamittente & "','" & Ncivicomittente & "','" & Capmittente & "','" & Telmittente & "','" & CFmittente & "',"
             strSQL = strSQL & "'" & TextBox3.Text.Replace("'", "''") & "'," & GIACENZA & "," & MAGAZZINO(ComboBox4.SelectedIndex) & ",'" & ComboBox4.Text.Replace("'", "''") & "','NON RITIRATO','" & datavendita & "','" & datavendita2 & "')"
 
-            Dim objCommand As OleDbDataAdapter = New OleDbCommand(strSQL, objConnection).ExecuteScalar()
+            Call New OleDbCommand(strSQL, objConnection).ExecuteScalar()
 
             ' The header row is tied to the slip by taking the highest ID. So the INSERT just
             ' above must be the newest row in FoglioRitiro when this query runs.
@@ -223,7 +223,7 @@ Partial Public Class Vendita
             ' logo.
             strSQL = "INSERT INTO IntestazioneFoglioRitiro (FoglioRitiro,Nome,Via,N,CAP,Citta,Stato,Piva,CF,Reg,Logo) VALUES (" & ID & ",'" & Dittamittente & "','" & Viamittente & "','" & Ncivicomittente & "','" & Capmittente & "','" & Cittàmittente & "','" & Provmittente & "','" & PIVAmittente & "','" & CFmittente & "','" & Contoiban & "','" & LOCAZIONE & "')"
 
-            Dim objCommand1 As OleDbDataAdapter = New OleDbCommand(strSQL, objConnection).ExecuteScalar()
+            Call New OleDbCommand(strSQL, objConnection).ExecuteScalar()
         End If
     End Sub
 
@@ -485,7 +485,7 @@ FINE:
             ' slip number shown to the user.
             strSQL = "DELETE FROM FoglioRitiro WHERE ID = " & DataGridView2.Item(0, DataGridView2.CurrentRow.Index).Value & ""
 
-            Dim objCommand As OleDbDataAdapter = New OleDbCommand(strSQL, objConnection).ExecuteScalar()
+            Call New OleDbCommand(strSQL, objConnection).ExecuteScalar()
 
             If objConnection.State = ConnectionState.Closed Then
                 objConnection.Open()
@@ -499,7 +499,7 @@ FINE:
             ' jumps straight to Handleerr and no Operazioni row is written.
             strSQL = "INSERT INTO Operazioni (Data,Ora,Testo,Utente) VALUES ('" & Now.Date & "','" & Now.Hour & ":" & Now.Minute & "','Eliminato il Foglio di Ritiro " & DataGridView2.Item(1, DataGridView2.CurrentRow.Index).Value.ToString.Replace("'", "''") & ") ','" & NOMETECNICO & "');"
 
-            Dim objCommand1 As OleDbDataAdapter = New OleDbCommand(strSQL, objConnection).ExecuteScalar()
+            Call New OleDbCommand(strSQL, objConnection).ExecuteScalar()
         End If
 
 Handleerr:
@@ -534,7 +534,7 @@ Handleerr:
         End If
         strsql = "UPDATE FoglioRitiro SET Stato='" & stato & "',DataRitiro='" & data & "' WHERE ID=" & IDFoglio
 
-        Dim objCommand As OleDbDataAdapter = New OleDbCommand(strsql, objConnection).ExecuteScalar()
+        Call New OleDbCommand(strsql, objConnection).ExecuteScalar()
 
     End Sub
 
