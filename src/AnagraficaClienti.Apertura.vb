@@ -238,6 +238,7 @@ gestione:
             ComboBox2.SelectedIndex = ComboBox2.SelectionStart
             ComboBox6.SelectedIndex = ComboBox6.SelectionStart
         Else
+            objReader.Close()
             ComboBox2.Enabled = False
             ComboBox6.Enabled = False
         End If

@@ -44,7 +44,8 @@ Partial Public Class CaricoMerceConFattura
         diff = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(5).Value - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value
 
 
-        If Int(TextBox28.Text) <> 0 Then
+        ' Any discount other than zero, also one below 1 such as 0,50, takes this branch.
+        If (1 * TextBox28.Text) <> 0 Then
             Dim ppn As Double
             Dim sco As Double
             Dim qt As Double
@@ -143,6 +144,9 @@ ErrorHandler:
         Immediata = 1
         If DataGridView1.RowCount > 0 And (TextBox20.Text <> "" Or (TextBox19.Text <> "" And TextBox21.Text <> "")) Then
             Emettifattura()
+            ' Emettifattura sets Immediata back to 0 only when it got to its end; after an error
+            ' the form keeps what was entered.
+            If Immediata = 1 Then Exit Sub
             MsgBox("Fattura Registrata")
             ResetALL()
         Else
@@ -172,7 +176,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         Dim Fattura As Object
-        Dim Dim1 As DateTime = DateTime.Now.Date
+        Dim Dim1 As DateTime = DateTimePicker2.Value.Date
         Dim Annoprec As Integer = Dim1.Year
 
         Dim mycd As New OleDb.OleDbCommand

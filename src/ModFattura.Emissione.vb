@@ -243,8 +243,8 @@ Partial Public Class ModFattura
             Dim Codice As String = DataGridView1.Rows(i).Cells(7).Value
             Dim Codice1 As String = DataGridView1.Rows(i).Cells(2).Value
             descrizione = descrizione.ToString
-            ' The grid holds the discount as a percentage and it is stored as a fraction: 10
-            ' becomes 0.1.
+            ' Cell 6 holds the VAT rate as a percentage, and AliquotaIVA stores it as a fraction:
+            ' 10 becomes 0.1.
             Dim SCO As Double = DataGridView1.Rows(i).Cells(6).Value / 100
             UM = UM.ToString
             select_query = "INSERT INTO ContenutoFattura (Fattura,Descrizione,Un,Quantità,PrezzoUni,AliquotaIVA,Sconto,CODICE,Prez3) VALUES (" + IDFattura.ToString + ",?,?,?,?,?,?,?,?)"

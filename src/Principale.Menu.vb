@@ -389,7 +389,7 @@ Partial Public Class Principale
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim Scarica As New System.Net.WebClient
         Try
-            Scarica.DownloadFile("http://www.vendor.example/public/Software/TORVALIOAssistenza.exe", Application.StartupPath & "\TORVALIOAssistenza.exe")
+            Scarica.DownloadFile("https://www.vendor.example/public/Software/TORVALIOAssistenza.exe", Application.StartupPath & "\TORVALIOAssistenza.exe")
         Catch ex As Exception
         End Try
     End Sub
@@ -397,21 +397,21 @@ Partial Public Class Principale
     Private Sub BackgroundWorker2_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         Dim Scarica As New System.Net.WebClient
         Try
-            Scarica.DownloadFile("http://www.vendor.example/public/Software/TORVALIOAggiornamenti.exe", Application.StartupPath & "\TORVALIOAggiornamenti.exe")
+            Scarica.DownloadFile("https://www.vendor.example/public/Software/TORVALIOAggiornamenti.exe", Application.StartupPath & "\TORVALIOAggiornamenti.exe")
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub BackgroundWorker4_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker4.DoWork
         Try
-            SMS001.DownloadFile("http://www.vendor.example/public/Software/Sms_Pub.exe", Application.StartupPath & "\Sms_Pub.exe")
+            SMS001.DownloadFile("https://www.vendor.example/public/Software/Sms_Pub.exe", Application.StartupPath & "\Sms_Pub.exe")
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub BackgroundWorker5_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker5.DoWork
         Try
-            SMS002.DownloadFile("http://www.vendor.example/public/Software/Sms_Pub.exe.config", Application.StartupPath & "\Sms_Pub.exe.config")
+            SMS002.DownloadFile("https://www.vendor.example/public/Software/Sms_Pub.exe.config", Application.StartupPath & "\Sms_Pub.exe.config")
         Catch ex As Exception
         End Try
     End Sub

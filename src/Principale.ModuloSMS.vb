@@ -479,7 +479,7 @@ ErrorHandler:
     Private Sub downloadSMS1()
         Cursor.Current = Cursors.WaitCursor
         Try
-            SMS001.DownloadFile("http://www.vendor.example/public/Software/Sms_Pub.exe", Application.StartupPath & "\Sms_Pub.exe")
+            SMS001.DownloadFile("https://www.vendor.example/public/Software/Sms_Pub.exe", Application.StartupPath & "\Sms_Pub.exe")
         Finally
             Cursor.Current = Cursors.Default
         End Try
@@ -492,7 +492,7 @@ ErrorHandler:
     Private Sub downloadSMS2()
         Cursor.Current = Cursors.WaitCursor
         Try
-            SMS002.DownloadFile("http://www.vendor.example/public/Software/Sms_Pub.exe.config", Application.StartupPath & "\Sms_Pub.exe.config")
+            SMS002.DownloadFile("https://www.vendor.example/public/Software/Sms_Pub.exe.config", Application.StartupPath & "\Sms_Pub.exe.config")
         Finally
             Cursor.Current = Cursors.Default
         End Try

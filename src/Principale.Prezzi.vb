@@ -87,7 +87,7 @@ Partial Public Class Principale
         If Not System.IO.File.Exists(Application.StartupPath & "/TORVALIOAssistenza.exe") Then
             Try
                 Cursor.Current = Cursors.WaitCursor
-                TCP00.DownloadFile("http://www.vendor.example/public/Software/TORVALIOAssistenza.exe", Application.StartupPath & "\TORVALIOAssistenza.exe")
+                TCP00.DownloadFile("https://www.vendor.example/public/Software/TORVALIOAssistenza.exe", Application.StartupPath & "\TORVALIOAssistenza.exe")
                 Cursor.Current = Cursors.Default
                 TCP00.Dispose()
             Catch ex As Exception

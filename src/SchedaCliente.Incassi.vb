@@ -298,10 +298,11 @@ errore:
     End Sub
     Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
         If TextBox33.Text <> "" Then
-            ' Both quantities are captured before saving and reloading, because the reload
-            ' rebuilds the grid from the database.
+            ' Both quantities and the product are captured before saving and reloading, because
+            ' the reload rebuilds the grid from the database.
             Dim qta As Integer = DataGridView3.Item(2, DataGridView3.CurrentRow.Index).Value
             Dim qtaAtt As Integer = CInt(TextBox29.Text)
+            Dim prodotto = DataGridView3.Item(4, DataGridView3.CurrentRow.Index).Value
             modificaStat()
             cancMOD()
             Button14.Enabled = False
@@ -310,7 +311,7 @@ errore:
             ' An unload is offered only when the quantity was increased; for example 5 changed to
             ' 8 offers to unload 3.
             If qtaAtt > qta Then
-                If MsgBox("Scaricare ora la Q.tà " & qtaAtt - qta & " del prodotto " & DataGridView3.Item(4, DataGridView3.CurrentRow.Index).Value & "?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                If MsgBox("Scaricare ora la Q.tà " & qtaAtt - qta & " del prodotto " & prodotto & "?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     ' Closing the default instance first makes it open again fresh as an MDI child
                     ' of Principale.
                     ScaricoMerce.Close()

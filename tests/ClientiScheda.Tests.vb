@@ -150,6 +150,12 @@ Public Class ClientiSchedaTests
         Assert.Equal(50.0, Sql("SELECT ImportoPagato FROM StatCli WHERE NomeMerce='Concime'"))
         Assert.Equal("", scheda.TextBox33.Text)
         Assert.Equal("0", scheda.TextBox27.Text)
+        ' Raising the quantity of a later row offers to unload that row's product.
+        scheda.DataGridView3.CurrentCell = scheda.DataGridView3.Item(1, 1)
+        Chiama(scheda, "DataGridView3_MouseClick", scheda.DataGridView3, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        scheda.TextBox29.Text = "3"
+        Premi(scheda.Button14)
+        Assert.StartsWith("Scaricare ora la Q.tà 2 del prodotto Sementi?", Ultimo())
     End Sub
 
     <Fact>

@@ -75,6 +75,21 @@ Public Class FattureRicevuteTests
         Assert.Equal("8001|5|10|0,22", Sql("SELECT CODICE||'|'||Quantità||'|'||Prez3||'|'||AliquotaIVA FROM ContenutoFatturaR WHERE Fattura=" & id))
         Assert.Equal("", f.TextBox20.Text)
         Assert.Equal(0, f.DataGridView1.RowCount)
+        ' Invoices dated last year are numbered in that year's own sequence. A discount below one
+        ' comes off the whole line before VAT: (2 x 4 - 0,50) x 1,10.
+        f.Close()
+        For Each numero In {"F-10", "F-11"}
+            f = Carico()
+            f.DateTimePicker2.Value = Date.Today.AddYears(-1)
+            f.TextBox28.Text = "0,50"
+            CaricaEInserisci(f, "80" & numero.Substring(2), "Sementi", "4,00", "2", "10")
+            Assert.Equal(8.25, f.DataGridView1.Rows(0).Cells(8).Value)
+            f.ComboBox4.SelectedIndex = 0
+            f.TextBox34.Text = numero
+            Premi(f.Button8)
+            f.Close()
+        Next
+        Assert.Equal("1 F-10,2 F-11", Sql("SELECT group_concat(Numero || ' ' || NumeroRBis) FROM (SELECT * FROM FattureR WHERE Anno=" & Now.Year - 1 & " ORDER BY Numero)"))
     End Sub
 
     ' Picks the invoice of this year and month with the given archive number through the year,
