@@ -55,6 +55,7 @@ Public Class ImportDB
                         File.Copy(Principale.TextBox5.Text, (Principale.TextBox5.Text).Replace("atabase", "atabase" & DateAndTime.Today.Year & DateAndTime.Today.Month & DateAndTime.Today.Day & DateAndTime.Now.Hour & DateAndTime.Now.Minute & DateAndTime.Now.Second & "Import"), True)
                     End If
                     File.Copy(OpenFileDialog1.FileName, Principale.TextBox5.Text, True)
+                    SelUtente.ProteggiPassword(Principale.TextBox5.Text)
                     MsgBox("I dati sono stati importati.", MsgBoxStyle.Information)
                     controlloIMPORT()
                 Else

@@ -85,11 +85,12 @@ Ex: If Err.Number Then
                 If TextBox6.Text = "" Then TextBox6.Text = "-"
                 If TextBox7.Text = "" Then TextBox7.Text = "-"
                 If objConnection.State = ConnectionState.Closed Then objConnection.Open()
+                Dim ImprontaPassword As String = SelUtente.Impronta(TextBox3.Text)
                 sql = "INSERT INTO Utente (Nome,Cognome,[Password],Ruolo,Indirizzo,Telefono,Cellulare,Attivo) Values (?,?,?,?,?,?,?,'SI')"
                 Dim insCmd As New OleDbCommand(sql, objConnection)
                 insCmd.Parameters.AddWithValue("@Nome", TextBox1.Text)
                 insCmd.Parameters.AddWithValue("@Cognome", TextBox2.Text)
-                insCmd.Parameters.AddWithValue("@Password", TextBox3.Text)
+                insCmd.Parameters.AddWithValue("@Password", ImprontaPassword)
                 insCmd.Parameters.AddWithValue("@Ruolo", ComboBox1.Text)
                 insCmd.Parameters.AddWithValue("@Indirizzo", TextBox5.Text)
                 insCmd.Parameters.AddWithValue("@Telefono", TextBox6.Text)
@@ -117,7 +118,7 @@ Ex: If Err.Number Then
                     sql = "SELECT * FROM Utente WHERE (Nome=? AND [Password]=?)"
                     Dim sqlCmd22 As New OleDbCommand(sql, objConnection)
                     sqlCmd22.Parameters.AddWithValue("@Nome", TextBox1.Text)
-                    sqlCmd22.Parameters.AddWithValue("@Password", TextBox3.Text)
+                    sqlCmd22.Parameters.AddWithValue("@Password", ImprontaPassword)
                     Dim dataReader22 As OleDbDataReader
                     dataReader22 = sqlCmd22.ExecuteReader
                     dataReader22.Read()

@@ -160,7 +160,7 @@ L0:     MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.
         objCommand = New OleDbCommand(strsql, objConnection)
         objCommand.Parameters.AddWithValue("@Nome", TextBox1.Text)
         objCommand.Parameters.AddWithValue("@Cognome", TextBox2.Text)
-        objCommand.Parameters.AddWithValue("@Password", TextBox3.Text)
+        objCommand.Parameters.AddWithValue("@Password", SelUtente.Impronta(TextBox3.Text))
         objCommand.Parameters.AddWithValue("@Ruolo", ComboBox1.Text)
         objCommand.Parameters.AddWithValue("@Indirizzo", TextBox5.Text)
         objCommand.Parameters.AddWithValue("@Telefono", TextBox6.Text)
@@ -250,10 +250,11 @@ L0:     MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.
 
         Dim dbreader As OleDbDataReader
 
+        Dim ImprontaPassword As String = SelUtente.Impronta(TextBox9.Text, ComboBox2.Text, objConnection)
         strsql = "SELECT Count(*) FROM Utente WHERE Nome=? AND Password=? AND Attivo='SI'"
         Dim objCommand5 As New OleDbCommand(strsql, objConnection)
         objCommand5.Parameters.AddWithValue("@Nome", ComboBox2.Text)
-        objCommand5.Parameters.AddWithValue("@Password", TextBox9.Text)
+        objCommand5.Parameters.AddWithValue("@Password", ImprontaPassword)
         dbreader = objCommand5.ExecuteReader()
         dbreader.Read()
         Dim utentepresente As Integer = dbreader(0)
@@ -284,15 +285,16 @@ L0:     MsgBox("Unexpected error" & Err.Number.ToString & " in Form " & Me.Name.
         strsql = "SELECT * FROM Utente WHERE Nome=? AND Password=? AND Attivo='SI'"
         Dim objCommand4 As New OleDbCommand(strsql, objConnection)
         objCommand4.Parameters.AddWithValue("@Nome", ComboBox2.Text)
-        objCommand4.Parameters.AddWithValue("@Password", TextBox9.Text)
+        objCommand4.Parameters.AddWithValue("@Password", ImprontaPassword)
         dbreader2 = objCommand4.ExecuteReader()
 
         dbreader2.Read()
 
         TextBox1.Text = dbreader2(1)
         TextBox2.Text = dbreader2(2)
-        TextBox3.Text = dbreader2(3)
-        TextBox4.Text = dbreader2(3)
+        ' The database keeps only the password's Impronta, so the fields show the password given.
+        TextBox3.Text = TextBox9.Text
+        TextBox4.Text = TextBox9.Text
         TextBox5.Text = dbreader2(5)
         TextBox6.Text = dbreader2(6)
         TextBox7.Text = dbreader2(7)

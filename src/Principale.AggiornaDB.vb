@@ -229,6 +229,7 @@ Partial Public Class Principale
         TabFattoriIntegrato()
         TabDatiSian2()
         TabConfrontoCUAA()
+        SelUtente.ProteggiPassword(TextBox5.Text)
     End Sub
     ''' <summary>
     ''' Each TabXxx step probes for a table or column with a count query and creates it only when

@@ -16,10 +16,11 @@ Public Class SelUtente
         If UsernameTextBox.Text <> "" And PasswordTextBox.Text = "" Then MsgBox("Bisogna inserire la Password") : objConnection.Close() : Exit Sub
         If UsernameTextBox.Text = "" And PasswordTextBox.Text = "" Then MsgBox("Bisogna inserire i dati per l'Accesso Utente") : objConnection.Close() : Exit Sub
 
+        Dim ImprontaPassword As String = Impronta(PasswordTextBox.Text, UsernameTextBox.Text, objConnection)
         sql = "SELECT count(*) FROM Utente WHERE Nome=? AND Password=? AND Attivo='SI'"
         Dim objK As New OleDbCommand(sql, objConnection)
         objK.Parameters.AddWithValue("@Nome", UsernameTextBox.Text)
-        objK.Parameters.AddWithValue("@Password", PasswordTextBox.Text)
+        objK.Parameters.AddWithValue("@Password", ImprontaPassword)
         Dim myReaderK As OleDbDataReader
         myReaderK = objK.ExecuteReader
         myReaderK.Read()
@@ -54,7 +55,7 @@ Public Class SelUtente
             sql = "SELECT * FROM Utente WHERE Nome=? AND Password=?"
             Dim objT As New OleDbCommand(sql, objConnection)
             objT.Parameters.AddWithValue("@Nome", UsernameTextBox.Text)
-            objT.Parameters.AddWithValue("@Password", PasswordTextBox.Text)
+            objT.Parameters.AddWithValue("@Password", ImprontaPassword)
             Dim myReaderT As OleDbDataReader
             myReaderT = objT.ExecuteReader
             myReaderT.Read()
@@ -174,5 +175,58 @@ ErrorHandler:
     End Sub
     Private Sub SelUtente_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
+    End Sub
+
+    ''' <summary>
+    ''' The form in which Utente keeps a password: "PBKDF2:" &amp; salt &amp; ":" &amp; key, in Base64, the key
+    ''' being PBKDF2 with HMAC-SHA256 and 100000 rounds. Given the account nome, the salt stored with
+    ''' it is used again, so the result equals the stored value only for its password; otherwise a
+    ''' new random salt is drawn, for a password to be saved.
+    ''' </summary>
+    Friend Shared Function Impronta(ByVal password As String, Optional ByVal nome As String = Nothing, Optional ByVal conn As OleDbConnection = Nothing) As String
+        Dim salvata As String = ""
+        If nome IsNot Nothing Then
+            Dim cmd As New OleDbCommand("SELECT [Password] FROM Utente WHERE Nome=?", conn)
+            cmd.Parameters.AddWithValue("@Nome", nome)
+            Dim rd As OleDbDataReader = cmd.ExecuteReader()
+            If rd.Read() Then salvata = rd(0).ToString
+            rd.Close()
+        End If
+        Dim parti() As String = salvata.Split(":"c)
+        Dim sale(15) As Byte
+        If parti.Length = 3 AndAlso parti(0) = "PBKDF2" Then
+            sale = Convert.FromBase64String(parti(1))
+        Else
+            Security.Cryptography.RandomNumberGenerator.Create().GetBytes(sale)
+        End If
+        Using chiave As New Security.Cryptography.Rfc2898DeriveBytes(password, sale, 100000, Security.Cryptography.HashAlgorithmName.SHA256)
+            Return "PBKDF2:" & Convert.ToBase64String(sale) & ":" & Convert.ToBase64String(chiave.GetBytes(32))
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Passwords that a database file keeps in clear, as files from before Impronta do, are
+    ''' replaced by their Impronta, so that their accounts still log in.
+    ''' </summary>
+    Friend Shared Sub ProteggiPassword(ByVal percorso As String)
+        Dim conn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & percorso & ";Persist Security Info=False")
+        Try
+            conn.Open()
+            Dim chiare As New List(Of Object())
+            Dim rd As OleDbDataReader = New OleDbCommand("SELECT ID,[Password] FROM Utente", conn).ExecuteReader()
+            While rd.Read()
+                If Not rd(1).ToString.StartsWith("PBKDF2:") Then chiare.Add({rd(0), Impronta(rd(1).ToString)})
+            End While
+            rd.Close()
+            For Each riga As Object() In chiare
+                Dim cmd As New OleDbCommand("UPDATE Utente SET [Password]=? WHERE ID=?", conn)
+                cmd.Parameters.AddWithValue("@Password", riga(1))
+                cmd.Parameters.AddWithValue("@ID", riga(0))
+                cmd.ExecuteNonQuery()
+            Next
+        Catch ex As Exception
+        Finally
+            conn.Close()
+        End Try
     End Sub
 End Class

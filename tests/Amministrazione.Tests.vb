@@ -24,7 +24,9 @@ Public Class AmministrazioneTests
     Public Sub NewAccountIsSavedWithItsRoleAndLogged()
         Avvia("admin", "pw")
         NuovoAccount("luca", "x1", "Socio")
-        Assert.Equal("Bianchi|x1|Socio|SI", Sql("SELECT Cognome || '|' || Password || '|' || Ruolo || '|' || Attivo FROM Utente WHERE Nome='luca'"))
+        Assert.Equal("Bianchi|Socio|SI", Sql("SELECT Cognome || '|' || Ruolo || '|' || Attivo FROM Utente WHERE Nome='luca'"))
+        ' The password is kept only as its salted PBKDF2 key.
+        Assert.Matches("^PBKDF2:[^:]{24}:[^:]{44}$", CStr(Sql("SELECT Password FROM Utente WHERE Nome='luca'")))
         Assert.Equal(1L, Sql("SELECT count(*) FROM Operazioni WHERE Testo='Aggiunto l''Utente: luca con il ruolo di Socio' AND Utente='admin'"))
 
         ' The same name is refused; two different passwords are cleared and asked again.
@@ -112,6 +114,12 @@ Public Class AmministrazioneTests
         Premi(m.Button1)
         Assert.Equal(0L, Sql("SELECT count(*) FROM Utente WHERE Nome='root'"))
         Assert.Equal("admin", Sql("SELECT Nome FROM Utente2 WHERE ID=1"))
+        ' The renamed account logs in with the password it had.
+        Dim p = Riavvia()
+        Forms.SelUtente.UsernameTextBox.Text = "lucia"
+        Forms.SelUtente.PasswordTextBox.Text = "x1"
+        Premi(Forms.SelUtente.OK)
+        Assert.Equal("lucia", p.TextBox6.Text)
     End Sub
 
     <Fact>
@@ -170,6 +178,8 @@ Public Class AmministrazioneTests
         Dim attuale As String = Forms.Principale.TextBox5.Text
         Dim scelto As String = Path.Combine(cartella, "DatabaseUfficio.mdb")
         NuovoAccount("luca", "x1", "Socio")
+        ' The file chosen comes from before the passwords' keys: luca's is kept in clear.
+        Sql("UPDATE Utente SET Password='x1' WHERE Nome='luca'")
         File.Copy(attuale, scelto)
         NuovoAccount("sara", "x2", "Socio")
 

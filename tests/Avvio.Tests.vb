@@ -27,6 +27,12 @@ Public Class AvvioTests
         Assert.False(p.ToolStripButton1.Enabled)
         Assert.True(p.ToolStripMenuItem47.Enabled)
         Assert.True(Forms.SelUtente.Visible)
+        ' A password kept in clear, as in files from before, is replaced by its key and still logs in.
+        Assert.StartsWith("PBKDF2:", CStr(Sql("SELECT Password FROM Utente WHERE Nome='luca'")))
+        Forms.SelUtente.UsernameTextBox.Text = "luca"
+        Forms.SelUtente.PasswordTextBox.Text = "x1"
+        Premi(Forms.SelUtente.OK)
+        Assert.True(p.ClientiToolStripMenuItem.Enabled)
 
         ' With the first account disabled, the only active one is the one shown.
         Sql("UPDATE Utente SET Attivo='NO' WHERE Nome='admin'")
