@@ -560,7 +560,8 @@ gestione:
     End Sub
 
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
-        ' Column 11 holds ATTIVO. A current row must exist, so the grid must not be empty.
+        ' Column 11 holds ATTIVO. With an empty grid there is no client to activate.
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         If DataGridView1.Item(11, DataGridView1.CurrentRow.Index).Value = "SI" Then
             MsgBox("Il Cliente Selezionato è già attivo", MsgBoxStyle.Exclamation)
         Else

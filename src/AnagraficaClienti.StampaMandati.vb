@@ -66,7 +66,8 @@ errHandler:
     End Sub
     Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
         ' Column 11 is compared with "NO", so a client already marked NO stops here before any
-        ' confirmation.
+        ' confirmation. With an empty grid there is no client to deactivate.
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         If DataGridView1.Item(11, DataGridView1.CurrentRow.Index).Value = "NO" Then
             MsgBox("Il Cliente Selezionato è già NON attivo", MsgBoxStyle.Exclamation)
         Else
@@ -364,20 +365,20 @@ errHandler:
 
             ' The fields are read by position from SELECT *, so adding, removing or reordering
             ' Anagrafica columns moves text to the wrong boxes on the form.
-            e.Graphics.DrawString(objDataReader(2), FontTitoletto, Brushes.Black, 140, 182)
-            e.Graphics.DrawString(objDataReader(3), FontTitoletto, Brushes.Black, 440, 182)
+            e.Graphics.DrawString(objDataReader(2).ToString, FontTitoletto, Brushes.Black, 140, 182)
+            e.Graphics.DrawString(objDataReader(3).ToString, FontTitoletto, Brushes.Black, 440, 182)
 
-            e.Graphics.DrawString(objDataReader(8), FontTitoletto, Brushes.Black, 500, 307)
-            e.Graphics.DrawString(objDataReader(10), FontTitoletto, Brushes.Black, 400, 307)
+            e.Graphics.DrawString(objDataReader(8).ToString, FontTitoletto, Brushes.Black, 500, 307)
+            e.Graphics.DrawString(objDataReader(10).ToString, FontTitoletto, Brushes.Black, 400, 307)
 
-            e.Graphics.DrawString(objDataReader(1), FontTitoletto, Brushes.Black, 140, 245)
+            e.Graphics.DrawString(objDataReader(1).ToString, FontTitoletto, Brushes.Black, 140, 245)
             e.Graphics.DrawString(objDataReader(12) & " (" & objDataReader(31) & ")", FontTitoletto, Brushes.Black, 140, 307)
 
-            e.Graphics.DrawString(objDataReader(17), FontTitoletto, Brushes.Black, 500, 278)
-            e.Graphics.DrawString(objDataReader(4), FontTitoletto, Brushes.Black, 140, 278)
+            e.Graphics.DrawString(objDataReader(17).ToString, FontTitoletto, Brushes.Black, 500, 278)
+            e.Graphics.DrawString(objDataReader(4).ToString, FontTitoletto, Brushes.Black, 140, 278)
 
-            e.Graphics.DrawString(objDataReader(20), FontTitoletto, Brushes.Black, 100, 340)
-            e.Graphics.DrawString(objDataReader(24), FontTitoletto, Brushes.Black, 220, 340)
+            e.Graphics.DrawString(objDataReader(20).ToString, FontTitoletto, Brushes.Black, 100, 340)
+            e.Graphics.DrawString(objDataReader(24).ToString, FontTitoletto, Brushes.Black, 220, 340)
             e.Graphics.DrawString(objDataReader(18) & "   -   " & objDataReader(19), FontTitoletto, Brushes.Black, 400, 338)
             objDataReader.Close()
 

@@ -20,9 +20,9 @@ Partial Public Class CaricoMerceConFattura
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(3).Value = TextBox30.Text
         Dim np As Double
         Double.TryParse(TextBox29.Text, np)
-        np = Math.Round(np, 2, MidpointRounding.AwayFromZero)
 
-        DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value = np.ToString() & FirstDec
+        ' Cell 4 is the two-decimal copy of the price and cell 9 keeps its three decimals.
+        DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value = Math.Round(np, 2, MidpointRounding.AwayFromZero).ToString() & FirstDec
 
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(9).Value = Math.Round(np, 3, MidpointRounding.AwayFromZero).ToString() & FirstDec
         If ComboBox6.Text = "0" Then
@@ -63,7 +63,7 @@ Partial Public Class CaricoMerceConFattura
 
         Else
             Double.TryParse(TextBox29.Text, np)
-            np = Math.Round(np, 3, MidpointRounding.AwayFromZero).ToString() & FirstDec
+            np = Math.Round(np, 3, MidpointRounding.AwayFromZero)
             DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(8).Value = Math.Round(Math.Round(np + DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(9).Value * DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(6).Value / 100 - DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value, 2, MidpointRounding.AwayFromZero) * DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value, 2, MidpointRounding.AwayFromZero)
 
         End If

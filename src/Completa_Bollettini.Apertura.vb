@@ -256,9 +256,10 @@ Partial Public Class Completa_Bollettini
                             ' literal is the day before the start, in the month/day/year order
                             ' that Access # date literals use. For a start on day 1 of month 5,
                             ' the literal holds the last day of month 4.
-                            sSQL = "SELECT count(*) FROM StatisticheClienti WHERE (Data>#" & data.AddDays(-1).Month & "/" & data.AddDays(-1).Day & "/" & data.AddDays(-1).Year & "# AND IDPacchetto=?)"
+                            sSQL = "SELECT count(*) FROM StatisticheClienti WHERE (Data>#" & data.AddDays(-1).Month & "/" & data.AddDays(-1).Day & "/" & data.AddDays(-1).Year & "# AND IDPacchetto=? AND IDCliente=?)"
                             Dim cmdOLD35 As New OleDb.OleDbCommand(sSQL, objConnection)
                             cmdOLD35.Parameters.AddWithValue("?", drr3(0).ToString)
+                            cmdOLD35.Parameters.AddWithValue("?", CStr(ID))
                             Dim drr35 As OleDb.OleDbDataReader
                             drr35 = cmdOLD35.ExecuteReader
                             drr35.Read()
@@ -267,10 +268,11 @@ Partial Public Class Completa_Bollettini
                             If Controllo > 0 Then
 
                                 For p As Integer = 1 To 5
-                                    sSQL = "SELECT SUM(QTA) FROM StatisticheClienti WHERE Data>#" & data.AddDays(-1).Month & "/" & data.AddDays(-1).Day & "/" & data.AddDays(-1).Year & "# AND IDServizio=? AND IDPacchetto=?"
+                                    sSQL = "SELECT SUM(QTA) FROM StatisticheClienti WHERE Data>#" & data.AddDays(-1).Month & "/" & data.AddDays(-1).Day & "/" & data.AddDays(-1).Year & "# AND IDServizio=? AND IDPacchetto=? AND IDCliente=?"
                                     Dim cmdOLD4 As New OleDb.OleDbCommand(sSQL, objConnection)
                                     cmdOLD4.Parameters.AddWithValue("?", ServArr(p))
                                     cmdOLD4.Parameters.AddWithValue("?", drr3(0).ToString)
+                                    cmdOLD4.Parameters.AddWithValue("?", CStr(ID))
                                     Dim drr4 As OleDb.OleDbDataReader
                                     drr4 = cmdOLD4.ExecuteReader
                                     drr4.Read()
@@ -279,10 +281,11 @@ Partial Public Class Completa_Bollettini
                                     ' empty. The slot then keeps the 0 it started with.
                                     If drr4(0).ToString <> "" Then ServRilievi(p) = drr4(0)
                                     drr4.Close()
-                                    sSQL = "SELECT SUM(QTA) FROM StatisticheClienti WHERE Data>#" & data.AddDays(-1).Month & "/" & data.AddDays(-1).Day & "/" & data.AddDays(-1).Year & "# AND IDProdotto=? AND IDPacchetto=?"
+                                    sSQL = "SELECT SUM(QTA) FROM StatisticheClienti WHERE Data>#" & data.AddDays(-1).Month & "/" & data.AddDays(-1).Day & "/" & data.AddDays(-1).Year & "# AND IDProdotto=? AND IDPacchetto=? AND IDCliente=?"
                                     Dim cmdOLD5 As New OleDb.OleDbCommand(sSQL, objConnection)
                                     cmdOLD5.Parameters.AddWithValue("?", proArr(p))
                                     cmdOLD5.Parameters.AddWithValue("?", drr3(0).ToString)
+                                    cmdOLD5.Parameters.AddWithValue("?", CStr(ID))
                                     Dim drr5 As OleDb.OleDbDataReader
                                     drr5 = cmdOLD5.ExecuteReader
                                     drr5.Read()

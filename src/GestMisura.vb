@@ -130,6 +130,13 @@ et1:
         End If
 
         Dim comando
+        ' A new name that another row already holds is refused, as on save.
+        Dim cmdConta As New OleDbCommand("SELECT count(*) FROM Misura WHERE Nome=?", objConnection)
+        cmdConta.Parameters.AddWithValue("@Nome", TextBox2.Text)
+        If cmdConta.ExecuteScalar() > 0 Then
+            MsgBox("L'unità di misura è già presente.", vbExclamation)
+            Exit Sub
+        End If
         ' OLE DB binds ? placeholders by position and ignores the parameter names, so the new name
         ' must be added before the old one.
         comando = "UPDATE Misura SET Nome=? WHERE Nome=?"

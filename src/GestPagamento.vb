@@ -123,6 +123,13 @@ et1:
         End If
 
         Dim comando
+        ' A new name that another row already holds is refused, as on save.
+        Dim cmdConta As New OleDb.OleDbCommand("SELECT count(*) FROM Pagamento WHERE Nome=?", objConnection)
+        cmdConta.Parameters.AddWithValue("@Nome", TextBox2.Text)
+        If cmdConta.ExecuteScalar() > 0 Then
+            MsgBox("Il tipo di pagamento è già presente.", vbExclamation)
+            Exit Sub
+        End If
         ' OLE DB binds ? placeholders by position and ignores the parameter names, so the new name
         ' must be added before the old one.
         comando = "UPDATE Pagamento SET Nome=? WHERE Nome=?"

@@ -549,8 +549,8 @@ Partial Public Class ModRicevutaFiscale
             NumeroRighe = DataGridView1.Rows.Count
             ' Pages are the ceiling of rows / 20. The −0.01 stops an exact multiple from adding a
             ' page. For example, 40 rows give Int(1 + 2 − 0.01) = 2, and 45 rows give Int(3.24) =
-            ' 3.
-            NumPagine = Int(1 + (DataGridView1.Rows().Count / 20 - 0.01))
+            ' 3. An empty grid still gives 1 page.
+            NumPagine = Math.Max(1, Int(1 + (DataGridView1.Rows().Count / 20 - 0.01)))
             RIGHEfatte = 0
         Else
             ' Asks the framework for another page. The next call picks up from ENDC.

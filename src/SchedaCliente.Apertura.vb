@@ -263,9 +263,10 @@ Partial Public Class SchedaCliente
                             ' month/day/year. Data greater than the day before the start date
                             ' keeps only usage dated from the start day on.
                             strSQL = "SELECT count(*) FROM StatisticheClienti WHERE (Data>#" & dataIn.AddDays(-1).Month & "/" & dataIn.AddDays(-1).Day & "/" &
-                                dataIn.AddDays(-1).Year & "# AND IDPacchetto=?)"
+                                dataIn.AddDays(-1).Year & "# AND IDPacchetto=? AND IDCliente=?)"
                             Dim Idccommand4 As New OleDb.OleDbCommand(strSQL, objConnection)
                             Idccommand4.Parameters.AddWithValue("@IDPacchetto", reader3.Item(0).ToString)
+                            Idccommand4.Parameters.AddWithValue("@IDCliente", CStr(ID))
                             Dim reader4 As OleDb.OleDbDataReader = Idccommand4.ExecuteReader()
                             reader4.Read()
                             Dim ServiziTotali As Integer = reader4.Item(0)
@@ -277,10 +278,11 @@ Partial Public Class SchedaCliente
                             If ServiziTotali > 0 Then
                                 For primo = 1 To 5
                                     strSQL = "SELECT SUM(QTA) FROM StatisticheClienti WHERE Data>#" & dataIn.AddDays(-1).Month & "/" & dataIn.AddDays(-1).Day & "/" &
-                                        dataIn.AddDays(-1).Year & "# AND IDServizio=? AND IDPacchetto=?"
+                                        dataIn.AddDays(-1).Year & "# AND IDServizio=? AND IDPacchetto=? AND IDCliente=?"
                                     Dim Idccommand5 As New OleDb.OleDbCommand(strSQL, objConnection)
                                     Idccommand5.Parameters.AddWithValue("@IDServizio", Contenuto(primo))
                                     Idccommand5.Parameters.AddWithValue("@IDPacchetto", reader3.Item(0).ToString)
+                                    Idccommand5.Parameters.AddWithValue("@IDCliente", CStr(ID))
                                     reader5 = Idccommand5.ExecuteReader()
                                     reader5.Read()
                                     ' SUM over no rows comes back as DBNull, whose ToString is
@@ -292,10 +294,11 @@ Partial Public Class SchedaCliente
                                     reader5.Close()
 
                                     strSQL = "SELECT SUM(QTA) FROM StatisticheClienti WHERE Data>#" & dataIn.AddDays(-1).Month & "/" & dataIn.AddDays(-1).Day & "/" &
-                                        dataIn.AddDays(-1).Year & "# AND IDProdotto=? AND IDPacchetto=?"
+                                        dataIn.AddDays(-1).Year & "# AND IDProdotto=? AND IDPacchetto=? AND IDCliente=?"
                                     Dim Idccommand6 As New OleDb.OleDbCommand(strSQL, objConnection)
                                     Idccommand6.Parameters.AddWithValue("@IDProdotto", Contenuto2(primo))
                                     Idccommand6.Parameters.AddWithValue("@IDPacchetto", reader3.Item(0).ToString)
+                                    Idccommand6.Parameters.AddWithValue("@IDCliente", CStr(ID))
                                     reader6 = Idccommand6.ExecuteReader()
                                     reader6.Read()
                                     If reader6.Item(0).ToString = "" Then

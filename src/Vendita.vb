@@ -530,9 +530,8 @@ Handleerr:
         Else
 
             stato = "NON RITIRATO"
-            strsql = "UPDATE FoglioRitiro SET Stato='" & stato & "',DataRitiro=DataEmesso WHERE ID=" & IDFoglio
+            strsql = "UPDATE FoglioRitiro SET Stato='" & stato & "',DataRitiro=DataEmissione WHERE ID=" & IDFoglio
         End If
-        strsql = "UPDATE FoglioRitiro SET Stato='" & stato & "',DataRitiro='" & data & "' WHERE ID=" & IDFoglio
 
         Call New OleDbCommand(strsql, objConnection).ExecuteScalar()
 

@@ -209,6 +209,11 @@ Public Class ClientiTests
         Premi(registro.Button12)
         Assert.Equal("SI", Sql("SELECT Attivo FROM Anagrafica WHERE ID=" & id))
         Assert.Equal(1L, Sql("SELECT count(*) FROM Operazioni WHERE Testo LIKE 'Attivato il cliente %'"))
+        ' With no customer found there is nothing to activate or deactivate.
+        Assert.Empty(Cerca(registro, registro.RadioButton2, "Nessuno"))
+        Premi(registro.Button12)
+        Premi(registro.Button13)
+        Assert.Equal("SI", Sql("SELECT Attivo FROM Anagrafica WHERE ID=" & id))
     End Sub
 
     <Fact>
@@ -441,6 +446,8 @@ Public Class ClientiTests
         Sql("INSERT INTO DatiFatture (Nome, Via, N, CAP, Citta) VALUES ('Studio', 'Via Roma', '1', '73100', 'Lecce')")
         Dim id = Inserisci("Rossi", "Mario")
         Inserisci("Bianchi", "Luca")
+        ' A customer without a phone number is printed too.
+        Sql("UPDATE Anagrafica SET Tel1=NULL, Cell1=NULL WHERE ID=" & id)
         Dim registro = ApriRegistro()
         Cerca(registro, registro.RadioButton2, "*Mostra Tutti*")
         registro.TextBoxLuogo.Text = "Lecce"

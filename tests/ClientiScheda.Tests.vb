@@ -189,6 +189,14 @@ Public Class ClientiSchedaTests
         Assert.Contains("Cancellazione avvenuta.", Ultimo())
         Assert.Equal(0L, Sql("SELECT count(*) FROM Abbonamenti"))
         Assert.Equal(0L, Sql("SELECT count(*) FROM ABBControlS"))
+        ' Another customer's use of the same quantity package leaves this one untouched (green).
+        Sql("INSERT INTO Pacchetti (ID, Codice, Descrizione, Tipo, Durata, IDServizio1, NumeroS1, IDServizio2, NumeroS2, IDServizio3, NumeroS3, IDServizio4, NumeroS4, IDServizio5, NumeroS5, IDProdotto1, NumeroP1, IDProdotto2, NumeroP2, IDProdotto3, NumeroP3, IDProdotto4, NumeroP4, IDProdotto5, NumeroP5, Modo, Prezzo, Sconto) VALUES (2, 'P2', 'Dieci Ore', 'QUANTITA', 12, '1', 5, '', 0, '', 0, '', 0, '', 0, '', 0, '', 0, '', 0, '', 0, '', 0, 'ABBONAMENTO', 100, 0)")
+        Dim oggi = Date.Today.ToString("yyyy-MM-dd") & " 00:00:00"
+        Sql("INSERT INTO Abbonamenti (IDPacchetto, IDCliente, DataInserimento, Prezzo) VALUES (2, '" & IDCliente & "', '" & oggi & "', 100)")
+        Sql("INSERT INTO StatisticheClienti (IDCliente, DATA, IDServizio, IDProdotto, IDOperatore, IDPacchetto, QTA, Checkx, IVA, SCONTO) VALUES ('" & IDCliente + 1 & "', '" & oggi & "', '1', '', '1', '2', 5, 'NO', 0, 0)")
+        scheda.Close()
+        scheda = RiapriScheda()
+        Assert.Equal(Drawing.Color.Green, scheda.DataGridView2.Item(2, 0).Style.ForeColor)
     End Sub
 
     <Fact>

@@ -90,6 +90,14 @@ Public Class FattureRicevuteTests
             f.Close()
         Next
         Assert.Equal("1 F-10,2 F-11", Sql("SELECT group_concat(Numero || ' ' || NumeroRBis) FROM (SELECT * FROM FattureR WHERE Anno=" & Now.Year - 1 & " ORDER BY Numero)"))
+        ' A three-decimal price keeps its decimals, also with a discount typed without a comma:
+        ' (1,235 + 10 %) x 2.
+        f = Carico()
+        f.TextBox28.Text = "0"
+        CaricaEInserisci(f, "8003", "Rame", "1,235", "2", "10")
+        Assert.DoesNotContain(Messaggi, Function(m) m.StartsWith("Unexpected error"))
+        Assert.Equal("1,235", f.DataGridView1.Rows(0).Cells(9).Value)
+        Assert.Equal(2.72, f.DataGridView1.Rows(0).Cells(8).Value)
     End Sub
 
     ' Picks the invoice of this year and month with the given archive number through the year,

@@ -321,6 +321,12 @@ Public Class MerceTests
         f.TextBox2.Text = "Bonifico"
         Premi(f.Button2)
         Assert.Equal("Contanti,Bonifico", Sql("SELECT group_concat(Nome) FROM Pagamento"))
+        ' A rename to a name already in the list is refused, as a save is.
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(0)
+        Chiama(f, "DataGridView1_CellClick", f.DataGridView1, New DataGridViewCellEventArgs(0, 1))
+        f.TextBox2.Text = "Contanti"
+        Premi(f.Button2)
+        Assert.Equal("Contanti,Bonifico", Sql("SELECT group_concat(Nome) FROM Pagamento"))
         f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(0)
         Chiama(f, "DataGridView1_CellClick", f.DataGridView1, New DataGridViewCellEventArgs(0, 0))
         Premi(f.Button1)
@@ -339,6 +345,13 @@ Public Class MerceTests
         m.TextBox2.Text = "Lt"
         Premi(m.Button2)
         Assert.Equal("Lt", Sql("SELECT group_concat(Nome) FROM Misura"))
+        m.TextBox2.Text = "Kg"
+        Premi(m.Button3)
+        Chiama(m, "DataGridView1_CellClick", m.DataGridView1, New DataGridViewCellEventArgs(0, 0))
+        m.TextBox2.Text = "Kg"
+        Premi(m.Button2)
+        Assert.Contains(Messaggi, Function(t) t.Contains("L'unità di misura è già presente."))
+        Assert.Equal("Lt,Kg", Sql("SELECT group_concat(Nome) FROM Misura"))
         Forms.Principale.ArtIvaToolStripMenuItem.PerformClick()
         Dim a As GestArtIva = Forms.GestArtIva
         a.TextBox2.Text = "Art.10"

@@ -160,6 +160,20 @@ Public Class RicevuteFiscaliTests
         Assert.Equal(3L, Sql("SELECT count(*) FROM ContenutoRicevutaFiscale WHERE Fattura=" & id))
         Assert.Equal("Rossi", Sql("SELECT Cognome FROM ClienteRicevutaFiscale WHERE Fattura=" & id))
         Assert.Equal(1L, Sql("SELECT count(*) FROM ContenutoRicevutaFiscale WHERE Fattura<>" & id))
+        ' With every line removed, a print after the preview ends after its one page.
+        RispondiSi = True
+        While f.DataGridView1.RowCount > 0
+            Chiama(f, "DataGridView1_MouseDown", f.DataGridView1, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        End While
+        Anteprima(f.Button7)
+        Dim pagine As Integer
+        AddHandler f.PrintDocument2.PrintPage, Sub(s, e)
+                                                   pagine += 1
+                                                   If pagine = 3 Then e.HasMorePages = False
+                                               End Sub
+        f.PrintDocument2.PrintController = New Drawing.Printing.PreviewPrintController()
+        f.PrintDocument2.Print()
+        Assert.Equal(1, pagine)
     End Sub
 
     <Fact>

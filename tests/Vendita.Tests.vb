@@ -146,6 +146,11 @@ Public Class VenditaTests
         Chiama(f, "DataGridView2_CellClick", f.DataGridView2, New DataGridViewCellEventArgs(1, 1))
         Assert.True(f.CheckBox2.Checked)
         Assert.Equal(Date.Today.AddDays(2), f.DateTimePicker2.Value.Date)
+        ' Set back to not collected, the slip's pick-up date is its issue date again.
+        f.CheckBox2.Checked = False
+        Premi(f.Button8)
+        Assert.Equal("NON RITIRATO", Sql("SELECT Stato FROM FoglioRitiro WHERE NomeProdotto='Sementi'"))
+        Assert.Equal(Date.Today, CDate(Sql("SELECT DataRitiro FROM FoglioRitiro WHERE NomeProdotto='Sementi'")))
         Anteprima(f.Button6)
         f.DataGridView2.CurrentCell = f.DataGridView2.Rows(0).Cells(1)
         RispondiSi = True
